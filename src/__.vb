@@ -34,7 +34,7 @@ Partial Public Class frmネジ
 
     Private Sub frmLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim HelpProvider As New HelpProvider()
-        HelpProvider.HelpNamespace = System.Windows.Forms.Application.StartupPath & "\miravia.chm"
+        HelpProvider.HelpNamespace = System.Windows.Forms.Application.StartupPath & "\kurara.chm"
         HelpProvider.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.TopicId)
         HelpProvider.SetHelpKeyword(Me, "102010")
 

@@ -347,7 +347,7 @@ Public Class frm枠部品入力
         Next
 
         ' A part with no entry in the arrays, such as a row not yet saved, shows 0.
-        If e.Value = "" Then
+        If CStr(e.Value) = "" Then
             e.Value = 0
         End If
 

@@ -36,7 +36,7 @@ Public Class frm引出線設定
 
         Dim Hp As New HelpProvider
 
-        Hp.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        Hp.HelpNamespace = Application.StartupPath & "\kurara.chm"
         Hp.SetHelpNavigator(Me, HelpNavigator.TopicId)
         Hp.SetHelpKeyword(Me, "202010")
 

@@ -18,13 +18,12 @@ Module basWinAPI
     End Structure
 
     ''' <summary>
-    ''' All three fields are 32-bit Integers, matching the COPYDATASTRUCT layout in a 32-bit
-    ''' process.
+    ''' dwData and lpData are pointer-sized, matching the COPYDATASTRUCT layout of the process.
     ''' </summary>
     Public Structure tagCOPYDATASTRUCT
-        Dim dwData As Integer
+        Dim dwData As IntPtr
         Dim cbData As Integer
-        Dim lpData As Integer
+        Dim lpData As IntPtr
     End Structure
 
 	Public Structure RECT
@@ -60,9 +59,9 @@ Module basWinAPI
 	Public Const GW_HWNDNEXT As Short = 2
 	Public Const GW_HWNDPREV As Short = 3
 	Public Declare Function GetWindow Lib "USER32" (ByVal hWnd As Integer, ByVal wCmd As Integer) As Integer
-    Public Declare Auto Function GetWindowText Lib "USER32" Alias "GetWindowText" (ByVal hWnd As IntPtr, ByRef lpString As String, ByVal cch As Integer) As Integer
+    Public Declare Auto Function GetWindowText Lib "USER32" Alias "GetWindowText" (ByVal hWnd As IntPtr, ByVal lpString As String, ByVal cch As Integer) As Integer
     Public Declare Auto Function GetWindowTextLength Lib "USER32" Alias "GetWindowTextLength" (ByVal hWnd As IntPtr) As Integer
-    Public Declare Auto Function GetClassName Lib "USER32" Alias "GetClassName" (ByVal hWnd As IntPtr, ByRef lpString As String, ByVal cch As Integer) As Integer
+    Public Declare Auto Function GetClassName Lib "USER32" Alias "GetClassName" (ByVal hWnd As IntPtr, ByVal lpString As String, ByVal cch As Integer) As Integer
 	Public Delegate Function EnumProcDelegate(ByVal hWnd As Integer, ByRef lParam As Boolean) As Boolean
     Public Declare Function EnumWindows Lib "USER32" (ByVal hWnd As EnumProcDelegate, ByRef lParam As Boolean) As Integer
 
@@ -71,7 +70,7 @@ Module basWinAPI
 	Public Declare Function EnumChildWindows Lib "USER32" (ByVal hWndParent As Integer, ByVal lpEnumFunc As EnumChildProcDelegate, ByVal lParam As Integer) As Integer
 
     Public Declare Auto Function SendMessage Lib "USER32" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
-    Public Declare Auto Function SendMessageString Lib "USER32" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByRef lParam As String) As Integer
+    Public Declare Auto Function SendMessageString Lib "USER32" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As String) As Integer
     Public Declare Auto Function PostMessage Lib "user32.dll" Alias "PostMessage" (ByVal hWnd As IntPtr, ByVal Msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
 
     Public Const WM_GETTEXT As Short = &HD&
@@ -326,8 +325,8 @@ Module basWinAPI
             Dim intMessage As Integer
             Dim gch As System.Runtime.InteropServices.GCHandle
             Dim gch2 As System.Runtime.InteropServices.GCHandle
-            Dim cdsAddr As Integer
-            Dim messageAddr As Integer
+            Dim cdsAddr As IntPtr
+            Dim messageAddr As IntPtr
 
             ' The null terminator is encoded along with the text. For example, "AB" becomes 6
             ' bytes: 41 00 42 00 00 00.
@@ -347,13 +346,13 @@ Module basWinAPI
 
             ' Pinning keeps the array from moving while its address sits in info.lpData.
             gch = System.Runtime.InteropServices.GCHandle.Alloc(arrByte, Runtime.InteropServices.GCHandleType.Pinned)
-            messageAddr = gch.AddrOfPinnedObject().ToInt32()
+            messageAddr = gch.AddrOfPinnedObject()
             info.lpData = messageAddr
 
             ' Alloc boxes a copy of info, so lpData and cbData must be filled in before this line.
             ' Later changes to info would not reach the pinned copy.
             gch2 = System.Runtime.InteropServices.GCHandle.Alloc(info, Runtime.InteropServices.GCHandleType.Pinned)
-            cdsAddr = gch2.AddrOfPinnedObject().ToInt32()
+            cdsAddr = gch2.AddrOfPinnedObject()
 
             ' The return value is stored but never checked.
             intMessage = SendMessage(hWnd, WM_COPYDATA, 0, cdsAddr)

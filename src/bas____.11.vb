@@ -526,6 +526,12 @@ Module bas共通定数
     Public Const gcon図形_精度表 As Byte = 5
     ' "図面枠" = 
     Public Const gcon図形_図面枠 As Byte = 6
+    ' TM_図形.種類
+    Public Const gcon軸 As Byte = gcon図形_軸
+    Public Const gconフランジ As Byte = gcon図形_フランジ
+    Public Const gconロール As Byte = gcon図形_ロール
+    Public Const gcon注記 As Byte = gcon図形_注記
+    Public Const gcon精度表 As Byte = gcon図形_精度表
 #End Region
 
 #Region "列挙体（作図種類）"
@@ -784,6 +790,10 @@ Module bas共通定数
     Public Const gconスタイル_注記 As Byte = 6
     ' "図面枠"
     Public Const gconスタイル_図面枠 As Byte = 7
+    ' 文字高さ計算・文字幅計算のスタイル
+    Public Enum テキスト種類 As Byte
+        寸法文字 = gconスタイル_引出線
+    End Enum
     'インデックスで利用する為定数を0から始める
     Public Const 設定出力寸法_寸法 As Byte = 0
     ''' <summary>

@@ -7,7 +7,7 @@ Partial Module bas更新処理
     ''' データベース最適化とBK
     ''' </summary>
     Public Sub データベース最適化とBK()
-        ' Compacts miravia.mdb into a temporary file, copies the result back over the original,
+        ' Compacts the data file into a temporary file, copies the result back over the original,
         ' and keeps the compacted copy as kurarabk.mdb. Every path is under the startup folder, so
         ' the folder must be writable.
         Dim 最適化前DB As String
@@ -15,7 +15,7 @@ Partial Module bas更新処理
         Dim BKDB As String
         Dim jroEngine As JRO.JetEngine
 
-        最適化前DB = Application.StartupPath & "\miravia.mdb"
+        最適化前DB = Application.StartupPath & "\" & gcon元ファイル
         最適化後DB = Application.StartupPath & "\kuTMP.mdb"
         BKDB = Application.StartupPath & "\kurarabk.mdb"
 

@@ -24,7 +24,7 @@ Partial Module bas共通処理
             Exit Sub
         End If
 
-        strクラリスデータパス = System.Windows.Forms.Application.StartupPath & "\miravia.mdb"
+        strクラリスデータパス = System.Windows.Forms.Application.StartupPath & "\" & gcon元ファイル
 
         ' Only an exact string match with the startup path is refused.
         If strパス名 = strクラリスデータパス Then

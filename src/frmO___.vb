@@ -4,6 +4,10 @@
 ''' of TM_Oリング.
 ''' </summary>
 Public Class frmOリング
+    ' 基準点指定の基準点番号
+    Private Enum 作図 As Byte
+        namBP1 = 1
+    End Enum
 
     '基準位置関連定数
     Private Const mcon基準位置_左 As Byte = 0

@@ -7,14 +7,6 @@ Partial Public Class frm軸
 
     '
     '共有定数
-    Private Const mconCol_径寸法_前文字% = 10
-    Private Const mconCol_径寸法_公差入力% = 12
-    Private Const mconCol_径寸法_公差% = 15
-    Private Const mconCol_径寸法_下数値% = 17
-    Private Const mconCol_長さ寸法_前文字% = 20
-    Private Const mconCol_長さ寸法_中文字% = 25
-    Private Const mconCol_径_粗さ% = 30
-    Private Const mconCol_径_上記述% = 35
     '
     '共有変数
     '
@@ -206,7 +198,7 @@ Partial Public Class frm軸
         Dim byto As ButtonState
         Dim hlp As New HelpProvider
         'ヘルプファイル関連の設定
-        hlp.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        hlp.HelpNamespace = Application.StartupPath & "\kurara.chm"
         hlp.SetHelpNavigator(Me, HelpNavigator.TopicId)
         ' With TopicId navigation, this keyword is the help topic ID.
         hlp.SetHelpKeyword(Me, "101010")

@@ -91,6 +91,12 @@ Partial Public Class frm軸
     Private Const mconCol_径_下記述 As Integer = 38
     Private Const mconCol_仕上記号 As Integer = 39
     Private Const mcon行数 As Integer = 8
+    ' cbo作図種類の単独図 (正面図, 側面図, 裏面図)
+    Friend Enum enum作図種類
+        ねじ溝 = 0
+        再ねじ切り = 1
+        ねじ軸用抜き溝 = 2
+    End Enum
 
     ''' <summary>
     ''' The connection is only created here and is not opened. Its connection string and lifetime

@@ -25,7 +25,7 @@ Public Class frmバルーン設定
         Dim obj As New HelpProvider
         Dim i As Byte
 
-        obj.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        obj.HelpNamespace = Application.StartupPath & "\kurara.chm"
         obj.SetHelpNavigator(Me, HelpNavigator.TopicId)
         obj.SetHelpKeyword(Me, "202040")
 

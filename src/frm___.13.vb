@@ -15,6 +15,12 @@ Imports JRO
 ''' </summary>
 Public Class frm図面枠
     Inherits System.Windows.Forms.Form
+    ' gstu選択データ.byt枠氏名検索種類
+    Private Enum enu枠氏名種類 As Byte
+        検図者 = gcon枠氏名検索_検図者
+        作図者 = gcon枠氏名検索_作図者
+        設計者 = gcon枠氏名検索_製作者
+    End Enum
 
 #Region "フィールド"
     ''' <summary>

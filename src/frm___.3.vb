@@ -780,7 +780,7 @@ Partial Public Class frmネジ穴
         Dim i As Byte
 
         'ヘルプファイルを自身に関連づける
-        HPrvMain.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        HPrvMain.HelpNamespace = Application.StartupPath & "\kurara.chm"
         HPrvMain.SetHelpNavigator(Me, HelpNavigator.TopicId)
         HPrvMain.SetHelpKeyword(Me, "110000")
         'コンボボックス内容の設定

@@ -367,7 +367,7 @@ Partial Public Class frmロール
         Dim adpData As New System.Data.OleDb.OleDbDataAdapter
         Dim dtvData As New System.Data.DataView
 
-        hlpヘルプ.HelpNamespace = System.Windows.Forms.Application.StartupPath & "\miravia.chm"
+        hlpヘルプ.HelpNamespace = System.Windows.Forms.Application.StartupPath & "\kurara.chm"
         hlpヘルプ.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.TopicId)
         hlpヘルプ.SetHelpKeyword(Me, "101030")
 

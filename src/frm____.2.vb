@@ -104,7 +104,7 @@ Public Class frmバルーン
     Private Sub frmLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'ドキュメント
         Dim myHp As New HelpProvider
-        myHp.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        myHp.HelpNamespace = Application.StartupPath & "\kurara.chm"
         myHp.SetHelpNavigator(Me, HelpNavigator.TopicId)
         myHp.SetHelpKeyword(Me, "104050")
 

@@ -2,6 +2,12 @@ Option Explicit On
 
 Imports System.Data.OleDb
 Public Class frm計算読込
+    ' TM_図形.種類
+    Private Enum enm形状 As Byte
+        軸 = gcon図形_軸
+        フランジ = gcon図形_フランジ
+        ロール = gcon図形_ロール
+    End Enum
     ''' <summary>
     ''' Parallel to the cbo読込図形 items: item i of the combo box pairs with element i here, and
     ''' SelectedIndex is used directly as the array index.

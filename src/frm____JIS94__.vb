@@ -72,7 +72,7 @@ Public Class frm仕上記号JIS94ミニ
     Private Sub frmLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         'ヘルプファイルの登録
         Dim hlpnew As New HelpProvider
-        hlpnew.HelpNamespace = Application.StartupPath + "\miravia.chm"
+        hlpnew.HelpNamespace = Application.StartupPath + "\kurara.chm"
         'ヘルプ表示方法を設定
         hlpnew.SetHelpNavigator(Me, HelpNavigator.TopicId)
         '画面のキーワードを設定

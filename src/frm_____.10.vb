@@ -5,6 +5,7 @@ Imports System.Data.OleDb
 ''' m-fields and are written back on 戻る.
 ''' </summary>
 Public Class frm付属穴入力
+    Private Const PIE As Double = PI
     Private Connection As New OleDbConnection
     Private setクララ As New DataSet
     Private ada付属穴 As New OleDbDataAdapter

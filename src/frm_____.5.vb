@@ -31,7 +31,7 @@ Partial Public Class frmロール寸法
 #Region " Form Load "
 
     ''' <summary>
-    ''' F1 on this form opens topic ID "101010" in miravia.chm, which is looked up in the
+    ''' F1 on this form opens topic ID "101010" in kurara.chm, which is looked up in the
     ''' application's startup folder.
     ''' </summary>
     Private Sub frmLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -42,7 +42,7 @@ Partial Public Class frmロール寸法
 
         'Visual Basic アプリケーションの通常の場所にある .chm の名前を使用してヘルプ ファイルを指定します
         'この場合、アプリケーションは同じ場所にインストールされているため、Application.StartupPath が使われています
-        objHelp.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        objHelp.HelpNamespace = Application.StartupPath & "\kurara.chm"
 
         '目次の101010を表示します (ゴム・路盛・路面)
         objHelp.SetHelpNavigator(Me, HelpNavigator.TopicId)

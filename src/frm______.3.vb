@@ -29,7 +29,7 @@ Partial Public Class frmフランジ寸法
 		Dim h As New HelpProvider
 		' The help file is looked up in the startup folder, and the keyword set below is read as a
 		' topic ID.
-		h.HelpNamespace = Application.StartupPath & "\miravia.chm"
+		h.HelpNamespace = Application.StartupPath & "\kurara.chm"
 		h.SetHelpNavigator(Me, HelpNavigator.TopicId)
 		h.SetHelpKeyword(Me, "101010")
 

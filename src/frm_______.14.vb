@@ -147,7 +147,7 @@ Public Class frm枠部品備考入力
         Else
             ' Truncates before replacing line breaks, so a CRLF counts as two of the 20 characters
             ' and the stored text can end up shorter than 20.
-            p = Left(CType(Me.tdbg備考.Columns(e.ColIndex).Value, String), 20)
+            p = Strings.Left(CType(Me.tdbg備考.Columns(e.ColIndex).Value, String), 20)
             Me.tdbg備考.Columns(e.ColIndex).Value = p.Replace(vbCrLf, " ")
         End If
         Me.tdbg備考.Update()

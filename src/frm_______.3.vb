@@ -11,11 +11,11 @@ Partial Public Class frmスナップリング
     ''' must therefore be added in the same order and in the same number.
     ''' </summary>
     Private Sub frmLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' F1 on this form opens topic 102020 of miravia.chm in the application's startup folder.
+        ' F1 on this form opens topic 102020 of kurara.chm in the application's startup folder.
         ' With HelpNavigator.TopicId the keyword string is taken as that numeric topic ID, not as
         ' a search word.
         Dim HelpProvider As New System.Windows.Forms.HelpProvider
-        HelpProvider.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        HelpProvider.HelpNamespace = Application.StartupPath & "\kurara.chm"
         HelpProvider.SetHelpNavigator(Me, HelpNavigator.TopicId)
         HelpProvider.SetHelpKeyword(Me, "102020")
 

@@ -30,7 +30,7 @@ Public Class frmハッチング設定
     Private Sub frmハッチング設定_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim HelpProvider As New HelpProvider
 
-        HelpProvider.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        HelpProvider.HelpNamespace = Application.StartupPath & "\kurara.chm"
         HelpProvider.SetHelpNavigator(Me, HelpNavigator.TopicId)
         HelpProvider.SetHelpKeyword(Me, "202050")
 

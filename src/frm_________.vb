@@ -1,4 +1,10 @@
 Public Class frm付属スナップ溝入力
+    ' TM_図形.種類
+    Private Enum 図形名 As Byte
+        軸 = gcon図形_軸
+        フランジ = gcon図形_フランジ
+        ロール = gcon図形_ロール
+    End Enum
 
     Private Connection As New OleDb.OleDbConnection         'データベースとの接続
     Private setクララ As New DataSet                        'クララデータベース

@@ -181,7 +181,7 @@ Public Class frmスパイラルフィン
 
         hp = New HelpProvider
         ' Help opens the .chm file beside the executable at a fixed topic id.
-        hp.HelpNamespace = Application.StartupPath & "\miravia.chm"
+        hp.HelpNamespace = Application.StartupPath & "\kurara.chm"
         hp.SetHelpNavigator(Me, HelpNavigator.TopicId)
         hp.SetHelpKeyword(Me, "109000")
 

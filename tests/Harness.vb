@@ -1,0 +1,169 @@
+Imports System.Reflection
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' Drives the program as a user would: a fresh copy of the data file and the CAD stand-in's log for each
+''' test, the program's own start, message boxes and file dialogs answered and recorded, and reads of the
+''' data file.
+''' </summary>
+Public Module Harness
+    Public ReadOnly Bin As String = AppDomain.CurrentDomain.BaseDirectory
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly answers As New Queue(Of DialogResult)
+    Private watcher As Timer
+    ''' <summary>The file the next file dialog opens (Nothing: it is cancelled).</summary>
+    Public FileAnswer As String
+    ''' <summary>In a child run, each message is printed too.</summary>
+    Private printing As Boolean
+
+    Public ReadOnly Property DataFile As String
+        Get
+            Return Path.Combine(Bin, "kurara.mdb")
+        End Get
+    End Property
+
+    Public ReadOnly Property LogFile As String
+        Get
+            Return Path.Combine(Bin, "cad.log")
+        End Get
+    End Property
+
+    ''' <summary>A fresh data file and CAD log; the stand-in answers ID with the given point.</summary>
+    Public Sub Fresh(Optional point As String = "100,100")
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        File.Copy(Path.Combine(Bin, "kurara.orig.mdb"), DataFile, True)
+        File.Delete(Path.Combine(Bin, "kurarabk.mdb"))
+        File.WriteAllText(LogFile, "")
+        Environment.SetEnvironmentVariable("CADSTUB_LOG", LogFile)
+        Environment.SetEnvironmentVariable("CADSTUB_POINT", point)
+        ' A new state file is a freshly started CAD with one drawing open.
+        File.Delete(Path.Combine(Bin, "cad.opened"))
+        Environment.SetEnvironmentVariable("CADSTUB_OPENED", Path.Combine(Bin, "cad.opened"))
+        Messages.Clear()
+        answers.Clear()
+        FileAnswer = Nothing
+        Watch()
+    End Sub
+
+    Private Sub Watch()
+        ' The program reads its version from the entry assembly, which here is the test runner.
+        GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .SetValue(作図ツール.My.Application, New ApplicationServices.AssemblyInfo(GetType(作図ツール.frm起動処理).Assembly))
+        If watcher Is Nothing Then
+            watcher = New Timer With {.Interval = 50}
+            AddHandler watcher.Tick, AddressOf AnswerBoxes
+            watcher.Start()
+        End If
+    End Sub
+
+    ''' <summary>The program's start (frm起動処理), returning the menu it opens.</summary>
+    Public Function Start() As 作図ツール.frmメインメニュー
+        Try
+            Call New 作図ツール.frm起動処理().Show()
+        Catch ex As ObjectDisposedException
+            ' It opens the menu and closes itself while it loads, as in the program's own start.
+        End Try
+        Pump()
+        Return Opened(Of 作図ツール.frmメインメニュー)()
+    End Function
+
+    ''' <summary>Queues the answers to the next message boxes (the first button where none is queued).</summary>
+    Public Sub Answer(ParamArray rs As DialogResult())
+        For Each r In rs
+            answers.Enqueue(r)
+        Next
+    End Sub
+
+    Private Sub AnswerBoxes(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.Visible AndAlso f.Controls.Cast(Of Control).Any(Function(c) c.GetType().Name = "DirComboBox") Then
+                ' Mono's file dialog: the file name box is its editable combo box.
+                If FileAnswer Is Nothing Then
+                    CType(f.CancelButton, Button).PerformClick()
+                Else
+                    f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileAnswer
+                    FileAnswer = Nothing
+                    CType(f.AcceptButton, Button).PerformClick()
+                End If
+                Continue For
+            End If
+            If f.GetType().Name <> "MessageBoxForm" OrElse Not f.Visible OrElse f.DialogResult <> DialogResult.None Then Continue For
+            Dim t = f.GetType()
+            Messages.Add(CStr(t.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+            If printing Then Console.WriteLine("MSG " & Messages.Last().Replace(vbCrLf, " "))
+            Dim buttons = CType(t.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button()).Where(Function(b) b IsNot Nothing)
+            Dim r = If(answers.Count > 0, answers.Dequeue(), buttons.First().DialogResult)
+            buttons.First(Function(b) b.DialogResult = r).PerformClick()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A run in a process of its own, for paths that end the program (End): prints each message, and MENU
+    ''' when the start reaches the menu. KURARA_OPEN names the file its file dialog opens.
+    ''' </summary>
+    Public Function Main(args As String()) As Integer
+        printing = True
+        Watch()
+        FileAnswer = Environment.GetEnvironmentVariable("KURARA_OPEN")
+        If Start() IsNot Nothing Then Console.WriteLine("MENU")
+        Return 0
+    End Function
+
+    ''' <summary>Runs Main in a child process and returns what it printed.</summary>
+    Public Function Child(Optional open As String = Nothing) As String
+        Dim p As New ProcessStartInfo("mono", Path.Combine(Bin, "kurara.Tests.exe")) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Bin}
+        If open IsNot Nothing Then p.EnvironmentVariables("KURARA_OPEN") = open
+        Using pr = Process.Start(p)
+            Dim out = pr.StandardOutput.ReadToEnd()
+            pr.WaitForExit()
+            Return out
+        End Using
+    End Function
+
+    ''' <summary>Lets the forms run for a while.</summary>
+    Public Sub Pump(Optional ms As Integer = 300)
+        Dim until = DateTime.Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While DateTime.Now < until
+    End Sub
+
+    ''' <summary>The open form of the given type.</summary>
+    Public Function Opened(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) Not f.IsDisposed)
+    End Function
+
+    ''' <summary>Clicks a button; the dialogs it opens are answered meanwhile.</summary>
+    Public Sub Click(b As Button)
+        b.PerformClick()
+        Pump()
+    End Sub
+
+    ''' <summary>What the CAD stand-in received.</summary>
+    Public Function CadLog() As String
+        Return File.ReadAllText(LogFile)
+    End Function
+
+    ''' <summary>One value from the test's data file.</summary>
+    Public Function Query(sql As String) As Object
+        Using c As New SqliteConnection("Data Source=" & DataFile)
+            c.Open()
+            Using cmd As New SqliteCommand(sql, c)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Public Sub Execute(sql As String)
+        Using c As New SqliteConnection("Data Source=" & DataFile)
+            c.Open()
+            Using cmd As New SqliteCommand(sql, c)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+End Module
