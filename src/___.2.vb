@@ -236,7 +236,7 @@ Public Class frm枠会社
         End If
 
         '空いているユニークを検索していれる
-        intNewUnique = CInt(番号検索(mstrテーブル名, ""))
+        intNewUnique = CInt(番号検索(mstrテーブル名, "番号"))
         If intNewUnique > 999 Then
             Result = MsgBox(mstr文言 & "が" & 999 & "件を超えています" & vbCrLf & _
                 "不用な" & mstr文言 & "を削除して下さい", MsgBoxStyle.Exclamation, "コピー")
@@ -283,7 +283,7 @@ Public Class frm枠会社
             Dim drv As System.Data.DataRowView
 
             '空いているユニークを検索する
-            gstu選択データ.int会社番号 = CInt(番号検索(mstrテーブル名, ""))
+            gstu選択データ.int会社番号 = CInt(番号検索(mstrテーブル名, "番号"))
             '新規レコードを作成する
             adaWork = New OleDbDataAdapter("SELECT * FROM " & mstrテーブル名 & " WHERE 番号 = 0;", Connection)
             adaWork.Fill(setWork, mstrテーブル名)

@@ -290,7 +290,7 @@ Public Class frm付属穴
         End If
 
         lng数値 = CLng(tdbg付属穴.Columns(mconCol_通し番号).Value)        'コピー図形の通し番号を保存
-        lng通し番号 = 番号検索(mstrテーブル名, "")
+        lng通し番号 = 番号検索(mstrテーブル名, "通し番号")
         lng数値2 = CInt(絞込み番号検索(mstrテーブル名, "番号", "図形番号", gstu選択データ.lng図形番号))
 
         If lng数値2 > mcon行数 Then
@@ -343,7 +343,7 @@ Public Class frm付属穴
         If sender Is btn新規 Then
 
             '通し番号を求める
-            lng通し番号 = 番号検索(mstrテーブル名, "")
+            lng通し番号 = 番号検索(mstrテーブル名, "通し番号")
 
             intNo = CInt(絞込み番号検索(mstrテーブル名, "番号", "図形番号", gstu選択データ.lng図形番号))
 

@@ -95,6 +95,7 @@ Public Class frmレジストキー入力
             Me.Enabled = False
             objFrm = New frmメインメニュー
             objFrm.Show()
+            Me.Enabled = True
             Me.Close()
 
         Else

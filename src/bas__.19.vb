@@ -208,9 +208,9 @@ Partial Module bas出力
 		str穴直径後 = ""
 		strベアリング名 = ""
 
-		byt軸径右数 = 軸付属カウント("", lng図形番号)
-		byt軸径左数 = 軸付属カウント("", lng図形番号)
-		byt軸径中央数 = 軸付属カウント("", lng図形番号)
+		byt軸径右数 = 軸付属カウント("TM_軸穴", lng図形番号)
+		byt軸径左数 = 軸付属カウント("TM_軸穴", lng図形番号)
+		byt軸径中央数 = 軸付属カウント("TM_軸穴", lng図形番号)
 
 		objCnAc.ConnectionString = gstr接続文字列
 

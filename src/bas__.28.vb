@@ -278,8 +278,8 @@ Partial Module bas出力
         Dim str引出線文字1 As String
         Dim str引出線文字2 As String
 
-        byt付属数1 = bas共通処理.軸付属カウント("", lng図形番号)
-        byt付属数2 = bas共通処理.軸付属カウント("", lng図形番号)
+        byt付属数1 = bas共通処理.軸付属カウント("TM_軸穴", lng図形番号)
+        byt付属数2 = bas共通処理.軸付属カウント("TM_軸穴", lng図形番号)
 
         For i = 0 To 4
             byt穴寸法出力(i) = 0

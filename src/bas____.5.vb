@@ -39,7 +39,7 @@ Partial Module bas共通処理
         Dim blnバージョンチェックOK As Boolean
 
         Try
-            ado接続.ConnectionString = bas共通変数.gstr接続文字列
+            ado接続.ConnectionString = bas共通変数.gstr接続文字列.Replace(strクラリスデータパス, strパス名)
             adoアダプタ = New System.Data.OleDb.OleDbDataAdapter("SELECT * FROM TM_バージョン WHERE 番号 = 0;", ado接続)
             adoアダプタ.Fill(adoData, "TM_バージョン")
             ado内部処理.Table = adoData.Tables("TM_バージョン")

@@ -519,7 +519,7 @@ Public Class frm図面作成
                     vie共通.Table = ds作図図面クローン.Tables(str子テーブル)
                     If vie共通.Count > 0 Then
                         For int行番号 = 0 To vie共通.Count - 1
-                            lng図面枠番号 = 番号検索(str子テーブル, "")
+                            lng図面枠番号 = 番号検索(str子テーブル, "通し番号")
                             If lng図面枠番号 > 9999 Then
                                 Result = MsgBox("通しの" & str図形名 & "が" & 9999 & "件を超えています" _
                                 & vbCrLf & "不用な" & str図形名 & "を削除して下さい", MsgBoxStyle.Exclamation, "コピー")
@@ -528,12 +528,12 @@ Public Class frm図面作成
                             End If
                             'レコード　移送
                             drv共通 = vie共通.AddNew
-                            drv共通("通し番号") = lng図面枠番号
-                            drv共通("図形番号") = lng先番号
-                            For int列番号 = 2 To vie共通.Table.Columns.Count - 1
+                            For int列番号 = 0 To vie共通.Table.Columns.Count - 1
 
                                 drv共通(int列番号) = vie共通(int行番号)(int列番号)
                             Next
+                            drv共通("通し番号") = lng図面枠番号
+                            drv共通("図形番号") = lng先番号
 
                             drv共通.EndEdit()
                             cbd作図.DataAdapter = ada共通

@@ -198,7 +198,8 @@ Public Class frmメインメニュー
             Dim FromAddObj As New frmレジストキー入力
             FromAddObj.Show()
         End If
-        ' The next screen is shown before this menu closes.
+        ' The next screen is shown before this menu closes (enabled again: Mono closes no disabled form).
+        Me.Enabled = True
         Me.Close()
     End Sub
 
@@ -220,6 +221,7 @@ Public Class frmメインメニュー
         If gblnレジスト済み = True Then
             データベース最適化とBK()
         End If
+        Me.Enabled = True
         Me.Close()
     End Sub
 

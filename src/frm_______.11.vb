@@ -417,7 +417,7 @@ Public Class frm付属スナップ溝
         mlngコピー元通し番号 = tdbgスナップリング溝.Columns(mconCol_通し番号).Value
 
         'データ件数等は初期化前にチェック
-        mlng通し番号 = 番号検索(mstrテーブル名, "")
+        mlng通し番号 = 番号検索(mstrテーブル名, "通し番号")
         mlng番号 = 絞込み番号検索(mstrテーブル名, "番号", "図形番号", gstu選択データ.lng図形番号)
 
         If mlng番号 > mcon行数 Then
@@ -480,7 +480,7 @@ Public Class frm付属スナップ溝
 
         If sender Is btn新規 Then
             'データ件数等は初期化前にチェック
-            mlng通し番号 = 番号検索(mstrテーブル名, "")
+            mlng通し番号 = 番号検索(mstrテーブル名, "通し番号")
             mlng番号 = 絞込み番号検索(mstrテーブル名, "番号", "図形番号", gstu選択データ.lng図形番号)
 
             drw = vieスナップリング溝.AddNew

@@ -13,6 +13,8 @@ Public Module Harness
     Private watcher As Timer
     ''' <summary>The file the next file dialog opens (Nothing: it is cancelled).</summary>
     Public FileAnswer As String
+    ''' <summary>Actions run once on the next shown form of their type (modal dialogs).</summary>
+    Private ReadOnly onShown As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     ''' <summary>In a child run, each message is printed too.</summary>
     Private printing As Boolean
 
@@ -43,6 +45,7 @@ Public Module Harness
         Environment.SetEnvironmentVariable("CADSTUB_OPENED", Path.Combine(Bin, "cad.opened"))
         Messages.Clear()
         answers.Clear()
+        onShown.Clear()
         FileAnswer = Nothing
         Watch()
     End Sub
@@ -76,8 +79,19 @@ Public Module Harness
         Next
     End Sub
 
+    ''' <summary>Runs the action on the form of type T when it is next shown (a modal dialog's user).</summary>
+    Public Sub WhenShown(Of T As Form)(action As Action(Of T))
+        onShown.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) action(CType(f, T))))
+    End Sub
+
     Private Sub AnswerBoxes(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim pending = onShown.FirstOrDefault(Function(p) p.Key Is f.GetType())
+            If pending.Key IsNot Nothing AndAlso f.Visible Then
+                onShown.Remove(pending)
+                pending.Value.Invoke(f)
+                Continue For
+            End If
             If f.Visible AndAlso f.Controls.Cast(Of Control).Any(Function(c) c.GetType().Name = "DirComboBox") Then
                 ' Mono's file dialog: the file name box is its editable combo box.
                 If FileAnswer Is Nothing Then
@@ -93,9 +107,13 @@ Public Module Harness
             Dim t = f.GetType()
             Messages.Add(CStr(t.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
             If printing Then Console.WriteLine("MSG " & Messages.Last().Replace(vbCrLf, " "))
-            Dim buttons = CType(t.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button()).Where(Function(b) b IsNot Nothing)
-            Dim r = If(answers.Count > 0, answers.Dequeue(), buttons.First().DialogResult)
-            buttons.First(Function(b) b.DialogResult = r).PerformClick()
+            ' Mono's buttons stand in the order of their MessageBoxButtons set.
+            Dim buttons = CType(t.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button()).Where(Function(b) b IsNot Nothing).ToList()
+            Dim kinds = {({DialogResult.OK}), ({DialogResult.OK, DialogResult.Cancel}), ({DialogResult.Abort, DialogResult.Retry, DialogResult.Ignore}),
+                         ({DialogResult.Yes, DialogResult.No, DialogResult.Cancel}), ({DialogResult.Yes, DialogResult.No}), ({DialogResult.Retry, DialogResult.Cancel})}
+            Dim kind = kinds(CInt(t.GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+            Dim r = If(answers.Count > 0, answers.Dequeue(), kind(0))
+            buttons(Array.IndexOf(kind, r)).PerformClick()
         Next
     End Sub
 
@@ -134,7 +152,7 @@ Public Module Harness
 
     ''' <summary>The open form of the given type.</summary>
     Public Function Opened(Of T As Form)() As T
-        Return Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) Not f.IsDisposed)
+        Return Application.OpenForms.OfType(Of T)().LastOrDefault(Function(f) Not f.IsDisposed AndAlso f.Visible)
     End Function
 
     ''' <summary>Clicks a button; the dialogs it opens are answered meanwhile.</summary>

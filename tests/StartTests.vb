@@ -62,3 +62,120 @@ Public Class StartTests
         Assert.That(File.Exists(Path.Combine(Bin, "kurarabk.mdb")), [Is].True)
     End Sub
 End Class
+
+''' <summary>Issue 3: registration, exit, backup restore, version and help from the menu.</summary>
+<TestFixture>
+Public Class MenuTests
+
+    <SetUp>
+    Public Sub SetUp()
+        Fresh()
+    End Sub
+
+    <Test>
+    Public Sub レジストキーは違うキーを断りコードのキーで登録する()
+        Click(Start().btnレジストキー入力)
+        Dim reg = Opened(Of frmレジストキー入力)()
+        reg.txtレジストキー.Text = "ku12ra34ra5"
+        Click(reg.btn入力)
+        Assert.That(Messages.Last(), [Is].EqualTo("レジストキーが違います"))
+        Assert.That(CInt(Query("SELECT レジスト FROM TM_レジスト")), [Is].EqualTo(0))
+
+        reg.txtレジストキー.Text = "ku12ra34ra56"
+        Click(reg.btn入力)
+        Assert.That(Messages.Last(), [Is].EqualTo("御購入ありがとうございます"))
+        Assert.That(CInt(Query("SELECT レジスト FROM TM_レジスト")), [Is].EqualTo(-1))
+        Dim menu = Opened(Of frmメインメニュー)()
+        Assert.That(menu.btn図面作成.Enabled And Not menu.btnレジストキー入力.Visible, [Is].True)
+        Click(menu.btn図面作成)
+        Assert.That(Opened(Of frm図面作成)(), [Is].Not.Null)
+    End Sub
+
+    <Test>
+    Public Sub 終了は整理し登録済みなら最適化してバックアップを書く()
+        Execute("INSERT INTO TM_軸径 (通し番号, 図形番号, 番号) VALUES (9000, 999, 1)")
+        Answer(DialogResult.No)
+        Click(Start().btn終了)
+        Assert.That(Opened(Of frmメインメニュー)(), [Is].Not.Null)
+        Answer(DialogResult.Yes)
+        Click(Opened(Of frmメインメニュー)().btn終了)
+        Assert.That(Messages.Last(), [Is].EqualTo("クララを終了します"))
+        Assert.That(Opened(Of frmメインメニュー)(), [Is].Null)
+        Assert.That(CInt(Query("SELECT COUNT(*) FROM TM_軸径 WHERE 図形番号 = 999")), [Is].EqualTo(0))
+        Assert.That(File.Exists(Path.Combine(Bin, "kurarabk.mdb")), [Is].False)
+
+        Execute("UPDATE TM_レジスト SET レジスト = -1")
+        Answer(DialogResult.Yes)
+        Click(Start().btn終了)
+        Assert.That(File.Exists(Path.Combine(Bin, "kurarabk.mdb")) And Not File.Exists(Path.Combine(Bin, "kuTMP.mdb")), [Is].True)
+        Assert.That(Query("PRAGMA integrity_check"), [Is].EqualTo("ok"))
+    End Sub
+
+    <Test>
+    Public Sub バックアップ読込は選んだファイルを版を上げて使い新しい版は断る()
+        Dim backup = Path.Combine(Bin, "backup.mdb")
+        Execute("ALTER TABLE TM_精度表 DROP COLUMN 保証静止時単位")
+        Execute("UPDATE TM_バージョン SET リビジョン = 2")
+        Execute("UPDATE TM_基準点 SET 基準点1X = 123 WHERE 番号 = 1")
+        File.Copy(DataFile, backup, True)
+        Fresh()
+        Execute("UPDATE TM_レジスト SET レジスト = -1")
+        Dim menu = Start()
+        FileAnswer = backup
+        Answer(DialogResult.Yes)
+        Click(menu.btnバックアップ読込)
+        Assert.That(Messages, [Is].EqualTo({"現在のデータを破棄してバックアップ読込を行います", "バックアップ読込が完了しました"}))
+        Assert.That(CSng(Query("SELECT 基準点1X FROM TM_基準点 WHERE 番号 = 1")), [Is].EqualTo(123))
+        Assert.That(CInt(Query("SELECT リビジョン FROM TM_バージョン")), [Is].EqualTo(3))
+
+        Fresh()
+        Execute("UPDATE TM_バージョン SET リビジョン = 4")
+        File.Copy(DataFile, backup, True)
+        Fresh()
+        Execute("UPDATE TM_レジスト SET レジスト = -1")
+        menu = Start()
+        FileAnswer = backup
+        Click(menu.btnバックアップ読込)
+        Assert.That(Messages, [Is].EqualTo({"ソフトのバージョンより新しいデータファイルは読込出来ません"}))
+        Assert.That(CInt(Query("SELECT リビジョン FROM TM_バージョン")), [Is].EqualTo(3))
+    End Sub
+
+    <Test>
+    Public Sub データファイルがなければ選ばせる()
+        File.Copy(DataFile, Path.Combine(Bin, "chosen.mdb"), True)
+        File.Delete(DataFile)
+        Dim run = Child(Path.Combine(Bin, "chosen.mdb"))
+        Assert.That(run, Does.Contain("MSG データファイルが見つかりません 読込むデータファイルを指定して下さい"))
+        Assert.That(run, Does.Contain("MENU"))
+        Assert.That(File.Exists(DataFile), [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub バージョンは版を示す()
+        Dim shown As String = Nothing
+        WhenShown(Of frmバージョン)(Sub(f)
+                                        shown = f.lblバージョン.Text
+                                        f.Close()
+                                    End Sub)
+        Click(Start().btnバージョン)
+        Assert.That(shown, Does.Contain("1.7.3"))
+    End Sub
+
+    <Test>
+    Public Sub ヘルプはkurara_chmの目次と画面の項目を開く()
+        Dim menu = Start()
+        Click(menu.btnヘルプ)
+        Dim chm = File.ReadAllBytes(Path.Combine(Bin, "kurara.chm"))
+        Dim text = System.Text.Encoding.UTF8.GetString(chm)
+        Assert.That(text, Does.Contain("index.htm").And.Contain("kurara.hhc"))
+
+        ' F1 on a screen: its HelpProvider names kurara.chm and a topic the file holds.
+        Click(menu.btnネジ穴)
+        Dim screen = Opened(Of frmネジ穴)()
+        Dim key = GetType(Control).GetField("HelpRequestedEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim events = CType(GetType(ComponentModel.Component).GetProperty("Events", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(screen), ComponentModel.EventHandlerList)
+        Dim help = events(key).GetInvocationList().Select(Function(d) d.Target).OfType(Of HelpProvider)().First()
+        Assert.That(help.HelpNamespace.Replace("\", "/"), [Is].EqualTo(Path.Combine(Bin, "kurara.chm")).Or.EqualTo(Bin & "/kurara.chm"))
+        Assert.That(text, Does.Contain("h" & help.GetHelpKeyword(screen) & ".htm"))
+    End Sub
+End Class
