@@ -68,7 +68,7 @@ Partial Module bas読込処理
             gstuオプション.strスタイル名(7) = VB.IIf(IsDBNull(drv("スタイル名_図面枠")), "", drv("スタイル名_図面枠"))
             gstuオプション.strフォント名(0) = VB.IIf(IsDBNull(drv("フォント名_バルーン")), "", drv("フォント名_バルーン"))
             gstuオプション.strフォント名(1) = VB.IIf(IsDBNull(drv("フォント名_文字")), "", drv("フォント名_文字"))
-            gstuオプション.strフォント名(2) = VB.IIf(IsDBNull(drv("フォント名_面取り寸法")), "", drv("フォント名_面取り寸法"))
+            gstuオプション.strフォント名(2) = VB.IIf(IsDBNull(drv("フォント名_引出線")), "", drv("フォント名_引出線"))
             gstuオプション.strフォント名(3) = VB.IIf(IsDBNull(drv("フォント名_面取り寸法")), "", drv("フォント名_面取り寸法"))
             gstuオプション.strフォント名(4) = VB.IIf(IsDBNull(drv("フォント名_寸法")), "", drv("フォント名_寸法"))
             gstuオプション.strフォント名(5) = VB.IIf(IsDBNull(drv("フォント名_仕上記号")), "", drv("フォント名_仕上記号"))

@@ -443,6 +443,10 @@ Partial Public Class frmネジ穴
         データ読込(True)
 
         状態変更()
+        メートル細目ピッチ()
+        msngヘッド径 = gstuネジサイズ皿ビス(cbo基準サイズ_皿ビス.SelectedIndex).sngヘッド径
+        msng基準径 = gstuネジサイズ(cbo基準サイズ.SelectedIndex).sngネジ径
+        msngB型中間径 = gstuセンター穴B(cbo基準サイズ_センターB.SelectedIndex).sng中間径
         ' Redraws the preview with the reloaded values.
         Me.Invalidate()
     End Sub
