@@ -196,13 +196,13 @@ Partial Public Class frm軸
         データ書込()
         基準点書込()
 
+        stu軸チェック.Initialize()
         stu軸チェック.strエラー場所 = "軸"
         stu軸チェック.strエラー付加 = ""
         stu軸チェック.bln付属出力 = False
         stu軸チェック.bln一体成型 = False
         stu軸チェック.blnシャフト = False
         stu軸チェック.bln左軸 = rdo出力向き_2.Checked
-        stu軸チェック.Initialize()
 
         blnチェック = 軸チェック(gstu選択データ.lng図形番号, stu軸チェック)
         If blnチェック = False Or gblnキャンセル = True Then
