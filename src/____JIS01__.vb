@@ -119,31 +119,11 @@ Public Class frm仕上記号JIS01ミニ
             .Add("～")
         End With
 
-        With cbo加工方法.Items
-            .Add("無し")                    '   0
-            .Add("G:研磨")
-            .Add("G+BF:研磨+バフ")
-            .Add("G+SP:研磨+スーパー")
-            .Add("G+BF+SP:研磨+バフ+スーパー")   '4
-            .Add("L:切削")
-            .Add("D:穴あけ")
-            .Add("B:中ぐり")
-            .Add("M:フライス削り")
-            .Add("P:平削り")    '   9
-            .Add("SH:形削り")
-            .Add("BR:ブローチ削り")
-            .Add("SW:のこ引き")
-            .Add("TC:歯切り")
-            .Add("GBL:ベルト研磨")  '14
-            .Add("GH:ホーニング")
-            .Add("FL:ラップ仕上げ")
-            .Add("FR:リーマ仕上げ")
-            .Add("FF:やすり仕上げ")
-            .Add("C:鋳造")  '   19
-            .Add("CD:ダイカスト")
-            .Add("FD:形鋳造")
-            .Add("RL:転造") '   22
-        End With
+        ' Item i is entry i of the gstr arrays, the index the output routines read from byt表記.
+        cbo加工方法.Items.Add("無し")
+        For i As Integer = 1 To 24
+            cbo加工方法.Items.Add(gstr仕上加工出力(i) & ":" & gstr仕上加工言葉出力(i))
+        Next
 
         With cbo筋目方向.Items
             .Add("無し")
@@ -197,7 +177,7 @@ Public Class frm仕上記号JIS01ミニ
 
         chk使用.Checked = gstu仕上渡し.bln使用
 
-        ' SelectedIndex throws if the stored index is beyond the item list: 0 to 22 here, 0 to 6
+        ' SelectedIndex throws if the stored index is beyond the item list: 0 to 24 here, 0 to 6
         ' for 筋目方向 and 0 to 4 for the parameter combos.
         cbo加工方法.SelectedIndex = gstu仕上渡し.byt表記
         cbo筋目方向.SelectedIndex = gstu仕上渡し.byt筋目方向

@@ -40,8 +40,8 @@ Partial Module bas読込処理
 
                 With gstu一括寸法(byt)
                     ' Option Strict Off converts each field implicitly, so a DBNull field raises
-                    ' InvalidCastException and stops the load.
-                    .str名称 = objDR("名称")
+                    ' InvalidCastException and stops the load; an empty name is stored as DBNull.
+                    .str名称 = IIf(IsDBNull(objDR("名称")), "", objDR("名称"))
 
                     .sng寸法_文字サイズ = objDR("寸法_文字サイズ")
                     .sng寸法_文字サイズ尺度 = objDR("寸法_文字サイズ尺度")

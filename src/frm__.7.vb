@@ -1224,7 +1224,7 @@ Public Class frm寸法
         データ書込()
         基準点書込()
         ' Settings are saved before this check, so they persist even when nothing is drawn.
-        If msng基準点間距離 = 0 Then
+        If cbo寸法種類.SelectedIndex = mcon寸法種類_長さ And msng基準点間距離 = 0 Then
             Result = MsgBox("基準点の距離が０になっています", MsgBoxStyle.Information, "寸法")
             Exit Sub
         End If
@@ -1392,7 +1392,7 @@ Public Class frm寸法
 
         データ書込()
         基準点書込()
-        If msng基準点間距離 = 0 Then
+        If cbo寸法種類.SelectedIndex = mcon寸法種類_長さ And msng基準点間距離 = 0 Then
             Result = MsgBox("基準点の距離が０になっています", MsgBoxStyle.Information, "作図")
             Exit Sub
         End If
@@ -1476,7 +1476,7 @@ Public Class frm寸法
             寸法公差その１.sng下数値 = msng下数値
         End If
         str前文字 = "" : str中文字 = "" : str後文字 = ""
-        寸法出力作成(寸法公差その１, msng文字サイズ尺度, str前文字, str中文字, str後文字)
+        寸法出力作成(寸法公差その１, 寸法その１.sng文字サイズ尺度, str前文字, str中文字, str後文字)
         str命令 = "_DIMPOST" & vbCr & str前文字 & "<>" & str後文字 & vbCr
         MSG送信(lngCADhandle, str命令)
         ' -DIMSTYLE with A applies the current dimension settings to dimensions already in the

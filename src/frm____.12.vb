@@ -232,11 +232,11 @@ Public Class frm寸法設定
                     End Select			'	min=.001,	Max=99.999
 
                     ' Non-numeric text restores the last stored value. Above 99.999 becomes
-                    ' 99.999, below 1 becomes 0.001.
+                    ' 99.999, below 0.001 becomes 0.001.
                     If IsNumeric(t.Text) Then
                         If CDbl(t.Text) > 99.999! Then
                             sng文字列 = 99.999!
-                        ElseIf CDbl(t.Text) < 1 Then
+                        ElseIf CDbl(t.Text) < 0.001! Then
                             sng文字列 = 0.001!
                         Else
                             sng文字列 = CSng(t.Text)

@@ -837,7 +837,7 @@ Public Class frmボックス
                 ' With tolerance input on, 規格公差 derives the tolerance from the standard and the
                 ' full diameter msng径. Otherwise the stored values are used.
                 If Me.mstu径寸法.bln公差入力 = True Then
-                    規格公差(1, Me.mstu径寸法.byt規格_頭, Me.mstu径寸法.byt規格_数値, Me.msng径, stu径寸法)
+                    規格公差(Me.mstu径寸法.byt規格_分類, Me.mstu径寸法.byt規格_頭, Me.mstu径寸法.byt規格_数値, Me.msng径, stu径寸法)
                 Else
                     .byt公差 = Me.mstu径寸法.byt公差
                     .sng上数値 = Me.mstu径寸法.sng上数値

@@ -373,8 +373,9 @@ Public Class frm一括寸法
             Exit Sub
         End If
 
-        ' This is the 番号 of the row currently selected in the grid.
-        byt一括寸法番号 = tdbg一括寸法.Columns(mconCol_番号).Value
+        ' The screens keep a preset as its position in the list (cbo一括寸法.SelectedIndex), which is
+        ' the 順番 of the row currently selected in the grid.
+        byt一括寸法番号 = tdbg一括寸法.Columns(mconCol_順番).Value
 
         'テーブル一覧        図形種類が軸系からの参照
         For byt図形種類 = 0 To 2
@@ -416,6 +417,11 @@ Public Class frm一括寸法
                 End If
 
             End If
+            Connection.Open()
+            Dim cmdずらし As New OleDb.OleDbCommand("UPDATE " & strSQL & " SET 一括寸法 = 一括寸法 - 1 WHERE 一括寸法 > ?;", Connection)
+            cmdずらし.Parameters.AddWithValue("一括寸法", byt一括寸法番号)
+            cmdずらし.ExecuteNonQuery()
+            Connection.Close()
         Next
 
         ' The same reset is applied to each of these 16 detail tables that carry an 一括寸法 column.
@@ -467,6 +473,12 @@ Public Class frm一括寸法
                     ado.Update(setテンプ, strSQL)
                 End If
             End If
+            ' The presets after the deleted one move up one place in the list.
+            Connection.Open()
+            Dim cmdずらし As New OleDb.OleDbCommand("UPDATE " & strSQL & " SET 一括寸法 = 一括寸法 - 1 WHERE 一括寸法 > ?;", Connection)
+            cmdずらし.Parameters.AddWithValue("一括寸法", byt一括寸法番号)
+            cmdずらし.ExecuteNonQuery()
+            Connection.Close()
 
         Next
 

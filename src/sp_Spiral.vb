@@ -1822,7 +1822,7 @@ Public Class frmスパイラルフィン
                 ' Cancelling exits at once, and commands already sent stay in the drawing.
                 System.Windows.Forms.Application.DoEvents()
                 'キャンセル判定
-                If (gblnキャンセル = True) Then Exit Sub
+                If (gblnキャンセル = True) Then Me.Enabled = True : Exit Sub
 
             Loop
 
@@ -2148,7 +2148,7 @@ Public Class frmスパイラルフィン
 
                 System.Windows.Forms.Application.DoEvents()
                 'キャンセル判定
-                If (gblnキャンセル = True) Then Exit Sub
+                If (gblnキャンセル = True) Then Me.Enabled = True : Exit Sub
 
             Loop
 
@@ -2440,6 +2440,7 @@ Public Class frmスパイラルフィン
                     If (gblnキャンセル = True) Then
                         mfrm処理中.Close()
                         System.Windows.Forms.Application.DoEvents()
+                        Me.Enabled = True
                         Exit Sub
                     End If
 
