@@ -102,9 +102,11 @@ Public Class frmDカット
 
         '一括寸法コンボボックス項目設定
         cbo一括寸法.Items.Add("指定無し")
-        For i = 0 To gbyt一括寸法数 - 1
-            cbo一括寸法.Items.Add(gstu一括寸法(i).str名称)
-        Next
+        If gbyt一括寸法数 > 0 Then
+            For i = 0 To gbyt一括寸法数 - 1
+                cbo一括寸法.Items.Add(gstu一括寸法(i).str名称)
+            Next
+        End If
 
         Connection.ConnectionString = gstr接続文字列
 

@@ -595,7 +595,8 @@ Partial Public Class frmネジ
      cbo基準サイズ_テーパ浮き.SelectedIndexChanged, cbo基準サイズ_テーパ沈み.SelectedIndexChanged, _
      cbo基準サイズ_ホロ.SelectedIndexChanged, cbo基準サイズ_ロールピン.SelectedIndexChanged, _
      cbo使用点数.SelectedIndexChanged, _
-     rdo作図向き_1.CheckedChanged, rdo作図向き_2.CheckedChanged, rdo作図数_2.CheckedChanged, rdo作図数_1.CheckedChanged
+     rdo作図向き_1.CheckedChanged, rdo作図向き_2.CheckedChanged, rdo作図数_2.CheckedChanged, rdo作図数_1.CheckedChanged, _
+     chk基準線使用.CheckedChanged
 
         ' While データ読込 is filling the form, these changes are ignored.
         If mblnイベント停止 Then Exit Sub
@@ -605,7 +606,7 @@ Partial Public Class frmネジ
             Me.Invalidate()
         End If
         If sender Is cbo図形種類 Or sender Is rdo作図向き_1 Or sender Is rdo作図向き_2 Or _
-           sender Is rdo作図数_1 Or sender Is rdo作図数_2 Or sender Is cbo使用点数 Then
+           sender Is rdo作図数_1 Or sender Is rdo作図数_2 Or sender Is cbo使用点数 Or sender Is chk基準線使用 Then
             状態変更()
         End If
         If sender Is cbo図形種類 Or sender Is cbo基準サイズ_CS Or _

@@ -635,6 +635,8 @@ Public Class frmアダプタナット
         If MsgBox("初期化しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "初期化") = MsgBoxResult.No Then Exit Sub
         ' The defaults are only shown here. They are saved into row 1 on the next 作図 or 戻る.
         Call データ読込(True)
+        Call 状態変更()
+        Call 変更(cbo基準サイズ, EventArgs.Empty)
         Invalidate()
     End Sub
     Private Sub btn作図_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn作図.Click

@@ -109,9 +109,11 @@ Public Class frmキー
 
         '一括寸法
         cbo一括寸法.Items.Add("指定無し")
-        For intCount1 = 0 To gbyt一括寸法数 - 1
-            cbo一括寸法.Items.Add(gstu一括寸法(intCount1).str名称)
-        Next
+        If gbyt一括寸法数 > 0 Then
+            For intCount1 = 0 To gbyt一括寸法数 - 1
+                cbo一括寸法.Items.Add(gstu一括寸法(intCount1).str名称)
+            Next
+        End If
 
         'コンボボックス
         With cbo幅公差.Items
@@ -844,6 +846,7 @@ Public Class frmキー
             stu引出線.sng文字オフセット = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_文字オフセット
             stu引出線.byt矢印種類 = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).byt引出線_矢印種類
             stu引出線.sng矢印サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_矢印サイズ
+            stu引出線.sng文字サイズ尺度 = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_文字サイズ尺度
         End If
 
         '長さと幅のチェック

@@ -74,15 +74,19 @@ Public Class frmクラウン
                     ' 凸 (rdo径方向_1) makes the center diameter larger than the edge diameter by 2s,
                     ' and 凹 makes it smaller.
                     If rdo径方向_1.Checked = True Then
-                        txt中央径.Text = (msng端径 + sng距離 * 2).ToString("0.####")
+                        msng中央径 = msng端径 + sng距離 * 2
+                        txt中央径.Text = msng中央径.ToString("0.####")
                     Else
-                        txt中央径.Text = (msng端径 - sng距離 * 2).ToString("0.####")
+                        msng中央径 = msng端径 - sng距離 * 2
+                        txt中央径.Text = msng中央径.ToString("0.####")
                     End If
                 Else 'mcon計算目的_端径
                     If rdo径方向_1.Checked = True Then
-                        txt端径.Text = (msng中央径 - sng距離 * 2).ToString("0.####")
+                        msng端径 = msng中央径 - sng距離 * 2
+                        txt端径.Text = msng端径.ToString("0.####")
                     Else
-                        txt端径.Text = (msng中央径 + sng距離 * 2).ToString("0.####")
+                        msng端径 = msng中央径 + sng距離 * 2
+                        txt端径.Text = msng端径.ToString("0.####")
                     End If
                 End If
         End Select
@@ -414,12 +418,13 @@ Public Class frmクラウン
 
     Private Sub 変更_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo計算目的.SelectedIndexChanged, rdo径方向_1.CheckedChanged, rdo径方向_2.CheckedChanged
 
-        ' A direction change affects only the sketch; a target change also resets the read-only
-        ' states.
+        ' A direction or target change recomputes the result; a target change also resets the
+        ' read-only states.
         If mblnイベント停止 = False Then
             If sender Is cbo計算目的 Then
                 状態変更()
             End If
+            計算()
             'ｸﾗｳﾝ
             Me.Invalidate()
         End If

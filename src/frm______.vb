@@ -192,9 +192,11 @@ Public Class frmナット下ネジ
 
         ' Index 0 means no bulk set. Index n maps to gstu一括寸法(n - 1) in btn作図.
         cbo一括寸法.Items.Add("指定無し")
-        For i = 0 To gbyt一括寸法数 - 1
-            cbo一括寸法.Items.Add(gstu一括寸法(i).str名称)
-        Next i
+        If gbyt一括寸法数 > 0 Then
+            For i = 0 To gbyt一括寸法数 - 1
+                cbo一括寸法.Items.Add(gstu一括寸法(i).str名称)
+            Next i
+        End If
 
         msng基準径候補(0) = 10
         msng基準径候補(1) = 12

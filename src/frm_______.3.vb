@@ -28,7 +28,9 @@ Partial Public Class frmスナップリング
         cbo一括寸法.Items.Add("指定無し")
         ' Item 0 is "指定無し", so entry k of gstu一括寸法 lands at combo index k + 1. Mapping a selection
         ' back to gstu一括寸法 has to subtract one.
-        For i_Renamed = 0 To gbyt一括寸法数 - 1 : cbo一括寸法.Items.Add(gstu一括寸法(i_Renamed).str名称) : Next
+        If gbyt一括寸法数 > 0 Then
+            For i_Renamed = 0 To gbyt一括寸法数 - 1 : cbo一括寸法.Items.Add(gstu一括寸法(i_Renamed).str名称) : Next
+        End If
 
         ' Three families, each a groove entry followed by a ring entry: indices 0 and 1 are hole
         ' C, 2 and 3 are shaft C, 4 and 5 are E.

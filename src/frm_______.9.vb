@@ -79,6 +79,8 @@ Public Class frmベアリング検索
         Loop
 
         Try
+            ' The columns are added once: this runs again on every 検 索.
+            If tdbgベアリング.Columns.Count = 0 Then
             With tdbgベアリング.Columns
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("呼び", GetType(System.String)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("外径", GetType(System.Single)))
@@ -88,6 +90,7 @@ Public Class frmベアリング検索
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("型種類", GetType(System.Byte)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(System.Byte)))
             End With
+            End If
 
             With tdbgベアリング
                 '各行背景色の設定を行う

@@ -507,6 +507,8 @@ Public Class frmアダプタワッシャ
         ' Answering No leaves the current settings untouched.
         If vbNo = MsgBox("初期化しますか？", vbQuestion + vbYesNo, "初期化") Then Exit Sub
         データ読込(True)
+        状態変更()
+        変更(cbo基準サイズ, EventArgs.Empty)
         Me.Invalidate()
     End Sub
     Private Sub btn作図_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn作図.Click

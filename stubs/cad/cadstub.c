@@ -43,8 +43,9 @@
  *   CADSTUB_OPENED    the state file of the open drawings: one path or name per line, the last
  *                     line being the current drawing (default /tmp/cadstub-<uid>.opened). When it
  *                     does not exist it is made holding CADSTUB_DRAWING. CLOSE removes the last
- *                     line, SAVEAS replaces it, cadopen appends a line. Another state file is
- *                     another run of the CAD: the command line and history start afresh.
+ *                     line, SAVEAS replaces it, cadopen appends a line. Another state file, or
+ *                     one made afresh, is another run of the CAD: the command line, history and
+ *                     layers start afresh.
  *   CADSTUB_DRAWING   the drawing open when the state file is made (default "Drawing1.dwg";
  *                     empty: no drawing open, so there is no MDIClient).
  *
@@ -211,8 +212,8 @@ static void layers_reset(void);
 static void restart(void);
 
 /* Reads the state file when it has changed. A drawing that was not in it before has been opened;
- * a new current drawing starts with empty contents and its own layers. Another state file is
- * another run of the CAD: its command line starts afresh. */
+ * a new current drawing starts with empty contents and its own layers. Another state file, or a
+ * state file made afresh, is another run of the CAD: its command line starts afresh. */
 static char session[1024];       /* the state file of this run of the CAD */
 static buf state_raw;            /* its contents at the last look */
 
@@ -224,6 +225,8 @@ static void sync_drawings(void)
     if (first) { scopy(session, sizeof session, path); restart(); }
     FILE *f = fopen(path, "r");
     if (!f) {
+        /* A new state file is a new run of the CAD too (a test's fresh start). */
+        if (!first) { first = 1; restart(); }
         const char *d = env("CADSTUB_DRAWING", "Drawing1.dwg");
         ndwg = 0;
         if (*d) scopy(dwg[ndwg++], sizeof dwg[0], d);
