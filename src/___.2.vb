@@ -308,6 +308,7 @@ Public Class frm枠会社
             f.Show()
         End If
 
+        Me.Enabled = True       ' Mono closes no disabled form.
         Me.Close()
     End Sub
 

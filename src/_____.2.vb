@@ -281,6 +281,7 @@ Public Class frm枠会社入力
         データ書込()
         Dim frmmain As New frm枠会社
         frmmain.Show()
+        Me.Enabled = True       ' Mono closes no disabled form.
         Me.Close()
     End Sub
 End Class

@@ -9,7 +9,7 @@ Public Class frm枠部品
 
     Private Sub 状態変更()
         cbo備考.Items.Clear()
-        If gbyt枠部品数 > 0 And gbyt枠部品備考数(cbo品名.SelectedIndex) > 0 Then
+        If gbyt枠部品数 > 0 AndAlso gbyt枠部品備考数(cbo品名.SelectedIndex) > 0 Then
             For n As Byte = 0 To CByte(gbyt枠部品備考数(cbo品名.SelectedIndex) - 1)
                 cbo備考.Items.Add(gstr枠部品備考(cbo品名.SelectedIndex, n))
             Next
@@ -35,7 +35,7 @@ Public Class frm枠部品
         End If
         'イベント停止中のため、状態変更()を直接呼び出す
         Call 状態変更()
-        cbo備考.SelectedIndex = 0
+        If cbo備考.Items.Count > 0 Then cbo備考.SelectedIndex = 0
 
         mblnイベント停止 = False
 

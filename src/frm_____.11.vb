@@ -272,6 +272,7 @@ Public Class frm枠会社検索
         Me.Cursor = Cursors.WaitCursor
         ' The form is disabled before closing so that no further click is handled while it closes.
         Me.Enabled = False
+        Me.Enabled = True       ' Mono closes no disabled form.
         Me.Close()
     End Sub
 

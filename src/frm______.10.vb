@@ -111,6 +111,7 @@ Public Class frm新規図形選択
         Dim frm As frm図面作成        '//宣言5
         frm = New frm図面作成
         frm.Show()                 '//開く
+        Me.Enabled = True       ' Mono closes no disabled form.
         Me.Close()
 
     End Sub
