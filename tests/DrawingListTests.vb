@@ -280,13 +280,17 @@ Public Class DrawingListTests
 
     <Test>
     Public Sub 枠氏名を登録して読み直す()
-        Execute("INSERT INTO TM_図面枠氏名 (番号, 順番, 氏名1, 二段氏名使用) VALUES (1, 1, '山田', 0)")
         Click(図形オプション().btn氏名)
+        Click(Opened(Of frm枠氏名)().btn新規)
+        Dim n = Opened(Of frm枠氏名入力)()
+        入力(n.txt氏名1, "山田")
+        Click(n.btn戻る)
+        Assert.That(Query("SELECT 氏名1 || 二段氏名使用 FROM TM_図面枠氏名 WHERE 番号 = 1"), [Is].EqualTo("山田0"))
         Dim k = Opened(Of frm枠氏名)()
         Click(k.btn上移動)
         Assert.That(Messages.Last(), [Is].EqualTo("これ以上移動出来ません"))
         Click(k.btn入力)
-        Dim n = Opened(Of frm枠氏名入力)()
+        n = Opened(Of frm枠氏名入力)()
         n.chk二段氏名使用.Checked = True
         入力(n.txt氏名2, "太郎左衛門之助")
         Click(n.btn戻る)

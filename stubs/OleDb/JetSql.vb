@@ -80,6 +80,8 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>A value read from SQLite, in the column's .NET type.</summary>
         Friend Shared Function 読込値(ByVal 値 As Object, ByVal 列型 As Type) As Object
+            ' Jet keeps no Null in a Yes/No field: a row inserted without it holds No.
+            If (値 Is Nothing OrElse TypeOf 値 Is DBNull) AndAlso 列型 Is GetType(Boolean) Then Return False
             If 値 Is Nothing OrElse TypeOf 値 Is DBNull Then Return DBNull.Value
             If 列型 Is Nothing OrElse 列型 Is GetType(Object) OrElse 値.GetType() Is 列型 Then Return 値
             Dim 文化 As CultureInfo = CultureInfo.InvariantCulture
