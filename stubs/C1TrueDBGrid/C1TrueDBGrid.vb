@@ -345,12 +345,12 @@ Namespace C1.Win.C1TrueDBGrid
 #End Region
 
 #Region "Rows, position and cell values"
-        ' Data rows: the view's rows (without the blank add-new line and without the pending new
-        ' row) or the stored rows.
+        ' Data rows: the view's rows (without the blank add-new line, and without the pending new
+        ' row except while OnAddNew runs: its row limits count the row being added) or the stored rows.
         Public ReadOnly Property RowCount() As Integer
             Get
                 CheckPending()
-                If mView IsNot Nothing Then Return mView.Count - If(mNewRow IsNot Nothing, 1, 0)
+                If mView IsNot Nothing Then Return mView.Count - If(mNewRow IsNot Nothing AndAlso Not mInAddNew, 1, 0)
                 If mUnbound Then Return mStore.Count
                 Return 0
             End Get
