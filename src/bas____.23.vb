@@ -106,7 +106,7 @@ Partial Module bas読込処理
 
             For byt = 0 To gbyt径寸法前文字数 - 1
 
-                gstr径寸法前文字(byt) = DV(byt)("文字")
+                gstr径寸法前文字(byt) = DV(byt)("文字") & ""
 
             Next byt
         End If
@@ -125,7 +125,7 @@ Partial Module bas読込処理
 
             For byt = 0 To gbyt径寸法後文字数 - 1
 
-                gstr径寸法後文字(byt) = DV(byt)("文字")
+                gstr径寸法後文字(byt) = DV(byt)("文字") & ""
 
             Next byt
         End If
@@ -143,7 +143,7 @@ Partial Module bas読込処理
 
             For byt = 0 To gbyt長さ寸法前文字数 - 1
 
-                gstr長さ寸法前文字(byt) = DV(byt)("文字")
+                gstr長さ寸法前文字(byt) = DV(byt)("文字") & ""
 
             Next byt
         End If
@@ -162,7 +162,7 @@ Partial Module bas読込処理
 
             For byt = 0 To gbyt長さ寸法後文字数 - 1
 
-                gstr長さ寸法後文字(byt) = DV(byt)("文字")
+                gstr長さ寸法後文字(byt) = DV(byt)("文字") & ""
 
             Next byt
         End If

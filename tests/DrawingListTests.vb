@@ -10,15 +10,6 @@ Public Class DrawingListTests
         Fresh()
     End Sub
 
-    ' 図面作成 is closed to an unregistered copy: the screen is opened itself, after the start.
-    Private Function 図面作成() As frm図面作成
-        Start()
-        Dim f As New frm図面作成
-        f.Show()
-        Pump()
-        Return f
-    End Function
-
     ' 新規 → the kind's button; the list opens again on the new figure.
     Private Function 新規(f As frm図面作成, kind As Func(Of frm新規図形選択, Button)) As frm図面作成
         Click(f.btn新規)
@@ -27,7 +18,7 @@ Public Class DrawingListTests
     End Function
 
     ' Types text into a cell as the user does (the grid's own edit events run).
-    Private Sub 入力(g As C1TrueDBGrid, row As Integer, col As Integer, text As String)
+    Private Sub 表に入力(g As C1TrueDBGrid, row As Integer, col As Integer, text As String)
         Dim d = g.Controls.OfType(Of DataGridView)().First()
         g.Focus()
         d.CurrentCell = d.Rows(row).Cells(col)
@@ -38,13 +29,6 @@ Public Class DrawingListTests
         Pump(100)
     End Sub
 
-    ' Types into a text box and presses Enter, as the user does.
-    Private Sub 入力(t As TextBox, text As String)
-        t.Text = text
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(t, {New KeyPressEventArgs(ChrW(13))})
-    End Sub
-
     ' The columns a test row leaves empty hold 0 (or an empty text), as the program's own rows do.
     Private Sub 埋める(table As String)
         For Each c In CStr(Query("SELECT group_concat(name || ':' || type) FROM pragma_table_info('" & table & "')")).Split(","c)
@@ -52,13 +36,6 @@ Public Class DrawingListTests
             Execute("UPDATE " & table & " SET " & nt(0) & " = " & If(nt(1).StartsWith("TEXT"), "''", "0") & " WHERE " & nt(0) & " IS NULL")
         Next
     End Sub
-
-    ' Main menu → オプション → 図形 (open to the trial copy).
-    Private Function 図形オプション() As frm図形オプション
-        Click(Start().btnオプション)
-        Click(Opened(Of frmオプション)().btn図形オプション)
-        Return Opened(Of frm図形オプション)()
-    End Function
 
     ' A new figure of the kind, opened in its editor from the list.
     Private Function 編集(Of T As Form)(kind As Func(Of frm新規図形選択, Button)) As T
@@ -90,7 +67,7 @@ Public Class DrawingListTests
     Public Sub 図形名を変えて編集画面を開く()
         Dim f = 新規(新規(図面作成(), Function(s) s.btn注記), Function(s) s.btn精度表)
         f.tdbg図形.Row = 0
-        入力(f.tdbg図形, 0, 1, "送りロール注記")
+        表に入力(f.tdbg図形, 0, 1, "送りロール注記")
         Click(f.btn入力)
         Assert.That(Query("SELECT 図形名 FROM TM_図形 WHERE 図形番号 = 1"), [Is].EqualTo("送りロール注記"))
         Dim n = Opened(Of frm注記)()
@@ -144,7 +121,7 @@ Public Class DrawingListTests
     Public Sub 注記を定義して作図する()
         Dim n = 編集(Of frm注記)(Function(s) s.btn注記)
         n.chkその他使用.Checked = True
-        入力(n.tdbg注記その他, 0, 4, "焼入れのこと")
+        表に入力(n.tdbg注記その他, 0, 4, "焼入れのこと")
         n.chk総重量使用.Checked = True
         入力(n.txt総重量, "12.5")
         n.tdbg注記その他.Row = 1
@@ -198,7 +175,7 @@ Public Class DrawingListTests
         入力(w.txt図面番号, "A-1234")
         入力(w.txt製品名1, "搬送ロール")
         w.chk部品使用.Checked = True
-        入力(w.tdbg部品, 0, 3, "シャフト")
+        表に入力(w.tdbg部品, 0, 3, "シャフト")
         Click(w.btn基準点1)
         Click(w.btn作図)
         Assert.That(Query("SELECT 図面番号 || 製品名1 FROM TM_図面枠 WHERE 図形番号 = 1"), [Is].EqualTo("A-1234搬送ロール"))
@@ -331,11 +308,11 @@ Public Class DrawingListTests
         p.tdbg枠部品.Row = rows
         Click(p.btn入力)
         Assert.That(Messages.Last(), [Is].EqualTo("未入力枠部品は入力出来ません"))
-        入力(p.tdbg枠部品, rows, 2, "テスト部品")
+        表に入力(p.tdbg枠部品, rows, 2, "テスト部品")
         p.tdbg枠部品.Row = rows
         Click(p.btn入力)
         Dim b = Opened(Of frm枠部品備考入力)()
-        入力(b.tdbg備考, 0, 3, "6204ZZ")
+        表に入力(b.tdbg備考, 0, 3, "6204ZZ")
         Click(b.btn戻る)
         Assert.That(Query("SELECT 品名 || '/' || 備考 FROM TM_枠部品 JOIN TM_枠部品備考 ON 枠部品番号 = 番号 WHERE 品名 = 'テスト部品'"), [Is].EqualTo("テスト部品/6204ZZ"))
         Assert.That(gstr枠部品名(rows), [Is].EqualTo("テスト部品"))

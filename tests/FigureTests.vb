@@ -22,17 +22,6 @@ Public Class FigureTests
         Return Opened(Of T)()
     End Function
 
-    ' Types a value into a grid cell as the user does (the new line starts a new row).
-    Private Sub 入力(g As C1TrueDBGrid, row As Integer, col As Integer, text As String)
-        Dim d = g.Controls.OfType(Of DataGridView)().First()
-        d.Focus()
-        d.CurrentCell = d.Rows(row).Cells(col)
-        d.BeginEdit(True)
-        d.EditingControl.Text = text
-        d.EndEdit()
-        Pump(30)
-    End Sub
-
     ' Types into a text box and leaves it, as the user does.
     Private Sub 打つ(t As TextBox, text As String)
         t.Focus()

@@ -15,17 +15,6 @@ Public Class GridTests
         Return g.Controls.OfType(Of DataGridView)().First()
     End Function
 
-    ' Types text into cell (row, col) as the user does; the blank last line starts a new row.
-    Private Shared Sub 入力(g As C1TrueDBGrid, row As Integer, col As Integer, text As String)
-        Dim d = 表(g)
-        d.Focus()
-        d.CurrentCell = d.Rows(row).Cells(col)
-        d.BeginEdit(True)
-        d.EditingControl.Text = text
-        d.EndEdit()
-        Pump(30)
-    End Sub
-
     ' Moves the grid's cell pointer, as a click on the cell does.
     Private Shared Sub 選択(g As C1TrueDBGrid, row As Integer, Optional col As Integer = -1)
         Dim d = 表(g)
@@ -47,22 +36,6 @@ Public Class GridTests
         c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
         Pump(50)
     End Sub
-
-    ' 図面作成 is closed to an unregistered copy: the program is started, then the screen is opened itself.
-    Private Function 図面作成() As frm図面作成
-        Start()
-        Dim f As New frm図面作成
-        f.Show()
-        Pump()
-        Return f
-    End Function
-
-    ' The figure options screen, from the menu's options.
-    Private Function 図形オプション() As frm図形オプション
-        Click(Start().btnオプション)
-        Click(Opened(Of frmオプション)().btn図形オプション)
-        Return Opened(Of frm図形オプション)()
-    End Function
 
     ' A new figure of the kind through the new-figure screen, opened from the drawing list.
     Private Function 新規(Of T As Form)(kind As Func(Of frm新規図形選択, Button)) As T
@@ -204,6 +177,7 @@ Public Class GridTests
         Assert.That(見える(f.tdbg径寸法前文字), [Is].EqualTo({"φ", ""}))
         入力(f.tdbg長さ寸法前文字, 0, 2, "R")
         入力(f.tdbg長さ寸法前文字, 1, 2, "M")
+        入力(f.tdbg径寸法前文字, 0, 2, "")
         選択(f.tdbg径寸法後文字, 2)
         Click(f.btn径寸法後文字上移動)
         選択(f.tdbg径寸法後文字, 3)
@@ -215,6 +189,8 @@ Public Class GridTests
         Click(f.btn戻る)
         Assert.That(Query("SELECT group_concat(順番 || 文字, ' ') FROM (SELECT * FROM TM_径寸法後文字 ORDER BY 順番)"), [Is].EqualTo("1(内筒外径) 2(外筒内径) 3(内筒内径)"))
         Assert.That(Query("SELECT group_concat(順番 || 文字, ' ') FROM (SELECT * FROM TM_長さ寸法前文字 ORDER BY 順番)"), [Is].EqualTo("1R 2M"))
+        Assert.That(Query("SELECT 文字 FROM TM_径寸法前文字"), [Is].EqualTo(DBNull.Value))
+        Assert.That(Opened(Of frm図形オプション)(), [Is].Not.Null)
     End Sub
 
     <Test>

@@ -35,6 +35,10 @@ Public Module Harness
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
+        ' The fonts the program leaves to the finalizer are freed now, while this thread waits:
+        ' libgdiplus can free a font twice when the finalizer runs beside a drawing.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         File.Copy(Path.Combine(Bin, "kurara.orig.mdb"), DataFile, True)
         File.Delete(Path.Combine(Bin, "kurarabk.mdb"))
         File.WriteAllText(LogFile, "")
@@ -160,6 +164,40 @@ Public Module Harness
         b.PerformClick()
         Pump()
     End Sub
+
+    ''' <summary>Types into a text box and presses Enter, as the user does.</summary>
+    Public Sub 入力(box As TextBox, value As String)
+        box.Text = value
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(box, {New KeyPressEventArgs(ChrW(13))})
+    End Sub
+
+    ''' <summary>Types text into a grid cell as the user does; the blank last line starts a new row.</summary>
+    Public Sub 入力(g As C1.Win.C1TrueDBGrid.C1TrueDBGrid, row As Integer, col As Integer, text As String)
+        Dim d = g.Controls.OfType(Of DataGridView)().First()
+        d.Focus()
+        d.CurrentCell = d.Rows(row).Cells(col)
+        d.BeginEdit(True)
+        d.EditingControl.Text = text
+        d.EndEdit()
+        Pump(30)
+    End Sub
+
+    ''' <summary>図面作成 is closed to an unregistered copy: the program is started, then the screen is opened itself.</summary>
+    Public Function 図面作成() As 作図ツール.frm図面作成
+        Start()
+        Dim f As New 作図ツール.frm図面作成
+        f.Show()
+        Pump()
+        Return f
+    End Function
+
+    ''' <summary>The figure options screen, from the menu's オプション.</summary>
+    Public Function 図形オプション() As 作図ツール.frm図形オプション
+        Click(Start().btnオプション)
+        Click(Opened(Of 作図ツール.frmオプション)().btn図形オプション)
+        Return Opened(Of 作図ツール.frm図形オプション)()
+    End Function
 
     ''' <summary>What the CAD stand-in received.</summary>
     Public Function CadLog() As String

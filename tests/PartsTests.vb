@@ -39,13 +39,6 @@ Public Class PartsTests
         Return 次(Of T)(ボタン)
     End Function
 
-    ''' <summary>Types a value into a box and presses Enter.</summary>
-    Private Sub 入力(box As TextBox, value As String)
-        box.Text = value
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(box, {New KeyPressEventArgs(ChrW(13))})
-    End Sub
-
     ''' <summary>基準点1 (the stand-in answers the pick), then 作図.</summary>
     Private Sub 作図(f As Form, Optional 基準点 As String = "btn基準点1")
         Click(CType(f.Controls.Find(基準点, True)(0), Button))
