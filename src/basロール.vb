@@ -1597,29 +1597,7 @@ Partial Module bas出力
 
         preView = New frmダミー
         preView.Show()
-
-        bln処理継続 = 文字スタイル設定(LthWnd, 4)
-        If bln処理継続 = False Then
-            preView.Close()
-            Exit Function
-        End If
-        bln処理継続 = 設定出力_寸法サブ(LthWnd)
-        If bln処理継続 = False Then
-            preView.Close()
-            Exit Function
-        End If
-        bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
-        If bln処理継続 = False Then
-            preView.Close()
-            Exit Function
-        End If
-
-        If gstuオプション.bln寸法線レイヤー使用 Then
-            str送信文字列 = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr
-            MSG送信(LthWnd, str送信文字列)
-            str送信文字列 = "CELTSCALE" & vbCr & gstuオプション.sng寸法線線種尺度.ToString("0.####") & vbCr
-            MSG送信(LthWnd, str送信文字列)
-        End If
+        If Not 側面寸法準備(LthWnd, stu寸法, preView) Then Exit Function
 
         '長さ(パイプ)
         ' Where the rubber covers the whole body its ends stand on the faces, so the extension
@@ -2020,29 +1998,7 @@ Partial Module bas出力
 
         preView = New frmダミー
         preView.Show()
-
-        bln処理継続 = 文字スタイル設定(LthWnd, 4)
-        If bln処理継続 = False Then
-            preView.Close()
-            Exit Function
-        End If
-        bln処理継続 = 設定出力_寸法サブ(LthWnd)
-        If bln処理継続 = False Then
-            preView.Close()
-            Exit Function
-        End If
-        bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
-        If bln処理継続 = False Then
-            preView.Close()
-            Exit Function
-        End If
-
-        If gstuオプション.bln寸法線レイヤー使用 Then
-            str送信文字列 = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr
-            MSG送信(LthWnd, str送信文字列)
-            str送信文字列 = "CELTSCALE" & vbCr & gstuオプション.sng寸法線線種尺度.ToString("0.####") & vbCr
-            MSG送信(LthWnd, str送信文字列)
-        End If
+        If Not 側面寸法準備(LthWnd, stu寸法, preView) Then Exit Function
 
         '全長
         If stuフランジチェック.bln全長寸法使用 Then
@@ -2429,5 +2385,21 @@ Partial Module bas出力
         End Select
 
     End Sub
+
+    ''' <summary>
+    ''' The text style, dimension style and dimension layer of the side-view dimensions; False (the
+    ''' measuring form closed) stops the output.
+    ''' </summary>
+    Private Function 側面寸法準備(ByVal LthWnd As Long, ByRef stu寸法 As 寸法, ByVal preView As frmダミー) As Boolean
+        If Not 文字スタイル設定(LthWnd, 4) OrElse Not 設定出力_寸法サブ(LthWnd) OrElse Not 設定出力_寸法(LthWnd, stu寸法, 0) Then
+            preView.Close()
+            Return False
+        End If
+        If gstuオプション.bln寸法線レイヤー使用 Then
+            MSG送信(LthWnd, "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr)
+            MSG送信(LthWnd, "CELTSCALE" & vbCr & gstuオプション.sng寸法線線種尺度.ToString("0.####") & vbCr)
+        End If
+        Return True
+    End Function
 
 End Module
