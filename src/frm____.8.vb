@@ -417,11 +417,7 @@ Public Class frm一括寸法
                 End If
 
             End If
-            Connection.Open()
-            Dim cmdずらし As New OleDb.OleDbCommand("UPDATE " & strSQL & " SET 一括寸法 = 一括寸法 - 1 WHERE 一括寸法 > ?;", Connection)
-            cmdずらし.Parameters.AddWithValue("一括寸法", byt一括寸法番号)
-            cmdずらし.ExecuteNonQuery()
-            Connection.Close()
+            一括寸法ずらし(strSQL, byt一括寸法番号)
         Next
 
         ' The same reset is applied to each of these 16 detail tables that carry an 一括寸法 column.
@@ -473,12 +469,7 @@ Public Class frm一括寸法
                     ado.Update(setテンプ, strSQL)
                 End If
             End If
-            ' The presets after the deleted one move up one place in the list.
-            Connection.Open()
-            Dim cmdずらし As New OleDb.OleDbCommand("UPDATE " & strSQL & " SET 一括寸法 = 一括寸法 - 1 WHERE 一括寸法 > ?;", Connection)
-            cmdずらし.Parameters.AddWithValue("一括寸法", byt一括寸法番号)
-            cmdずらし.ExecuteNonQuery()
-            Connection.Close()
+            一括寸法ずらし(strSQL, byt一括寸法番号)
 
         Next
 
@@ -706,6 +697,17 @@ Public Class frm一括寸法
         tdbg一括寸法.Row = int
 
         tdbg一括寸法.UpdateData()
+    End Sub
+
+    ''' <summary>
+    ''' The presets after the deleted one move up one place in the list, in the references of the table.
+    ''' </summary>
+    Private Sub 一括寸法ずらし(ByVal strテーブル名 As String, ByVal byt削除番号 As Byte)
+        Connection.Open()
+        Dim cmdずらし As New OleDb.OleDbCommand("UPDATE " & strテーブル名 & " SET 一括寸法 = 一括寸法 - 1 WHERE 一括寸法 > ?;", Connection)
+        cmdずらし.Parameters.AddWithValue("一括寸法", byt削除番号)
+        cmdずらし.ExecuteNonQuery()
+        Connection.Close()
     End Sub
 
 End Class
