@@ -26,8 +26,8 @@ Partial Module bas共通処理
 
         strクラリスデータパス = System.Windows.Forms.Application.StartupPath & "\" & gcon元ファイル
 
-        ' Only an exact string match with the startup path is refused.
-        If strパス名 = strクラリスデータパス Then
+        ' The file in use is refused: the paths are compared as text, with "/" read as "\".
+        If strパス名.Replace("/", "\") = strクラリスデータパス.Replace("/", "\") Then
             Result = MsgBox("現在使用しているデータファイルです", MsgBoxStyle.Information, "バックアップ読込")
             Exit Sub
         End If

@@ -138,6 +138,15 @@ Public Class MenuTests
         Click(menu.btnバックアップ読込)
         Assert.That(Messages, [Is].EqualTo({"ソフトのバージョンより新しいデータファイルは読込出来ません"}))
         Assert.That(CInt(Query("SELECT リビジョン FROM TM_バージョン")), [Is].EqualTo(3))
+
+        ' The data file in use, as the file dialog gives it here ("/"), is refused.
+        Fresh()
+        Execute("UPDATE TM_レジスト SET レジスト = -1")
+        menu = Start()
+        FileAnswer = DataFile
+        Click(menu.btnバックアップ読込)
+        Assert.That(Messages, [Is].EqualTo({"現在使用しているデータファイルです"}))
+        Assert.That(File.Exists(DataFile) AndAlso CInt(Query("SELECT レジスト FROM TM_レジスト")) = -1, [Is].True)
     End Sub
 
     <Test>
