@@ -192,8 +192,15 @@ Public Class PartsTests
         Assert.That(s.tdbgベアリング.Columns.Count, [Is].EqualTo(7))
         Assert.That(s.tdbgベアリング.RowCount, [Is].EqualTo(2))
         Assert.That(s.tdbgベアリング(1, 0), [Is].EqualTo("7204"))
-        s.tdbgベアリング.Row = 1
-        Click(s.btn入力)
+        ' The user double-clicks the second row: the screen closes in the grid's DoubleClick.
+        Dim d = s.tdbgベアリング.Controls.OfType(Of DataGridView)().First()
+        Dim r = d.GetCellDisplayRectangle(0, 1, False)
+        Dim at = New IntPtr((r.Y + 5) << 16 Or (r.X + 5))
+        For Each m In {&H201, &H202, &H203, &H202}    ' WM_LBUTTONDOWN, UP, DBLCLK, UP
+            GetType(DataGridView).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance) _
+                .Invoke(d, {Message.Create(d.Handle, m, New IntPtr(1), at)})
+        Next
+        Pump()
         f = Opened(Of frmベアリング)()
         Assert.That(f.cbo作図種類.Text & " " & f.lbl外径_h.Text & " " & f.lbl内径_h.Text, [Is].EqualTo("7200 47 20"))
         Assert.That(行("SELECT 作図種類 || ',' || 呼び_7200 FROM TM_ベアリング WHERE 作図番号 = 1"), [Is].EqualTo("7,4"))

@@ -854,8 +854,19 @@ Namespace C1.Win.C1TrueDBGrid
             OnKeyPress(e)
         End Sub
 
+        ' The program's handler may close its screen: it runs once the inner grid has done with the click.
         Private Sub mGrid_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles mGrid.DoubleClick
-            OnDoubleClick(e)
+            BeginInvoke(New Action(Of EventArgs)(AddressOf PostedDoubleClick), e)
+        End Sub
+
+        Private Sub PostedDoubleClick(ByVal e As EventArgs)
+            If IsDisposed Then Return
+            ' As in PostedRefresh: Mono's BeginInvoke would drop the handler's exception silently.
+            Try
+                OnDoubleClick(e)
+            Catch ex As Exception
+                Application.OnThreadException(ex)
+            End Try
         End Sub
 
         Private Sub mGrid_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles mGrid.Leave
