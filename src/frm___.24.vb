@@ -888,10 +888,10 @@ Public Class frm角処理
                         sng角完了X = Gsng基準点1X - msng角の大きさ
                         sng角完了Y = Gsng基準点1Y
                     Case 3
-                        sng角開始X = Gsng基準点1X
-                        sng角開始Y = Gsng基準点1Y - msng角の大きさ
-                        sng角完了X = Gsng基準点1X + msng角の大きさ
-                        sng角完了Y = Gsng基準点1Y
+                        sng角開始X = Gsng基準点1X + msng角の大きさ
+                        sng角開始Y = Gsng基準点1Y
+                        sng角完了X = Gsng基準点1X
+                        sng角完了Y = Gsng基準点1Y - msng角の大きさ
                 End Select
                 '角移動(X,Y)、サークル中心(X,Y)
                 Select Case lng処理中
@@ -1006,15 +1006,15 @@ Public Class frm角処理
                     sng角点X = CSng(Gsng基準点1X + dbl差X)
                     sng角点Y = CSng(Gsng基準点1Y + dbl差Y)
                     If ((Gsng基準点1X < sng移動値X) And (pm基準点12X = 1)) Or ((Gsng基準点1X > sng移動値X) And (pm基準点12X = -1)) Then
-                        sng角開始X = sng角点X
-                        sng角開始Y = Gsng基準点1Y
-                        sng角完了X = CSng(sng角点X - dbl値12Y)
-                        sng角完了Y = CSng(sng角点Y - dbl値Y12)
-                    Else
                         sng角開始X = CSng(sng角点X - dbl値12Y)
                         sng角開始Y = CSng(sng角点Y - dbl値Y12)
                         sng角完了X = sng角点X
                         sng角完了Y = Gsng基準点1Y
+                    Else
+                        sng角開始X = sng角点X
+                        sng角開始Y = Gsng基準点1Y
+                        sng角完了X = CSng(sng角点X - dbl値12Y)
+                        sng角完了Y = CSng(sng角点Y - dbl値Y12)
                     End If
                 Else
                     ' Here neither arm is vertical or horizontal, so both slopes are finite and

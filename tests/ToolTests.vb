@@ -134,6 +134,14 @@ Public Class ToolTests
         Click(f.btn作図)
         Assert.That(Messages.Last(), [Is].EqualTo("基準点２と３が同じ座標になっています"))
         Assert.That(Taken(), [Is].Empty)
+        ' ３点 R: the arc runs counter-clockwise from start to end, so the short fillet facing the corner.
+        For Each c In {"20,30;50,30;20,0|22,28|22,30|20,28|", "0,0;10,0;10,10|4.8284,2|3.4142,3.4142|4.8284,0|"}
+            Picks(c.Split("|"c)(0))
+            Click(f.btn基準点1) : Click(f.btn基準点2) : Click(f.btn基準点3)
+            Taken()
+            Click(f.btn作図)
+            Assert.That(Taken(), Does.StartWith("_ARC|C|" & c.Substring(c.IndexOf("|"c) + 1)))
+        Next
     End Sub
 
     <Test>
