@@ -1736,7 +1736,7 @@ CREATE TABLE TM_ロール (
   軸形状 BIT DEFAULT 0,
   長さ SINGLE DEFAULT 0
 );
-INSERT INTO TM_ロール (図形番号) VALUES (0);
+INSERT INTO TM_ロール (図形番号, ゴム下巻径, ゴム下巻材質番号, ゴム下巻比重, 下巻ハッチング_パターン, 下巻ハッチング_角度, 下巻ハッチング_尺度, ゴム材質番号, ゴム比重) VALUES (0, 105, 8, 1.2, 1, 90, 1.5, 7, 1.1);
 
 CREATE TABLE TM_ロール寸法 (
   図形番号 LONG PRIMARY KEY,

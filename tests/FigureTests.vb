@@ -242,12 +242,11 @@ Public Class FigureTests
         Click(r.btn計算)
         Dim k = Opened(Of frmロール計算)()
         k.cbo材質.SelectedIndex = 1
-        k.cboゴム材質.SelectedIndex = 7
         Click(k.btn計算)
         Dim c = Opened(Of frm計算)()
         Assert.That(Messages, [Is].Empty)
         Assert.That(Query("SELECT 材質番号 || ' ' || 比重 || ' ' || ゴム材質番号 || ' ' || ゴム比重 FROM TM_ロール WHERE 図形番号 = 1"), [Is].EqualTo("1 2.8 7 1.1"))
-        ' Solid φ100×300 of 2.8 and φ120/φ100×300 rubber of 1.1.
+        ' Solid φ100×300 of 2.8 and φ120/φ100×300 rubber of 1.1, the material a new roll starts with.
         Dim 芯金 = Math.PI * 25 * 30 * 2.8 / 1000, ゴム = Math.PI * 11 * 30 * 1.1 / 1000
         Assert.That(CDbl(c.lbl芯金重量1_h.Text), [Is].EqualTo(芯金).Within(0.001))
         Assert.That(CDbl(c.lblゴム重量1_h.Text), [Is].EqualTo(ゴム).Within(0.001))
