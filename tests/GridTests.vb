@@ -31,6 +31,16 @@ Public Class GridTests
             r.Cells.Cast(Of DataGridViewCell)().Where(Function(c) c.OwningColumn.Visible).Select(Function(c) Convert.ToString(c.Value)))).ToArray()
     End Function
 
+    ' Whether the grid's own rendering shows text in the cell: dark pixels inside its borders.
+    Private Shared Function 字がある(g As C1TrueDBGrid, row As Integer, col As Integer) As Boolean
+        Dim d = 表(g)
+        Dim r = d.GetCellDisplayRectangle(col, row, False)
+        Using b As New Drawing.Bitmap(d.Width, d.Height)
+            d.DrawToBitmap(b, New Drawing.Rectangle(0, 0, d.Width, d.Height))
+            Return Enumerable.Range(r.Left + 1, r.Width - 2).Any(Function(x) Enumerable.Range(r.Top + 1, r.Height - 2).Any(Function(y) b.GetPixel(x, y).GetBrightness() < 0.3))
+        End Using
+    End Function
+
     ' Raises a protected On... method of a control (a click the test cannot make with the mouse).
     Private Shared Sub 起こす(c As Object, name As String, e As EventArgs)
         c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
@@ -75,6 +85,8 @@ Public Class GridTests
         Dim rows = 見える(g)
         Assert.That(rows(0), [Is].EqualTo("1|20|20|50|2|1.5|0|0|φ20|50|無し"))
         Assert.That(rows(1), Does.StartWith("2|30|28|100|"))
+        ' A number cell is drawn, though the row (17) is lower than a line of the font.
+        Assert.That(字がある(g, 1, 3), [Is].True)
         ' A third row, then up and down moves and the delete of the second row.
         入力(g, 2, 3, "40")
         選択(g, 2, 3)

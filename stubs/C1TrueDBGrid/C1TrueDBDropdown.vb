@@ -166,7 +166,7 @@ Namespace C1.Win.C1TrueDBGrid
             mGrid.Rows.Clear()
             mGrid.Columns.Clear()
             For i As Integer = 0 To mColumns.Count - 1
-                Dim gc As New DataGridViewTextBoxColumn()
+                Dim gc As New DataGridViewTextBoxColumn() With {.CellTemplate = New TextCell()}
                 gc.HeaderText = mColumns(i).Caption
                 gc.SortMode = DataGridViewColumnSortMode.NotSortable
                 gc.Visible = mColumns(i).Display.Visible

@@ -1128,7 +1128,7 @@ Namespace C1.Win.C1TrueDBGrid
                         nc = New DataGridViewCheckBoxColumn()
                         nc.ReadOnly = True
                     Else
-                        nc = New DataGridViewTextBoxColumn()
+                        nc = New DataGridViewTextBoxColumn() With {.CellTemplate = New TextCell()}
                     End If
                     nc.SortMode = DataGridViewColumnSortMode.NotSortable
                     nc.MinimumWidth = 2

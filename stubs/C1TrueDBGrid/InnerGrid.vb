@@ -80,4 +80,29 @@ Namespace C1.Win.C1TrueDBGrid
         End Sub
     End Class
 
+    ' The text cell of the grid and the dropdown. Mono's own lays its text out with LineLimit
+    ' (TextBoxControl without SingleLine) in the cell less 3 pixels, so in a row lower than a line of
+    ' the font (the screens' 14-17) it draws none: the text is drawn here on one line.
+    Friend Class TextCell
+        Inherits DataGridViewTextBoxCell
+
+        Protected Overrides Sub Paint(ByVal graphics As Graphics, ByVal clipBounds As Rectangle, ByVal cellBounds As Rectangle, ByVal rowIndex As Integer,
+                                      ByVal cellState As DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String,
+                                      ByVal cellStyle As DataGridViewCellStyle, ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, ByVal paintParts As DataGridViewPaintParts)
+            MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, cellState, value, formattedValue, errorText, cellStyle, advancedBorderStyle,
+                         paintParts And Not DataGridViewPaintParts.ContentForeground)
+            If IsInEditMode OrElse (paintParts And DataGridViewPaintParts.ContentForeground) = 0 OrElse formattedValue Is Nothing Then Return
+            Dim b As Rectangle = BorderWidths(advancedBorderStyle)
+            Dim r As New Rectangle(cellBounds.X + b.X, cellBounds.Y + b.Y, cellBounds.Width - b.Right - 2, cellBounds.Height - b.Bottom)
+            Dim flags As TextFormatFlags = TextFormatFlags.SingleLine Or TextFormatFlags.EndEllipsis Or TextFormatFlags.VerticalCenter
+            If (cellStyle.Alignment And (DataGridViewContentAlignment.TopRight Or DataGridViewContentAlignment.MiddleRight Or DataGridViewContentAlignment.BottomRight)) <> 0 Then
+                flags = flags Or TextFormatFlags.Right
+            ElseIf (cellStyle.Alignment And (DataGridViewContentAlignment.TopCenter Or DataGridViewContentAlignment.MiddleCenter Or DataGridViewContentAlignment.BottomCenter)) <> 0 Then
+                flags = flags Or TextFormatFlags.HorizontalCenter
+            End If
+            Dim fore As Color = If((cellState And DataGridViewElementStates.Selected) <> 0, cellStyle.SelectionForeColor, cellStyle.ForeColor)
+            TextRenderer.DrawText(graphics, formattedValue.ToString(), cellStyle.Font, r, fore, flags)
+        End Sub
+    End Class
+
 End Namespace
