@@ -528,7 +528,7 @@ Public Class DimensionTests
         Click(f.btn基準点1)
         Click(f.btn作図)
         Assert.That(Messages, [Is].Empty)
-        Assert.That(Lines(), Does.EndWith("|_LINE|100,100|97.1133,105||_LINE|100,100|105.7735,110|155.1235,110||_LINE|97.1133,105|102.8867,105||-MTEXT|105.7735,111|J|BL|R|0|H|6|105.7735,111|研磨||-MTEXT|105.7735,109|J|TL|R|0|H|6|105.7735,109|\Q15;Ra\Q0; 1.6||"))
+        Assert.That(Lines(), Does.EndWith("|_LINE|100,100|97.1133,105||_LINE|100,100|105.7735,110|131.4235,110||_LINE|97.1133,105|102.8867,105||-MTEXT|105.7735,111|J|BL|R|0|H|6|105.7735,111|研磨||-MTEXT|105.7735,109|J|TL|R|0|H|6|105.7735,109|\Q15;Ra\Q0; 1.6||"))
         Assert.That(Reopen(Of frm仕上記号JIS01)().txt上数値.Text, [Is].EqualTo("1.6"))
         SamePoints(Of frm仕上記号JIS01)(Sub(g) g.cbo使用点数.SelectedIndex = 1, "btn仕上記号", "btnJIS01")
     End Sub

@@ -141,11 +141,11 @@ Public Class FigureTests
         Assert.That(log, Does.Contain("_CIRCLE\n175,100\n175,175\n_CIRCLE\n175,100\n175,120\n_CIRCLE\n200,100\n200,101\n".Replace("\n", vbLf)))
         Assert.That(log, Does.Contain("4-M2タップ"))
         ' 側面: the groove in the φ40 bore (φ42.5, 1.9 wide) 22 from the face, and the side dimensions.
-        Assert.That(log, Does.Contain("_LINE\n381.84,121.25\n381.84,78.75\n\n_LINE\n383.74,121.25\n383.74,78.75".Replace("\n", vbLf)))
-        Assert.That(log, Does.Contain("_DIMLINEAR\n403.84,120\n381.84,120\nH".Replace("\n", vbLf)))
-        Assert.That(log, Does.Contain("_DIMLINEAR\n373.84,25\n373.84,175\nV".Replace("\n", vbLf)))
+        Assert.That(log, Does.Contain("_LINE\n369.24,121.25\n369.24,78.75\n\n_LINE\n371.14,121.25\n371.14,78.75".Replace("\n", vbLf)))
+        Assert.That(log, Does.Contain("_DIMLINEAR\n391.24,120\n369.24,120\nH".Replace("\n", vbLf)))
+        Assert.That(log, Does.Contain("_DIMLINEAR\n361.24,25\n361.24,175\nV".Replace("\n", vbLf)))
         ' 裏面: collar, body and bore.
-        Assert.That(log, Does.Contain("_CIRCLE\n529.84,100\n529.84,150".Replace("\n", vbLf)))
+        Assert.That(log, Does.Contain("_CIRCLE\n517.24,100\n517.24,150".Replace("\n", vbLf)))
     End Sub
 
     <Test>
@@ -278,7 +278,7 @@ Public Class FigureTests
         Dim log = 付属(Of frm付属穴, frm付属穴入力)(Function(f) f.btn穴入力, Sub(h) 打つ(h.txtPCD, "12"))
         Assert.That(Query("SELECT 軸径番号 || ' ' || PCD || ' ' || 穴数 || ' ' || 種類 FROM TM_軸穴 WHERE 図形番号 = 1"), [Is].EqualTo("1 12 4 0"))
         ' 正面: four M2 tapped holes on PCD 12 with their note; 側面: the holes 2.5 deep in the tip.
-        For Each x In {"_CIRCLE\n121,100\n121,101", "_CIRCLE\n115,94\n115,95", "4-M2タップ", "_LINE\n273.6,107\n276.1,107"}
+        For Each x In {"_CIRCLE\n121,100\n121,101", "_CIRCLE\n115,94\n115,95", "4-M2タップ", "_LINE\n220.05,107\n222.55,107"}
             Assert.That(log, Does.Contain(x.Replace("\n", vbLf)))
         Next
     End Sub

@@ -118,12 +118,15 @@ Public Class MenuTests
         Execute("UPDATE TM_バージョン SET リビジョン = 2")
         Execute("UPDATE TM_基準点 SET 基準点1X = 123 WHERE 番号 = 1")
         File.Copy(DataFile, backup, True)
-        Fresh()
-        Execute("UPDATE TM_レジスト SET レジスト = -1")
-        Dim menu = Start()
-        FileAnswer = backup
-        Answer(DialogResult.Yes)
-        Click(menu.btnバックアップ読込)
+        ' A registered copy reads the chosen file; はい, the first button, answers the confirmation.
+        Dim 読込 = Sub(chosen As String)
+                     Fresh()
+                     Execute("UPDATE TM_レジスト SET レジスト = -1")
+                     Dim menu = Start()
+                     FileAnswer = chosen
+                     Click(menu.btnバックアップ読込)
+                 End Sub
+        読込(backup)
         Assert.That(Messages, [Is].EqualTo({"現在のデータを破棄してバックアップ読込を行います", "バックアップ読込が完了しました"}))
         Assert.That(CSng(Query("SELECT 基準点1X FROM TM_基準点 WHERE 番号 = 1")), [Is].EqualTo(123))
         Assert.That(CInt(Query("SELECT リビジョン FROM TM_バージョン")), [Is].EqualTo(3))
@@ -131,20 +134,12 @@ Public Class MenuTests
         Fresh()
         Execute("UPDATE TM_バージョン SET リビジョン = 4")
         File.Copy(DataFile, backup, True)
-        Fresh()
-        Execute("UPDATE TM_レジスト SET レジスト = -1")
-        menu = Start()
-        FileAnswer = backup
-        Click(menu.btnバックアップ読込)
+        読込(backup)
         Assert.That(Messages, [Is].EqualTo({"ソフトのバージョンより新しいデータファイルは読込出来ません"}))
         Assert.That(CInt(Query("SELECT リビジョン FROM TM_バージョン")), [Is].EqualTo(3))
 
         ' The data file in use, as the file dialog gives it here ("/"), is refused.
-        Fresh()
-        Execute("UPDATE TM_レジスト SET レジスト = -1")
-        menu = Start()
-        FileAnswer = DataFile
-        Click(menu.btnバックアップ読込)
+        読込(DataFile)
         Assert.That(Messages, [Is].EqualTo({"現在使用しているデータファイルです"}))
         Assert.That(File.Exists(DataFile) AndAlso CInt(Query("SELECT レジスト FROM TM_レジスト")) = -1, [Is].True)
     End Sub

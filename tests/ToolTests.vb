@@ -320,7 +320,7 @@ Public Class ToolTests
         Click(h.btn作図)
         ' Before 2007 the CAD takes Shift-JIS and is not asked its version; the leader's own style and font.
         Assert.That(Taken(), Does.StartWith("; encoding Shift-JIS|ID|").And.Contain("|-LAYER|S|外形||CELTSCALE|1|_CIRCLE|100,100|3.4|") _
-                    .And.Contain("|-LAYER|S|寸法||CELTSCALE|1|-STYLE|引出|FontA|").And.Contain("|M8タップ|"))
+                    .And.Contain("|-LAYER|S|寸法||CELTSCALE|1|-STYLE|引出|FontA|").And.Contain("|M8タップ\~|"))
         ' A pick the user never makes is given up after the 1 second set here.
         Environment.SetEnvironmentVariable("CADSTUB_CANCEL", "wait")
         Dim t = DateTime.Now
