@@ -19,12 +19,7 @@ Public Class DrawingListTests
 
     ' Types text into a cell as the user does (the grid's own edit events run).
     Private Sub 表に入力(g As C1TrueDBGrid, row As Integer, col As Integer, text As String)
-        Dim d = g.Controls.OfType(Of DataGridView)().First()
-        g.Focus()
-        d.CurrentCell = d.Rows(row).Cells(col)
-        d.BeginEdit(True)
-        d.EditingControl.Text = text
-        d.EndEdit()
+        入力(g, row, col, text)
         g.UpdateData()
         Pump(100)
     End Sub

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports 作図ツール
 
 ''' <summary>
@@ -11,12 +10,6 @@ Public Class ToolTests
     <SetUp>
     Public Sub SetUp()
         Fresh()
-    End Sub
-
-    ''' <summary>Types a value into a box and presses Enter, as the user does.</summary>
-    Private Shared Sub Type(t As TextBox, s As String)
-        t.Text = s
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t, {New KeyPressEventArgs(ChrW(13))})
     End Sub
 
     ''' <summary>The screen a menu button opens (the program is started when no menu is open).</summary>
@@ -43,18 +36,6 @@ Public Class ToolTests
         Environment.SetEnvironmentVariable("CADSTUB_POINT", points)
     End Sub
 
-    ''' <summary>Acts on the dialog of the given type once it is shown (a modal dialog blocks the click).</summary>
-    Private Shared Sub WhenShown(Of T As Form)(act As Action(Of T))
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                Dim f = Opened(Of T)()
-                                If f Is Nothing OrElse Not f.Visible Then Return
-                                tm.Stop()
-                                act(f)
-                            End Sub
-        tm.Start()
-    End Sub
-
     ''' <summary>A drawing of the CAD stand-in: run, it opens in the stand-in (stubs/cad/cadopen).</summary>
     Private Shared Function Drawing(dir As String, name As String) As String
         Directory.CreateDirectory(dir)
@@ -75,7 +56,7 @@ Public Class ToolTests
         f.cbo基準サイズ.SelectedIndex = 5
         f.cboピッチ表記.SelectedIndex = 1
         WhenShown(Of frm引出線設定)(Sub(d)
-                                     Type(d.txt文字サイズ, "5")
+                                     入力(d.txt文字サイズ, "5")
                                      d.btn戻る.PerformClick()
                                  End Sub)
         Click(f.btn引出線)
@@ -94,7 +75,7 @@ Public Class ToolTests
         Assert.That(f.cbo図形種類.SelectedIndex = 7 And f.chk引出線使用.Checked And f.rdo作図向き_2.Checked, [Is].True)
         Assert.That(Query("SELECT 引出線_文字サイズ FROM TM_ネジ穴 WHERE 作図番号 = 1"), [Is].EqualTo(5))
         f.cbo図形種類.SelectedIndex = 0
-        Type(f.txtネジ径, "6.8")
+        入力(f.txtネジ径, "6.8")
         Click(f.btn作図)
         Assert.That(Messages.Last(), [Is].EqualTo("ネジ径を下穴径より大きくして下さい"))
         Assert.That(Taken(), [Is].Empty)
@@ -118,7 +99,7 @@ Public Class ToolTests
         f.cbo図形方向.SelectedIndex = 0
         f.rdo角処理_1.Checked = True
         f.rdo形状_1.Checked = True
-        Type(f.txt角の大きさ, "2")
+        入力(f.txt角の大きさ, "2")
         f.chk面取り寸法使用.Checked = True
         Click(f.btn基準点1)
         Taken()
@@ -148,8 +129,8 @@ Public Class ToolTests
     Public Sub ハッチングは二三四点の領域を塗る()
         Dim f = Screen(Of frmハッチング)(Function(m) m.btnハッチング)
         f.cboパターン.SelectedIndex = 2
-        Type(f.txt角度, "45")
-        Type(f.txt尺度, "2")
+        入力(f.txt角度, "45")
+        入力(f.txt尺度, "2")
         f.chk枠線使用.Checked = True
         For Each c In {"0,0;20,10|0,0|20,0|20,10|0,10|", "0,0;20,0;20,10|0,0|20,0|20,10|", "0,0;20,0;20,10;0,10|0,0|20,0|20,10|0,10|"}
             Dim pts = c.Split("|"c)(0)
@@ -171,7 +152,7 @@ Public Class ToolTests
         Dim f = Screen(Of frm溶接)(Function(m) m.btn溶接)
         f.cbo図形種類.SelectedIndex = 0
         f.cbo方向.SelectedIndex = 1
-        Type(f.txtサイズ, "3")
+        入力(f.txtサイズ, "3")
         Click(f.btn基準点1)
         Taken()
         Click(f.btn作図)
@@ -188,10 +169,10 @@ Public Class ToolTests
     <Test>
     Public Sub バランスウェイトは側面溶接とビス止めを描く()
         Dim f = Screen(Of frmバランスウェイト)(Function(m) m.btnバランスウェイト)
-        Type(f.txt縦幅, "8")
-        Type(f.txt横幅, "50")
-        Type(f.txt文字サイズ, "3")
-        Type(f.txt溶接サイズ, "4")
+        入力(f.txt縦幅, "8")
+        入力(f.txt横幅, "50")
+        入力(f.txt文字サイズ, "3")
+        入力(f.txt溶接サイズ, "4")
         Click(f.btn基準点1)
         Taken()
         Click(f.btn作図)
@@ -204,7 +185,7 @@ Public Class ToolTests
         f = Reopen(Of frmバランスウェイト)(f.btn戻る, Function(m) m.btnバランスウェイト)
         Assert.That(f.rdo形状_2.Checked And f.txt縦幅.Text = "8" And f.txt横幅.Text = "50", [Is].True)
         f.rdo形状_1.Checked = True
-        Type(f.txt文字サイズ, "10")
+        入力(f.txt文字サイズ, "10")
         Click(f.btn作図)
         Assert.That(Messages.Last(), [Is].EqualTo("縦幅が文字サイズより小さくなっています"))
         Assert.That(Taken(), [Is].Empty)
@@ -213,9 +194,9 @@ Public Class ToolTests
     <Test>
     Public Sub 特殊線は短縮線と断面線と断面曲線を描く()
         Dim f = Screen(Of frm特殊線)(Function(m) m.btn特殊線)
-        Type(f.txt幅, "4")
-        Type(f.txt余分長さ, "2")
-        Type(f.txt直径, "20")
+        入力(f.txt幅, "4")
+        入力(f.txt余分長さ, "2")
+        入力(f.txt直径, "20")
         Click(f.btn基準点1)
         Taken()
         Dim 出力 = {"_LINE|98,112|98,88||_LINE|102,112|102,88||", "_LINE|102,112|98,104|102,96|98,88||", "_spline|102,112|98,104|102,96|98,88||||"}
@@ -233,7 +214,7 @@ Public Class ToolTests
     Public Sub 垂線は二点から垂線と平行線を描く()
         Picks("0,0;10,0")
         Dim f = Screen(Of frm垂線)(Function(m) m.btn垂線)
-        Type(f.txt垂線距離, "5")
+        入力(f.txt垂線距離, "5")
         f.rdo垂線の向き_2.Checked = True
         f.chk平行線使用.Checked = True
         f.chk基準点1垂線使用.Checked = True
@@ -264,12 +245,12 @@ Public Class ToolTests
         f.cbo文字_右_形式.SelectedIndex = 1
         f.chk文字領域指定.Checked = True
         f.chkボックス使用.Checked = True
-        Type(f.txt幅, "30")
-        Type(f.txt高さ, "10")
-        Type(f.txt文字サイズ, "5")
-        Type(f.txt上下文字サイズ尺度, "0.5")
-        Type(f.txt傾斜角度, "15")
-        Type(f.txt文字間隔尺度, "1.5")
+        入力(f.txt幅, "30")
+        入力(f.txt高さ, "10")
+        入力(f.txt文字サイズ, "5")
+        入力(f.txt上下文字サイズ尺度, "0.5")
+        入力(f.txt傾斜角度, "15")
+        入力(f.txt文字間隔尺度, "1.5")
         Click(f.btn基準点1)
         Taken()
         Click(f.btn作図)
@@ -302,7 +283,7 @@ Public Class ToolTests
         f.cboフォント名_引出線.Text = "FontA"
         f.txtスタイル名_面取り寸法.Text = "面取"
         f.cboフォント名_面取り寸法.Text = "FontB"
-        Type(f.txt指定待ち時間, "1")
+        入力(f.txt指定待ち時間, "1")
         f.cbo写真.SelectedIndex = 24
         FileAnswer = jpg
         Click(f.btn参照)
