@@ -581,6 +581,7 @@ Public Class frmDカット
         If MsgBoxResult.No = MsgBox("初期化しますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "初期化") Then Exit Sub
         データ読込(True)
         状態変更()
+        縦幅計算()
         Me.Invalidate()
 
     End Sub
@@ -603,6 +604,7 @@ Public Class frmDカット
 
         With New frm寸法設定
             .ShowDialog()
+            .Dispose()
         End With
 
         mstu寸法 = gstu寸法
