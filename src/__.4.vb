@@ -1022,6 +1022,7 @@ Public Class frm溶接
                        sng座標X複数(1), sng座標Y複数(1))             '説明線
 
         myPen.Dispose()
+        GraphicsPath.Dispose()
         myGraphics.Dispose()
     End Sub
 
