@@ -229,7 +229,7 @@ Partial Module bas出力
                             sng座標X = sng開始X
                             ' The straight part runs at diameter sng数値2 up to where the cone to
                             ' the tip at sng数値3 begins.
-                            sng開始X = CSng(sng基準X + Muki * (stuネジ穴出力.sng数値3 - stuネジ穴出力.sng数値4 * 0.5 * 0.577))
+                            sng開始X = CSng(sng基準X + Muki * (stuネジ穴出力.sng数値3 - stuネジ穴出力.sng数値2 * 0.5 * 0.577))
                             Call ネジ線出力(LthWnd, sng基準X, sng座標Y, sng座標X, sng開始径, sng開始X, sng終了径, bln縦線, bln短縮表示, sng短縮距離, sng短縮線幅, sng中心X, byt線種類)
                             sng終了径 = 0
                             sng座標X = sng開始X
@@ -391,7 +391,7 @@ Partial Module bas出力
                         If sng終端X > sng短縮X_2 Then
                             sng終端X = sng短縮X_2
                             If sng始端径 <> sng終端径 Then
-                                sng終端径 = CSng(sng始端径 + sng傾き * ((sng始端X - sng終端X) * 2))
+                                sng終端径 = CSng(sng始端径 + sng傾き * ((sng終端X - sng始端X) * 2))
                             End If
                         End If
                     End If
@@ -432,7 +432,7 @@ Partial Module bas出力
                         If sng終端X < sng短縮X_1 Then
                             sng終端X = sng短縮X_1
                             If sng始端径 <> sng終端径 Then
-                                sng終端径 = CSng(sng始端径 + sng傾き * ((sng始端X - sng終端X) * 2))
+                                sng終端径 = CSng(sng始端径 + sng傾き * ((sng終端X - sng始端X) * 2))
                             End If
                         End If
                     End If
