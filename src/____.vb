@@ -1300,8 +1300,8 @@ Partial Module bas出力
 
                     int部品行数 = objDV_部品.Count
 
-                    ' For placing the note, the side table is counted as at most 10 rows high.
-                    If int部品行数 > 10 Then int部品行数 = 10
+                    ' For placing the note, the side table is counted as at most one column high.
+                    If int部品行数 > byt改段行数 Then int部品行数 = byt改段行数
 
                     sng文字Y1 = sng枠下端 + (int部品行数 + 1) * sng行間 + sng上部余白
                 End If
