@@ -64,6 +64,7 @@ Public Class frm仕上記号JIS01ミニ
         If chk使用.Checked = True And cbo上パラメータ.SelectedIndex <> 0 Then blnEnabled = True Else blnEnabled = False
         lbl上数値.Enabled = blnEnabled
         txt上数値.Enabled = blnEnabled
+        txt上記述.Enabled = blnEnabled
         lbl下パラメータ.Enabled = blnEnabled
         cbo下パラメータ.Enabled = blnEnabled
 
@@ -465,7 +466,7 @@ Public Class frm仕上記号JIS01ミニ
         End If
 
         ' Only these settings change the preview, so only they repaint it.
-        If sender Is chk使用 Or sender Is cbo指示記号 Then
+        If sender Is chk使用 Or sender Is cbo指示記号 Or sender Is cbo旧入力 Then
 
             Me.Invalidate()
 
@@ -608,6 +609,9 @@ Public Class frm仕上記号JIS01ミニ
         g.DrawLine(pen, x, y, BX, BY)
 
         pen.Dispose()
+        solidBrush1.Dispose()
+        Font.Dispose()
+        FontAng.Dispose()
         g.Dispose()
 
     End Sub
