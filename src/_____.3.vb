@@ -202,7 +202,9 @@ Public Class frm枠部品入力
                         Exit For
                     End If
                 Next
-                tdbg枠部品.Row = row_mark
+                If row_mark < tdbg枠部品.RowCount Then
+                    tdbg枠部品.Row = row_mark
+                End If
             End If
 
         Catch ex As Exception
@@ -299,6 +301,7 @@ Public Class frm枠部品入力
     Private Sub tdbg枠部品_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tdbg枠部品.DoubleClick
         If tdbg枠部品.RowCount = 0 Then
             btn削除.Enabled = False
+            Exit Sub
         End If
 
         '------------------------------------------------------------------------------------
@@ -441,7 +444,7 @@ Public Class frm枠部品入力
         '------------------------------------------------------------------------------------
         '削除確認メッセージ表示
         If MsgBoxResult.No = MsgBox("(" & tdbg枠部品.Columns(mconCol_品名).Value & ")を削除しますか？", _
-                    MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "削除") Then
+                    MsgBoxStyle.YesNo + MsgBoxStyle.Question, "削除") Then
             Exit Sub
         End If
 
