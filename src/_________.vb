@@ -303,6 +303,7 @@ Public Class frmボックス寸法
 
         frm = New frm寸法ミニ
         frm.ShowDialog()
+        frm.Dispose()
 
         Select Case str寸法ビット
             Case "btn寸法_径"
@@ -323,6 +324,7 @@ Public Class frmボックス寸法
         Dim frm As New frm寸法設定
         '選択した寸法設定を図面へ反映
         frm.ShowDialog()
+        frm.Dispose()
 
         'データ受取り
         mstu寸法 = gstu寸法
