@@ -173,7 +173,8 @@ Module basCAD処理
         blnDWG出力フォルダ存在確認 = File.Exists(strDWG一時保存用)
 
         '対象ファイルを関連付けられたCADでオープンする処理
-        System.Diagnostics.Process.Start(strパス)
+        Using prc As System.Diagnostics.Process = System.Diagnostics.Process.Start(strパス)
+        End Using
 
         blnRet = 起動待ち(strパス)
         If blnRet = False Then
@@ -426,7 +427,8 @@ Module basCAD処理
         blnDWG出力フォルダ存在確認 = File.Exists(str出力DWGパス)
 
         '対象ファイルを関連付けられたCADでオープンする処理
-        System.Diagnostics.Process.Start(strパス)
+        Using prc As System.Diagnostics.Process = System.Diagnostics.Process.Start(strパス)
+        End Using
 
         blnRet = 起動待ち(strパス)
         If blnRet = False Then
@@ -788,7 +790,7 @@ Module basCAD処理
         Dim blnRet As Boolean
         Dim blnTimeUp As Boolean
         Dim byte指定待ち As Byte
-        ' At most 256 layers, indices 0 to 255, can be held.
+        ' Room for 256 layers, indices 0 to 255, at first; the arrays grow when more are read.
         Dim str名前(255) As String
         Dim str状態(255) As String
         Dim hWnd As Integer
@@ -837,6 +839,10 @@ Module basCAD処理
             If length = 0 Then
                 レイヤーチェック = False
                 Exit Function
+            End If
+            If i > UBound(str名前) Then
+                ReDim Preserve str名前(i)
+                ReDim Preserve str状態(i)
             End If
             str名前(i) = Left(strコマンド, length - 1)
 
@@ -1180,7 +1186,7 @@ Module basCAD処理
             str = Space(lngLength)
             ' &HE and &HD are WM_GETTEXTLENGTH and WM_GETTEXT. The child's content, not its title,
             ' becomes the prompt text. Enumeration stops at the first "Headlands" child.
-            l = SendMessageString(hWnd, &HD, lngLength, str)
+            l = SendMessageString(hWnd, &HD, lngLength + 1, str)
             mstrCommand = str
             mblnCommand = True
             EnumChildComProc = False
@@ -1211,7 +1217,7 @@ Module basCAD処理
             '"MountTam"という子ウィンドウのテキストを取得する
             lngLength = SendMessage(hWnd, &HE, 0, 0)
             str = Space(lngLength)
-            l = SendMessageString(hWnd, &HD, lngLength, str)
+            l = SendMessageString(hWnd, &HD, lngLength + 1, str)
             mstrHistory = str
             mblnHistory = True
             EnumChildTexProc = False
