@@ -531,7 +531,7 @@ Partial Module bas出力
 			y5 = y4 + (sng符号補正2 * sng上下サイズ)
 			
 			x12 = x4 + (sng符号補正1 * stu仕上.sng文字オフセット)
-			y12 = y4
+			y12 = y4 + (sng符号補正2 * sng全周幅)
 			
 			x8 = x1 + (sng符号補正1 * stu仕上.sng文字オフセット)
 			y8 = y2
@@ -688,7 +688,7 @@ Partial Module bas出力
 			strOut = "_CIRCLE " & x27.ToString("0.####") & "," & y27.ToString("0.####") & vbCr
 			strOut = strOut & (x27 + sng円半径).ToString("0.####") & "," & y27.ToString("0.####") & vbCr
 		End If
-		MSG送信(LthWnd, strOut)
+		If stu仕上.byt記号数 <= 1 Then MSG送信(LthWnd, strOut)
 		
 		If bln全周面同一 Then
 			strOut = "_CIRCLE " & x4.ToString("0.####") & "," & y4.ToString("0.####") & vbCr
