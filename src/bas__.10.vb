@@ -181,7 +181,7 @@ Partial Module bas出力
         Dim stu左フランジ As フランジチェック用
         Dim stu左軸 As 軸チェック用
         '穴位置調整用
-        Dim ha(4) As 穴基準線
+        Dim ha(5) As 穴基準線
         Dim stu基準穴 As 穴基準線
         Dim fl穴 As DataView = New DataView
         Dim fl As DataView = New DataView
@@ -191,7 +191,7 @@ Partial Module bas出力
 
         ' Every hole slot starts as already drawn on both sides. Slots that no hole row fills
         ' therefore produce no baseline in the pass near the end.
-        For bytLoop = 0 To 4
+        For bytLoop = 0 To 5
             ha(bytLoop).bln向き = True
             ha(bytLoop).sngPCD = 0
             ha(bytLoop).sng開始X = 0
@@ -911,10 +911,16 @@ Partial Module bas出力
                 End Select
                 'スナップリング、ベアリングと溝幅・溝底径検索
                 bln有効 = 穴用スナップ検索(stuSNAP(j).sng基準径, stuSNAP(j).sng溝底径, stuSNAP(j).sng溝底径_上数値, stuSNAP(j).sng溝底径_下数値, stuSNAP(j).sng溝幅, stuSNAP(j).sng溝幅_上数値, stuSNAP(j).sng溝幅_下数値, stuSNAP(j).sngスナップリング径, stuSNAP(j).sngスナップリング幅)
+                If bln有効 = False Then
+                    Exit Function
+                End If
                 If stuSNAP(j).blnベアリング使用 Then
                     'ベアリング名と幅寸法
                     stuSNAP(j).sngベアリング幅 = stuSNAP(j).sng距離 - stuSNAP(j).sngスナップリング幅
                     bln有効 = ベアリング検索(True, stuSNAP(j).sng基準径, stuSNAP(j).sngベアリング幅, stuSNAP(j).strベアリング呼び, stuSNAP(j).sngベアリング径)
+                    If bln有効 = False Then
+                        Exit Function
+                    End If
                 End If
             Next
         End If
@@ -3183,6 +3189,9 @@ Partial Module bas出力
             ' Dimensions come last because they need all four attachment structures filled by the
             ' steps above.
             bln有効 = ロール出力_側面寸法(LthWnd, sng基準X, sng中心Y, lng図形番号, stuロールチェック, stu左軸, stu右軸, stu左フランジ, stu右フランジ)
+            If bln有効 = False Then
+                Exit Function
+            End If
         End If
 
         ロール出力_側面 = True
