@@ -99,7 +99,7 @@ Partial Module bas出力
 
 					End If
 
-				Case 2 ''四角の場合
+				Case Else ''四角の場合
 					' Slopes within ±1 meet a vertical side; steeper ones meet a horizontal side.
 					If vbdblA <= 1 And vbdblA >= -1 Then
 						vbdbl定数 = vblng係数X * stuバルーン.sngバルーン半径
