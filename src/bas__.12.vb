@@ -961,11 +961,13 @@ Partial Module bas出力
                         If byt文字 <> 0 Then
                             blnRet = 文字スタイル設定(LthWnd, 4)
                             If blnRet = False Then
+                                frm.Close()
                                 Return False
                             End If
 
                             blnRet = 設定出力_寸法(LthWnd, stru寸法用, 0)
                             If blnRet = False Then
+                                frm.Close()
                                 Return False
                             End If
                             byt文字 = 0
@@ -982,10 +984,12 @@ Partial Module bas出力
                     If byt文字 <> 1 Then
                         blnRet = 文字スタイル設定(LthWnd, 2)
                         If blnRet = False Then
+                            frm.Close()
                             Return False
                         End If
                         blnRet = 設定出力_寸法(LthWnd, stru引出用, 1)
                         If blnRet = False Then
+                            frm.Close()
                             Return False
                         End If
                         byt文字 = 1
@@ -1132,8 +1136,8 @@ Partial Module bas出力
                                     bln幅一致 = True
                                 Case Else
                                     ' "\S…#…;" is the MTEXT stack code for the upper and lower
-                                    ' parts. Sizes 6 and 9 skip stacking, so their width is summed
-                                    ' from the pieces at the scaled size.
+                                    ' parts, so the width of these sizes is summed from the pieces,
+                                    ' the stacked part at the scaled size.
                                     strネジ径 = str前 & "\S" & str上段 & "#" & str下段 & ";"
                                     bln幅一致 = False
                             End Select
@@ -1141,8 +1145,8 @@ Partial Module bas出力
                             strネジ付加1 = strネジ付加1 & "Rc" & strネジ径 & str左右
                             strネジ付加2 = "(PT" & strネジ径 & str左右2 & ")"
 
-                            If bln幅一致 = True Then
-                                sngネジ付加文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, Format(stru軸用(bytk).byt穴数, "") & "-Rc" & str前 & str左右)
+                            If bln幅一致 = False Then
+                                sngネジ付加文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, If(stru軸用(bytk).byt穴数 > 1, Format(stru軸用(bytk).byt穴数, "") & "-", "") & "Rc" & str前 & str左右)
                                 sngネジ付加文字幅 = sngネジ付加文字幅 + 文字幅計算(2, stru引出用.sng文字サイズ * stru引出用.sng文字サイズ尺度, str上段 & str下段)
 
                                 sngネジ深さ文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, "(PT" & str前 & str左右2 & ")")
