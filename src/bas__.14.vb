@@ -658,11 +658,13 @@ Partial Module bas出力
                             If Not byt最後表示 = 0 Then
                                 bln寸法使用 = 文字スタイル設定(LthWnd, 4)
                                 If bln寸法使用 = False Then
+                                    frm0.Close()
                                     Return False 'キャンセル
                                 End If
 
                                 bln寸法使用 = 設定出力_寸法(LthWnd, stu寸法用, 0)
                                 If bln寸法使用 = False Then
+                                    frm0.Close()
                                     Return False  'キャンセル
                                 End If
 
@@ -692,11 +694,13 @@ Partial Module bas出力
                             bln寸法使用 = 文字スタイル設定(LthWnd, 2)
 
                             If bln寸法使用 = False Then
+                                frm0.Close()
                                 Return False 'キャンセル
                             End If
 
                             bln寸法使用 = 設定出力_寸法(LthWnd, stu引出線用, 1)
                             If bln寸法使用 = False Then
+                                frm0.Close()
                                 Return False  'キャンセル
                             End If
 
@@ -881,8 +885,8 @@ Partial Module bas出力
                                 strフランジ穴 = strフランジ穴 & "Rc" & strネジ説明名 & strネジ方向
                                 str印刷 = "(PT" & strネジ説明名 & strネジ方向名 & ")"
 
-                                If blnGコード無視 Then
-                                    sng名称幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, Format(frm(byt00独自).byt穴数, "") & "-Rc" & str名称前文字 & strネジ方向)
+                                If Not blnGコード無視 Then
+                                    sng名称幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, If(frm(byt00独自).byt穴数 > 1, Format(frm(byt00独自).byt穴数, "") & "-", "") & "Rc" & str名称前文字 & strネジ方向)
                                     sng名称幅 = sng名称幅 + 文字幅計算(2, stu引出線用.sng文字サイズ * stu引出線用.sng文字サイズ尺度, str名称上文字 & str名称下文字)
                                     sng説明幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, "(PT" & str名称前文字 & strネジ方向名 & ")")
                                     sng説明幅 = sng説明幅 + 文字幅計算(2, stu引出線用.sng文字サイズ * stu引出線用.sng文字サイズ尺度, str名称上文字 & str名称下文字)
