@@ -582,6 +582,10 @@ Partial Module bas出力
             ' The groove and ring sizes used below come from this lookup by hole diameter, which
             ' is twice the radius.
             bln戻り = bas共通処理.穴用スナップ検索(sngスナップ穴半径 * 2, sng溝径, sngスナップ値2, sngスナップ値3, sng溝幅, sngスナップ値5, sngスナップ値6, sngリング径, sngリング幅)
+            If Not bln戻り Then
+                Result = MsgBox("スナップテーブルに異常があります", MsgBoxStyle.Critical, "異常終了")
+                Return False
+            End If
             If stuスナップ(lngi).blnベアリング使用 Then
                 ' The bearing search gets the hole diameter and 距離 less the ring width. Example:
                 ' 距離 20 and ring width 1.5 give 18.5.
@@ -1950,8 +1954,8 @@ Partial Module bas出力
                     basCAD処理.MSG送信(LthWnd, strCmd)
             End Select
             If Not stuフランジチェック.bln付属出力 And byt右内角処理 = 1 And sng右内角の大きさ >= gstuオプション.sng角処理縦線閾値 Then
-                sngY1 = sng基準Y + sng中繰り径 * 0.5
-                sngY2 = sng基準Y - sng中繰り径 * 0.5
+                sngY1 = sng基準Y + If(bln中繰り使用, sng中繰り径 * 0.5, sng角Y2)
+                sngY2 = sng基準Y - If(bln中繰り使用, sng中繰り径 * 0.5, sng角Y2)
                 sngX3 = sng右X - int向き * sng右内角の大きさ
                 strCmd = "_LINE" & vbCr & sngX3.ToString("0.####") & "," & sngY1.ToString("0.####") & vbCr & sngX3.ToString("0.####") & "," & sngY2.ToString("0.####") & vbCr & vbCr
                 basCAD処理.MSG送信(LthWnd, strCmd)
@@ -2032,7 +2036,7 @@ Partial Module bas出力
                     End If
                 End If
 
-                ネジ穴出力(LthWnd, stu穴, sng開始X, sngネジY, Math.Abs(sng開始X - sng終了X), False, 0, 0, 0, blnネジ基準線出力, sng余分長さ, stu基準線(stu穴.int番号).bln上出力済み, stu基準線(stu穴.int番号).bln下出力済み, stu基準線(stu穴.int番号).sng距離, False)
+                ネジ穴出力(LthWnd, stu穴, sng開始X, sngネジY, Math.Abs(sng開始X - sng終了X), False, 0, 0, 0, blnネジ基準線出力, sng余分長さ, stu基準線(lngi).bln上出力済み, stu基準線(lngi).bln下出力済み, stu基準線(lngi).sng距離, False)
 
                 ' A cancel between holes leaves the holes drawn so far in place.
                 basWinAPI.SleepWait(0)
