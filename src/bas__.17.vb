@@ -719,7 +719,7 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X - 7.505 * sngBlowing
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X - 2.599 * sngBlowing
+                        sngPx3 = sng出力基準X - 2.598 * sngBlowing
                         sngPy3 = sng出力基準Y - 8.5 * sngBlowing
 
                         sngPx4 = sng出力基準X
