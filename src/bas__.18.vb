@@ -487,7 +487,7 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 				strＭＳＧ = "_CIRCLE " & sng記号部13ｘ.ToString("0.####") & "," & sng記号部13ｙ.ToString("0.####") & vbCr & (sng記号部13ｘ + sngTestOffset).ToString("0.####") & "," & sng記号部13ｙ.ToString("0.####") & vbCr
 			End If
 		End If
-		Call MSG送信(LthWnd, strＭＳＧ)
+		If stu仕上.byt記号数 = 0 Or stu仕上.byt記号数 = 1 Then Call MSG送信(LthWnd, strＭＳＧ)
 
 		If stu仕上.byt上パラメータ <> 0 Then
 		'出力文字列生成
