@@ -21,6 +21,7 @@ Partial Module bas出力
         Dim dbl後仮Y As Double
         Dim dbl前傾き As Double
         Dim dbl後傾き As Double
+        Dim dbl中心傾き As Double
         Dim dbl角度 As Double
         Dim bytDirection1 As Integer
         Dim bytDirection2 As Integer
@@ -96,7 +97,7 @@ Partial Module bas出力
                     sng前相対Y = dbl前傾き * sng前相対X
                     If stu角処理用.sng現Y > stu角処理用.sng後Y Then
                         If dbl前傾き > 0.7 Then
-                            dbl角度 = 度数算出(stu角処理用.sng後Y - stu角処理用.sng現Y, stu角処理用.sng後X - stu角処理用.sng現X, 0, 0)
+                            dbl角度 = 度数算出(stu角処理用.sng前Y - stu角処理用.sng現Y, stu角処理用.sng前X - stu角処理用.sng現X, 0, 0)
                             ' This takes the midpoint between dbl角度 and 270, e.g. 230 → 250. Y is
                             ' rebuilt from size² − X², so the label stays size from the corner.
                             ' Bisection happens only when the previous slope is steeper than 0.7;
@@ -107,7 +108,7 @@ Partial Module bas出力
                         End If
                     Else
                         If dbl前傾き < -0.7 Then
-                            dbl角度 = 度数算出(stu角処理用.sng後Y - stu角処理用.sng現Y, stu角処理用.sng後X - stu角処理用.sng現X, 0, 0)
+                            dbl角度 = 度数算出(stu角処理用.sng前Y - stu角処理用.sng現Y, stu角処理用.sng前X - stu角処理用.sng現X, 0, 0)
                             ' This takes the midpoint between dbl角度 and 90, e.g. 150 → 120.
                             dbl角度 = (dbl角度 - 90) * 0.5 + 90
                             sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
@@ -390,11 +391,11 @@ Partial Module bas出力
             Else
                 ' The label goes on the arc, size back from the centre toward the corner. For
                 ' centre (4.142, −10) and size 10 the slope is ≈ −2.414, which gives ≈ (0.315,
-                ' −0.761). dbl前傾き now holds this corner-to-centre slope, and the direction tests
-                ' below read that value.
-                dbl前傾き = sng円弧中心相対Y / sng円弧中心相対X
-                dbl仮X = System.Math.Sqrt(System.Math.Abs(stu角処理用.sng大きさ ^ 2 / (dbl前傾き ^ 2 + 1)))
-                dbl仮Y = dbl前傾き * dbl仮X
+                ' −0.761). dbl中心傾き holds this corner-to-centre slope, and the direction tests
+                ' below still read the segment slopes.
+                dbl中心傾き = sng円弧中心相対Y / sng円弧中心相対X
+                dbl仮X = System.Math.Sqrt(System.Math.Abs(stu角処理用.sng大きさ ^ 2 / (dbl中心傾き ^ 2 + 1)))
+                dbl仮Y = dbl中心傾き * dbl仮X
                 If sng円弧中心相対X > 0 Then
                     sng寸法相対X = sng円弧中心相対X - dbl仮X
                     sng寸法相対Y = sng円弧中心相対Y - dbl仮Y
