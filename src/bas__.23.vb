@@ -682,9 +682,13 @@ Partial Module bas出力
                     End If
 
                     ' Only 向き False holes beyond the step are queued for the PCD dimension and
-                    ' leader. The arrays hold five entries (index 0–4), and i平行位置 is the
-                    ' count.
+                    ' leader. The arrays start with five entries (index 0–4) and grow as needed,
+                    ' and i平行位置 is the count.
                     If (rowCurRow.Item("向き") = False) And (rowCurRow.Item("PCD") > sng寸法先端 * 2) Then
+                        If i平行位置 > UBound(lng軸穴番号) Then
+                            ReDim Preserve lng軸穴番号(i平行位置)
+                            ReDim Preserve sng軸穴PCD(i平行位置)
+                        End If
 
                         lng軸穴番号(i平行位置) = rowCurRow.Item("番号")
 
@@ -747,10 +751,10 @@ Partial Module bas出力
                     If (blnPCD出力 And sng軸穴PCD(j) > 0) Then
                         If i寸法入力 Then
                             blnオーバー = 文字スタイル設定(LthWnd, 4)
-                            If blnオーバー = False Then Exit Function
+                            If blnオーバー = False Then frmダミー変数.Close() : Exit Function
 
                             blnオーバー = 設定出力_寸法(LthWnd, stu寸法情報, 0)
-                            If blnオーバー = False Then Exit Function
+                            If blnオーバー = False Then frmダミー変数.Close() : Exit Function
 
                             i寸法入力 = 0
                         End If
@@ -791,10 +795,10 @@ Partial Module bas出力
                     ' uses stu引出線情報.
                     If i寸法入力 <> 1 Then
                         blnオーバー = 文字スタイル設定(LthWnd, 2)
-                        If blnオーバー = False Then Exit Function
+                        If blnオーバー = False Then frmダミー変数.Close() : Exit Function
 
                         blnオーバー = 設定出力_寸法(LthWnd, stu引出線情報, 1)
-                        If blnオーバー = False Then Exit Function
+                        If blnオーバー = False Then frmダミー変数.Close() : Exit Function
 
                         i寸法入力 = 1
                     End If
@@ -984,14 +988,14 @@ Partial Module bas出力
                             str左部文字 = str左部文字 & "Rc" & str呼び径 & str左部NLコマンド
                             str右部文字 = "(PT" & str呼び径 & str左部コマンド & ")"
 
-                            ' For 基準サイズ 6 and 9, widths are summed from the plain part and the
-                            ' stacked part at the scaled size. Otherwise the whole strings are
-                            ' measured. Type 6 keeps these widths, because the padding code
-                            ' below recalculates only for other types.
-                            If bln1 Then
+                            ' For stacked sizes (all but 基準サイズ 6 and 9), widths are summed from
+                            ' the plain part and the stacked part at the scaled size. For 6 and 9
+                            ' the whole strings are measured. Type 6 keeps these widths, because
+                            ' the padding code below recalculates only for other types.
+                            If Not bln1 Then
                                 sng左文字出力位置 = 文字幅計算(2, stu引出線情報.sng文字サイズ, _
-                                                     Format(rowCurRow.Item("穴数"), "") & _
-                                                     "-Rc" & str名称前文字 & str左部NLコマンド)
+                                                     If(rowCurRow.Item("穴数") > 1, Format(rowCurRow.Item("穴数"), "") & "-", "") & _
+                                                     "Rc" & str名称前文字 & str左部NLコマンド)
                                 sng左文字出力位置 = sng左文字出力位置 + 文字幅計算(2, stu引出線情報.sng文字サイズ * stu引出線情報.sng文字サイズ尺度, _
                                                      str名称上文字 & str名称下文字)
 
