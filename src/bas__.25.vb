@@ -113,11 +113,11 @@ Partial Module bas出力
         Dim uf前軸径 As 追加軸データ
         Dim uf次軸径 As 追加軸データ
         Dim uf軸径 As 追加軸データ
-        ' One slot per hole 番号, 0 to 4.
-        Dim uf基準線(4) As 穴基準線
+        ' One slot per hole 番号, 1 to 5 (slot 0 stays unused).
+        Dim uf基準線(5) As 穴基準線
         Dim uf比較基準線 As 穴基準線
         '軸側面の作図
-        For bytLOOP = 0 To 4
+        For bytLOOP = 0 To 5
             uf基準線(bytLOOP).bln向き = True
             uf基準線(bytLOOP).sngPCD = 0
             uf基準線(bytLOOP).sng開始X = 0
@@ -450,6 +450,7 @@ Partial Module bas出力
                         If dv軸径(lngLOOP)("長さ") >= stu軸チェック.sng断面線幅 * 2 Then
                             bln逆側断面 = True
                             sng逆側断面位置 = sng累計長さ - dv軸径(lngLOOP)("長さ") + stu軸チェック.sng断面線幅
+                            Exit Do
                         End If
                         lngLOOP = lngLOOP + 1
                     Loop
@@ -462,7 +463,7 @@ Partial Module bas出力
                         sng座標X1 = sng逆側断面位置 - sng累計長さ
                         sng座標Y1 = dbl傾き * sng座標X1 + dv軸径(lngLOOP)("先端側径")
                     End If
-                    sng座標Y1 = sng座標Y1 + stu軸チェック.sng断面線幅
+                    sng座標Y1 = sng座標Y1 + stu軸チェック.sng断面線余分
                     sng座標Y2 = sng座標Y1 / 3
                     sng座標X1 = sng開始基準X + int向き * sng逆側断面位置
                     ' The far-side position lies past the shortened gap, so it moves back by 短縮幅.
@@ -1548,6 +1549,7 @@ Partial Module bas出力
         For lngLOOP = 0 To dvデータ.Count - 1
             drvデータ = dvデータ(lngLOOP)
             uf穴.int番号 = drvデータ("番号")
+            If uf穴.int番号 > byt穴数 Then byt穴数 = uf穴.int番号
             uf穴.lng軸径番号 = drvデータ("軸径番号")
             uf穴.bln向き = drvデータ("向き")
             uf穴.sngPCD = drvデータ("PCD")
@@ -1590,7 +1592,7 @@ Partial Module bas出力
                 sng始点X = sng始点X - sng短縮幅
             End If
             ' Stored before 向き is flipped for right-hand shafts. The slot index is the hole 番号, so
-            ' it must be 0 to 4.
+            ' it must be 0 to 5.
             uf基準線(uf穴.int番号).bln向き = uf穴.bln向き
             uf基準線(uf穴.int番号).sng開始X = sng始点X
             ' Type 7 stores a PCD of 0.
