@@ -1369,7 +1369,7 @@ Partial Module bas出力
                     bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝の基準方向を右側にして下さい", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                     Return False
                 End If
-                If stuTM_フランジスナップ(lngl).blnスナップリング使用 = False And stuTM_フランジスナップ(lngl).blnベアリング使用 = True Then
+                If stuTM_フランジスナップ(lngl).blnスナップリング使用 = False And stuTM_フランジスナップ(lngl).blnベアリング使用 = False Then
                     bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝でベアリングかスナップリングを使用して下さい", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                     Return False
                 End If
@@ -1431,7 +1431,7 @@ Partial Module bas出力
                         ' ロール内径 and 外径長さ is longer than the bevel.
                         If bln外径寸法使用 Then
                             If stuフランジチェック.blnロール二段目開先使用 Then
-                                If (Math.Abs(sng外径長さ - sng上穴用余分) > 0.00001 And sng外径長さ > stuフランジチェック.sngロール開先長さ And Math.Abs(sng外径 - stuフランジチェック.sngロール内径) <= 0.00001) Then
+                                If (Math.Abs(sng外径長さ - sng上穴用余分) > 0.00001 And sng外径長さ > sng上穴用余分 And Math.Abs(sng外径 - stuフランジチェック.sngロール内径) <= 0.00001) Then
                                     bln外径寸法使用 = False
                                 End If
                             ElseIf (Math.Abs(sng外径長さ - stuフランジチェック.sngロール開先長さ) > 0.00001 And sng外径長さ > stuフランジチェック.sngロール開先長さ And Math.Abs(sng外径 - stuフランジチェック.sngロール内径) <= 0.00001) Then
@@ -1706,7 +1706,7 @@ Partial Module bas出力
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & "穴" & CStr(stuTM_フランジ穴(bytb).int番号) & strフランジ穴判定結果, MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
-                        bln結果 = フランジ穴判定(lng図形番号, stuフランジチェック, stuTM_フランジ穴(bytb).sngPCD, stuTM_フランジ穴(bytb).bln向き, stuTM_フランジ穴(bytb).sng数値2, bln判定, stuTM_フランジ穴(bytb).sng数値3, "ドリル穴", strフランジ穴判定結果)
+                        bln結果 = フランジ穴判定(lng図形番号, stuフランジチェック, stuTM_フランジ穴(bytb).sngPCD, stuTM_フランジ穴(bytb).bln向き, stuTM_フランジ穴(bytb).sng数値2, False, stuTM_フランジ穴(bytb).sng数値3, "ドリル穴", strフランジ穴判定結果)
                         If (bln結果 = False) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & "穴" & CStr(stuTM_フランジ穴(bytb).int番号) & strフランジ穴判定結果, MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
@@ -1793,6 +1793,7 @@ Partial Module bas出力
         If blna寸法使用 Then
             frmダミー1 = New frmダミー
             frmダミー1.Show()
+            Try
             sng文字高さ = bas共通処理.文字高さ計算(2, stuTM_寸法.sng文字サイズ, "Cボ沈")
 
             ' The back view carries the holes whose 向き is True.
@@ -2468,7 +2469,7 @@ Partial Module bas出力
                                                     sngデータ2 = -sng内側段長1
                                                 End If
                                                 If bln判定 Then
-                                                    sngデータ2 = sngデータ2 + sng寸法開始横余分 + stuTM_寸法.sng矢印サイズ + stuTM_寸法.sng文字オフセット
+                                                    sngデータ2 = sngデータ2 + sng寸法開始横余分 - stuTM_寸法.sng矢印サイズ - stuTM_寸法.sng文字オフセット
                                                     If sngデータ2 <= sng計算幅 Then
                                                         sng引出線余白 = sng引出線余白 + sng寸法間余分 + (sng文字高さ + stuTM_寸法.sng文字オフセット) * 2
                                                         byt内下引出線段数 = 2
@@ -2606,10 +2607,12 @@ Partial Module bas出力
                             End If
                         End If
                         Select Case stuTM_フランジ穴(bytb2).byt種類
-                            Case 0, 3
-                                sng穴外端距離 = stuTM_フランジ穴(bytb2).sngPCD * 0.5 + stuTM_フランジ穴(bytb2).sng数値1 * 0.5
-                            Case 4
+                            Case 5
                                 sng穴外端距離 = stuTM_フランジ穴(bytb2).sngPCD * 0.5 + stuTM_フランジ穴(bytb2).sng数値2 * 0.5
+                            Case 7
+                                sng穴外端距離 = stuTM_フランジ穴(bytb2).sng数値1 * 0.5
+                            Case Else
+                                sng穴外端距離 = stuTM_フランジ穴(bytb2).sngPCD * 0.5 + stuTM_フランジ穴(bytb2).sng数値1 * 0.5
                         End Select
                         sng計算幅 = sng穴外端距離 * Math.Abs(Math.Cos(sng角度 * 0.017453294444444444)) + sng寸法開始横余分 + sng引出線幅 - sng最大径 * 0.5
                         Select Case byt象限
@@ -2666,7 +2669,9 @@ Partial Module bas出力
                     End If
                 End If
             End If
-            frmダミー1.Close()
+            Finally
+                frmダミー1.Close()
+            End Try
         End If
 
         If basWinAPI.GetInputState() <> 0 Then
