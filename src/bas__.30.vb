@@ -194,7 +194,7 @@ Module bas計算
                     End If
                     sng幅 = Math.Abs(sng内X - sng外X)
                     If bln外側 And bln内側 AndAlso (sng中心相対Y > 0 And sng現在Y > sng中心相対Y - sng角処理の大きさ Or sng中心相対Y < 0 And sng現在Y < sng中心相対Y + sng角処理の大きさ) Then
-                        sng外X = Math.Sqrt(sng角処理の大きさ ^ 2 - (sng現在Y - sng中心相対Y))
+                        sng外X = Math.Sqrt(sng角処理の大きさ ^ 2 - (sng現在Y - sng中心相対Y) ^ 2)
                         sng幅 -= sng外X * 2
                     End If
                     dbl重量 = Math.Abs((sng基準径 + sng現在Y + 0.00001) ^ 2 - (sng基準径 + sng現在Y) ^ 2) * 3.141593 * sng比重 * sng幅
@@ -1283,12 +1283,13 @@ Module bas計算
         rst2.Fill(data1, "TM_ロールスナップ")
         dvwロールスナップ.Table = data1.Tables("TM_ロールスナップ")
         ' Snaps come last, after every feature that reads 内径.
+        Dim sngスナップ元内径 As Single = rstTM_ロール_Tableint内径
         For intループ = 0 To dvwロールスナップ.Count - 1
             ' 基準位置 0 to 3 select the bore or one of the groove diameters. A value of 4, or any
             ' other value, selects the right second groove.
             Select Case dvwロールスナップ(CInt(intループ))("基準位置")
                 Case 0
-                    sngスナップ基準径 = rstTM_ロール_Tableint内径
+                    sngスナップ基準径 = sngスナップ元内径
                 Case 1
                     sngスナップ基準径 = rstTM_ロール_Tableint左開先径
                 Case 2
@@ -2231,7 +2232,7 @@ Module bas計算
                             sng長さ = sng長さ - Math.Abs(sng位置 + dr軸径テーブル軸(CInt(intループ2))("長さ") * 0.001 - sng終了位置)
                         End If
                         If dr軸径テーブル軸(CInt(intループ2))("先端側径") <> dr軸径テーブル軸(CInt(intループ2))("根元側径") And (sng現在径 > dr軸径テーブル軸(CInt(intループ2))("先端側径") * 2 * 0.001 Or sng現在径 > dr軸径テーブル軸(CInt(intループ2))("根元側径") * 2 * 0.001) Then
-                            sng交差位置 = (sng現在径 * 0.5 - dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) / sngテーパー
+                            sng交差位置 = sng位置 + (sng現在径 * 0.5 - dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) / sngテーパー
                             If sng開始位置 < sng交差位置 And sng交差位置 < sng終了位置 Then
                                 If dr軸径テーブル軸(CInt(intループ2))("先端側径") > dr軸径テーブル軸(CInt(intループ2))("根元側径") Then
                                     sng長さ -= Math.Abs(sng開始位置 - sng交差位置)
@@ -2328,7 +2329,7 @@ Module bas計算
                                 sng長さ = sng長さ - Math.Abs(sng位置 + dr軸径テーブル軸(CInt(intループ2))("長さ") * 0.001 - sng終了位置)
                             End If
                             If dr軸径テーブル軸(CInt(intループ2))("先端側径") <> dr軸径テーブル軸(CInt(intループ2))("根元側径") And (sng現在径 > dr軸径テーブル軸(CInt(intループ2))("先端側径") * 2 * 0.001 Or sng現在径 > dr軸径テーブル軸(CInt(intループ2))("根元側径") * 2 * 0.001) Then
-                                sng交差位置 = (sng現在径 * 0.5 - dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) / sngテーパー
+                                sng交差位置 = sng位置 + (sng現在径 * 0.5 - dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) / sngテーパー
                                 If sng開始位置 < sng交差位置 And sng交差位置 < sng終了位置 Then
                                     If dr軸径テーブル軸(CInt(intループ2))("先端側径") > dr軸径テーブル軸(CInt(intループ2))("根元側径") Then
                                         sng長さ -= Math.Abs(sng開始位置 - sng交差位置)
@@ -2884,9 +2885,9 @@ Module bas計算
                 sng円弧中心相対Y = 0
             End If
             角処理計算(rstTM_フランジ_Tablebyt右外角処理, rstTM_フランジ_Tableint右外角の大きさ, rstTM_フランジ_Tableint外径 * 0.5, False, rstTM_フランジ_Tableint右外角の大きさ, 0, 0, -rstTM_フランジ_Tableint右外角の大きさ, sng円弧中心相対X, sng円弧中心相対Y, rstTM_フランジ_Tableint比重, dbl一時重量, dbl一時慣性モーメント, dbl一時トルク)
-            dbl重量合計 -= -dbl一時重量
-            dbl慣性合計 -= -dbl一時慣性モーメント
-            dblトルク合計 -= -dbl一時トルク
+            dbl重量合計 -= dbl一時重量
+            dbl慣性合計 -= dbl一時慣性モーメント
+            dblトルク合計 -= dbl一時トルク
         End If
         '左内角
         If rstTM_フランジ_Tablebyt左内角処理 > 0 And rstTM_フランジ_Tableint内径 > 0 Then
@@ -2898,9 +2899,9 @@ Module bas計算
                 sng円弧中心相対Y = 0
             End If
             角処理計算(rstTM_フランジ_Tablebyt左内角処理, rstTM_フランジ_Tableint左内角の大きさ, rstTM_フランジ_Tableint内径 * 0.5, True, rstTM_フランジ_Tableint左内角の大きさ, 0, 0, rstTM_フランジ_Tableint左内角の大きさ, sng円弧中心相対X, sng円弧中心相対Y, rstTM_フランジ_Tableint比重, dbl一時重量, dbl一時慣性モーメント, dbl一時トルク)
-            dbl重量合計 -= -dbl一時重量
-            dbl慣性合計 -= -dbl一時慣性モーメント
-            dblトルク合計 -= -dbl一時トルク
+            dbl重量合計 -= dbl一時重量
+            dbl慣性合計 -= dbl一時慣性モーメント
+            dblトルク合計 -= dbl一時トルク
         End If
         '右内角
         If rstTM_フランジ_Tablebyt右内角処理 > 0 Then
@@ -3141,11 +3142,12 @@ Module bas計算
         rst2 = New OleDbDataAdapter("SELECT * FROM TM_フランジスナップ WHERE 図形番号 = " & CStr(lng図形番号) & ";", conn)
         rst2.Fill(data1, "TM_フランジスナップ")
         dvwフランジスナップ.Table = data1.Tables("TM_フランジスナップ")
+        Dim sngスナップ元内径 As Single = rstTM_フランジ_Tableint内径
         For intループ = 0 To dvwフランジスナップ.Count - 1
             ' 基準位置 0 selects the bore, 1 the second stage, and any other value the counterbore.
             Select Case dvwフランジスナップ(CInt(intループ))("基準位置")
                 Case 0
-                    sngスナップ基準径 = rstTM_フランジ_Tableint内径
+                    sngスナップ基準径 = sngスナップ元内径
                 Case 1
                     sngスナップ基準径 = rstTM_フランジ_Tableint二段目内径
                 Case Else
