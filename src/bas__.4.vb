@@ -406,8 +406,10 @@ Partial Module bas出力
             Select Case bytパイプヤング率単位
                 Case 0
                     strWork = "kgf/mm2"
-                Case Else
+                Case 1
                     strWork = "tf/mm2"
+                Case Else
+                    strWork = "GPa"
             End Select
             strWork = "パイプヤング率　" & sngパイプヤング率.ToString("0.####") & strWork
             sng文字幅 = 文字幅計算(6, sng文字サイズ, strWork)
