@@ -126,7 +126,7 @@ Partial Module bas出力
         ElseIf bln二段内径 And sng二段目内径 = sngベアリング外径 Then  '2段目がある時は　型5を除く
             sng限度位置 = stuフランジチェック.sng中繰りまでの幅
             If bln中繰り Then
-                If sng中繰り径 < sng内径 Then
+                If sng中繰り径 < sng二段目内径 Then
                     bln当たり有り = True
                 End If
             End If
@@ -195,6 +195,7 @@ Partial Module bas出力
         Dim dvスナップ As New DataView
         Dim stuAddAxis As 作図ツール.bas出力.軸データ
         Dim bln穴対象 As Boolean
+        Dim bln同径有り As Boolean
         Dim stuスナップ As 作図ツール.bas共通変数.スナップ渡し
         Dim sng全長 As Single
         Dim sngスナップ深さ As Single
@@ -221,6 +222,7 @@ Partial Module bas出力
         End If
         sng全長 = 0
         bln当たり有り = False
+        bln同径有り = False
         For i = 0 To dvデータ.Count - 1
             stuAddAxis.lng番号 = dvデータ(i).Item("番号")
             stuAddAxis.sng先端側径 = dvデータ(i).Item("先端側径")
@@ -236,21 +238,26 @@ Partial Module bas出力
             End If
             If stuAddAxis.sng先端側径 = stuAddAxis.sng根元側径 And _
                stuAddAxis.sng先端側径 = sngベアリング内径 Then '同径
+                bln同径有り = True
                 ' Bumping the loop variable only peeks at the following step. The loop exits right
                 ' after, so no row is skipped. If the seat is the last step, there is no contact.
                 i = i + 1
                 If i > dvデータ.Count - 1 Then Exit For
                 ' VB's And binds tighter than Or, so this reads (ascending And next step's 先端側径
-                ' above this 根元側径) Or (descending And next step's 根元側径 below this 先端側径). Either
+                ' above this 根元側径) Or (descending And next step's 根元側径 above this 先端側径). Either
                 ' one sets the contact flag.
                 If bln対象方向 And dvデータ(i).Item("先端側径") > stuAddAxis.sng根元側径 _
-                    Or Not bln対象方向 And dvデータ(i).Item("根元側径") < stuAddAxis.sng先端側径 Then
+                    Or Not bln対象方向 And dvデータ(i).Item("根元側径") > stuAddAxis.sng先端側径 Then
                     bln当たり有り = True
                 End If
                 Exit For
             End If
             sng全長 = sng全長 + stuAddAxis.sng長さ
         Next
+        If Not bln同径有り Then  'シャフトに適合しない
+            Result = MsgBox(strエラーMSG & "シャフトに適合しません", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "ロール")
+            Return False
+        End If
         '軸スナップからデータを取得
         bln穴対象 = False
         cmdデータアダプタ0 = New OleDb.OleDbDataAdapter("SELECT * FROM TM_軸スナップ WHERE 図形番号 = " & lng図形番号 & " ORDER BY 番号;", cnn)
