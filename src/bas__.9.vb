@@ -628,7 +628,7 @@ Partial Module bas出力
             MSG送信(LthWnd, strBAK)
         End If
 
-        If sng最大径 = 0 Or sng内径 > sng最大径 Or sng内径 < sng最小径 Then
+        If sng内径 > 0 And (sng最大径 = 0 Or sng内径 > sng最大径 Or sng内径 < sng最小径) Then
             '内径
             strBAK = "_CIRCLE " & sng座標X.ToString("0.####") & "," & sng座標Y.ToString("0.####") & Chr(13) & sng座標X.ToString("0.####") & "," & (sng座標Y + sng内径 * 0.5).ToString("0.####") & Chr(13)
             MSG送信(LthWnd, strBAK)
@@ -1036,9 +1036,9 @@ Partial Module bas出力
                     If bln寸法出力 And sng軸径(lngカウンタ) > 0 Then
                         If byt文字列数 <> 0 Then
                             bln成功 = 文字スタイル設定(LthWnd, 4)
-                            If bln成功 = False Then Return False
+                            If bln成功 = False Then fomダミー.Close() : Return False
                             bln成功 = 設定出力_寸法(LthWnd, stu寸法, 0)
-                            If bln成功 = False Then Return False
+                            If bln成功 = False Then fomダミー.Close() : Return False
                             byt文字列数 = 0
                         End If
 
@@ -1055,9 +1055,9 @@ Partial Module bas出力
                     '-----------------------
                     If byt文字列数 <> 1 Then
                         bln成功 = 文字スタイル設定(LthWnd, 2)
-                        If bln成功 = False Then Return False
+                        If bln成功 = False Then fomダミー.Close() : Return False
                         bln成功 = 設定出力_寸法(LthWnd, stu引出線, 1)
-                        If bln成功 = False Then Return False
+                        If bln成功 = False Then fomダミー.Close() : Return False
                         byt文字列数 = 1
                     End If
                     byt現象限 = 1
@@ -1221,12 +1221,12 @@ Partial Module bas出力
                             strタップビス = "(PT" & strテーパパイプ幅 & strピッチ分離前 & ")"
 
 
-                            If bln分数表示 Then
+                            If Not bln分数表示 Then
 
                                 ' The widths of the stacked label are measured in two parts: the
                                 ' main text at the leader text size, and the stacked part at that
                                 ' size times the scale.
-                                sng上テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, VB.Format(stuネジ穴(byt最大スロットNo).byt穴数, "") & "-Rc" & strテーパパイプ & strピッチ出力)
+                                sng上テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, If(stuネジ穴(byt最大スロットNo).byt穴数 > 1, VB.Format(stuネジ穴(byt最大スロットNo).byt穴数, "") & "-", "") & "Rc" & strテーパパイプ & strピッチ出力)
                                 sng上テーパ穴数 = sng上テーパ穴数 + 文字幅計算(2, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, strテープ幅上 & strテープ幅下)
                                 sng下テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, "(PT" & strテーパパイプ & strピッチ分離前 & ")")
                                 sng下テーパ穴数 = sng下テーパ穴数 + 文字幅計算(2, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, strテープ幅上 & strテープ幅下)
