@@ -60,7 +60,7 @@ Partial Module bas出力
             Else
                 sng溝位置 = sng溝底径の半径
             End If
-            strDraw = s & sng溝反対X.ToString("0.####") & "," & (sng基準Y + sng溝位置) & vbCr & sng溝反対X.ToString("0.####") & "," & (sng基準Y - sng溝位置).ToString("0.####") & vbCr & vbCr
+            strDraw = s & sng溝反対X.ToString("0.####") & "," & (sng基準Y + sng溝位置).ToString("0.####") & vbCr & sng溝反対X.ToString("0.####") & "," & (sng基準Y - sng溝位置).ToString("0.####") & vbCr & vbCr
             MSG送信(CInt(LthWnd), strDraw)
         End If
 
@@ -86,7 +86,7 @@ Partial Module bas出力
 
             'スナップリングスナップXを書く
             '上面スナップリングスナップXを書く
-            strDraw = s & sngスナップX.ToString("0.####") & "," & (sng基準Y + sng溝底径の半径) & vbCr & sngスナップX.ToString("0.####") & "," & (sng基準Y + sngスナップリング溝の半径).ToString("0.####") & vbCr & vbCr
+            strDraw = s & sngスナップX.ToString("0.####") & "," & (sng基準Y + sng溝底径の半径).ToString("0.####") & vbCr & sngスナップX.ToString("0.####") & "," & (sng基準Y + sngスナップリング溝の半径).ToString("0.####") & vbCr & vbCr
             MSG送信(CInt(LthWnd), strDraw)
 
             '下面スナップリングスナップXを書く
@@ -218,7 +218,8 @@ Partial Module bas出力
         blnオートキャド存在 = System.IO.File.Exists(strディレクトリ)
         ' Opens the drawing through its file association. No command is sent unless the start wait
         ' below succeeds.
-        System.Diagnostics.Process.Start(strパス)
+        Using prc As System.Diagnostics.Process = System.Diagnostics.Process.Start(strパス)
+        End Using
         bln待機 = 起動待ち(strパス)
         If bln待機 = False Then
             Exit Function
