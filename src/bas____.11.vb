@@ -139,7 +139,7 @@ Module bas共通定数
     Public Const gcon単精度_4桁_上限 As Single = 9999.999
 
     '単精度小数点3桁かつ5桁の上限
-    Public Const gcon単精度_5桁_上限 As Single = 9999.999
+    Public Const gcon単精度_5桁_上限 As Single = 99999.999
 
     '単精度小数点4桁かつ8桁の上限(寸法の上限)
     Public Const gcon単精度_8桁_上限 As Single = 100000000
@@ -275,7 +275,7 @@ Module bas共通定数
     ' 単位換算
     Public Const gconNtokg As Double = 9.80665
     Public Const gconGPatokgf As Double = 0.0098
-    Public Const gcon1インチ As Double = 25.396825
+    Public Const gcon1インチ As Double = 25.4
     ' 角度とラジアンの変換
     Public Const gconラジアンへ変換 As Double = gconPi / 180
     ''' <summary>
