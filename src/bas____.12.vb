@@ -148,7 +148,7 @@ Partial Module bas出力
                 If blnシタ使用 Then
                     ' The stacked text is measured in two parts. The prefix is measured at full
                     ' text size, and the upper and lower parts at sng文字サイズ × sng文字サイズ尺度.
-                    sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, Format(stuネジ穴出力.byt穴数, "") & "-Rc" & str文字1 & str付加文字1)
+                    sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, If(stuネジ穴出力.byt穴数 > 1, Format(stuネジ穴出力.byt穴数, "") & "-", "") & "Rc" & str文字1 & str付加文字1)
                     sng文字幅 = sng文字幅 + 文字幅計算(2, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, str文字2 & str文字3)
                 Else
                     sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, str文字)
@@ -467,6 +467,12 @@ Partial Module bas出力
                                     End If
                                 End If
 
+                            End If
+                        ElseIf sng内径 > 0 Then
+                            If sng内径 <= sng下端 AndAlso sng内径 >= sng上端 Then
+                                strエラー = "の" & str穴名 & "がフランジ内径にかかっています"
+                                フランジ穴判定 = False
+                                Exit Function
                             End If
                         End If
 
