@@ -39,6 +39,7 @@ Partial Module bas更新処理
                 System.IO.File.Delete(最適化後DB)
             End If
             MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         ' バックアップファイル
