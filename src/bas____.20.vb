@@ -88,7 +88,7 @@ Partial Module bas更新処理
                     ' becomes the primary key of the copy table.
                     lngTooshi = 1
                     For intGam = 0 To dv2.Count - 1
-                        If dv.Count = 0 Then
+                        If dv.Count = lngTooshi - 1 Then
                             dr = dv.AddNew
                             dr.Item("通し番号") = lngTooshi
                             dr.Item("図形番号") = dv2.Item(intGam).Item("図形番号")
