@@ -191,7 +191,11 @@ Partial Module bas更新処理
                     Next
                 End If
 
-                ' The drop must come after the SELECT and the loop, because both read ゴム巻使用.
+                Command = New OleDbCommand("UPDATE [TM_ロール] SET ゴム巻 = ? WHERE ゴム巻使用 <> 0;", Connection)
+                Command.Parameters.AddWithValue("@ゴム巻", CByte(1))
+                Command.ExecuteNonQuery()
+
+                ' The drop must come after the SELECT, the loop and the UPDATE, which all read ゴム巻使用.
                 Command = New OleDbCommand("ALTER TABLE [TM_ロール] DROP COLUMN [ゴム巻使用];", Connection)
                 Command.ExecuteNonQuery()
 
