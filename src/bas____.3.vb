@@ -288,10 +288,10 @@ Partial Module bas共通処理
                 End If
             Else
                 For lng行 = dv_Move.Count - 1 To 0 Step -1
-                    sng軸の長さ = sng軸の長さ + dv_Move.Item(lng行).Item("長さ")
                     If dv_Move.Item(lng行).Item("番号") = lng軸径番号 + 1 Then Exit For
+                    sng軸の長さ = sng軸の長さ + dv_Move.Item(lng行).Item("長さ")
                 Next
-                If dv_Move.Count - 1 < 0 Then
+                If lng行 < 0 Then
                     Result = MsgBox("軸テーブルに異常があります", MsgBoxStyle.Critical, "異常終了")
                     軸穴判定 = False
                     Exit Function
