@@ -104,6 +104,7 @@ Partial Module bas共通処理
 			If str半文字列 <> "" Then
 				fnt = New Font(str文字列フォント, sng文字サイズ)
 				size = gra.MeasureString(str半文字列, fnt)
+				fnt.Dispose()
 				sng文字幅計算 = (size.Width - sng余白整列)
 			End If
 
@@ -111,6 +112,7 @@ Partial Module bas共通処理
 				'文字列の幅を求める
 				fnt = New Font("HG明朝B", sng文字サイズ)
 				size = gra.MeasureString(str全文字列, fnt)
+				fnt.Dispose()
 
 				sng文字幅計算 = sng文字幅計算 + (size.Width - sng余白整列)
 			End If
@@ -129,10 +131,12 @@ Partial Module bas共通処理
 
 			'文字列の幅を求める
 			size = gra.MeasureString(str文字列D, fnt)
+			fnt.Dispose()
 
 			sng文字幅計算 = (size.Width - sng余白整列)
 		End If
 
+		gra.Dispose()
 		文字幅計算 = sng文字幅計算 * 1.05
 
 	End Function
@@ -226,6 +230,7 @@ Partial Module bas共通処理
 				'文字列の高さを求める
 				fnt = New Font(str文字列フォント, sng文字サイズ)
 				size = gra.MeasureString(str半文字列, fnt)
+				fnt.Dispose()
 
 				sng文字高さ計算 = (size.Height - sng余白整列)
 			Else
@@ -236,6 +241,7 @@ Partial Module bas共通処理
 				'文字列の高さを求める
 				fnt = New Font("HG明朝B", sng文字サイズ)
 				size = gra.MeasureString(str全文字列, fnt)
+				fnt.Dispose()
 
 				' The height takes the taller of the two parts rather than their sum, and the
 				' result is then scaled by 1.35.
@@ -250,10 +256,12 @@ Partial Module bas共通処理
 
 			'文字列の高さを求める
 			size = gra.MeasureString(str文字列, fnt)
+			fnt.Dispose()
 
 			sng文字高さ計算 = (size.Height - sng余白整列)
 		End If
 
+		gra.Dispose()
 		文字高さ計算 = sng文字高さ計算 * 1.35
 
 	End Function
