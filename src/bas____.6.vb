@@ -1128,13 +1128,13 @@ Partial Module bas共通処理
 			Select Case lng公差_頭
 				' This range leaves out M and N because they already subtracted their correction
 				' in their own cases, so the correction is applied only once. Grades 0 and 1 give
-				' no tolerance, and grades above 7 get no correction.
+				' no tolerance, and grades above 6 get no correction.
 				Case 17 To 28
 					Select Case lng公差_等級
 						Case 0, 1
 							stu寸法公差.byt公差 = 0
 							GoTo 規格公差_Exit
-						Case 2, 3, 4, 5, 6, 7
+						Case 2, 3, 4, 5, 6
 							sng公差 -= 穴公差補正値(lng公差_等級, bytランク)
 					End Select
 			End Select
