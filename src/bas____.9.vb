@@ -206,7 +206,7 @@ Partial Module bas共通処理
                     If .byt上パラメータ Then
                         strA = strA & Format(.sng上数値, "")
                         If .byt上パラメータ >= 2 Then
-                            strA = strA & "-" & Format(.sng下数値, "") & "+"
+                            strA = strA & "-" & Format(.sng下数値, "")
                         End If
                         strA = strA & "+"
                     End If
