@@ -591,6 +591,9 @@ Public Class frmOリング
         'Oリング 呼び
         Call Oリング種類変更()
 
+        '描画状態を変更する
+        Call 状態変更()
+
         Me.Invalidate()
 
     End Sub
