@@ -539,6 +539,7 @@ Partial Public Class frm軸
 
         Connection.ConnectionString = gstr接続文字列
         Connection.Open()
+        Try
         '軸ナット下ネジ
         Cmd = New OleDb.OleDbCommand("DELETE * " & _
                                      "FROM TM_軸ナット下ネジ " & _
@@ -569,9 +570,11 @@ Partial Public Class frm軸
                                      "WHERE 図形番号 = " & gstu選択データ.lng図形番号 & " " & _
                                        "AND 軸径番号 = " & lngNo & ";", Connection)
         Cmd.ExecuteNonQuery()
+        Finally
         ' The adapters below open and close the closed connection themselves during Fill and
         ' Update.
         Connection.Close()
+        End Try
 
         'ナット下ネジデータベース
         da = New OleDb.OleDbDataAdapter("SELECT * FROM TM_軸ナット下ネジ " & _
