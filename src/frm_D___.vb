@@ -97,6 +97,7 @@ Public Class frm軸Dカット
         ' ソートをかける
         vieDカット.Sort = "番号"
 
+        tdbgDカット.Columns.Clear()
         With tdbgDカット.Columns
             ' データソースにバイトがなくて追加する場合はテーブル定義を使用します。
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("通し番号", GetType(Long)))
