@@ -499,14 +499,16 @@ Partial Public Class frm注記
 			mvie注記その他.Sort = "番号"
 			
 			'その他注記
-			With tdbg注記その他.Columns
-				.Add(New C1DataColumn("通し番号", GetType(Long)))
-				.Add(New C1DataColumn("図形番号", GetType(Long)))
-				.Add(New C1DataColumn("番号", GetType(Short)))
-				.Add(New C1DataColumn("行番号", GetType(Boolean)))
-				.Add(New C1DataColumn("左寄せ", GetType(String)))
-				.Add(New C1DataColumn("右寄せ", GetType(String)))
-			End With
+			If tdbg注記その他.Columns.Count = 0 Then
+				With tdbg注記その他.Columns
+					.Add(New C1DataColumn("通し番号", GetType(Long)))
+					.Add(New C1DataColumn("図形番号", GetType(Long)))
+					.Add(New C1DataColumn("番号", GetType(Short)))
+					.Add(New C1DataColumn("行番号", GetType(Boolean)))
+					.Add(New C1DataColumn("左寄せ", GetType(String)))
+					.Add(New C1DataColumn("右寄せ", GetType(String)))
+				End With
+			End If
 			
 			With tdbg注記その他
 				.Columns(0).DataField = "通し番号"
