@@ -259,6 +259,8 @@ Public Class frmバルーン設定
 
         p.Dispose()
         p2.Dispose()
+        b.Dispose()
+        fnt.Dispose()
         g.Dispose()
     End Sub
 
