@@ -655,6 +655,7 @@ Public Class frm文字
             Exit Sub
         End If
         データ読込(True)
+        Call 状態変更()
         Me.Invalidate()
     End Sub
 
@@ -777,7 +778,7 @@ Public Class frm文字
             Select Case sng回転
                 ' At rotation 0 the baseline runs along +X and the height along +Y. The other
                 ' fixed cases are the same vectors turned by 90, 180 or 270 degrees.
-                Case 0
+                Case 0, 360
                     dbl1 = sng幅再
                     dbl2 = 0
                     dbl3 = 0
@@ -1015,7 +1016,7 @@ Public Class frm文字
             End Select
             '上下付'上下文字サイズ尺度
             str = str & "\H" & msng上下文字サイズ尺度.ToString("0.####") & "x;" & "\S" & strL2 & str記号 & strL3 & ";"
-            If strM1 <> "" Then
+            If strM1 <> "" Or (strR2 = "" And strR3 = "" And strR1 <> "") Then
                 '再度文字幅の設定
                 str = str & "\H" & sng文字幅.ToString("0.####") & "x;"
             End If
