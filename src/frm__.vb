@@ -777,6 +777,7 @@ Public Class frmキー
         gstu寸法 = mstu寸法
         Dim frm寸法設定 As New frm寸法設定
         frm寸法設定.ShowDialog()
+        frm寸法設定.Dispose()
         mstu寸法 = gstu寸法
     End Sub
 
@@ -785,6 +786,7 @@ Public Class frmキー
         gstu寸法 = mstu引出線
         Dim frm引出線設定 As New frm引出線設定
         frm引出線設定.ShowDialog()
+        frm引出線設定.Dispose()
         mstu引出線 = gstu寸法
     End Sub
 
@@ -903,7 +905,7 @@ Public Class frmキー
             Else
                 '下向き
                 sng基本000Y = gsng基準点1Y - sng円外半径 - msng寸法開始縦余分 - stu寸法.sng文字サイズ - stu寸法.sng文字オフセット
-                sng基本100Y = gsng基準点1Y - sng円外半径 - stu引出線.sng文字サイズ - stu引出線.sng文字オフセット
+                sng基本100Y = gsng基準点1Y - sng円外半径 - stu寸法.sng文字サイズ - stu寸法.sng文字オフセット
             End If
 
             ' The leader starts on the top edge when upward and the bottom edge when downward. The
