@@ -396,6 +396,7 @@ Public Class frm図面枠
 
             'データのグリッドへのバインド
             With Me.tdbg部品.Columns
+                .Clear()
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("通し番号", GetType(Long)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("図形番号", GetType(Long)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(Short)))
@@ -450,7 +451,7 @@ Public Class frm図面枠
                         Exit For
                     End If
                 Next i
-                tdbg部品.Row = i
+                If i < tdbg部品.RowCount Then tdbg部品.Row = i
             End If
 
         Catch exp As Exception
@@ -965,7 +966,7 @@ Public Class frm図面枠
 
         ' 実行確認
         If MsgBoxResult.No = MsgBox("この部品を削除しますか？", _
-                MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "削除") Then
+                MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除") Then
             Exit Sub
         End If
 
@@ -1187,7 +1188,7 @@ Public Class frm図面枠
 
         '
         If MsgBoxResult.No = MsgBox("この部品をコピーしますか？", _
-                MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "コピー") Then
+                MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "コピー") Then
             Exit Sub
         End If
 
@@ -1316,6 +1317,7 @@ Public Class frm図面枠
         End If
         frm枠会社検索 = New frm枠会社検索
         frm枠会社検索.ShowDialog()
+        frm枠会社検索.Dispose()
         '
         Me.Cursor = Cursors.Default
         If gstu選択データ.bln変更 Then
