@@ -103,7 +103,7 @@ Public Class frm引出線
         Me.Close()
     End Sub
     Private Sub frm引出線_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i As Byte
+        Dim i As Integer
 
         'ヘルプファイルの設定
         Dim objHelpProvider As New HelpProvider
@@ -1105,7 +1105,7 @@ Public Class frm引出線
             strコマンド文字列 = strコマンド文字列 & "\H" & sng上下文字サイズ尺度 & "x;\S" & str上文字_左_上付き & str区切り & str上文字_左_下付き & ";"
 
             '高さをもとに戻す
-            If str上文字_中 <> "" Then
+            If str上文字_中 <> "" Or (str上文字_右_上付き = "" And str上文字_右_下付き = "" And str上文字_右 <> "") Then
                 strコマンド文字列 = strコマンド文字列 & "\H" & sng下文字上下文字サイズ尺度 & "x;"
             End If
         End If
@@ -1174,7 +1174,7 @@ Public Class frm引出線
                 str下文字_左_形式 = str下文字_左_形式 & "\H" & sng上下文字サイズ尺度 & "x;\S" & str下文字_左_上付き & str区切り & str下文字_左_下付き & ";"
 
                 '高さをもとに戻す
-                If str下文字_中 <> "" Then
+                If str下文字_中 <> "" Or (str下文字_右_上付き = "" And str下文字_右_下付き = "" And str下文字_右 <> "") Then
                     str下文字_左_形式 = str下文字_左_形式 & "\H" & sng下文字上下文字サイズ尺度 & "x;"
                 End If
             End If
