@@ -180,7 +180,9 @@ Public Class frm枠氏名
                     End If
                 Next
 
-                tdbg枠氏名.Row = intCounter
+                If intCounter < tdbg枠氏名.RowCount Then
+                    tdbg枠氏名.Row = intCounter
+                End If
 
             End If
 
@@ -381,7 +383,7 @@ Public Class frm枠氏名
         Dim intCounter As Integer
 
         ' Column 5 is the combined display name.
-        If MsgBoxResult.No = MsgBox("(" & tdbg枠氏名.Columns(5).Value & ")を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "削除") Then
+        If MsgBoxResult.No = MsgBox("(" & tdbg枠氏名.Columns(5).Value & ")を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除") Then
             Exit Sub
         Else
             tdbg枠氏名.Delete()
@@ -474,9 +476,9 @@ Public Class frm枠氏名
 
             rowComment = vie枠氏名.AddNew
 
-            ' The new entry takes the same number for both 番号 and 順番.
+            ' The new entry takes the new 番号 and is placed after the last row.
             rowComment("番号") = lng追加番号
-            rowComment("順番") = lng追加番号
+            rowComment("順番") = tdbg枠氏名.RowCount + 1
 
             rowComment.EndEdit()
 
@@ -509,7 +511,7 @@ Public Class frm枠氏名
 
         cmdビルダー = New OleDb.OleDbCommandBuilder
 
-        If MsgBoxResult.No = MsgBox("(" & tdbg枠氏名.Columns(5).Value & ")をコピーしますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "コピー") Then
+        If MsgBoxResult.No = MsgBox("(" & tdbg枠氏名.Columns(5).Value & ")をコピーしますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "コピー") Then
 
             Exit Sub
 
@@ -544,7 +546,7 @@ Public Class frm枠氏名
                 Next
 
                 rowComment("番号") = lng追加番号
-                rowComment("順番") = lng追加番号
+                rowComment("順番") = tdbg枠氏名.RowCount + 1
 
                 rowComment.EndEdit()
 
