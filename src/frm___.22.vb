@@ -488,6 +488,7 @@ Public Class frm特殊線
         描画笛.DrawLine(ペン1, bottom, 136, teige, 136)
 
         ペン1.Dispose()
+        ペン3.Dispose()
         ペン.Dispose()
         描画笛.Dispose()
 
