@@ -98,6 +98,7 @@ Public Class frm軸キー
 
         ' Cleared first so that a reload after a copy does not append rows to those already held.
         setクララ.Clear()
+        tdbgキー.Columns.Clear()
 
         adaキー = New OleDbDataAdapter("SELECT * FROM TM_軸キー WHERE 図形番号 = " & gstu選択データ.lng図形番号, Connection)
         adaキー.Fill(setクララ, "TM_軸キー")
@@ -371,11 +372,13 @@ Public Class frm軸キー
     End Sub
 
     ''' <summary>
-    ''' Fills the unbound columns. The value is empty when 基準側円弧 is False, otherwise 距離_値 as text.
+    ''' Fills the unbound columns. 深さ shows the row's 深さ. 距離 is empty when 基準側円弧 is False, otherwise 距離_値 as text.
     ''' </summary>
     Private Sub tdbgキー_UnboundColumnFetch(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.UnboundColumnFetchEventArgs) Handles tdbgキー.UnboundColumnFetch
 
-        If tdbgキー(e.Row, mconCol_基準側円弧) = False Then
+        If e.Col = mconCol_深さ Then
+            e.Value = vieキー(e.Row)("深さ").ToString()
+        ElseIf tdbgキー(e.Row, mconCol_基準側円弧) = False Then
             e.Value = ""
         Else
             e.Value = CStr(tdbgキー(e.Row, mconCol_距離_値))
