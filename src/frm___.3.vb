@@ -777,7 +777,7 @@ Partial Public Class frmネジ穴
     ''' <remarks></remarks>
     Private Sub frmLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim HPrvMain As New HelpProvider
-        Dim i As Byte
+        Dim i As Integer
 
         'ヘルプファイルを自身に関連づける
         HPrvMain.HelpNamespace = Application.StartupPath & "\kurara.chm"
@@ -785,7 +785,7 @@ Partial Public Class frmネジ穴
         HPrvMain.SetHelpKeyword(Me, "110000")
         'コンボボックス内容の設定
         cbo一括寸法.Items.Add("指定無し")    '一括寸法名称のリスト
-        ' With a count of zero the bound is −1, so the loop does not run. A Byte counter covers
+        ' With a count of zero the bound is −1, so the loop does not run. An Integer counter covers
         ' every count a Byte can hold.
         For i = 0 To gbyt一括寸法数 - 1
             cbo一括寸法.Items.Add(gstu一括寸法(i).str名称)
