@@ -113,7 +113,11 @@ Partial Public Class frmネジ穴
             chk引出線使用.Checked = CBool(drv.Item("引出線使用"))
             txt引出線縦余分.Text = msng引出線縦余分.ToString("0.####")
             txt引出線横余分.Text = msng引出線横余分.ToString("0.####")
-            rdo引出線方向_1.Checked = CBool(drv.Item("引出線方向"))
+            If CBool(drv.Item("引出線方向")) Then
+                rdo引出線方向_1.Checked = True
+            Else
+                rdo引出線方向_2.Checked = True
+            End If
             cboピッチ表記.SelectedIndex = CInt(drv.Item("ピッチ表記"))
             cboネジ方向表記.SelectedIndex = CInt(drv.Item("ネジ方向表記"))
             chk上出力.Checked = CBool(drv.Item("上出力"))
