@@ -563,6 +563,9 @@ Partial Public Class frmネジ穴
                 sng入口1Y = gsng基準点1Y : sng入口2Y = gsng基準点1Y
                 sng入口1X = gsng基準点1X + int出力方向 * (sng軸幅 * 0.5) : sng入口2X = gsng基準点1X - int出力方向 * (sng軸幅 * 0.5)
                 sng奥1Y = gsng基準点1Y + int象限 * sng外形深さ : sng奥2Y = sng奥1Y
+                sngネジ口1Y = gsng基準点1Y : sngネジ口2Y = gsng基準点1Y
+                sngネジ口1X = gsng基準点1X + int出力方向 * (sngネジ底径 * 0.5) : sngネジ口2X = gsng基準点1X - int出力方向 * (sngネジ底径 * 0.5)
+                sngネジ奥1Y = sng奥1Y : sngネジ奥2Y = sng奥1Y
                 Select Case byt図形種類
                     Case 5, 7
                         If byt図形種類 = 7 And cbo形状.SelectedIndex = 4 Then
@@ -576,6 +579,8 @@ Partial Public Class frmネジ穴
                         dbl軸方向Y = 0.031 * sng外形深さ
                         sng奥1X = gsng基準点1X + int出力方向 * (sng軸幅 * 0.5 - dbl軸方向Y)
                         sng奥2X = gsng基準点1X - int出力方向 * (sng軸幅 * 0.5 - dbl軸方向Y)
+                        sngネジ奥1X = gsng基準点1X + int出力方向 * (sngネジ底径 * 0.5 - dbl軸方向Y)
+                        sngネジ奥2X = gsng基準点1X - int出力方向 * (sngネジ底径 * 0.5 - dbl軸方向Y)
                     Case Else
                         sng奥1X = sng入口1X
                         sng奥2X = sng入口2X
@@ -673,6 +678,14 @@ Partial Public Class frmネジ穴
                         End If
                     Case 6
                         dbl軸方向Y = 0.031 * sng外形深さ
+                        dbl径方向X = int上下方向 * Math.Sqrt((sngネジ底径 * 0.5) ^ 2 / (dbl法線傾き ^ 2 + 1))
+                        dbl径方向Y = dbl法線傾き * dbl径方向X
+                        sngネジ口1X = gsng基準点1X + dbl径方向X : sngネジ口1Y = gsng基準点1Y + dbl径方向Y
+                        sngネジ口2X = gsng基準点1X - dbl径方向X : sngネジ口2Y = gsng基準点1Y - dbl径方向Y
+                        dbl径方向X = int上下方向 * Math.Sqrt((sngネジ底径 * 0.5 - dbl軸方向Y) ^ 2 / (dbl法線傾き ^ 2 + 1))
+                        dbl径方向Y = dbl法線傾き * dbl径方向X
+                        sngネジ奥1X = dbl軸点X + dbl径方向X : sngネジ奥1Y = dbl軸点Y + dbl径方向Y
+                        sngネジ奥2X = dbl軸点X - dbl径方向X : sngネジ奥2Y = dbl軸点Y - dbl径方向Y
                         dbl径方向X = int上下方向 * Math.Sqrt((sng軸幅 * 0.5 - dbl軸方向Y) ^ 2 / (dbl法線傾き ^ 2 + 1))
                         dbl径方向Y = dbl法線傾き * dbl径方向X
                 End Select
