@@ -18,6 +18,7 @@ Partial Public Class frmロール
         ' The flag is raised before any control is touched and cleared only at the end. Every
         ' Checked, SelectedIndex and Text assignment below therefore runs with it set.
         mblnイベント停止 = True
+        Try
 
         If bln初期化 Then
             strDataSouse = "SELECT * FROM TM_ロール WHERE 図形番号 = 0"
@@ -502,18 +503,23 @@ Partial Public Class frmロール
         '初期化時にはTM_ロール穴・TM_ロールスナップの該当データを削除する。
         If bln初期化 Then
             ' Open throws if the connection is already open. The two deletes share no transaction,
-            ' so if the second one fails, the first stays committed and Close is never reached.
+            ' so if the second one fails, the first stays committed; Close still runs.
             Connection.Open()
-            cmd = New OleDb.OleDbCommand("DELETE * FROM [TM_ロール穴] WHERE [図形番号] = " & gstu選択データ.lng図形番号 & ";", Connection)
-            cmd.ExecuteNonQuery()
-            cmd = New OleDb.OleDbCommand("DELETE * FROM [TM_ロールスナップ] WHERE [図形番号] = " & gstu選択データ.lng図形番号 & ";", Connection)
-            cmd.ExecuteNonQuery()
-            Connection.Close()
+            Try
+                cmd = New OleDb.OleDbCommand("DELETE * FROM [TM_ロール穴] WHERE [図形番号] = " & gstu選択データ.lng図形番号 & ";", Connection)
+                cmd.ExecuteNonQuery()
+                cmd = New OleDb.OleDbCommand("DELETE * FROM [TM_ロールスナップ] WHERE [図形番号] = " & gstu選択データ.lng図形番号 & ";", Connection)
+                cmd.ExecuteNonQuery()
+            Finally
+                Connection.Close()
+            End Try
         End If
 
+        Finally
         ' This is cleared only here, after the optional deletes, so those deletes also run with
         ' the flag set.
         mblnイベント停止 = False
+        End Try
 
     End Sub
 
