@@ -588,6 +588,9 @@ Public Class frm寸法ミニ
                         txt中文字.Text = ""
                     End If
                 End If
+                If rdo公差入力_1.Checked Then
+                    規格公差変更()
+                End If
                 ' Switching mode always clears the after text. The middle text is refilled or
                 ' cleared only when the automatic option is on.
                 cbo後文字.Text = ""
