@@ -118,9 +118,9 @@ Partial Public Class frm表面図柄
         lbl底角の大きさ.Visible = blnBV
         txt底角の大きさ.Visible = blnBV
 
-        ' The shape combo keeps its index while hidden for holes, so its visibility is checked as
-        ' well as the index.
-        If cbo形状.Visible = True _
+        ' The shape combo keeps its index while hidden for holes, so the pattern selection is
+        ' checked as well as the index.
+        If (cbo図柄.SelectedIndex = 0 Or cbo図柄.SelectedIndex = 1) _
         And (cbo形状.SelectedIndex = 0 _
         Or cbo形状.SelectedIndex = 1) _
         And cbo底角.SelectedIndex <> 0 Then
@@ -131,7 +131,7 @@ Partial Public Class frm表面図柄
             txt底角の大きさ.Enabled = False
         End If
 
-        If cbo形状.Visible = True And cbo形状.SelectedIndex = 0 Then
+        If (cbo図柄.SelectedIndex = 0 Or cbo図柄.SelectedIndex = 1) And cbo形状.SelectedIndex = 0 Then
             lbl底幅.Visible = True
             txt底幅.Visible = True
         Else
@@ -139,7 +139,7 @@ Partial Public Class frm表面図柄
             txt底幅.Visible = False
         End If
 
-        If cbo形状.Visible = True And cbo形状.SelectedIndex = 2 Then
+        If (cbo図柄.SelectedIndex = 0 Or cbo図柄.SelectedIndex = 1) And cbo形状.SelectedIndex = 2 Then
             lbl半径_h.Visible = True
             lbl半径.Visible = True
         Else
