@@ -185,8 +185,8 @@ Partial Public Class frm表面図柄
                             Else
                                 byt下弧種別 = 3
                                 dbl法線切片 = dbl解Y - dbl法線傾き * dbl解X
-                                dbl交点X = (-dbl半径 - dbl法線切片) / (dbl法線傾き - dbl傾き)
-                                dbl交点Y = dbl傾き * dbl交点X - dbl半径
+                                dbl交点X = (dbl半径 - dbl法線切片) / (dbl法線傾き - dbl傾き)
+                                dbl交点Y = dbl傾き * dbl交点X + dbl半径
                                 dbl距離 = dbl穴半径 - 距離計算(dbl交点Y, dbl交点X, dbl解Y, dbl解X)
                                 dbl差分 = dbl半径 - Math.Abs(dbl正弦成分)
                                 dbl比率 = dbl差分 / dbl距離
@@ -198,8 +198,8 @@ Partial Public Class frm表面図柄
                                 byt下弧種別 = 2
                                 dbl下弧Y = dbl基準Y + dbl解Y
                                 dbl法線切片 = dbl解Y - dbl法線傾き * dbl解X
-                                dbl交点X = (dbl半径 - dbl法線切片) / (dbl法線傾き - dbl傾き)
-                                dbl交点Y = dbl傾き * dbl交点X + dbl半径
+                                dbl交点X = (-dbl半径 - dbl法線切片) / (dbl法線傾き - dbl傾き)
+                                dbl交点Y = dbl傾き * dbl交点X - dbl半径
                                 dbl距離 = 距離計算(dbl交点Y, dbl交点X, dbl解Y, dbl解X)
                                 dbl差分 = dbl半径 - Math.Abs(dbl解Y)
                                 dbl比率 = dbl差分 / dbl距離
