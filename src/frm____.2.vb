@@ -652,6 +652,8 @@ Public Class frmバルーン
 
         hPen.Dispose()
         sPen.Dispose()
+        sFont.Dispose()
+        sBrush.Dispose()
 
         Graphic.Dispose()
     End Sub
