@@ -156,7 +156,7 @@ Public Class frmボックス
     '機能　　：フォームロード処理
     '---------------------------------------------------------
     Private Sub frmLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim byti As Byte
+        Dim byti As Integer
         Dim obj As New System.Windows.Forms.HelpProvider
 
         obj.HelpNamespace = Application.StartupPath & "\kurara.chm"
