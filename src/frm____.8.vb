@@ -234,6 +234,7 @@ Public Class frm一括寸法
 
             'ヘッダーをデータフィールドにバインドする   バインドしないとヘッダークリックでｿｰﾄが無効になる
             With tdbg一括寸法.Columns
+                If .Count = 0 Then
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("順番", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("名称", GetType(String)))
@@ -241,6 +242,7 @@ Public Class frm一括寸法
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("文字オフセット", GetType(Single)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("矢印サイズ", GetType(Single)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("起点オフセット", GetType(Single)))
+                End If
             End With
 
 
@@ -295,7 +297,7 @@ Public Class frm一括寸法
                         Exit For
                     End If
                 Next
-                tdbg一括寸法.Row = int
+                If int < tdbg一括寸法.RowCount Then tdbg一括寸法.Row = int
 
             End If
 
@@ -502,7 +504,7 @@ Public Class frm一括寸法
 
         bldr = New OleDb.OleDbCommandBuilder
 
-        If MsgBoxResult.No = MsgBox(tdbg一括寸法.Columns(mconCol_番号).Value & "番一括寸法をコピーしますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "コピー") Then
+        If MsgBoxResult.No = MsgBox(tdbg一括寸法.Columns(mconCol_番号).Value & "番一括寸法をコピーしますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "コピー") Then
             Exit Sub
         End If
 
