@@ -523,11 +523,11 @@ Public Class frm仕上記号JIS01
     (ByVal sender As Object, _
     ByVal e As System.EventArgs) _
     Handles _
-            txt上記述.Enter, txt下記述.Enter, _
-            txt上数値.Enter, txt下数値.Enter, _
-            txt文字サイズ.Enter, txt文字オフセット.Enter, txt記号サイズ.Enter, _
-            txt角度.Enter, _
-            txt削り代.Enter
+            txt上記述.TextChanged, txt下記述.TextChanged, _
+            txt上数値.TextChanged, txt下数値.TextChanged, _
+            txt文字サイズ.TextChanged, txt文字オフセット.TextChanged, txt記号サイズ.TextChanged, _
+            txt角度.TextChanged, _
+            txt削り代.TextChanged
 
 
         mbln編集中 = True
@@ -1000,6 +1000,9 @@ Public Class frm仕上記号JIS01
             sf_図形.DrawLine(sp_ペン, btn基準点2.Left, btn基準点2.Top, sng_基準線右X + 5, 311)
         End If
 
+        fnt_大.Dispose()
+        fnt_斜体.Dispose()
+        sb_図形.Dispose()
         sp_ペン.Dispose()
         sf_図形.Dispose()
     End Sub
