@@ -732,6 +732,8 @@ Public Class frm仕上記号JIS70
         End If
 
         CPen_Black.Dispose()
+        CSolidBrush_Black.Dispose()
+        font記号.Dispose()
         CGraphics.Dispose()
     End Sub
 
