@@ -417,7 +417,7 @@ Public Class frm仕上記号JIS70ミニ
 #End Region
 
     Private Sub frmPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim g As System.Drawing.Graphics = Me.CreateGraphics
+        Dim g As System.Drawing.Graphics = e.Graphics
         Dim br指定 As New SolidBrush(Color.Black)               '表示用ブラシ色:黒
         Dim p As New Pen(Color.Black, 1)
         Dim fnt As New System.Drawing.Font("MS P明朝", 20)
@@ -507,7 +507,8 @@ Public Class frm仕上記号JIS70ミニ
         End With
 
         p.Dispose()
-        g.Dispose()
+        br指定.Dispose()
+        fnt.Dispose()
 
     End Sub
 End Class
