@@ -297,10 +297,10 @@ Public Class frm仕上記号JIS94
 #End Region
 #Region "テキスト_TextChangedイベント"
     ''' <summary>
-    ''' This handler is attached to the Enter events. Giving any of these text boxes focus is enough
-    ''' to let テキスト更新 apply values, and nothing shown sets the flag back to False after Load.
+    ''' A text change in any of these text boxes lets テキスト更新 apply values, and nothing shown sets
+    ''' the flag back to False after Load.
     ''' </summary>
-    Private Sub テキスト_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt下限値.Enter, txt記号サイズ.Enter, txt削り代.Enter, txt追加表記1.Enter, txt追加表記2.Enter, txt角度.Enter, txt文字オフセット.Enter, txt文字サイズ.Enter, txt上限値.Enter
+    Private Sub テキスト_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt下限値.TextChanged, txt記号サイズ.TextChanged, txt削り代.TextChanged, txt追加表記1.TextChanged, txt追加表記2.TextChanged, txt角度.TextChanged, txt文字オフセット.TextChanged, txt文字サイズ.TextChanged, txt上限値.TextChanged
 #Region "変更True"
         mbln編集中 = True
 #End Region
@@ -797,6 +797,8 @@ Public Class frm仕上記号JIS94
 #End Region
         End With
         w_p.Dispose()
+        w_br.Dispose()
+        Font.Dispose()
         w_g.Dispose()
     End Sub
 #End Region
