@@ -426,7 +426,7 @@ Public Class frm仕上記号JIS94ミニ
         End If
 
         ' The preview only depends on 使用 and 指示記号, since its text is fixed sample text.
-        If sender Is chk使用 Or sender Is cbo指示記号 Then
+        If sender Is chk使用 Or sender Is cbo指示記号 Or sender Is cbo旧入力 Then
             Invalidate()
         End If
 
@@ -580,6 +580,7 @@ Public Class frm仕上記号JIS94ミニ
         km.DrawLine(BasePen, Sngx1, Sngy1, Sngx2, Sngy2)
 
         myFont20.Dispose()      '作業用フォント
+        myBrush.Dispose()
         BasePen.Dispose()   '作業用ペン
         km.Dispose()        '作業用グラフィックス枠
 
