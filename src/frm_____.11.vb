@@ -219,11 +219,13 @@ Public Class frm枠会社検索
         vieデータ.Sort = "読み, 社名"
 
         '   DBGridの列を追加
-        With tdbg会社.Columns
-            .Add(New C1DataColumn("番号", GetType(Long)))
-            .Add(New C1DataColumn("社名", GetType(String)))
-            .Add(New C1DataColumn("読み", GetType(String)))
-        End With
+        If tdbg会社.Columns.Count = 0 Then
+            With tdbg会社.Columns
+                .Add(New C1DataColumn("番号", GetType(Long)))
+                .Add(New C1DataColumn("社名", GetType(String)))
+                .Add(New C1DataColumn("読み", GetType(String)))
+            End With
+        End If
 
         '   DBGridの行数を調整してから、DBGridにDB(DataVIew)をバインド
         With tdbg会社
