@@ -398,6 +398,7 @@ Public Class frm特殊線設定
             g.DrawLine(myPen1, X寸法端X4, Y外枠Y1, X線余分X4, Y外枠Y1)
         End If
         dashPen.Dispose()
+        dotPen.Dispose()
         myPen1.Dispose()
         g.Dispose()
 
