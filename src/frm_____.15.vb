@@ -216,7 +216,7 @@ Public Class frm面取り寸法
     ''' </summary>
     Private Sub frm面取り寸法_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim lnl一括寸法 As Byte
+        Dim lnl一括寸法 As Integer
         Dim lnl矢印 As Byte
         Dim objHelp As New HelpProvider
         objHelp.HelpNamespace = Application.StartupPath & "\kurara.chm"
@@ -482,6 +482,9 @@ Public Class frm面取り寸法
                         End If
                     End If
                     objTextBox.Text = msng文字オフセット.ToString("0.####")
+                    If cbo使用点数.SelectedIndex = 0 And chk距離自動計算.Checked Then
+                        距離測定()
+                    End If
                 Case Else
                     Select Case objTextBox.Name
                         Case "txt横距離"
@@ -668,6 +671,7 @@ Public Class frm面取り寸法
 
         penR.Dispose()
         penB.Dispose()
+        brush.Dispose()
 
         G.Dispose()
     End Sub
