@@ -341,6 +341,7 @@ Public Class frm面取り寸法設定
         f.Dispose()
         pO.Dispose()
         pB.Dispose()
+        B.Dispose()
         g.Dispose()
     End Sub
 
