@@ -76,7 +76,7 @@ Public Class frm面指定矢印
     End Sub
 
     Private Sub frm面指定矢印_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim intI As Byte
+        Dim intI As Integer
         Dim hp As New HelpProvider
         hp.HelpNamespace = Application.StartupPath & "\kurara.chm"
         hp.SetHelpNavigator(Me, HelpNavigator.TopicId)
@@ -536,6 +536,7 @@ Public Class frm面指定矢印
 
         pen赤破線.Dispose()
         penDrawingPen.Dispose()
+        brsDrawingBrush.Dispose()
         grfGraphics.Dispose()
     End Sub
 #End Region
