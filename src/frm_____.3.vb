@@ -388,6 +388,7 @@ Public Class frmベアリング
         If MsgBoxResult.No = MsgBox("初期化しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "初期化") Then Exit Sub
         データ読込(True)
         ベアリング種類変更()
+        状態変更()
         ' The reload may have switched the reference side, so the preview is repainted.
         Me.Invalidate()
 
