@@ -164,7 +164,7 @@ Partial Public Class frmロール寸法
         btn仕上_右開先径.Enabled = b
 
         '右二段目開先径
-        If drvGetData.Item("本体内部") = True And drvGetData.Item("右開先使用") = True And drvGetData.Item("左二段目開先使用") = True Then b = True Else b = False
+        If drvGetData.Item("本体内部") = True And drvGetData.Item("右開先使用") = True And drvGetData.Item("右二段目開先使用") = True Then b = True Else b = False
         lbl寸法_右二段目開先径.Enabled = b
         txt寸法_右二段目開先径.Enabled = b
         btn寸法_右二段目開先径.Enabled = b
