@@ -22,6 +22,7 @@ Partial Public Class frmロール寸法
         ' OleDbConnection.Open throws if the connection is already open, so it must be closed when
         ' this method is entered.
         Connection.Open()
+        Try
 
         '寸法    
         strSQL = "UPDATE [TM_ロール寸法] SET "
@@ -775,8 +776,10 @@ Partial Public Class frmロール寸法
         myCmd = New OleDb.OleDbCommand(strSQL, Connection)
         myCmd.ExecuteNonQuery()
 
-        ' Reached only when all four statements complete without an exception.
+        Finally
+        ' Reached whether or not any of the four statements throws.
         Connection.Close()
+        End Try
 
     End Sub
 
