@@ -316,6 +316,7 @@ Partial Public Class frmロール寸法
         End Select
         Dim frm As New frm寸法ミニ
         frm.ShowDialog()
+        frm.Dispose()
 
         ' The result is stored and shown without checking the DialogResult. Whatever frm寸法ミニ
         ' leaves in gstu寸法渡し on close is what the field keeps.
@@ -376,12 +377,15 @@ Partial Public Class frmロール寸法
             Case 2 '７０年度式
                 Dim frm As New frm仕上記号JIS70ミニ
                 frm.ShowDialog()
+                frm.Dispose()
             Case 1 '９４年式
                 Dim frm As New frm仕上記号JIS94ミニ
                 frm.ShowDialog()
+                frm.Dispose()
             Case Else
                 Dim frm As New frm仕上記号JIS01ミニ
                 frm.ShowDialog()
+                frm.Dispose()
         End Select
 
         Select Case btnA.Name
@@ -413,6 +417,7 @@ Partial Public Class frmロール寸法
         gstu寸法 = mstu寸法
         Dim frm As New frm寸法設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu寸法 = gstu寸法
     End Sub
 
@@ -420,6 +425,7 @@ Partial Public Class frmロール寸法
         gstu寸法 = mstu引出線
         Dim frm As New frm引出線設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu引出線 = gstu寸法
     End Sub
 
@@ -427,6 +433,7 @@ Partial Public Class frmロール寸法
         gstu寸法 = mstu面取り寸法
         Dim frm As New frm面取り寸法設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu面取り寸法 = gstu寸法
     End Sub
 
@@ -437,6 +444,7 @@ Partial Public Class frmロール寸法
         gstu仕上記号 = mstu仕上記号
         Dim frm As New frm仕上記号設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu仕上記号 = gstu仕上記号
     End Sub
 
