@@ -236,6 +236,7 @@ Partial Public Class frmフランジ寸法
             ' and read back after it returns. No DialogResult is checked here, so whatever the
             ' dialog leaves in gstu寸法渡し is stored and shown.
             frm寸法ミニ.ShowDialog()
+            frm寸法ミニ.Dispose()
 
             Select Case .Name
                 Case "btn寸法_外径"
@@ -299,12 +300,15 @@ Partial Public Class frmフランジ寸法
                 Case 2
                     Dim frm仕上記号JIS70ミニ As New frm仕上記号JIS70ミニ
                     frm仕上記号JIS70ミニ.ShowDialog()
+                    frm仕上記号JIS70ミニ.Dispose()
                 Case 1
                     Dim frm仕上記号JIS94ミニ As New frm仕上記号JIS94ミニ
                     frm仕上記号JIS94ミニ.ShowDialog()
+                    frm仕上記号JIS94ミニ.Dispose()
                 Case Else
                     Dim frm仕上記号JIS01ミニ As New frm仕上記号JIS01ミニ
                     frm仕上記号JIS01ミニ.ShowDialog()
+                    frm仕上記号JIS01ミニ.Dispose()
             End Select
 
 
@@ -344,6 +348,7 @@ Partial Public Class frmフランジ寸法
         gstu寸法 = mstu寸法
         Dim frm寸法設定 As New frm寸法設定
         frm寸法設定.ShowDialog()
+        frm寸法設定.Dispose()
         mstu寸法 = gstu寸法
     End Sub
 
@@ -352,6 +357,7 @@ Partial Public Class frmフランジ寸法
         gstu寸法 = mstu引出線
         Dim frm引出線設定 As New frm引出線設定
         frm引出線設定.ShowDialog()
+        frm引出線設定.Dispose()
         mstu引出線 = gstu寸法
     End Sub
 
@@ -359,6 +365,7 @@ Partial Public Class frmフランジ寸法
         gstu寸法 = mstu面取り寸法
         Dim frm面取り設定 As New frm面取り寸法設定
         frm面取り設定.ShowDialog()
+        frm面取り設定.Dispose()
         mstu面取り寸法 = gstu寸法
     End Sub
 
@@ -367,6 +374,7 @@ Partial Public Class frmフランジ寸法
         gstu仕上記号 = mstu仕上記号
         Dim frm仕上記号設定 As New frm仕上記号設定
         frm仕上記号設定.ShowDialog()
+        frm仕上記号設定.Dispose()
         mstu仕上記号 = gstu仕上記号
     End Sub
 
