@@ -266,6 +266,7 @@ Public Class frm寸法前後文字
             mvie径寸法前文字.Sort = "順番"
 
             With tdbg径寸法前文字.Columns
+                .Clear()
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("順番", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("文字", GetType(System.String)))
@@ -304,6 +305,7 @@ Public Class frm寸法前後文字
             mvie径寸法後文字.Sort = "順番"
 
             With tdbg径寸法後文字.Columns
+                .Clear()
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("順番", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("文字", GetType(System.String)))
@@ -339,6 +341,7 @@ Public Class frm寸法前後文字
             mvie長さ寸法前文字.Sort = "順番"
 
             With tdbg長さ寸法前文字.Columns
+                .Clear()
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("順番", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("文字", GetType(System.String)))
@@ -374,6 +377,7 @@ Public Class frm寸法前後文字
             mvie長さ寸法後文字.Sort = "順番"
 
             With tdbg長さ寸法後文字.Columns
+                .Clear()
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("順番", GetType(System.Int16)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("文字", GetType(System.String)))
@@ -653,7 +657,7 @@ Public Class frm寸法前後文字
             Result = MsgBox("未入力行は削除できません", MsgBoxStyle.Information, "削除")
             Exit Sub
         End If
-        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "削除") Then
+        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除") Then
             Exit Sub
         End If
 
@@ -687,7 +691,7 @@ Public Class frm寸法前後文字
             Result = MsgBox("未入力行は削除できません", MsgBoxStyle.Information, "削除")
             Exit Sub
         End If
-        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "削除") Then
+        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除") Then
             Exit Sub
         End If
 
@@ -717,7 +721,7 @@ Public Class frm寸法前後文字
             Result = MsgBox("未入力行は削除できません", MsgBoxStyle.Information, "削除")
             Exit Sub
         End If
-        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "削除") Then
+        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除") Then
             Exit Sub
         End If
 
@@ -747,7 +751,7 @@ Public Class frm寸法前後文字
             Result = MsgBox("未入力行は削除できません", MsgBoxStyle.Information, "削除")
             Exit Sub
         End If
-        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "削除") Then
+        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除") Then
             Exit Sub
         End If
 
