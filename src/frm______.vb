@@ -331,6 +331,16 @@ Public Class frmナット下ネジ
             ' This is needed because the size handler was suppressed above. Without it the
             ' diameter would keep its old value until the user picks another size.
             msng基準径 = msng基準径候補(cbo基準サイズ.SelectedIndex)
+            Select Case cbo基準サイズ.SelectedIndex
+                Case 0 To 4
+                    msngネジ片径差 = 0.5
+                Case 5 To 10
+                    msngネジ片径差 = 0.8
+                Case 11 To 30
+                    msngネジ片径差 = 1
+                Case Else
+                    msngネジ片径差 = 1.5
+            End Select
             mblnイベント停止 = False
 
         Catch ex As System.Exception
@@ -800,6 +810,7 @@ Public Class frmナット下ネジ
         gstu寸法 = mstu寸法
         frm = New frm寸法設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu寸法 = gstu寸法
     End Sub
 
@@ -810,6 +821,7 @@ Public Class frmナット下ネジ
         gstu寸法 = mstu引出線
         frm = New frm引出線設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu引出線 = gstu寸法
     End Sub
 
