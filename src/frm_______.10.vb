@@ -22,8 +22,11 @@ Public Class frmメインメニュー
                     pic写真.Image = Nothing
                 Else
                     Try
-                        ' Image.FromFile keeps the file open for as long as the image is in use.
-                        pic写真.Image = System.Drawing.Image.FromFile(gstuオプション.strパス)
+                        ' Image.FromFile keeps the file open for as long as the image is in use, so a
+                        ' copy is shown and the loaded image is released straight away.
+                        Using img As System.Drawing.Image = System.Drawing.Image.FromFile(gstuオプション.strパス)
+                            pic写真.Image = New System.Drawing.Bitmap(img)
+                        End Using
                     Catch ex As Exception
                         pic写真.Image = Nothing
                     End Try
@@ -228,6 +231,7 @@ Public Class frmメインメニュー
     Private Sub btnバージョン_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnバージョン.Click
         Dim FromAddObj As New frmバージョン
         FromAddObj.ShowDialog()
+        FromAddObj.Dispose()
     End Sub
 
     Private Sub btnバックアップ読込_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnバックアップ読込.Click
