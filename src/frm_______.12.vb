@@ -531,7 +531,9 @@ Public Class frm全体オプション
                 Dim txt As System.Windows.Forms.TextBox
 
                 txt = CType(sender, TextBox)
-                テキスト更新(sender)
+                If sender IsNot txtパス Then
+                    テキスト更新(sender)
+                End If
                 ' The first Enter commits the edit and selects everything; an Enter when the whole
                 ' text is already selected moves on. An empty box counts as fully selected (0 =
                 ' 0), so Enter there moves straight on.
@@ -1233,6 +1235,7 @@ Public Class frm全体オプション
         End If
         データ読込(True)
         状態変更()
+        mbln編集中 = False
 
     End Sub
 
