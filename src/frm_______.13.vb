@@ -590,5 +590,6 @@ Public Class frm図形オプション
             Exit Sub
         End If
         データ読込(True)
+        状態変更()
     End Sub
 End Class
