@@ -113,6 +113,7 @@ Public Class frm軸ナット下ネジ
 
         '列項目設定
         With Me.tdbgナット下ネジ.Columns
+            .Clear()
             .Add(New C1DataColumn("通し番号", GetType(System.Int64)))
             .Add(New C1DataColumn("図形番号", GetType(System.Int64)))
             .Add(New C1DataColumn("番号", GetType(System.Int16)))
