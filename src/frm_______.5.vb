@@ -216,7 +216,7 @@ Partial Public Class frmスナップリング
 
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & _
-                    sng寸法位置_横寸法.ToString("0.####") & "," & sng寸法開始縦 & vbCr & vbCr
+                    sng寸法位置_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & vbCr
                 MSG送信(lngCAD先端, strコマンド)
 
                 sng寸法開始縦 = gsng基準点1Y + sngスナップ径上
@@ -507,6 +507,7 @@ Partial Public Class frmスナップリング
         gstu寸法 = mstu寸法
         frm寸法 = New 作図ツール.frm寸法設定()
         frm寸法.ShowDialog()
+        frm寸法.Dispose()
         mstu寸法 = gstu寸法
     End Sub
 End Class
