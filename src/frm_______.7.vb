@@ -500,15 +500,19 @@ Public Class frmフランジ角処理
                 Me.txt1段目奥角の大きさ.Focus()
             ElseIf Me.cbo2段目左角処理.CanFocus Then
                 Me.cbo2段目左角処理.Focus()
-            Else
+            ElseIf Me.cbo中繰り奥角処理.CanFocus Then
                 ' 2段目右 can be skipped here, since it is enabled only when 2段目左 is.
                 Me.cbo中繰り奥角処理.Focus()
+            Else
+                Me.cbo右内角処理.Focus()
             End If
         ElseIf sender Is txt1段目奥角の大きさ Then
             If Me.cbo2段目左角処理.CanFocus Then
                 Me.cbo2段目左角処理.Focus()
-            Else
+            ElseIf Me.cbo中繰り奥角処理.CanFocus Then
                 Me.cbo中繰り奥角処理.Focus()
+            Else
+                Me.cbo右内角処理.Focus()
             End If
         ElseIf sender Is cbo2段目左角処理 Then
             If txt2段目左角の大きさ.CanFocus Then
