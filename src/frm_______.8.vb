@@ -133,7 +133,7 @@ Public Class frmベアリング候補
 
         ' Only btn入力 copies the selection; btn戻る leaves bln距離更新 and the dimensions as they were,
         ' but both buttons still open the groove input screen.
-        If sender Is btn入力 Then
+        If sender Is btn入力 AndAlso tdbgベアリング候補.RowCount > 0 Then
 
             gstuベアリング渡し.bln距離更新 = True
             ' Columns(...).Value reads the current row, so these are the values as written into
