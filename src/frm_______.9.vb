@@ -453,7 +453,7 @@ Public Class frmベアリング検索
     Private Sub tdbgベアリング_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles tdbgベアリング.KeyPress
         'FileName = Kurara  frmベアリング検索.vb"
 
-        If tdbgベアリング.Col = tdbgベアリング.Splits(0).DisplayColumns.Count - 1 And tdbgベアリング.Row = tdbgベアリング.Splits(0).Rows.Count - 1 Then
+        If tdbgベアリング.Col = mconCol_重量 And tdbgベアリング.Row = tdbgベアリング.Splits(0).Rows.Count - 1 Then
             If e.KeyChar = Chr(13) Then      'Enterキー
                 Me.txt外径.Focus()
             End If
