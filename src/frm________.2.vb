@@ -1005,6 +1005,9 @@ Public Class frmバランスウェイト
         '処理終了
         pen黒.Dispose()
         pen赤.Dispose()
+        sb.Dispose()
+        gpa.Dispose()
+        fontB1.Dispose()
         g.Dispose()
 
     End Sub
