@@ -675,9 +675,13 @@ Public Class frm付属スナップ溝入力
                 If mstuスナップ位置(cbo軸径番号.SelectedIndex).bln存在 And mstuスナップ位置(cbo軸径番号.SelectedIndex).sng径 >= 50 Then
                     txt上数値.Text = 0.2
                     txt下数値.Text = 0.1
+                    msng上数値 = 0.2F
+                    msng下数値 = 0.1F
                 Else
                     txt上数値.Text = 0.15
                     txt下数値.Text = 0.05
+                    msng上数値 = 0.15F
+                    msng下数値 = 0.05F
                 End If
             End If
 
