@@ -431,7 +431,7 @@ Partial Public Class frmネジ穴
         mGr.DrawLine(p補助, s下補助X1, s下上Y, s下補助X2, s下上Y)
         mGr.DrawLine(p補助, s下補助X1, s下下Y, s下補助X2, s下下Y)
 
-        p描画.Dispose() : p補助.Dispose() : mGr.Dispose()
+        p描画.Dispose() : p補助.Dispose() : p仮.Dispose() : mGr.Dispose()
     End Sub
 
     Private Sub btn初期化_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn初期化.Click
