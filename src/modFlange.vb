@@ -71,6 +71,7 @@ Partial Module bas出力
 
         If bln正面チェック Then
             bln戻り値 = フランジ出力_正面(LthWnd, cur基準X, cur基準Y, lng図形番号, stuフランジチェック)
+            If Not bln戻り値 Then Return False
         End If
         If GetInputState() Then System.Windows.Forms.Application.DoEvents()
         ' A cancel made while the front view was drawing stops here, and Exit Function returns
@@ -80,12 +81,14 @@ Partial Module bas出力
 
         If bln側面チェック Then
             bln戻り値 = フランジ出力_側面(LthWnd, cur基準X, cur基準Y, lng図形番号, stuフランジチェック)
+            If Not bln戻り値 Then Return False
         End If
         If GetInputState() Then System.Windows.Forms.Application.DoEvents()
         If gblnキャンセル Then Exit Function
 
         If bln裏面チェック Then
             bln戻り値 = フランジ出力_裏面(LthWnd, cur基準X, cur基準Y, lng図形番号, stuフランジチェック)
+            If Not bln戻り値 Then Return False
         End If
 
         Return True
