@@ -46,12 +46,15 @@ Partial Public Class frm軸
             Case 2
                 Dim frm新 As New frm仕上記号JIS70ミニ
                 frm新.ShowDialog()
+                frm新.Dispose()
             Case 1
                 Dim frm新 As New frm仕上記号JIS94ミニ
                 frm新.ShowDialog()
+                frm新.Dispose()
             Case Else
                 Dim frm新 As New frm仕上記号JIS01ミニ
                 frm新.ShowDialog()
+                frm新.Dispose()
         End Select
 
         tdbg軸径.Columns(mconCol_径_仕上げ使用).Value = gstu仕上渡し.bln使用

@@ -957,6 +957,7 @@ Partial Public Class frmロール
         gstuバルーン = mstuバルーン
         Dim frmAny As New frmバルーン設定
         frmAny.ShowDialog()
+        frmAny.Dispose()
         mstuバルーン = gstuバルーン
     End Sub
 #End Region
@@ -983,6 +984,7 @@ Partial Public Class frmロール
 
         Dim frmAny As New frmハッチング設定
         frmAny.ShowDialog()
+        frmAny.Dispose()
         mstuロールハッチング = gstuロールハッチング
 
     End Sub
@@ -1005,6 +1007,7 @@ Partial Public Class frmロール
 
         Dim frmAny As New frm特殊線設定
         frmAny.ShowDialog()
+        frmAny.Dispose()
 
         mstu特殊線 = gstu特殊線
 

@@ -144,6 +144,7 @@ Partial Public Class frm流水路
         gstu寸法 = mstu寸法
         Dim frmSub As New frm寸法設定
         frmSub.ShowDialog()
+        frmSub.Dispose()
         mstu寸法 = gstu寸法
     End Sub
 
@@ -151,6 +152,7 @@ Partial Public Class frm流水路
         gstu寸法 = mstu引出線
         Dim frmSub As New frm引出線設定
         frmSub.ShowDialog()
+        frmSub.Dispose()
         mstu引出線 = gstu寸法
     End Sub
 
@@ -158,6 +160,7 @@ Partial Public Class frm流水路
         gstu特殊線 = mstu特殊線
         Dim frmSub As New frm特殊線設定
         frmSub.ShowDialog()
+        frmSub.Dispose()
         mstu特殊線 = gstu特殊線
     End Sub
 

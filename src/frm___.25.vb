@@ -334,6 +334,7 @@ Partial Public Class frm軸
 
         Dim frm軸寸法ミニ As New frm寸法ミニ
         frm軸寸法ミニ.ShowDialog()                                                  '該当寸法のダイアログ表示
+        frm軸寸法ミニ.Dispose()
 
         ' Empty strings go back as DBNull, matching the read above, so cleared text stays null in
         ' the table.
@@ -376,6 +377,7 @@ Partial Public Class frm軸
 
         Dim frm軸寸法ミニ As New frm寸法ミニ
         frm軸寸法ミニ.ShowDialog()                                                  '該当寸法のダイアログ表示
+        frm軸寸法ミニ.Dispose()
 
         tdbg軸径.Columns(mconCol_長さ寸法_前文字).Value = IIf(gstu寸法渡し.str前文字 = "", DBNull.Value, gstu寸法渡し.str前文字)
         tdbg軸径.Columns(mconCol_長さ寸法_後文字).Value = IIf(gstu寸法渡し.str後文字 = "", DBNull.Value, gstu寸法渡し.str後文字)

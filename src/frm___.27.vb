@@ -670,6 +670,7 @@ Public Class frm軸寸法
 
         Dim frm As New frm寸法ミニ
         frm.ShowDialog()
+        frm.Dispose()
 
         ' This must list the same button names as the Select above. Case Else stands for 中繰り長さ in
         ' both, so a new button needs a Case in each.
@@ -719,14 +720,17 @@ Public Class frm軸寸法
                 'JIS70
                 Dim frm70 As New frm仕上記号JIS70ミニ
                 frm70.ShowDialog()
+                frm70.Dispose()
             Case 1
                 'JIS94
                 Dim frm94 As New frm仕上記号JIS94ミニ
                 frm94.ShowDialog()
+                frm94.Dispose()
             Case Else
                 'JIS01
                 Dim frm As New frm仕上記号JIS01ミニ
                 frm.ShowDialog()
+                frm.Dispose()
         End Select
 
         If sender Is btn仕上_先端穴径 Then
@@ -750,6 +754,7 @@ Public Class frm軸寸法
         gstu寸法 = mstu寸法
         Dim frm As New frm寸法設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu寸法 = gstu寸法
 
     End Sub
@@ -759,6 +764,7 @@ Public Class frm軸寸法
         gstu寸法 = mstu引出線
         Dim frm As New frm引出線設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu引出線 = gstu寸法
 
     End Sub
@@ -768,6 +774,7 @@ Public Class frm軸寸法
         gstu寸法 = mstu面取り寸法
         Dim frm As New frm面取り寸法設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu面取り寸法 = gstu寸法
 
     End Sub
@@ -778,6 +785,7 @@ Public Class frm軸寸法
         gstu仕上記号 = mstu仕上記号
         Dim frm As New frm仕上記号設定
         frm.ShowDialog()
+        frm.Dispose()
         mstu仕上記号 = gstu仕上記号
 
     End Sub

@@ -11,6 +11,7 @@ Partial Public Class frmネジ穴
         bas共通変数.gstu寸法 = mstu引出線
         Dim c As frm引出線設定 = New frm引出線設定
         c.ShowDialog()
+        c.Dispose()
         ' Read back only after the modal dialog closes.
         mstu引出線 = bas共通変数.gstu寸法
     End Sub
