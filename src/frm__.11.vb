@@ -540,7 +540,7 @@ Partial Public Class frm注記
             Exit Sub
         End If
 
-        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "削除") Then
+        If MsgBoxResult.No = MsgBox("この行を削除しますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "削除") Then
             Exit Sub
         End If
 
@@ -688,7 +688,7 @@ Partial Public Class frm注記
             Exit Sub
         End If
 
-        If MsgBoxResult.No = MsgBox("この行をコピーしますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "コピー") Then
+        If MsgBoxResult.No = MsgBox("この行をコピーしますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "コピー") Then
             Exit Sub
         End If
 

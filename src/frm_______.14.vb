@@ -173,7 +173,7 @@ Public Class frm枠部品備考入力
             Result = MsgBox("未入力備考は削除出来ません", MsgBoxStyle.Information, "削除")
             Exit Sub
         End If
-        If MsgBoxResult.No = MsgBox("(" & Me.tdbg備考.Columns(mconCol_備考).Value & ")を削除しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, "削除") Then
+        If MsgBoxResult.No = MsgBox("(" & Me.tdbg備考.Columns(mconCol_備考).Value & ")を削除しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "削除") Then
             Exit Sub
         End If
 
