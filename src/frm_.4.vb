@@ -272,6 +272,7 @@ Partial Public Class frm軸
             ' mconCol_ constant must equal its column's position here. Inserting a column shifts
             ' every later one.
             With tdbg軸径.Columns
+                .Clear()
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("通し番号", GetType(Long)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("図形番号", GetType(Long)))
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(Short)))

@@ -74,6 +74,7 @@ Public Class frm図面作成
         Me.vie図形.Sort = "図形番号"
 
         With Me.tdbg図形.Columns
+            .Clear()
             .Add(New C1DataColumn("番号", GetType(System.Int64)))
             .Add(New C1DataColumn("図形名", GetType(System.String)))
             .Add(New C1DataColumn("種類", GetType(System.Byte)))
