@@ -101,6 +101,7 @@ Public Class frm付属穴
         vie付属穴.Sort = "番号"
 
         With tdbg付属穴.Columns
+            .Clear()
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("通し番号", GetType(Long)))
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("図形番号", GetType(Long)))
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(Short)))
@@ -252,7 +253,7 @@ Public Class frm付属穴
     Private Sub btn削除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn削除.Click
         Dim i As Integer
 
-        If MsgBoxResult.No = MsgBox(Me.tdbg付属穴.Columns(mconCol_番号).Value & "番穴を削除しますか？", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除") Then
+        If MsgBoxResult.No = MsgBox(Me.tdbg付属穴.Columns(mconCol_番号).Value & "番穴を削除しますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "削除") Then
             Exit Sub
         End If
 
@@ -285,7 +286,7 @@ Public Class frm付属穴
         Dim rowCurrent As DataRowView
         Dim i As Integer
 
-        If MsgBoxResult.No = MsgBox(Me.tdbg付属穴.Columns(mconCol_番号).Value & "番穴をコピーしますか？", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "コピー") Then
+        If MsgBoxResult.No = MsgBox(Me.tdbg付属穴.Columns(mconCol_番号).Value & "番穴をコピーしますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "コピー") Then
             Exit Sub
         End If
 
