@@ -172,7 +172,7 @@ Public Class frm枠会社
                         Exit For
                     End If
                 Next
-                tdbg枠会社.Row = intKeyNo
+                If intKeyNo < tdbg枠会社.RowCount Then tdbg枠会社.Row = intKeyNo
             End If
 
         Catch e As Exception
@@ -206,7 +206,7 @@ Public Class frm枠会社
         Dim strエラー As String = ""
 
         lng図面ユニーク = CInt(tdbg枠会社.Columns(mconCol_番号).Value)
-        If MsgBoxResult.No = MsgBox("(" & tdbg枠会社.Columns(mconCol_社名).Value & ")" & "を削除しますか？", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "削除") Then
+        If MsgBoxResult.No = MsgBox("(" & tdbg枠会社.Columns(mconCol_社名).Value & ")" & "を削除しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "削除") Then
             Exit Sub
         Else
             Me.Enabled = False
@@ -231,7 +231,7 @@ Public Class frm枠会社
         Dim vieWork As New DataView
 
         intスーパー番号 = CInt(tdbg枠会社.Columns(mconCol_番号).Value)
-        If MsgBoxResult.No = MsgBox(CStr(intスーパー番号) & "番" & mstr文言 & "をコピーしますか？", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "コピー") Then
+        If MsgBoxResult.No = MsgBox(CStr(intスーパー番号) & "番" & mstr文言 & "をコピーしますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "コピー") Then
             Exit Sub
         End If
 
