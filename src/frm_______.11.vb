@@ -110,6 +110,7 @@ Public Class frm付属スナップ溝
 
         'TrueDBGridデータセット
         With tdbgスナップリング溝.Columns
+            .Clear()
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("通し番号", GetType(System.Int64)))
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("図形番号", GetType(System.Int64)))
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(System.Int16)))
@@ -374,7 +375,7 @@ Public Class frm付属スナップ溝
         Dim i As Integer
 
         If MsgBoxResult.No = MsgBox(tdbgスナップリング溝.Columns(2).Value & "番スナップリング溝を削除しますか？", _
-                          CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), "削除") Then
+                          CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle), "削除") Then
             Exit Sub
         End If
 
