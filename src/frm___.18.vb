@@ -88,7 +88,7 @@ Partial Public Class frm流水路
         ' The combo box must be filled before loading, because loading sets its SelectedIndex from
         ' the table. Entry n of gstu一括寸法 lands at index n + 1, and the stored 一括寸法 value is that
         ' index.
-        Dim byt As Byte
+        Dim byt As Integer
         For byt = 0 To gbyt一括寸法数 - 1
             Me.cbo一括寸法.Items.Add(gstu一括寸法(byt).str名称)
         Next

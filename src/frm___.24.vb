@@ -142,7 +142,7 @@ Public Class frm角処理
 
     Private Sub frmLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim init As Byte
+        Dim init As Integer
         Dim help As New System.Windows.Forms.HelpProvider
         'helpファイルの場所を指定します
         help.HelpNamespace = Application.StartupPath() & "\kurara.chm"
@@ -1434,6 +1434,7 @@ N_CIRCLE:
         gstu寸法 = Me.mstu面取り寸法
         Dim frm設定 As New frm面取り寸法設定
         frm設定.ShowDialog()
+        frm設定.Dispose()
         Me.mstu面取り寸法 = gstu寸法
 
     End Sub
