@@ -566,8 +566,8 @@ Partial Module bas出力
 
 			If bln寸法 = True Then
 
-				' This form stays open while dimensions are written. It is closed at the
-				' cancel check and at the normal end.
+				' This form stays open while dimensions are written. It is closed before
+				' each early return and at the normal end.
 				frmダミー画面 = New frmダミー
 				frmダミー画面.Show()
 
@@ -618,9 +618,9 @@ Partial Module bas出力
 						If byt寸法出力変化 <> 0 Then
 							'文字スタイル設定
 							bln結果 = 文字スタイル設定(LthWnd, 4)
-							If bln結果 = False Then Return False
+							If bln結果 = False Then frmダミー画面.Close() : Return False
 							bln結果 = 設定出力_寸法(LthWnd, st寸法, 0)
-							If bln結果 = False Then Return False
+							If bln結果 = False Then frmダミー画面.Close() : Return False
 							byt寸法出力変化 = 0
 						End If
 
@@ -638,9 +638,9 @@ Partial Module bas出力
 					If byt寸法出力変化 <> 1 Then
 						'文字スタイル設定
 						bln結果 = 文字スタイル設定(LthWnd, 2)
-						If bln結果 = False Then Return False
+						If bln結果 = False Then frmダミー画面.Close() : Return False
 						bln結果 = 設定出力_寸法(LthWnd, st引出線, 1)
-						If bln結果 = False Then Return False
+						If bln結果 = False Then frmダミー画面.Close() : Return False
 						byt寸法出力変化 = 1
 					End If
 
@@ -797,9 +797,9 @@ Partial Module bas出力
 
 							str1ケガキ確認 = "(PT" & str新名称 & str2穴方向 & ")"
 
-							If bln指定 = True Then
+							If bln指定 = False Then
 
-								sng文字選択1 = 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ, Format(stu穴出力(byt穴).byt穴数, "") & "-Rc" & str前文字 & str1穴方向)
+								sng文字選択1 = 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ, If(stu穴出力(byt穴).byt穴数 > 1, Format(stu穴出力(byt穴).byt穴数, "") & "-", "") & "Rc" & str前文字 & str1穴方向)
 								sng文字選択1 = sng文字選択1 + 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ * st寸法.sng文字サイズ尺度, str上文字 & str下文字)
 								sng文字選択2 = 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ, "(PT" & str前文字 & str2穴方向 & ")")
 								sng文字選択2 = sng文字選択2 + 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ * st寸法.sng文字サイズ尺度, str上文字 & str下文字)

@@ -560,9 +560,9 @@ Partial Module bas出力
                     ' Styles are resent only when they change.
                     If bytスタイル <> 0 Then
                         fg結果 = 文字スタイル設定(LthWnd, 4)
-                        If fg結果 = False Then 軸出力_裏面 = False : Exit Function
+                        If fg結果 = False Then frm新ダミー.Close() : 軸出力_裏面 = False : Exit Function
                         fg結果 = 設定出力_寸法(LthWnd, stu寸法, 0)
-                        If fg結果 = False Then 軸出力_裏面 = False : Exit Function
+                        If fg結果 = False Then frm新ダミー.Close() : 軸出力_裏面 = False : Exit Function
                         bytスタイル = 0
                     End If
                     sng作業Y1 = sng中心Y - sng寸法基準Y(byt番号) * 0.5
@@ -577,9 +577,9 @@ Partial Module bas出力
                 End If
                 If bytスタイル <> 1 Then
                     fg結果 = 文字スタイル設定(LthWnd, 2)
-                    If fg結果 = False Then 軸出力_裏面 = False : Exit Function
+                    If fg結果 = False Then frm新ダミー.Close() : 軸出力_裏面 = False : Exit Function
                     fg結果 = 設定出力_寸法(LthWnd, stu引出線, 1)
-                    If fg結果 = False Then 軸出力_裏面 = False : Exit Function
+                    If fg結果 = False Then frm新ダミー.Close() : 軸出力_裏面 = False : Exit Function
                     bytスタイル = 1
                 End If
                 byt象限 = 1
@@ -730,9 +730,9 @@ Partial Module bas出力
                         End Select
                         strサイズ = strサイズ & "Rc" & str呼び & str名称
                         strサイズマイナス = "(PT" & str呼び & str方向 & ")"
-                        If fg出力可 Then
-                            sng文字幅1 = 文字幅計算(2, stu引出線.sng文字サイズ, Format(R1.Item("穴数"), "") _
-                                    & "-Rc" & str前文字 & str名称)
+                        If Not fg出力可 Then
+                            sng文字幅1 = 文字幅計算(2, stu引出線.sng文字サイズ, If(R1.Item("穴数") > 1, Format(R1.Item("穴数"), "") & "-", "") _
+                                    & "Rc" & str前文字 & str名称)
                             sng文字幅1 = sng文字幅1 + 文字幅計算(2, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, str寸法サイズ1 & str寸法サイズ2)
                             sng文字幅2 = 文字幅計算(2, stu引出線.sng文字サイズ, "(PT" & str前文字 & str方向 & ")")
                             sng文字幅2 = sng文字幅2 + 文字幅計算(2, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, str寸法サイズ1 & str寸法サイズ2)
