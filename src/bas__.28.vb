@@ -43,7 +43,7 @@ Partial Module bas出力
         Dim stuスナップ(4) As bas共通変数.スナップ渡し
         Dim struUD(4) As bas共通変数.ネジ穴出力
 
-        Dim byt穴寸法出力(4) As Byte    '0=非表示 1=正面側 2=側面 3=裏面側
+        Dim byt穴寸法出力(5) As Byte    '0=非表示 1=正面側 2=側面 3=裏面側
         Dim lng穴PCD番号(4) As Long
         Dim sng穴PCD(4) As Single
         Dim bln象限使用(4) As Boolean
@@ -281,7 +281,7 @@ Partial Module bas出力
         byt付属数1 = bas共通処理.軸付属カウント("TM_軸穴", lng図形番号)
         byt付属数2 = bas共通処理.軸付属カウント("TM_軸穴", lng図形番号)
 
-        For i = 0 To 4
+        For i = 0 To 5
             byt穴寸法出力(i) = 0
         Next
 
@@ -3555,7 +3555,7 @@ Partial Module bas出力
         stu軸チェック.bln下スナップ寸法有り = bln下スナップ寸法有り
         stu軸チェック.bln下スナップ距離公差寸法 = bln下スナップ距離公差寸法
 
-        For i = 0 To 4
+        For i = 0 To 5
             stu軸チェック.byt穴寸法出力(i) = byt穴寸法出力(i)
         Next
 
