@@ -70,6 +70,16 @@ Public Class DimensionTests
         Assert.That(Messages, [Is].Empty)
         Assert.That(Lines(), Does.Contain("|_DIMTXT|3.5|").And.Contain("|_DIMPOST|φ<>\H0.8x;\S+0.02^-0.01;\H1.25x;|_DIMLINEAR|100,100|130,100|H|T||115,120|"))
         Assert.That(Reopen(Of frm寸法)().txt上数値.Text, [Is].EqualTo("0.02"))
+        ' A hole's P8 by the standard: no Δ (that is for IT7 and finer), -0.022 and -0.055 at 30.
+        f = Opened(Of frm寸法)()
+        f.rdo公差入力_1.Checked = True
+        f.cbo規格_分類.SelectedIndex = 1
+        f.cbo規格_頭.SelectedIndex = 17
+        f.cbo規格_数値.SelectedIndex = 7
+        Points("100,100;130,100;115,120")
+        Click(f.btn基準点1) : Click(f.btn基準点2) : Click(f.btn基準点3)
+        Click(f.btn作図)
+        Assert.That(Lines(), Does.Contain("|_DIMPOST|φ<>P8\H0.8x;\S-0.022^-0.055;\H1.25x;|_DIMLINEAR|100,100|130,100|H|T||115,120|"))
 
         ' The same point twice: the check's message and nothing drawn.
         Fresh()
@@ -326,6 +336,12 @@ Public Class DimensionTests
         Put(f.txt中心半径, "5") : Put(f.txt条数, "4") : Put(f.txt開始角度, "0")
         Click(f.btn作図)
         Assert.That(Lines(), Does.Contain("|_CIRCLE|110,100|112.5,100|").And.Contain("|_CIRCLE|150,100|152.5,100|"))
+        ' From 85°: the holes at 85° and 265° reach over the outline, their far arcs the mirror of those at 275° and 95°.
+        File.WriteAllText(LogFile, "")
+        Put(f.txt開始角度, "85")
+        Click(f.btn作図)
+        Assert.That(Lines(), Does.Contain("|_ELLIPSE|A|C|110,119.9239|112.5,119.9239|110,120.033|112.5,119.9239|111.7921,120|") _
+            .And.Contain("|_ELLIPSE|A|C|110,80.0283|112.5,80.0283|110,80.0145|111.7921,80|108.2079,80|"))
         Assert.That(Messages.Count, [Is].EqualTo(1), String.Join(",", Messages))
         Assert.That(Reopen(Of frm表面図柄)().cbo図柄.SelectedIndex, [Is].EqualTo(2))
     End Sub
@@ -529,6 +545,12 @@ Public Class DimensionTests
         Click(f.btn作図)
         Assert.That(Messages, [Is].Empty)
         Assert.That(Lines(), Does.EndWith("|_LINE|100,100|97.1133,105||_LINE|100,100|105.7735,110|131.4235,110||_LINE|97.1133,105|102.8867,105||-MTEXT|105.7735,111|J|BL|R|0|H|6|105.7735,111|研磨||-MTEXT|105.7735,109|J|TL|R|0|H|6|105.7735,109|\Q15;Ra\Q0; 1.6||"))
+        ' At 90° with 全周 the machining text stands past the circle (radius 5 / 3), as at 0°.
+        File.WriteAllText(LogFile, "")
+        f.chk全周面同一.Checked = True
+        Put(f.txt角度, "90")
+        Click(f.btn作図)
+        Assert.That(Lines(), Does.Contain("|_CIRCLE|90,105.7735|91.6667,105.7735|-MTEXT|89,107.4402|J|BL|R|90|H|6|89,107.4402|研磨||"))
         Assert.That(Reopen(Of frm仕上記号JIS01)().txt上数値.Text, [Is].EqualTo("1.6"))
         SamePoints(Of frm仕上記号JIS01)(Sub(g) g.cbo使用点数.SelectedIndex = 1, "btn仕上記号", "btnJIS01")
     End Sub

@@ -272,6 +272,21 @@ Public Class DrawingListTests
         Assert.That(Query("SELECT group_concat(番号 || 氏名1 || 氏名2) FROM TM_図面枠氏名"), [Is].EqualTo("1山田太郎左衛門之,2山田太郎左衛門之"))
         Click(Opened(Of frm枠氏名)().btn入力)
         Assert.That(Opened(Of frm枠氏名入力)().txt氏名2.Text, [Is].EqualTo("太郎左衛門之"))
+        ' 番号 1 deleted, a new name and then a copy take the free 番号 1 and go after the remaining row.
+        Dim 順番 = "SELECT group_concat(番号 || ':' || 順番) FROM (SELECT * FROM TM_図面枠氏名 ORDER BY 番号)"
+        Click(Opened(Of frm枠氏名入力)().btn戻る)
+        k = Opened(Of frm枠氏名)()
+        k.tdbg枠氏名.Row = 0
+        Click(k.btn削除)
+        Click(Opened(Of frm枠氏名)().btn新規)
+        Click(Opened(Of frm枠氏名入力)().btn戻る)
+        Assert.That(Query(順番), [Is].EqualTo("1:2,2:1"))
+        k = Opened(Of frm枠氏名)()
+        k.tdbg枠氏名.Row = 1
+        Click(k.btn削除)
+        k.tdbg枠氏名.Row = 0
+        Click(k.btnコピー)
+        Assert.That(Query(順番), [Is].EqualTo("1:2,2:1"))
     End Sub
 
     <Test>

@@ -170,6 +170,20 @@ Public Class FigureTests
         Assert.That(CDbl(c.lbl慣性モーメントJ1_h.Text), [Is].EqualTo(m * 29 / 2).Within(0.01))
         Click(c.btn戻る)
         Assert.That(Opened(Of frmフランジ)(), [Is].Not.Null)
+        ' C2 on the right outer and left inner corners: two 0.02 cm² triangles come off, turned at
+        ' 5 − 0.2/3 and 2 + 0.2/3 cm, and about their mass · r² off J.
+        Click(Opened(Of frmフランジ)().btn角処理入力)
+        Dim k = Opened(Of frmフランジ角処理)()
+        k.cbo右外角処理.SelectedIndex = 1
+        打つ(k.txt右外角の大きさ, "2")
+        k.cbo左内角処理.SelectedIndex = 1
+        打つ(k.txt左内角の大きさ, "2")
+        Click(k.btn戻る)
+        Click(Opened(Of frmフランジ)().btn計算)
+        c = Opened(Of frm計算)()
+        Dim 外 = 2 * Math.PI * (5 - 0.2 / 3) * 0.02 * 7.85 / 1000, 内 = 2 * Math.PI * (2 + 0.2 / 3) * 0.02 * 7.85 / 1000
+        Assert.That(CDbl(c.lbl重量1_h.Text), [Is].EqualTo(m - 外 - 内).Within(0.001))
+        Assert.That(CDbl(c.lbl慣性モーメントJ1_h.Text), [Is].EqualTo(m * 29 / 2 - 外 * 25 - 内 * 4).Within(0.01))
     End Sub
 
     ' A roll body φ100×300, pipe (φ80 inside) or solid.
@@ -281,12 +295,20 @@ Public Class FigureTests
         For Each x In {"_CIRCLE\n121,100\n121,101", "_CIRCLE\n115,94\n115,95", "4-M2タップ", "_LINE\n220.05,107\n222.55,107"}
             Assert.That(log, Does.Contain(x.Replace("\n", vbLf)))
         Next
+        ' A centre hole (CD0.5×3) in the tip: the φ0.5 drill part stops where its 0.5·0.5·0.577 long point begins.
+        Fresh()
+        log = 付属(Of frm付属穴, frm付属穴入力)(Function(f) f.btn穴入力, Sub(h) h.cbo種類.SelectedIndex = 7)
+        Assert.That(log, Does.Contain("_LINE\n249.5594,100.25\n250.0152,100.25\n".Replace("\n", vbLf)))
     End Sub
 
     <Test>
     Public Sub 軸にスナップリング溝とスナップリングと候補のベアリングを付けて描く()
         Dim log = 付属(Of frm付属スナップ溝, frm付属スナップ溝入力)(Function(f) f.btnスナップリング溝入力,
             Sub(s)
+                ' A tolerance typed, then another segment and back: the defaults shown are the ones kept.
+                打つ(s.txt上数値, "0.3")
+                s.cbo軸径番号.SelectedIndex = 1
+                s.cbo軸径番号.SelectedIndex = 0
                 s.chkスナップリング出力.Checked = True
                 s.chkベアリング出力.Checked = True
                 Assert.That(s.lbl注意.Text, [Is].EqualTo("距離に適合するベアリングがありません"))
@@ -300,6 +322,7 @@ Public Class FigureTests
                 Assert.That(s.txt距離.Text & " " & s.lbl呼び_h.Text & " " & s.lbl外径_h.Text & s.lbl注意.Text, [Is].EqualTo("15.2 6204 47"))
             End Sub)
         Assert.That(Query("SELECT 軸径番号 || ' ' || 距離 || ' ' || スナップリング使用 || ' ' || ベアリング使用 FROM TM_軸スナップ WHERE 図形番号 = 1"), [Is].EqualTo("1 15.2 -1 -1"))
+        Assert.That(Query("SELECT 距離_上数値 || ' ' || 距離_下数値 FROM TM_軸スナップ WHERE 図形番号 = 1"), [Is].EqualTo("0.15 0.05"))
         ' The groove 15.2 from segment 1's root (φ20, 1.35 wide), the ring in it and the φ47×14 bearing against the shoulder.
         For Each x In {"_LINE\n211.8,110\n211.8,90", "_LINE\n213.15,110\n213.15,90", "_LINE\n211.8,113.4\n213,113.4", "_LINE\n227,123.5\n213,123.5", "_LINE\n227,123.5\n213,110"}
             Assert.That(log, Does.Contain(x.Replace("\n", vbLf)))
@@ -421,6 +444,16 @@ Public Class FigureTests
         For Each x In {"_LINE\n144,148\n146,150\n", "_DIMPOST\nφ<>\H0.8x;±0.1\H1.25x;\n_DIMLINEAR\n144,50\n144,150\nV", "_LINE\n158.3449,150\n155.4581,155\n", "H\n4\n161.2316,155.5\n1.6\n"}
             Assert.That(log, Does.Contain(x.Replace("\n", vbLf)))
         Next
+        ' A C3 right inner corner on the plain φ40 bore (3 is the options' size for an edge line): the line across
+        ' the bore, 3 in from the face.
+        Click(f.btn角処理入力)
+        k = Opened(Of frmフランジ角処理)()
+        k.cbo右内角処理.SelectedIndex = 1
+        打つ(k.txt右内角の大きさ, "3")
+        Click(k.btn戻る)
+        File.WriteAllText(LogFile, "")
+        Click(Opened(Of frmフランジ)().btn作図)
+        Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_LINE\n171,120\n171,80\n".Replace("\n", vbLf)))
     End Sub
 
     <Test>
@@ -447,6 +480,13 @@ Public Class FigureTests
         For Each x In {"_LINE\n166.48,148\n168.48,150\n", "_DIMPOST\nφ<>\H0.8x;±0.1\H1.25x;\n_DIMLINEAR"}
             Assert.That(log, Does.Contain(x.Replace("\n", vbLf)))
         Next
+        ' 裏面 of the solid body: its φ100 circle and no bore circle.
+        File.WriteAllText(LogFile, "")
+        r.cbo作図種類.SelectedIndex = 2
+        Click(r.btn作図)
+        log = CadLog().Replace(vbCrLf, vbLf)
+        Assert.That(log, Does.Contain("_CIRCLE\n150,100\n150,150\n".Replace("\n", vbLf)))
+        Assert.That(log, Does.Not.Contain("_CIRCLE\n150,100\n150,100\n".Replace("\n", vbLf)))
     End Sub
 
     <Test>

@@ -300,6 +300,10 @@ Public Class PartsTests
         Assert.That(ログ(), Does.Contain("|_DIMLINEAR|").And.Contain("|4.5×2").And.Contain("|菊座溝|").And.Contain("|M15×P1|"))
         f = 再び(Of frmナット下ネジ)(f, "btnナット下ネジ")
         Assert.That(f.cbo基準サイズ.SelectedIndex & " " & f.txtネジ長さ.Text & " " & f.txtキー長さ.Text & " " & f.chkワッシャ下キー使用.Checked, [Is].EqualTo("2 30 35 True"))
+        ' Drawn again as read back, the size untouched: the chamfers from the root (14) to M15 still run at 45°.
+        File.WriteAllText(LogFile, "")
+        作図(f)
+        Assert.That(ログ(), Does.Contain("|_LINE|42.5,37|43,37.5||_LINE|42.5,23|43,22.5||"))
         Click(f.btn初期化)
         Assert.That(f.txtネジ長さ.Text & " " & f.chkワッシャ下キー使用.Checked, [Is].EqualTo("0 False"))
     End Sub
@@ -366,6 +370,21 @@ Public Class PartsTests
         Click(Opened(Of frm軸関連)().btn戻る)
         Click(Opened(Of frmメインメニュー)().btn部品)
         Assert.That(次(Of frmスナップリング)("btnスナップリング").cbo一括寸法.Items.Count, [Is].EqualTo(1))
+        Click(Opened(Of frmスナップリング)().btn戻る)
+        Click(Opened(Of frm部品)().btn戻る)
+        Click(Opened(Of frmメインメニュー)().btn寸法関連)
+        Assert.That(次(Of frm引出線)("btn引出線").cbo一括寸法.Items.Count, [Is].EqualTo(1))
+        Assert.That(再び(Of frm面取り寸法)(Opened(Of frm引出線)(), "btn面取り寸法").cbo一括寸法.Items.Count, [Is].EqualTo(1))
+        Assert.That(再び(Of frm面指定矢印)(Opened(Of frm面取り寸法)(), "btn面指定矢印").cbo一括寸法.Items.Count, [Is].EqualTo(1))
+        Click(Opened(Of frm面指定矢印)().btn戻る)
+        Click(Opened(Of frm寸法関連)().btn戻る)
+        Assert.That(次(Of frmネジ穴)("btnネジ穴").cbo一括寸法.Items.Count, [Is].EqualTo(1))
+        Click(Opened(Of frmネジ穴)().btn戻る)
+        Assert.That(次(Of frmボックス)("btnボックス").cbo一括寸法.Items.Count, [Is].EqualTo(1))
+        Click(Opened(Of frmボックス)().btn戻る)
+        Assert.That(次(Of frm流水路)("btn流水路").cbo一括寸法.Items.Count, [Is].EqualTo(1))
+        Click(Opened(Of frm流水路)().btn戻る)
+        Assert.That(次(Of frm角処理)("btn角処理").cbo一括寸法.Items.Count, [Is].EqualTo(1))
     End Sub
 
     ' ---------------------------------------------------------------- issue 8: 情報

@@ -60,6 +60,15 @@ Public Class StartTests
         Assert.That(CInt(Query("SELECT リビジョン FROM TM_バージョン")), [Is].EqualTo(3))
         Assert.That(CInt(Query("SELECT COUNT(*) FROM pragma_table_info('TM_精度表') WHERE name = '保証静止時単位'")), [Is].EqualTo(1))
         Assert.That(File.Exists(Path.Combine(Bin, "kurarabk.mdb")), [Is].True)
+
+        ' A 1.7.1 file: a roll with the old ゴム巻使用 flag on keeps its rubber as ゴム巻.
+        Fresh()
+        Execute("ALTER TABLE TM_ロール DROP COLUMN ゴム巻")
+        Execute("ALTER TABLE TM_ロール ADD COLUMN ゴム巻使用 BIT DEFAULT 0")
+        Execute("INSERT INTO TM_ロール (図形番号, ゴム巻使用) VALUES (1, -1)")
+        Execute("UPDATE TM_バージョン SET リビジョン = 1")
+        Start()
+        Assert.That(Query("SELECT group_concat(図形番号 || ':' || ゴム巻) FROM (SELECT * FROM TM_ロール ORDER BY 図形番号)"), [Is].EqualTo("0:0,1:1"))
     End Sub
 End Class
 

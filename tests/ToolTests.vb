@@ -79,6 +79,21 @@ Public Class ToolTests
         Click(f.btn作図)
         Assert.That(Messages.Last(), [Is].EqualTo("ネジ径を下穴径より大きくして下さい"))
         Assert.That(Taken(), [Is].Empty)
+
+        ' Rc in section along a picked vertical, then oblique, axis: the thread lines (bottom 6.589, narrowing
+        ' 0.031 × 7 a side) run inside the hole from point 1.
+        f.rdo作図向き_1.Checked = True
+        f.cbo使用点数.SelectedIndex = 1
+        f.rdo基準点2_1.Checked = True
+        f.cbo図形種類.SelectedIndex = 6
+        For Each c In {"100,100;100,80|_LINE|103.2945,100|103.0775,93||_LINE|96.7055,100|96.9225,93||",
+                       "100,100;120,80|_LINE|102.3296,102.3296|107.1259,97.2264||_LINE|97.6704,97.6704|102.7736,92.8741||"}
+            Picks(c.Split("|"c)(0))
+            Click(f.btn基準点1_1) : Click(f.btn基準点2)
+            Taken()
+            Click(f.btn作図)
+            Assert.That(Taken(), Does.Contain("|" & c.Substring(c.IndexOf("|"c) + 1)))
+        Next
     End Sub
 
     <Test>
@@ -309,6 +324,18 @@ Public Class ToolTests
         Environment.SetEnvironmentVariable("CADSTUB_CANCEL", Nothing)
         Assert.That(Messages.Last(), [Is].EqualTo("基準点を取得できません"))
         Assert.That((DateTime.Now - t).TotalSeconds, [Is].LessThan(5))
+
+        ' After 初期化, a path typed and entered is kept whole, not cut to 50 characters as a style name.
+        Dim photo = Path.Combine(Bin, "会社紹介", "本社工場と第二工場の写真_二〇〇八年度撮影分", "本社工場_正面玄関から見た全景と周辺の様子.jpg")
+        Directory.CreateDirectory(Path.GetDirectoryName(photo))
+        File.Copy(jpg, photo, True)
+        Click(Reopen(Of frmオプション)(h.btn戻る, Function(m) m.btnオプション).btn全体オプション)
+        f = Opened(Of frm全体オプション)()
+        Click(f.btn初期化)
+        f.cbo写真.SelectedIndex = 24
+        入力(f.txtパス, photo)
+        Click(f.btn戻る)
+        Assert.That(Query("SELECT パス FROM TM_全体オプション WHERE 番号 = 1"), [Is].EqualTo(photo))
     End Sub
 
     <Test>
