@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Imports System.Reflection
 Imports 作図ツール
 
-''' <summary>Issue 9: dimensions, finish symbols, boxes, surface patterns, water channels and spiral fins.</summary>
+''' <summary>Dimensions, finish symbols, boxes, surface patterns, water channels and spiral fins.</summary>
 <TestFixture>
 Public Class DimensionTests
 

@@ -1,7 +1,7 @@
 Imports 作図ツール
 Imports C1.Win.C1TrueDBGrid
 
-''' <summary>Issue 7: the drawing list, notes, accuracy tables, the drawing frame and its masters.</summary>
+''' <summary>The drawing list, notes, accuracy tables, the drawing frame and its masters.</summary>
 <TestFixture>
 Public Class DrawingListTests
 

@@ -2,7 +2,7 @@ Imports 作図ツール
 Imports C1.Win.C1TrueDBGrid
 Imports System.Text.RegularExpressions
 
-''' <summary>Issue 6: shafts, flanges and rolls are defined, saved, computed and drawn.</summary>
+''' <summary>Shafts, flanges and rolls are defined, saved, computed and drawn.</summary>
 <TestFixture>
 Public Class FigureTests
 

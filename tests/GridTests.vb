@@ -1,7 +1,7 @@
 Imports 作図ツール
 Imports C1.Win.C1TrueDBGrid
 
-''' <summary>Issue 4: the grid screens show their rows from the data file and save the user's edits.</summary>
+''' <summary>The grid screens show their rows from the data file and save the user's edits.</summary>
 <TestFixture>
 Public Class GridTests
 

@@ -2,8 +2,8 @@ Imports System.Reflection
 Imports 作図ツール
 
 ''' <summary>
-''' Issue 5 (the CAD jobs: reference point, CAD version, layer check, washer and O-ring) and issue 8
-''' (部品, 軸関連 and the 情報 calculators), each from the program's start on the stand-ins.
+''' The CAD jobs (reference point, CAD version, layer check, washer and O-ring), 部品, 軸関連 and the
+''' 情報 calculators, each from the program's start on the stand-ins.
 ''' </summary>
 <TestFixture>
 Public Class PartsTests
@@ -54,7 +54,7 @@ Public Class PartsTests
         Return CStr(Query(sql))
     End Function
 
-    ' ---------------------------------------------------------------- issue 5: the CAD
+    ' ---------------------------------------------------------------- the CAD
 
     <Test>
     Public Sub ワッシャを取得した基準点に作図し基準点を残す()
@@ -159,7 +159,7 @@ Public Class PartsTests
         Assert.That(ログ(), Does.Contain("|GRAPHSCR|-LAYER|S|外形||CELTSCALE|1|_LINE|"))
     End Sub
 
-    ' ---------------------------------------------------------------- issue 8: 部品
+    ' ---------------------------------------------------------------- 部品
 
     <Test>
     Public Sub ベアリングを作図する()
@@ -279,7 +279,7 @@ Public Class PartsTests
         Assert.That(f.cbo図形種類.SelectedIndex & " " & f.txt余分長さ.Text, [Is].EqualTo("0 5"))
     End Sub
 
-    ' ---------------------------------------------------------------- issue 8: 軸関連
+    ' ---------------------------------------------------------------- 軸関連
 
     <Test>
     Public Sub ナット下ネジを菊座溝と寸法と引出線で作図する()
@@ -387,7 +387,7 @@ Public Class PartsTests
         Assert.That(次(Of frm角処理)("btn角処理").cbo一括寸法.Items.Count, [Is].EqualTo(1))
     End Sub
 
-    ' ---------------------------------------------------------------- issue 8: 情報
+    ' ---------------------------------------------------------------- 情報
 
     <Test>
     Public Sub クラウンの中央径を求めて残す()

@@ -1,6 +1,6 @@
 Imports 作図ツール
 
-''' <summary>Issue 2 and 3: the program's start, the trial, the version check and the upgrade.</summary>
+''' <summary>The program's start, the trial, the version check and the upgrade.</summary>
 <TestFixture>
 Public Class StartTests
 
@@ -72,7 +72,7 @@ Public Class StartTests
     End Sub
 End Class
 
-''' <summary>Issue 3: registration, exit, backup restore, version and help from the menu.</summary>
+''' <summary>Registration, exit, backup restore, version and help from the menu.</summary>
 <TestFixture>
 Public Class MenuTests
 

@@ -1,7 +1,7 @@
 Imports 作図ツール
 
 ''' <summary>
-''' Issue 10: the remaining tools, each from the menu on the stand-ins: the commands the CAD receives,
+''' The remaining tools, each from the menu on the stand-ins: the commands the CAD receives,
 ''' the settings read back after 戻る, and one mistake its check names.
 ''' </summary>
 <TestFixture>
