@@ -203,22 +203,22 @@ Module basWinAPI
 	''' </summary>
 	Public Function GetOS() As Integer
         If gblnGetOS = False Then
-            Dim lngStarusue As Integer
+            Dim lngStatus As Integer
             ' Error trapping stays on for the rest of the function, so a failed declare call does
             ' not throw.
             On Error Resume Next
             gstrOSVer.dwOSVersionInfoSize = System.Runtime.InteropServices.Marshal.SizeOf(gstrOSVer)
-            lngStarusue = GetVersionExA(gstrOSVer)
+            lngStatus = GetVersionExA(gstrOSVer)
             ' A zero return means the query failed. In that case the platform is reported as
             ' VER_PLATFORM_WIN32_WINDOWS.
-            If lngStarusue = 0 Then
+            If lngStatus = 0 Then
                 gstrOSVer.dwPlatformId = VER_PLATFORM_WIN32_WINDOWS
             End If
             ' The wide version is tried only if the ANSI call raised an error, not when it merely
             ' returned 0.
             If Err.Number Then
-                lngStarusue = GetVersionExW(gstrOSVer)
-                If lngStarusue = 0 Then
+                lngStatus = GetVersionExW(gstrOSVer)
+                If lngStatus = 0 Then
                     gstrOSVer.dwPlatformId = VER_PLATFORM_WIN32_WINDOWS
                 End If
             End If
@@ -234,9 +234,9 @@ Module basWinAPI
     ''' IsIconic returns nonzero for a minimized window. Any nonzero value maps to True.
     ''' </summary>
     Public Function IsIcon(ByRef hWnd As Integer) As Boolean
-		Dim lngStarusue As Integer
-		lngStarusue = IsIconic(hWnd)
-		If lngStarusue = 0 Then IsIcon = False Else IsIcon = True
+		Dim lngStatus As Integer
+		lngStatus = IsIconic(hWnd)
+		If lngStatus = 0 Then IsIcon = False Else IsIcon = True
 	End Function
 
 	''' <summary>
@@ -293,14 +293,10 @@ Module basWinAPI
 	''' Returns 0 when no window stands in the wCmd relation to hWnd.
 	''' </summary>
 	Public Function GetW(ByRef hWnd As Integer, ByRef wCmd As Integer) As Integer
-		Dim b_hWnd As Integer
-		b_hWnd = GetWindow(hWnd, wCmd)
-		GetW = b_hWnd
+		GetW = GetWindow(hWnd, wCmd)
 	End Function
 	Public Function GetDesktopW() As Integer
-        Dim b_hWnd As Integer
-		b_hWnd = GetDesktopWindow()
-		GetDesktopW = b_hWnd
+		GetDesktopW = GetDesktopWindow()
 	End Function
 
 	''' <summary>

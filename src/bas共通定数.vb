@@ -23,7 +23,7 @@ Module bas共通定数
     ''' </summary>
     Public Const gconTMPファイル As String = "kuTMP.mdb"
     Public Const gconBKファイル As String = "kurarabk.mdb"           ' バックアップ
-    Public Const gconヘルプファイル As String = "kurara.chm"        '課題該当なし
+    Public Const gconヘルプファイル As String = "kurara.chm"
     ''' <summary>
     ''' The DWG and DXF temporary files share the base name CADTMP and differ only by extension.
     ''' </summary>

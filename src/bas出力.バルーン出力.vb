@@ -24,14 +24,14 @@ Partial Module bas出力
 
 		' This is r times √3, the half-width of a triangle with inscribed radius r, so its base
 		' lies at Y−r and its apex at Y+2r.
-		vbsng半径X = stuバルーン.sngバルーン半径 * 1.732
+		vbsng半径X = stuバルーン.sngバルーン半径 * gcon三角横幅倍率
 
 		' A vertical leader has no slope. If both points coincide, it takes the upward branch.
 		If vbsng長AB = 0 Then
 			If vbsng作業長 > 0 Then ''Y切片
 				vbsng作業Y = vbsng作業Y - stuバルーン.sngバルーン半径
 			Else
-				If stuバルーン.bytバルーン形状 = 1 Then ''ビックリマークの場合
+				If stuバルーン.bytバルーン形状 = gconバルーン形状_三角 Then ''ビックリマークの場合
 					vbsng作業Y = vbsng作業Y + stuバルーン.sngバルーン半径 * 2
 				Else
 					vbsng作業Y = vbsng作業Y + stuバルーン.sngバルーン半径
@@ -39,7 +39,7 @@ Partial Module bas出力
 			End If
 
 		ElseIf vbsng作業長 = 0 Then ''X切片
-			If stuバルーン.bytバルーン形状 = 1 Then ''ビックリマークの場合
+			If stuバルーン.bytバルーン形状 = gconバルーン形状_三角 Then ''ビックリマークの場合
 				' The side y = −√3·x + 2r crosses y = 0 at x = 2r/√3, about 1.155r.
 				vbdblA = -3 * stuバルーン.sngバルーン半径 / vbsng半径X
 				vbdblB = stuバルーン.sngバルーン半径 * 2

@@ -3018,8 +3018,8 @@ Partial Module bas出力
             End If
             ' Shape 1 spaces balloons by the radius times 1.732; other shapes use the radius
             ' alone. Example: radius 5 gives 8.66 for shape 1.
-            If stuバルーン.bytバルーン形状 = 1 Then
-                sngバルーン径 = stuバルーン.sngバルーン半径 * 1.732
+            If stuバルーン.bytバルーン形状 = gconバルーン形状_三角 Then
+                sngバルーン径 = stuバルーン.sngバルーン半径 * gcon三角横幅倍率
             Else
                 sngバルーン径 = stuバルーン.sngバルーン半径
             End If

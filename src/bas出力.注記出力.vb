@@ -23,7 +23,7 @@ Partial Module bas出力
         Dim sng計算縦幅 As Single
         Dim sng右端 As Single
         Dim sng中央 As Single
-        Dim sng毛色 As Single
+        Dim sng中項目 As Single
         Dim sng項目 As Single
         Dim sng左端 As Single
         Dim sng計算Y座標 As Single
@@ -45,7 +45,7 @@ Partial Module bas出力
         Dim byte内筒ヤング単位 As Byte
         Dim byt位置関係 As Byte
         Dim blnMirror使用 As Boolean
-        Dim blnAllCornor使用 As Boolean
+        Dim blnAllCorner使用 As Boolean
         Dim blnAllEach使用 As Boolean
         Dim blnその他使用 As Boolean
         Dim blnGomu使用 As Boolean
@@ -54,7 +54,7 @@ Partial Module bas出力
         Dim blnKanseiMoment使用 As Boolean
         Dim blnPipeYoung使用 As Boolean
         Dim blnInTouYoung使用 As Boolean
-        Dim sngCornor As Single
+        Dim sngCorner As Single
         Dim sngEach As Single
         Dim blnたわみ使用 As Boolean
         Dim blnW使用 As Boolean
@@ -113,8 +113,8 @@ Partial Module bas出力
         sng文字オフセット = drv注記.Item("文字オフセット")
         sng縮尺 = drv注記.Item("縮尺")
         blnMirror使用 = drv注記.Item("左右対称使用")
-        blnAllCornor使用 = drv注記.Item("各角部使用")
-        sngCornor = drv注記.Item("角部")
+        blnAllCorner使用 = drv注記.Item("各角部使用")
+        sngCorner = drv注記.Item("角部")
         blnAllEach使用 = drv注記.Item("各隅部使用")
         sngEach = drv注記.Item("隅部")
         blnその他使用 = drv注記.Item("その他使用")
@@ -212,7 +212,7 @@ Partial Module bas出力
         sng項目 = sng基点X + (stu注記チェック用.sng行数幅 + stu注記チェック用.sng点幅)
         ' The sub-item column and the two deflection columns are measured from the item column,
         ' not from the base point.
-        sng毛色 = sng項目 + stu注記チェック用.sng中項目までの幅
+        sng中項目 = sng項目 + stu注記チェック用.sng中項目までの幅
         sng小項目幅1 = sng項目 + stu注記チェック用.sngたわみ中項目までの幅1
         sng小項目幅2 = sng項目 + stu注記チェック用.sngたわみ中項目までの幅2
         sngタイトル = sng項目 + stu注記チェック用.sngタイトル幅
@@ -317,7 +317,7 @@ Partial Module bas出力
 
         End If
 
-        If blnAllCornor使用 Then
+        If blnAllCorner使用 Then
             str機能 = str線分 & sng基点X.ToString("0.####") & "," & sng計算Y座標.ToString("0.####") & vbCr _
                     & sng右端.ToString("0.####") & "," & sng計算Y座標.ToString("0.####") & vbCr & vbCr
             MSG送信(LthWnd, str機能)
@@ -349,7 +349,7 @@ Partial Module bas出力
                     & "H" & vbCr _
                     & sng文字サイズ.ToString("0.####") & vbCr _
                     & sng項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
-                    & "指示なき各角部　C" & sngCornor.ToString("0.####") & vbCr & vbCr
+                    & "指示なき各角部　C" & sngCorner.ToString("0.####") & vbCr & vbCr
             MSG送信(LthWnd, str機能)
 
             '座標を再計算
@@ -514,12 +514,12 @@ Partial Module bas出力
             MSG送信(LthWnd, str機能)
 
             str機能 = "-MTEXT" & vbCr _
-                    & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                    & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                     & "J" & vbCr _
                     & "BL" & vbCr _
                     & "H" & vbCr _
                     & sng文字サイズ.ToString("0.####") & vbCr _
-                    & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                    & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                     & "芯金" & vbCr & vbCr
             MSG送信(LthWnd, str機能)
 
@@ -596,12 +596,12 @@ Partial Module bas出力
             End If
 
             str機能 = "-MTEXT" & vbCr _
-                    & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                    & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                     & "J" & vbCr _
                     & "BL" & vbCr _
                     & "H" & vbCr _
                     & sng文字サイズ.ToString("0.####") & vbCr _
-                    & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                    & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                     & "ゴム" & vbCr & vbCr
             MSG送信(LthWnd, str機能)
 
@@ -677,12 +677,12 @@ Partial Module bas出力
             ' total weight shown alone is read from the "重量" heading.
             If blnShinKane使用 Or blnGomu使用 Then
                 str機能 = "-MTEXT" & vbCr _
-                        & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                        & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                         & "J" & vbCr _
                         & "BL" & vbCr _
                         & "H" & vbCr _
                         & sng文字サイズ.ToString("0.####") & vbCr _
-                        & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                        & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                         & "総重量" & vbCr & vbCr
                 MSG送信(LthWnd, str機能)
             End If
@@ -835,12 +835,12 @@ Partial Module bas出力
             ' can be told apart.
             If blnInTouYoung使用 Then
                 str機能 = "-MTEXT" & vbCr _
-                        & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                        & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                         & "J" & vbCr _
                         & "BL" & vbCr _
                         & "H" & vbCr _
                         & sng文字サイズ.ToString("0.####") & vbCr _
-                        & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                        & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                         & "外筒" & vbCr & vbCr
 
                 MSG送信(LthWnd, str機能)
@@ -885,12 +885,12 @@ Partial Module bas出力
                 MSG送信(LthWnd, str機能)
 
                 str機能 = "-MTEXT" & vbCr _
-                        & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                        & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                         & "J" & vbCr _
                         & "BL" & vbCr _
                         & "H" & vbCr _
                         & sng文字サイズ.ToString("0.####") & vbCr _
-                        & sng毛色.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
+                        & sng中項目.ToString("0.####") & "," & sng文字Y座標.ToString("0.####") & vbCr _
                         & "内筒" & vbCr & vbCr
 
                 MSG送信(LthWnd, str機能)

@@ -241,7 +241,7 @@ Partial Public Class frmネジ穴
                     ' The taper narrows by 0.031 × depth on each side. A depth whose narrowing
                     ' exceeds half of msng底径 is rejected. For example, a depth of 20 narrows
                     ' by 0.62.
-                    dbl軸方向Y = 0.031 * sng間隔
+                    dbl軸方向Y = gconテーパプラグ傾き * sng間隔
                     If dbl軸方向Y > msng底径 * 0.5 Then
                         Result = MsgBox("ネジ深さが長過ぎます", MsgBoxStyle.Information, "ネジ穴")
                         Exit Sub
@@ -498,7 +498,7 @@ Partial Public Class frmネジ穴
                             sng奥2Y = gsng基準点1Y - int象限 * sng下穴径 * 0.5
                         End If
                     Case 6
-                        dbl軸方向Y = 0.031 * sng外形深さ
+                        dbl軸方向Y = gconテーパプラグ傾き * sng外形深さ
                         sng奥1Y = gsng基準点1Y + int象限 * (sng軸幅 * 0.5 - dbl軸方向Y)
                         sng奥2Y = gsng基準点1Y - int象限 * (sng軸幅 * 0.5 - dbl軸方向Y)
                         sngネジ奥1Y = gsng基準点1Y + int象限 * (sngネジ底径 * 0.5 - dbl軸方向Y)
@@ -576,7 +576,7 @@ Partial Public Class frmネジ穴
                             sng奥2X = gsng基準点1X - int出力方向 * sng下穴径 * 0.5
                         End If
                     Case 6
-                        dbl軸方向Y = 0.031 * sng外形深さ
+                        dbl軸方向Y = gconテーパプラグ傾き * sng外形深さ
                         sng奥1X = gsng基準点1X + int出力方向 * (sng軸幅 * 0.5 - dbl軸方向Y)
                         sng奥2X = gsng基準点1X - int出力方向 * (sng軸幅 * 0.5 - dbl軸方向Y)
                         sngネジ奥1X = gsng基準点1X + int出力方向 * (sngネジ底径 * 0.5 - dbl軸方向Y)
@@ -612,7 +612,7 @@ Partial Public Class frmネジ穴
                                 sng下穴奥2Y = sng奥2Y
                         End Select
                         If byt図形種類 = 6 Then
-                            dbl軸方向Y = 0.031 * sng外形深さ
+                            dbl軸方向Y = gconテーパプラグ傾き * sng外形深さ
                             sng下穴奥1X = gsng基準点1X + int出力方向 * (sng下穴径 * 0.5 - dbl軸方向Y)
                             sng下穴奥2X = gsng基準点1X - int出力方向 * (sng下穴径 * 0.5 - dbl軸方向Y)
                         Else
@@ -677,7 +677,7 @@ Partial Public Class frmネジ穴
                             dbl径方向Y = dbl法線傾き * dbl径方向X
                         End If
                     Case 6
-                        dbl軸方向Y = 0.031 * sng外形深さ
+                        dbl軸方向Y = gconテーパプラグ傾き * sng外形深さ
                         dbl径方向X = int上下方向 * Math.Sqrt((sngネジ底径 * 0.5) ^ 2 / (dbl法線傾き ^ 2 + 1))
                         dbl径方向Y = dbl法線傾き * dbl径方向X
                         sngネジ口1X = gsng基準点1X + dbl径方向X : sngネジ口1Y = gsng基準点1Y + dbl径方向Y
@@ -731,7 +731,7 @@ Partial Public Class frmネジ穴
                         dbl軸点X = gsng基準点1X + dbl軸方向X
                         dbl軸点Y = gsng基準点1Y + dbl軸方向Y
                         If byt図形種類 = 6 Then
-                            dbl軸方向Y = 0.031 * sng外形深さ
+                            dbl軸方向Y = gconテーパプラグ傾き * sng外形深さ
                             dbl径方向X = int上下方向 * Math.Sqrt((sng下穴径 * 0.5 - dbl軸方向Y) ^ 2 / (dbl法線傾き ^ 2 + 1))
                             dbl径方向Y = dbl法線傾き * dbl径方向X
                         End If

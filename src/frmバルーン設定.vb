@@ -141,7 +141,7 @@ Public Class frmバルーン設定
     End Sub
     Private Sub テキスト更新(ByVal sender As Object)
 
-        Dim sngReelng As Single
+        Dim sng値 As Single
         Dim ctlText As TextBox
 
         ctlText = CType(sender, TextBox)
@@ -152,32 +152,32 @@ Public Class frmバルーン設定
         If mbln編集中 Then
             Select Case ctlText.Name
                 Case "txt文字サイズ"
-                    sngReelng = msng文字サイズ
+                    sng値 = msng文字サイズ
                 Case "txtバルーン半径"
-                    sngReelng = msngバルーン半径
+                    sng値 = msngバルーン半径
                 Case Else
                     ' Any text box not named above updates the arrow size, so a new size box needs
                     ' its own case here and below.
-                    sngReelng = msng矢印サイズ
+                    sng値 = msng矢印サイズ
             End Select
 
             If IsNumeric(ctlText.Text) = True Then
                 If CDbl(ctlText.Text) > 99 Then
-                    sngReelng = 99
+                    sng値 = 99
                 ElseIf CDbl(ctlText.Text) < 1 Then
-                    sngReelng = 1
+                    sng値 = 1
                 Else
-                    sngReelng = CSng(ctlText.Text)
+                    sng値 = CSng(ctlText.Text)
                 End If
             End If
-            ctlText.Text = sngReelng.ToString("0.####")
+            ctlText.Text = sng値.ToString("0.####")
             Select Case ctlText.Name
                 Case "txt文字サイズ"
-                    msng文字サイズ = sngReelng
+                    msng文字サイズ = sng値
                 Case "txtバルーン半径"
-                    msngバルーン半径 = sngReelng
+                    msngバルーン半径 = sng値
                 Case Else
-                    msng矢印サイズ = sngReelng
+                    msng矢印サイズ = sng値
             End Select
             ' Reformatting the text just above raises TextChanged and sets the flag again, so it
             ' must be cleared after that assignment.

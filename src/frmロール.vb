@@ -300,7 +300,7 @@ Partial Public Class frmロール
     Private Sub btn作図_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn作図.Click
         Dim blnResult As Boolean
         Dim frmP As frm処理中
-        Dim plngXrefLayerID As Long
+        Dim lngHandle As Long
         Dim blnRet As Boolean
         Dim udtチェック As ロールチェック用
 
@@ -338,10 +338,10 @@ Partial Public Class frmロール
             End If
         End If
 
-        plngXrefLayerID = 命令準備()
+        lngHandle = 命令準備()
         ' A Long compared with Nothing is compared with 0, so an ID of 0 is treated as a failed
         ' preparation.
-        If plngXrefLayerID = Nothing Or gblnキャンセル = True Then
+        If lngHandle = Nothing Or gblnキャンセル = True Then
             If gblnキャンセル <> True Then frmP.Close()
             Me.Enabled = True
             Exit Sub
@@ -349,7 +349,7 @@ Partial Public Class frmロール
 
         '作図の準備完了
         gstu現在スタイルデータ.bln出力済み = False
-        blnRet = ロール出力(plngXrefLayerID, gsng基準点1X, gsng基準点1Y, gstu選択データ.lng図形番号, udtチェック)
+        blnRet = ロール出力(lngHandle, gsng基準点1X, gsng基準点1Y, gstu選択データ.lng図形番号, udtチェック)
 
         If gblnキャンセル <> True Then frmP.Close()
         Me.Enabled = True

@@ -197,7 +197,7 @@ txt比重.MouseDown, txtゴム下巻比重.MouseDown, txtゴム比重.MouseDown
         End If
     End Sub
 
-    Private Sub テキスト_Leavee(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+    Private Sub テキスト_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
 txt比重.Leave, txtゴム下巻比重.Leave, txtゴム比重.Leave
 
         Dim Control As TextBox = CType(sender, TextBox)
@@ -391,9 +391,9 @@ txt比重.Leave, txtゴム下巻比重.Leave, txtゴム比重.Leave
 
         データ書込()
 
-        Dim frmペインペイン As frmロール
-        frmペインペイン = New frmロール
-        frmペインペイン.Show()
+        Dim frm戻り先 As frmロール
+        frm戻り先 = New frmロール
+        frm戻り先.Show()
 
         Me.Close()
 

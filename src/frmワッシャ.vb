@@ -93,7 +93,7 @@ Public Class frmワッシャ
 	End Sub
 
     Private Sub データ読込(ByVal bln初期化 As Boolean)
-        Dim lngSerch作図番号 As Long
+        Dim lngSearch作図番号 As Long
         Dim DS As New DataSet
         Dim DA As New OleDbDataAdapter
         Dim DV As New DataView
@@ -107,12 +107,12 @@ Public Class frmワッシャ
                 ' Row 0 holds the defaults and row 1 holds the current settings. Saving always
                 ' writes row 1, so an initialization only becomes lasting after drawing or going
                 ' back.
-                lngSerch作図番号 = 0
+                lngSearch作図番号 = 0
             Else
-                lngSerch作図番号 = 1
+                lngSearch作図番号 = 1
             End If
 
-            DA = New OleDbDataAdapter("SELECT * FROM TM_平ワッシャ WHERE 作図番号 = " & lngSerch作図番号, Connection)
+            DA = New OleDbDataAdapter("SELECT * FROM TM_平ワッシャ WHERE 作図番号 = " & lngSearch作図番号, Connection)
 
             DA.Fill(DS, "TM_平ワッシャ")                             'SELECT実行
 

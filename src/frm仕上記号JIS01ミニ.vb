@@ -503,7 +503,7 @@ Public Class frm仕上記号JIS01ミニ
         Dim Font As Font, FontAng As Font, x, y, W1, W2, BX, BY As Single
 
         ' Each arm is 30 degrees off vertical, i.e. 60 degrees from the horizontal line.
-        Const ang As Double = 30 * 3.141593 / 180   '   30度
+        Const ang As Double = 30 * gconPi / 180   '   30度
         Const rx As Single = 230
         Const ry As Single = 220
         Dim BaseX As Single = 190   '   図面上のベースとなる点

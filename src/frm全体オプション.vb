@@ -79,7 +79,7 @@ Public Class frm全体オプション
         chkレイヤーチェック.Enabled = bln有効
         ' Index 24 is "ファイル指定", the 25th item added in frmLoad: 0 ランダム表示, 1 to 18 クララ, 19 and 20
         ' ちゃい, 21 to 23 エル. The path box and browse button are usable only for that choice.
-        If cbo写真.SelectedIndex = 24 Then
+        If cbo写真.SelectedIndex = gcon写真_ファイル指定 Then
             bln有効 = True
         Else
             bln有効 = False
@@ -947,25 +947,25 @@ Public Class frm全体オプション
                                             str = cboフォント名_図面枠.Text
                                             bln = gstuオプション.bln実行済み(7)
                                     End Select
-                                    If CType(sender, System.Object) Is txtスタイル名_バルーン Then
+                                    If sender Is txtスタイル名_バルーン Then
                                         cboフォント名_バルーン.Text = str
                                         gstuオプション.bln実行済み(0) = bln
-                                    ElseIf CType(sender, System.Object) Is txtスタイル名_文字 Then
+                                    ElseIf sender Is txtスタイル名_文字 Then
                                         cboフォント名_文字.Text = str
                                         gstuオプション.bln実行済み(1) = bln
-                                    ElseIf CType(sender, System.Object) Is txtスタイル名_引出線 Then
+                                    ElseIf sender Is txtスタイル名_引出線 Then
                                         cboフォント名_引出線.Text = str
                                         gstuオプション.bln実行済み(2) = bln
-                                    ElseIf CType(sender, System.Object) Is txtスタイル名_面取り寸法 Then
+                                    ElseIf sender Is txtスタイル名_面取り寸法 Then
                                         cboフォント名_面取り寸法.Text = str
                                         gstuオプション.bln実行済み(3) = bln
-                                    ElseIf CType(sender, System.Object) Is txtスタイル名_寸法 Then
+                                    ElseIf sender Is txtスタイル名_寸法 Then
                                         cboフォント名_寸法.Text = str
                                         gstuオプション.bln実行済み(4) = bln
-                                    ElseIf CType(sender, System.Object) Is txtスタイル名_仕上記号 Then
+                                    ElseIf sender Is txtスタイル名_仕上記号 Then
                                         cboフォント名_仕上記号.Text = str
                                         gstuオプション.bln実行済み(5) = bln
-                                    ElseIf CType(sender, System.Object) Is txtスタイル名_注記 Then
+                                    ElseIf sender Is txtスタイル名_注記 Then
                                         cboフォント名_注記.Text = str
                                         gstuオプション.bln実行済み(6) = bln
                                     Else
@@ -996,25 +996,25 @@ Public Class frm全体オプション
                     ' gives the same font to every other row with the same style name and clears
                     ' their flags too. If the style name is empty, this reaches every row whose
                     ' name is also empty.
-                    If CType(sender, System.Object) Is cboフォント名_バルーン Then
+                    If sender Is cboフォント名_バルーン Then
                         str選択 = txtスタイル名_バルーン.Text
                         gstuオプション.bln実行済み(0) = False
-                    ElseIf CType(sender, System.Object) Is cboフォント名_文字 Then
+                    ElseIf sender Is cboフォント名_文字 Then
                         str選択 = txtスタイル名_文字.Text
                         gstuオプション.bln実行済み(1) = False
-                    ElseIf CType(sender, System.Object) Is cboフォント名_引出線 Then
+                    ElseIf sender Is cboフォント名_引出線 Then
                         str選択 = txtスタイル名_引出線.Text
                         gstuオプション.bln実行済み(2) = False
-                    ElseIf CType(sender, System.Object) Is cboフォント名_面取り寸法 Then
+                    ElseIf sender Is cboフォント名_面取り寸法 Then
                         str選択 = txtスタイル名_面取り寸法.Text
                         gstuオプション.bln実行済み(3) = False
-                    ElseIf CType(sender, System.Object) Is cboフォント名_寸法 Then
+                    ElseIf sender Is cboフォント名_寸法 Then
                         str選択 = txtスタイル名_寸法.Text
                         gstuオプション.bln実行済み(4) = False
-                    ElseIf CType(sender, System.Object) Is cboフォント名_仕上記号 Then
+                    ElseIf sender Is cboフォント名_仕上記号 Then
                         str選択 = txtスタイル名_仕上記号.Text
                         gstuオプション.bln実行済み(5) = False
-                    ElseIf CType(sender, System.Object) Is cboフォント名_注記 Then
+                    ElseIf sender Is cboフォント名_注記 Then
                         str選択 = txtスタイル名_注記.Text
                         gstuオプション.bln実行済み(6) = False
                     Else
@@ -1052,7 +1052,7 @@ Public Class frm全体オプション
                                 cbo = cboフォント名_図面枠
                         End Select
                         ' The sender's own combo is skipped; its text was already set above.
-                        If CType(cbo, System.Object) Is txt Then
+                        If cbo Is txt Then
                         Else
                             If txt比較.Text = str選択 Then ' テキストコンボボックス一致
                                 cbo.Text = str

@@ -107,13 +107,13 @@ Public Class frm図面作成
         End With
 
         '種類項目を有効にする。
-        Dim vtems As C1.Win.C1TrueDBGrid.ValueItemCollection = Me.tdbg図形.Columns(mconCol_種類).ValueItems.Values
-        vtems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gcon軸, "軸"))
-        vtems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gconフランジ, "フランジ"))
-        vtems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gconロール, "ロール"))
-        vtems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gcon注記, "注記"))
-        vtems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gcon精度表, "精度表"))
-        vtems.Add(New C1.Win.C1TrueDBGrid.ValueItem(6, "図面枠"))
+        Dim valueItems As C1.Win.C1TrueDBGrid.ValueItemCollection = Me.tdbg図形.Columns(mconCol_種類).ValueItems.Values
+        valueItems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gcon軸, "軸"))
+        valueItems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gconフランジ, "フランジ"))
+        valueItems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gconロール, "ロール"))
+        valueItems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gcon注記, "注記"))
+        valueItems.Add(New C1.Win.C1TrueDBGrid.ValueItem(gcon精度表, "精度表"))
+        valueItems.Add(New C1.Win.C1TrueDBGrid.ValueItem(6, "図面枠"))
         Me.tdbg図形.Columns(mconCol_種類).ValueItems.Translate = True
 
         With Me.tdbg図形.Splits(0)

@@ -373,7 +373,7 @@ Public Class frm引出線
             If TypeOf sender Is TextBox Then
                 With CType(sender, TextBox)
 
-                    Call テキスト更新(CType(sender, Object))
+                    Call テキスト更新(sender)
 
 
                     '全選択
@@ -517,7 +517,7 @@ Public Class frm引出線
                                                                                                                      txt下文字_右_下付き.Validating, _
                                                                                                                      txt下文字_右.Validating
 
-        Call テキスト更新(CType(sender, Object))
+        Call テキスト更新(sender)
     End Sub
 
     ''' <summary>
@@ -829,7 +829,7 @@ Public Class frm引出線
 
     Private Sub btn作図_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn作図.Click
         '寸法取得
-        Dim blnいかり As Boolean
+        Dim bln下文字有り As Boolean
         Dim byt矢印種類 As Byte
         Dim strコマンド文字列 As String
         Dim ret As Long
@@ -897,35 +897,35 @@ Public Class frm引出線
 
         ' Two reference points count as equal when both X and Y differ by at most 0.00001. Only
         ' the points used by the selected count are compared.
-        If Math.Abs(gsng基準点1X - gsng基準点2X) <= 0.00001 And Math.Abs(gsng基準点1Y - gsng基準点2Y) <= 0.00001 Then
+        If Math.Abs(gsng基準点1X - gsng基準点2X) <= gcon計算誤差許容範囲 And Math.Abs(gsng基準点1Y - gsng基準点2Y) <= gcon計算誤差許容範囲 Then
             Result = MsgBox("基準点１と２が同座標になっています", MsgBoxStyle.Information, "面取り寸法")
             Exit Sub
         End If
         If cbo使用点数.SelectedIndex > mcon使用点数_2点 Then
-            If Math.Abs(gsng基準点1X - gsng基準点3X) <= 0.00001 And Math.Abs(gsng基準点1Y - gsng基準点3Y) <= 0.00001 Then
+            If Math.Abs(gsng基準点1X - gsng基準点3X) <= gcon計算誤差許容範囲 And Math.Abs(gsng基準点1Y - gsng基準点3Y) <= gcon計算誤差許容範囲 Then
                 Result = MsgBox("基準点１と３が同座標になっています", MsgBoxStyle.Information, "面取り寸法")
                 Exit Sub
-            ElseIf Math.Abs(gsng基準点2X - gsng基準点3X) <= 0.00001 And Math.Abs(gsng基準点2Y - gsng基準点3Y) <= 0.00001 Then
+            ElseIf Math.Abs(gsng基準点2X - gsng基準点3X) <= gcon計算誤差許容範囲 And Math.Abs(gsng基準点2Y - gsng基準点3Y) <= gcon計算誤差許容範囲 Then
                 Result = MsgBox("基準点２と３が同座標になっています", MsgBoxStyle.Information, "面取り寸法")
                 Exit Sub
 
             End If
             If cbo使用点数.SelectedIndex > mcon使用点数_3点 Then
-                If Math.Abs(gsng基準点1X - gsng基準点4X) <= 0.00001 And Math.Abs(gsng基準点1Y - gsng基準点4Y) <= 0.00001 Then
+                If Math.Abs(gsng基準点1X - gsng基準点4X) <= gcon計算誤差許容範囲 And Math.Abs(gsng基準点1Y - gsng基準点4Y) <= gcon計算誤差許容範囲 Then
                     Result = MsgBox("基準点１と４同座標になっています", MsgBoxStyle.Information, "面取り寸法")
                     Exit Sub
-                ElseIf Math.Abs(gsng基準点2X - gsng基準点4X) <= 0.00001 And Math.Abs(gsng基準点2Y - gsng基準点4Y) <= 0.00001 Then
+                ElseIf Math.Abs(gsng基準点2X - gsng基準点4X) <= gcon計算誤差許容範囲 And Math.Abs(gsng基準点2Y - gsng基準点4Y) <= gcon計算誤差許容範囲 Then
                     Result = MsgBox("基準点２と４が同座標になっています", MsgBoxStyle.Information, "面取り寸法")
                     Exit Sub
-                ElseIf Math.Abs(gsng基準点3X - gsng基準点4X) <= 0.00001 And Math.Abs(gsng基準点3Y - gsng基準点4Y) <= 0.00001 Then
+                ElseIf Math.Abs(gsng基準点3X - gsng基準点4X) <= gcon計算誤差許容範囲 And Math.Abs(gsng基準点3Y - gsng基準点4Y) <= gcon計算誤差許容範囲 Then
                     Result = MsgBox("基準点３と４が同座標になっています", MsgBoxStyle.Information, "面取り寸法")
                     Exit Sub
                 End If
             End If
         End If
         '文字列長比較
-        blnいかり = False
-        Dim debug_str As String = ""
+        bln下文字有り = False
+        Dim str空白 As String = ""
         Dim str区切り As String
         Dim stu寸法 As 寸法
         Dim frmBuff As frmダミー
@@ -933,7 +933,7 @@ Public Class frm引出線
             str下文字_右_上付き <> "" Or str下文字_右_下付き <> "" Or str下文字_右 <> "" Then
             ' Any lower text turns on width measuring and the second MText. Without it, only the
             ' leader's upper text is sent.
-            blnいかり = True
+            bln下文字有り = True
             frmBuff = New frmダミー
 
             'if算出
@@ -1056,22 +1056,22 @@ Public Class frm引出線
                 ' character "_" instead of a space, so the measured width ends on a visible
                 ' character. The loop ends only when 文字幅計算 grows with each added character.
                 Do Until (sng文字列長 + sngbuff1) >= sng下文字列長
-                    strコマンド文字列 = debug_str + "_"
-                    debug_str = debug_str + " "
+                    strコマンド文字列 = str空白 + "_"
+                    str空白 = str空白 + " "
                     sngbuff1 = 文字幅計算(2, sng文字サイズ, strコマンド文字列)
                 Loop
             ElseIf sng下文字列長 < sng文字列長 Then
                 sngbuff1 = 0
                 Do Until (sng下文字列長 + sngbuff1) >= sng文字列長
-                    strコマンド文字列 = debug_str + "_"
-                    debug_str = debug_str + " "
+                    strコマンド文字列 = str空白 + "_"
+                    str空白 = str空白 + " "
                     sngbuff1 = 文字幅計算(2, sng文字サイズ, strコマンド文字列)
                 Loop
             End If
-            If debug_str.EndsWith(" ", StringComparison.CurrentCulture) Then
+            If str空白.EndsWith(" ", StringComparison.CurrentCulture) Then
                 ' The last padding space becomes \~, the MText non-breaking space, in the place
                 ' measured as "_" above.
-                debug_str = debug_str.Substring(0, debug_str.Length - 1) & "\~"
+                str空白 = str空白.Substring(0, str空白.Length - 1) & "\~"
             End If
 
             frmBuff.Close()
@@ -1143,12 +1143,12 @@ Public Class frm引出線
         strコマンド文字列 = strコマンド文字列 & str上文字_右
 
         'スペース挿入（下文字が長い場合）
-        If blnいかり And sng下文字列長 > sng文字列長 Then
-            strコマンド文字列 = strコマンド文字列 & debug_str
+        If bln下文字有り And sng下文字列長 > sng文字列長 Then
+            strコマンド文字列 = strコマンド文字列 & str空白
         End If
 
 
-        If blnいかり = True Then
+        If bln下文字有り = True Then
             '下文字のperand展開
             '下文字左を出力
             If (str下文字_左_上付き <> "" Or str下文字_右_上付き <> "") And (str下文字_左_下付き = "" And str下文字_右_下付き = "") Then
@@ -1207,7 +1207,7 @@ Public Class frm引出線
 
             'スペース挿入（上文字が長い場合）
             If sng下文字列長 < sng文字列長 Then
-                str下文字_左_形式 = str下文字_左_形式 & debug_str
+                str下文字_左_形式 = str下文字_左_形式 & str空白
             End If
 
         End If
@@ -1253,7 +1253,7 @@ Public Class frm引出線
         strMSG = strMSG & vbCr & strコマンド文字列 & vbCr & vbCr
         MSG送信(ret, strMSG)
 
-        If blnいかり = True Then
+        If bln下文字有り = True Then
             '上文字列長があるほう
             sng文字サイズ用Y = sng文字サイズ用Y - sng文字オフセット
             ' The lower text sits 文字オフセット below the leader end, on the side away from point 1.

@@ -31,9 +31,9 @@ Public Class frm情報
         'ヘルプファイル指定
         hpHelp.HelpNamespace = Application.StartupPath & "\kurara.chm"
         ' With TopicId, pressing F1 opens the keyword below as a topic ID in kurara.chm.
-        hpHelp.SetHelpNavigator(CType(Me, Control), HelpNavigator.TopicId)
+        hpHelp.SetHelpNavigator(Me, HelpNavigator.TopicId)
         '検索する目次の方の項目を指定
-        hpHelp.SetHelpKeyword(CType(Me, Control), "118000")
+        hpHelp.SetHelpKeyword(Me, "118000")
 
         Me.Cursor = Cursors.Default
     End Sub

@@ -382,7 +382,7 @@ Partial Public Class frm表面図柄
                     Result = MsgBox("横の穴同士が当たっています", MsgBoxStyle.Information, "表面図柄")
                     Me.Enabled = True
                     Exit Sub
-                ElseIf msng中心半径 * msrt条数 >= msng径 * 3.141593 Then
+                ElseIf msng中心半径 * msrt条数 >= msng径 * gconPi Then
                     Result = MsgBox("円周上の穴同士が当たっています", MsgBoxStyle.Information, "表面図柄")
                     Me.Enabled = True
                     Exit Sub
@@ -432,7 +432,7 @@ Partial Public Class frm表面図柄
                     ' Two ways to get the slope: diameter times pi over lead, or diameter over
                     ' half the lead. With diameter 20 and lead 5 that gives 12.566 or 8, so dblP
                     ' on the next line is 0.398 or 2.5.
-                    dblRa = msng径 * 3.141593 / msngリード
+                    dblRa = msng径 * gconPi / msngリード
                 Else
                     dblRa = msng径 / (msngリード * 0.5)
                 End If

@@ -111,25 +111,25 @@ Partial Public Class frm表面図柄
                 ' Each coordinate is formatted to at most four decimals. The empty second carriage
                 ' return ends the line command after one segment.
                 strO(0) = "_LINE" & vbCr
-                strO(1) = CStr(dbl基準点_xP.ToString("0.####"))
+                strO(1) = dbl基準点_xP.ToString("0.####")
                 strO(2) = ","
-                strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                strO(3) = dbl基準点_yP.ToString("0.####")
                 strO(4) = vbCr
-                strO(5) = CStr(dbl基準点_xP.ToString("0.####"))
+                strO(5) = dbl基準点_xP.ToString("0.####")
                 strO(6) = ","
-                strO(7) = CStr(dbl基準点_yC.ToString("0.####"))
+                strO(7) = dbl基準点_yC.ToString("0.####")
                 strO(8) = vbCr & vbCr
                 strReceive = Join(strO, Nothing)
                 MSG送信(lngAppID, strReceive)
 
                 strO(0) = "_LINE" & vbCr
-                strO(1) = CStr(dbl基準点_xC.ToString("0.####"))
+                strO(1) = dbl基準点_xC.ToString("0.####")
                 strO(2) = ","
-                strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                strO(3) = dbl基準点_yP.ToString("0.####")
                 strO(4) = vbCr
-                strO(5) = CStr(dbl基準点_xC.ToString("0.####"))
+                strO(5) = dbl基準点_xC.ToString("0.####")
                 strO(6) = ","
-                strO(7) = CStr(dbl基準点_yC.ToString("0.####"))
+                strO(7) = dbl基準点_yC.ToString("0.####")
                 strO(8) = vbCr & vbCr
                 strReceive = Join(strO, Nothing)
                 MSG送信(lngAppID, strReceive)
@@ -391,25 +391,25 @@ Partial Public Class frm表面図柄
                         Dim strO(8) As String
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr(dbl基準点_xP.ToString("0.####"))
+                        strO(1) = dbl基準点_xP.ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(3) = dbl基準点_yP.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(7) = dbl基準点_yP.ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr(dbl基準点_xP.ToString("0.####"))
+                        strO(1) = dbl基準点_xP.ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(3) = dbl基準点_yC.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(7) = dbl基準点_yC.ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
@@ -423,13 +423,13 @@ Partial Public Class frm表面図柄
                         Dim strO(8) As String
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x - msngピッチ + dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x - msngピッチ + dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(3) = dbl基準点_yP.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(7) = dbl基準点_yP.ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
@@ -437,11 +437,11 @@ Partial Public Class frm表面図柄
                         strO(0) = "_LINE" & vbCr
                         strO(1) = CStr(dbl列数基準点_x - msngピッチ + dbl開先修正幅)
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(3) = dbl基準点_yC.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(7) = dbl基準点_yC.ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
@@ -457,25 +457,25 @@ Partial Public Class frm表面図柄
                         Dim strO(8) As String
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(3) = dbl基準点_yP.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr(dbl基準点_xC.ToString("0.####"))
+                        strO(5) = dbl基準点_xC.ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(7) = dbl基準点_yP.ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(3) = dbl基準点_yC.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr(dbl基準点_xC.ToString("0.####"))
+                        strO(5) = dbl基準点_xC.ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(7) = dbl基準点_yC.ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
@@ -492,49 +492,49 @@ Partial Public Class frm表面図柄
                         Dim strO(8) As String
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(3) = dbl基準点_yP.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl開先修正開先角).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl開先修正開先角).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr((dbl基準点_yP - dbl開先修正深さ).ToString("0.####"))
+                        strO(7) = (dbl基準点_yP - dbl開先修正深さ).ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(3) = dbl基準点_yC.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl開先修正開先角).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl開先修正開先角).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr((dbl基準点_yC + dbl開先修正深さ).ToString("0.####"))
+                        strO(7) = (dbl基準点_yC + dbl開先修正深さ).ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(3) = dbl基準点_yP.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x + dbl開先修正開先角).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x + dbl開先修正開先角).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr((dbl基準点_yP - dbl開先修正深さ).ToString("0.####"))
+                        strO(7) = (dbl基準点_yP - dbl開先修正深さ).ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(3) = dbl基準点_yC.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x + dbl開先修正開先角).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x + dbl開先修正開先角).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr((dbl基準点_yC + dbl開先修正深さ).ToString("0.####"))
+                        strO(7) = (dbl基準点_yC + dbl開先修正深さ).ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
@@ -546,65 +546,65 @@ Partial Public Class frm表面図柄
                         Dim strO(12) As String
 
                         strO(0) = "_ARC" & vbCr & "C" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr((dbl基準点_yP - msng開先角の大きさ).ToString("0.####"))
+                        strO(3) = (dbl基準点_yP - msng開先角の大きさ).ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl開先修正開先角).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl開先修正開先角).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr((dbl基準点_yP - dbl開先修正深さ).ToString("0.####"))
+                        strO(7) = (dbl基準点_yP - dbl開先修正深さ).ToString("0.####")
                         strO(8) = vbCr
                         strO(9) = CStr(dbl列数基準点_x - dbl開先修正幅)
                         strO(10) = ","
-                        strO(11) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(11) = dbl基準点_yP.ToString("0.####")
                         strO(12) = vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_ARC" & vbCr & "C" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr((dbl基準点_yC + msng開先角の大きさ).ToString("0.####"))
+                        strO(3) = (dbl基準点_yC + msng開先角の大きさ).ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(7) = dbl基準点_yC.ToString("0.####")
                         strO(8) = vbCr
-                        strO(9) = CStr((dbl列数基準点_x - dbl開先修正開先角).ToString("0.####"))
+                        strO(9) = (dbl列数基準点_x - dbl開先修正開先角).ToString("0.####")
                         strO(10) = ","
-                        strO(11) = CStr((dbl基準点_yC + dbl開先修正深さ).ToString("0.####"))
+                        strO(11) = (dbl基準点_yC + dbl開先修正深さ).ToString("0.####")
                         strO(12) = vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_ARC" & vbCr & "C" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr((dbl基準点_yP - msng開先角の大きさ).ToString("0.####"))
+                        strO(3) = (dbl基準点_yP - msng開先角の大きさ).ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(7) = dbl基準点_yP.ToString("0.####")
                         strO(8) = vbCr
-                        strO(9) = CStr((dbl列数基準点_x + dbl開先修正開先角).ToString("0.####"))
+                        strO(9) = (dbl列数基準点_x + dbl開先修正開先角).ToString("0.####")
                         strO(10) = ","
-                        strO(11) = CStr((dbl基準点_yP - dbl開先修正深さ).ToString("0.####"))
+                        strO(11) = (dbl基準点_yP - dbl開先修正深さ).ToString("0.####")
                         strO(12) = vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_ARC" & vbCr & "C" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr((dbl基準点_yC + msng開先角の大きさ).ToString("0.####"))
+                        strO(3) = (dbl基準点_yC + msng開先角の大きさ).ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x + dbl開先修正開先角).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x + dbl開先修正開先角).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr((dbl基準点_yC + dbl開先修正深さ).ToString("0.####"))
+                        strO(7) = (dbl基準点_yC + dbl開先修正深さ).ToString("0.####")
                         strO(8) = vbCr
-                        strO(9) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(9) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(10) = ","
-                        strO(11) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(11) = dbl基準点_yC.ToString("0.####")
                         strO(12) = vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
@@ -618,25 +618,25 @@ Partial Public Class frm表面図柄
                     Dim strO(8) As String
 
                     strO(0) = "_LINE" & vbCr
-                    strO(1) = CStr((dbl列数基準点_x - dbl開先修正開先角).ToString("0.####"))
+                    strO(1) = (dbl列数基準点_x - dbl開先修正開先角).ToString("0.####")
                     strO(2) = ","
-                    strO(3) = CStr((dbl基準点_yP - dbl開先修正深さ).ToString("0.####"))
+                    strO(3) = (dbl基準点_yP - dbl開先修正深さ).ToString("0.####")
                     strO(4) = vbCr
-                    strO(5) = CStr((dbl列数基準点_x - dbl開先修正開先角).ToString("0.####"))
+                    strO(5) = (dbl列数基準点_x - dbl開先修正開先角).ToString("0.####")
                     strO(6) = ","
-                    strO(7) = CStr((dbl基準点_yC + dbl開先修正深さ).ToString("0.####"))
+                    strO(7) = (dbl基準点_yC + dbl開先修正深さ).ToString("0.####")
                     strO(8) = vbCr & vbCr
                     strReceive = Join(strO, Nothing)
                     MSG送信(lngAppID, strReceive)
 
                     strO(0) = "_LINE" & vbCr
-                    strO(1) = CStr((dbl列数基準点_x + dbl開先修正開先角).ToString("0.####"))
+                    strO(1) = (dbl列数基準点_x + dbl開先修正開先角).ToString("0.####")
                     strO(2) = ","
-                    strO(3) = CStr((dbl基準点_yP - dbl開先修正深さ).ToString("0.####"))
+                    strO(3) = (dbl基準点_yP - dbl開先修正深さ).ToString("0.####")
                     strO(4) = vbCr
-                    strO(5) = CStr((dbl列数基準点_x + dbl開先修正開先角).ToString("0.####"))
+                    strO(5) = (dbl列数基準点_x + dbl開先修正開先角).ToString("0.####")
                     strO(6) = ","
-                    strO(7) = CStr((dbl基準点_yC + dbl開先修正深さ).ToString("0.####"))
+                    strO(7) = (dbl基準点_yC + dbl開先修正深さ).ToString("0.####")
                     strO(8) = vbCr & vbCr
 
                     strReceive = Join(strO, Nothing)
@@ -650,13 +650,13 @@ Partial Public Class frm表面図柄
                     Dim strO(8) As String
 
                     strO(0) = "_LINE" & vbCr
-                    strO(1) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                    strO(1) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                     strO(2) = ","
-                    strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                    strO(3) = dbl基準点_yP.ToString("0.####")
                     strO(4) = vbCr
-                    strO(5) = CStr((dbl列数基準点_x - dbl開先修正幅).ToString("0.####"))
+                    strO(5) = (dbl列数基準点_x - dbl開先修正幅).ToString("0.####")
                     strO(6) = ","
-                    strO(7) = CStr(dbl基準点_yC.ToString("0.####"))
+                    strO(7) = dbl基準点_yC.ToString("0.####")
                     strO(8) = vbCr & vbCr
                     strReceive = Join(strO, Nothing)
                     MSG送信(lngAppID, strReceive)
@@ -671,13 +671,13 @@ Partial Public Class frm表面図柄
                         Dim strO(8) As String
 
                         strO(0) = "_LINE" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr(dbl基準点_yP.ToString("0.####"))
+                        strO(3) = dbl基準点_yP.ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x + dbl開先修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x + dbl開先修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr(dbl基準点_yC.ToString("0.####"))
+                        strO(7) = dbl基準点_yC.ToString("0.####")
                         strO(8) = vbCr & vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
@@ -696,49 +696,49 @@ Partial Public Class frm表面図柄
                                 Dim strO(8) As String
 
                                 strO(0) = "_LINE" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yP - msng深さ).ToString("0.####")
                                 strO(8) = vbCr & vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
 
                                 strO(0) = "_LINE" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                                 strO(2) = ","
                                 strO(3) = CStr(dbl基準点_yC + dbl底修正深さ)
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yC + msng深さ).ToString("0.####")
                                 strO(8) = vbCr & vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
 
                                 strO(0) = "_LINE" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yP - msng深さ).ToString("0.####")
                                 strO(8) = vbCr & vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
 
                                 strO(0) = "_LINE" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yC + msng深さ).ToString("0.####")
                                 strO(8) = vbCr & vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
@@ -748,65 +748,65 @@ Partial Public Class frm表面図柄
                                 Dim strO(12) As String
 
                                 strO(0) = "_ARC" & vbCr & "C" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yP - msng深さ + msng底角の大きさ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yP - msng深さ + msng底角の大きさ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(8) = vbCr
-                                strO(9) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                                strO(9) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                                 strO(10) = ","
-                                strO(11) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                                strO(11) = (dbl基準点_yP - msng深さ).ToString("0.####")
                                 strO(12) = vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
 
                                 strO(0) = "_ARC" & vbCr & "C" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yC + msng深さ - msng底角の大きさ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yC + msng深さ - msng底角の大きさ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yC + msng深さ).ToString("0.####")
                                 strO(8) = vbCr
-                                strO(9) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                                strO(9) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                                 strO(10) = ","
-                                strO(11) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                                strO(11) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                                 strO(12) = vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
 
                                 strO(0) = "_ARC" & vbCr & "C" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yP - msng深さ + msng底角の大きさ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yP - msng深さ + msng底角の大きさ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yP - msng深さ).ToString("0.####")
                                 strO(8) = vbCr
-                                strO(9) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(9) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(10) = ","
-                                strO(11) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(11) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(12) = vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
 
                                 strO(0) = "_ARC" & vbCr & "C" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yC + msng深さ - msng底角の大きさ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yC + msng深さ - msng底角の大きさ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                                 strO(8) = vbCr
-                                strO(9) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                                strO(9) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                                 strO(10) = ","
-                                strO(11) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                                strO(11) = (dbl基準点_yC + msng深さ).ToString("0.####")
                                 strO(12) = vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
@@ -820,13 +820,13 @@ Partial Public Class frm表面図柄
                             Dim strO(8) As String
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
@@ -834,13 +834,13 @@ Partial Public Class frm表面図柄
                             If blnCheck底幅 = True Then
 
                                 strO(0) = "_LINE" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                                 strO(8) = vbCr & vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
@@ -856,25 +856,25 @@ Partial Public Class frm表面図柄
                             Dim strO(8) As String
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yP - msng深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yP - msng深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yC + msng深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yC + msng深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
@@ -887,13 +887,13 @@ Partial Public Class frm表面図柄
                         Dim strReceive2 As String
 
                         strO2(0) = "_LINE" & vbCr
-                        strO2(1) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                        strO2(1) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                         strO2(2) = ","
-                        strO2(3) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                        strO2(3) = (dbl基準点_yP - msng深さ).ToString("0.####")
                         strO2(4) = vbCr
-                        strO2(5) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                        strO2(5) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                         strO2(6) = ","
-                        strO2(7) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                        strO2(7) = (dbl基準点_yC + msng深さ).ToString("0.####")
                         strO2(8) = vbCr & vbCr
                         strReceive2 = Join(strO2, Nothing)
                         MSG送信(lngAppID, strReceive2)
@@ -904,13 +904,13 @@ Partial Public Class frm表面図柄
                             Dim strO(8) As String
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yP - msng深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x + dbl底rcorr).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x + dbl底rcorr).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yC + msng深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
@@ -924,25 +924,25 @@ Partial Public Class frm表面図柄
                                 Dim strO(8) As String
 
                                 strO(0) = "_LINE" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(8) = vbCr & vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
 
                                 strO(0) = "_LINE" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                                strO(3) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                                 strO(8) = vbCr & vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
@@ -952,33 +952,33 @@ Partial Public Class frm表面図柄
                                 Dim strO(12) As String
 
                                 strO(0) = "_ARC" & vbCr & "C" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yP - dbl底_r).ToString("0.####"))
+                                strO(3) = (dbl基準点_yP - dbl底_r).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(8) = vbCr
-                                strO(9) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(9) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(10) = ","
-                                strO(11) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                                strO(11) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                                 strO(12) = vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
 
                                 strO(0) = "_ARC" & vbCr & "C" & vbCr
-                                strO(1) = CStr((dbl列数基準点_x - dbl底rcorr).ToString("0.####"))
+                                strO(1) = (dbl列数基準点_x - dbl底rcorr).ToString("0.####")
                                 strO(2) = ","
-                                strO(3) = CStr((dbl基準点_yC + dbl底_r).ToString("0.####"))
+                                strO(3) = (dbl基準点_yC + dbl底_r).ToString("0.####")
                                 strO(4) = vbCr
-                                strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                                strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                                 strO(6) = ","
-                                strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                                strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                                 strO(8) = vbCr
-                                strO(9) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                                strO(9) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                                 strO(10) = ","
-                                strO(11) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                                strO(11) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                                 strO(12) = vbCr
                                 strReceive = Join(strO, Nothing)
                                 MSG送信(lngAppID, strReceive)
@@ -992,13 +992,13 @@ Partial Public Class frm表面図柄
                             Dim strO(8) As String
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr(dbl列数基準点_x.ToString("0.####"))
+                            strO(1) = dbl列数基準点_x.ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yP - msng深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yP - msng深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr(dbl列数基準点_x.ToString("0.####"))
+                            strO(5) = dbl列数基準点_x.ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yC + msng深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yC + msng深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
@@ -1008,25 +1008,25 @@ Partial Public Class frm表面図柄
                             Dim strO(8) As String
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
@@ -1040,33 +1040,33 @@ Partial Public Class frm表面図柄
                         Dim strO(12) As String
 
                         strO(0) = "_ARC" & vbCr & "C" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr((dbl基準点_yP - dbl底_r).ToString("0.####"))
+                        strO(3) = (dbl基準点_yP - dbl底_r).ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                        strO(7) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                         strO(8) = vbCr
-                        strO(9) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                        strO(9) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                         strO(10) = ","
-                        strO(11) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                        strO(11) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                         strO(12) = vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
 
                         strO(0) = "_ARC" & vbCr & "C" & vbCr
-                        strO(1) = CStr((dbl列数基準点_x).ToString("0.####"))
+                        strO(1) = (dbl列数基準点_x).ToString("0.####")
                         strO(2) = ","
-                        strO(3) = CStr((dbl基準点_yC + dbl底_r).ToString("0.####"))
+                        strO(3) = (dbl基準点_yC + dbl底_r).ToString("0.####")
                         strO(4) = vbCr
-                        strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                        strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                         strO(6) = ","
-                        strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                        strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                         strO(8) = vbCr
-                        strO(9) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                        strO(9) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                         strO(10) = ","
-                        strO(11) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                        strO(11) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                         strO(12) = vbCr
                         strReceive = Join(strO, Nothing)
                         MSG送信(lngAppID, strReceive)
@@ -1086,49 +1086,49 @@ Partial Public Class frm表面図柄
                             Dim strO(8) As String
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x - dbl開先修正開先角).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x - dbl開先修正開先角).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yP - dbl開先修正深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yP - dbl開先修正深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x - dbl開先修正開先角).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x - dbl開先修正開先角).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yC + dbl開先修正深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yC + dbl開先修正深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x - dbl底幅修正幅).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x - dbl底幅修正幅).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x + dbl開先修正開先角).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x + dbl開先修正開先角).ToString("0.####")
                             strO(2) = ","
-                            strO(3) = CStr((dbl基準点_yP - dbl開先修正深さ).ToString("0.####"))
+                            strO(3) = (dbl基準点_yP - dbl開先修正深さ).ToString("0.####")
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yP - dbl底修正深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yP - dbl底修正深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)
 
                             strO(0) = "_LINE" & vbCr
-                            strO(1) = CStr((dbl列数基準点_x + dbl開先修正開先角).ToString("0.####"))
+                            strO(1) = (dbl列数基準点_x + dbl開先修正開先角).ToString("0.####")
                             strO(2) = ","
                             strO(3) = CStr(dbl基準点_yC + dbl開先修正深さ)
                             strO(4) = vbCr
-                            strO(5) = CStr((dbl列数基準点_x + dbl底幅修正幅).ToString("0.####"))
+                            strO(5) = (dbl列数基準点_x + dbl底幅修正幅).ToString("0.####")
                             strO(6) = ","
-                            strO(7) = CStr((dbl基準点_yC + dbl底修正深さ).ToString("0.####"))
+                            strO(7) = (dbl基準点_yC + dbl底修正深さ).ToString("0.####")
                             strO(8) = vbCr & vbCr
                             strReceive = Join(strO, Nothing)
                             MSG送信(lngAppID, strReceive)

@@ -195,7 +195,7 @@ Partial Public Class frm軸
     '
     '初期設定処理
     Private Sub frmLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim byto As ButtonState
+        Dim byto As Integer
         Dim hlp As New HelpProvider
         'ヘルプファイル関連の設定
         hlp.HelpNamespace = Application.StartupPath & "\kurara.chm"
@@ -205,7 +205,7 @@ Partial Public Class frm軸
         '
         '一括寸法の追加
         cbo一括寸法.Items.Add("指定無し")
-        For byto = 0 To CType(gbyt一括寸法数 - 1, ButtonState)
+        For byto = 0 To gbyt一括寸法数 - 1
             cbo一括寸法.Items.Add(gstu一括寸法(byto).str名称)
         Next
         '
@@ -249,7 +249,7 @@ Partial Public Class frm軸
         End With
         '
         '材質コンボボックスへの追加
-        For byto = 0 To CType(gbyt材質数 - 1, ButtonState)
+        For byto = 0 To gbyt材質数 - 1
             '追加
             cbo材質.Items.Add(gstr材質名(byto) & "(" & gsng比重(byto) & ")")
         Next

@@ -60,13 +60,13 @@ Public Class frm軸Dカット
     End Sub
 
     Private Sub frmLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim AaHelpKurara As New System.Windows.Forms.HelpProvider()
+        Dim hlp As New System.Windows.Forms.HelpProvider()
         Dim colAbc As New C1.Win.C1TrueDBGrid.C1DataColumn()
 
         ' ヘルプファイル kurara.chm を関連付ける
-        AaHelpKurara.HelpNamespace = Application.StartupPath & "\kurara.chm"
-        AaHelpKurara.SetHelpNavigator(Me, HelpNavigator.TopicId)
-        AaHelpKurara.SetHelpKeyword(Me, "200020")
+        hlp.HelpNamespace = Application.StartupPath & "\kurara.chm"
+        hlp.SetHelpNavigator(Me, HelpNavigator.TopicId)
+        hlp.SetHelpKeyword(Me, "200020")
 
         Connection.ConnectionString = gstr接続文字列
 
@@ -84,7 +84,7 @@ Public Class frm軸Dカット
         Dim fig As OleDb.OleDbDataAdapter
         Dim setPublic As New DataSet
         Dim drv As DataRowView
-        Dim vieAbc As New DataView
+        Dim vie軸径 As New DataView
 
         setクララ.Clear()
 
@@ -143,17 +143,17 @@ Public Class frm軸Dカット
             ' データセットに読み込み
             fig.Fill(setPublic, "TM_軸径")
             ' D-VIEWに表を結び付け
-            vieAbc.Table = setPublic.Tables("TM_軸径")
+            vie軸径.Table = setPublic.Tables("TM_軸径")
             ' ソートをかける
-            vieAbc.Sort = "番号"
+            vie軸径.Sort = "番号"
 
-            If vieAbc.Count > 0 Then
-                ' vieAbc is sorted by 番号, so this is the tip-side diameter of the lowest-numbered
+            If vie軸径.Count > 0 Then
+                ' vie軸径 is sorted by 番号, so this is the tip-side diameter of the lowest-numbered
                 ' shaft step. It keeps its earlier value when the figure has no shaft steps.
-                msng最初の先端側径 = vieAbc.Item(0)("先端側径")
+                msng最初の先端側径 = vie軸径.Item(0)("先端側径")
 
-                For lngCnt = 0 To vieAbc.Count - 1
-                    drv = vieAbc.Item(lngCnt)
+                For lngCnt = 0 To vie軸径.Count - 1
+                    drv = vie軸径.Item(lngCnt)
                     ' The display text shows a shaft step. For example, 番号 1, 先端側径 20, 根元側径 25, 長さ
                     ' 30 shows as "1 φ20-φ25×30".
                     .Add(New C1.Win.C1TrueDBGrid.ValueItem(drv("番号"), drv("番号") & " φ" & drv("先端側径") & "-φ" & drv("根元側径") & "×" & drv("長さ")))
@@ -275,7 +275,7 @@ Public Class frm軸Dカット
     End Sub
 
     Private Sub btnコピー_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnコピー.Click
-        Dim rowRecoder As DataRowView
+        Dim rowRecord As DataRowView
         Dim lngCnt As Integer
         Dim int番号 As Integer
         Dim lngNo As Long
@@ -320,18 +320,18 @@ Public Class frm軸Dカット
         dat軸Dカット.Fill(setデータ, "TM_軸Dカット")
         viwデータ.Table = setデータ.Tables("TM_軸Dカット")
 
-        rowRecoder = viwデータ.AddNew()
+        rowRecord = viwデータ.AddNew()
 
         ' 既存のデータをD-VIEW末尾に書き写す
         For lngCnt = 0 To viwデータ.Table.Columns.Count - 1
             ' Every column is copied, including 図形番号, and then the serial number and cut number
             ' are overwritten for the new row.
-            rowRecoder.Item(lngCnt) = viwデータ(0).Item(lngCnt)
+            rowRecord.Item(lngCnt) = viwデータ(0).Item(lngCnt)
         Next
 
-        rowRecoder.Item("通し番号") = intBan
-        rowRecoder.Item("番号") = int番号
-        rowRecoder.EndEdit()
+        rowRecord.Item("通し番号") = intBan
+        rowRecord.Item("番号") = int番号
+        rowRecord.EndEdit()
 
         ' DataSetの更新を DataBaseに反映
         cmdビルダー.DataAdapter = dat軸Dカット

@@ -139,9 +139,9 @@ Public Class frmスパイラルフィン
         ' dblフィン幅 is the circumference used for the lead–angle relation: through the bar centres
         ' for 丸棒巻, at 外径 for 削り出し. Example: 外径 50 gives 157.08.
         If (rdoフィン種別_1.Checked = True) Then
-            dblフィン幅 = (2 * 3.141593 * ((msng内筒径 + msng丸棒径) / 2))
+            dblフィン幅 = (2 * gconPi * ((msng内筒径 + msng丸棒径) / 2))
         Else
-            dblフィン幅 = (2 * 3.141593 * (msng外径 / 2))
+            dblフィン幅 = (2 * gconPi * (msng外径 / 2))
         End If
 
         If (rdoフィン傾き_1.Checked = True) Then
@@ -151,7 +151,7 @@ Public Class frmスパイラルフィン
         Else
             ' Lead is circumference / tan(angle), so 157.08 at 45° gives 157.08. Input keeps the
             ' angle within 0.001..89.999, so the tangent stays finite and non-zero.
-            msngリード = CType(dblフィン幅 / System.Math.Tan(msng角度 * (3.141593 / 180)), Single)
+            msngリード = CType(dblフィン幅 / System.Math.Tan(msng角度 * (gconPi / 180)), Single)
             txtリード.Text = msngリード.ToString("0.####")
             lblリード_h.Text = msngリード.ToString("0.####")
         End If
@@ -1237,7 +1237,7 @@ Public Class frmスパイラルフィン
             ' 底幅・角度 keeps the true helix angle. The tangent is circumference over lead, so the
             ' straight flank spans 外径/tan = lead/π axially. Example: 外径 50 and lead 100 give
             ' tangent 1.5708 and 一条長さ 31.83.
-            dblタンジェント = sngフィン外径 * 3.141593 / msngリード
+            dblタンジェント = sngフィン外径 * gconPi / msngリード
             sng一条長さ = sngフィン外径 / dblタンジェント
         Else
             ' 位置関係 keeps the flank ends in place, so the flank crosses the full diameter in half a
@@ -1339,7 +1339,7 @@ Public Class frmスパイラルフィン
 
             ' The holes round the bore must fit within its circumference. Example: 内筒径 20 gives
             ' 62.83, so 8 holes of 8 (64 in all) are refused.
-            If ((msng穴径 * mbyt穴条数) >= (msng内筒径 * 3.141593)) Then
+            If ((msng穴径 * mbyt穴条数) >= (msng内筒径 * gconPi)) Then
 
                 Result = MsgBox("円周上の穴同士が当たっています", MsgBoxStyle.Information, "スパイラルフィン")
                 Me.Enabled = True
@@ -1461,7 +1461,7 @@ Public Class frmスパイラルフィン
         Else
             ' Example: 外径半径 25 at 30° gives 開始高さ 12.5. With int向き 1 and tangent 1, 開始ずれ is then
             ' 12.5, the axial run along the flank from the outer radius down to that height.
-            sng開始高さ = sng外径半径 * Math.Sin(sng角度 * (3.141593 / 180))
+            sng開始高さ = sng外径半径 * Math.Sin(sng角度 * (gconPi / 180))
         End If
         sng開始ずれ = Math.Abs((sng外径半径 - int向き * sng開始高さ) / dblタンジェント)
 
@@ -2240,8 +2240,8 @@ Public Class frmスパイラルフィン
                             ' 穴cos and 穴sin place the hole centre on the bore circle in the end
                             ' view. Because 0, 90, 180 and 270 are handled above, cosine and sine
                             ' are non-zero and both slopes here are finite.
-                            sng穴cos = sng内筒半径 * Math.Cos(sng角度 * (3.141593 / 180))
-                            sng穴sin = sng内筒半径 * Math.Sin(sng角度 * (3.141593 / 180))
+                            sng穴cos = sng内筒半径 * Math.Cos(sng角度 * (gconPi / 180))
+                            sng穴sin = sng内筒半径 * Math.Sin(sng角度 * (gconPi / 180))
                             sng楕円Y = sng中心Y + sng穴sin
                             dblタンジェント = sng穴sin / sng穴cos
                             dbl傾き = -1 / dblタンジェント
@@ -2462,7 +2462,7 @@ Public Class frmスパイラルフィン
                             sng角度 += 360
                         End If
                         If ((sng角度 > 0) And (sng角度 < 90)) Or ((sng角度 > 270) And (sng角度 < 360)) Then
-                            sng楕円Y = sng中心Y + sng内筒半径 * Math.Sin(sng角度 * (3.141593 / 180))
+                            sng楕円Y = sng中心Y + sng内筒半径 * Math.Sin(sng角度 * (gconPi / 180))
                             bas出力.基準線出力(hCAD, 0, sng始点X, sng楕円Y, sng終点X, sng楕円Y, 0, 0)
                         End If
                     Next
