@@ -108,10 +108,10 @@ Module basCAD処理
         Dim bln As Boolean
         Dim s As New SendMessageCDS
 
-        ' The text goes through SendMessageCDS, then message 0 (WM_NULL) is posted to the same
+        ' The text goes through SendMessageCDS, then WM_NULL is posted to the same
         ' window. Neither result is checked, so sending to a closed window is not reported.
         s.SendMessage(hWnd, str送信文字)
-        bln = CBool(PostMessage(hWnd, 0, 0, 0))
+        bln = CBool(PostMessage(hWnd, WM_NULL, 0, 0))
     End Sub
 
     '**********************************************************************************
@@ -184,7 +184,7 @@ Module basCAD処理
         'AutoCadがコマンド受付可能な状態になるまで待つ
         '指定待ち
         strGet = ""
-        byte指定待ち = 11
+        byte指定待ち = gcon指定待ち_処理待ちコマンド
         blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
         If blnRet = False Then
             If blnTimeUp = True Then
@@ -210,7 +210,7 @@ Module basCAD処理
             strData = "_FILEDIA" & vbCr & _
             "0" & vbCr
             Call MSG送信(hWnd, strData)
-            byte指定待ち = 11
+            byte指定待ち = gcon指定待ち_処理待ちコマンド
             blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
             If blnRet = False Then
                 If blnTimeUp = True Then
@@ -240,7 +240,7 @@ Module basCAD処理
             strData = "_ISAVEBAK" & vbCr & _
             "0" & vbCr
             Call MSG送信(hWnd, strData)
-            byte指定待ち = 11
+            byte指定待ち = gcon指定待ち_処理待ちコマンド
             blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
             If blnRet = False Then
                 If blnTimeUp = True Then
@@ -265,7 +265,7 @@ Module basCAD処理
             strData = "_PROXYNOTICE" & vbCr & _
             "0" & vbCr
             Call MSG送信(hWnd, strData)
-            byte指定待ち = 11
+            byte指定待ち = gcon指定待ち_処理待ちコマンド
             blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
             If blnRet = False Then
                 If blnTimeUp = True Then
@@ -302,7 +302,7 @@ Module basCAD処理
 
 
         'フォーマット選択処理
-        byte指定待ち = 7
+        byte指定待ち = gcon指定待ち_確認_DXF出力
         ' Code 7 waits for the decimal-places prompt of DXFOUT. A timeout here is reported as a
         ' version that cannot be chosen.
         blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
@@ -437,7 +437,7 @@ Module basCAD処理
         'AutoCadがコマンド受付可能な状態になるまで待つ
         '指定待ち
         strGet = ""
-        byte指定待ち = 11
+        byte指定待ち = gcon指定待ち_処理待ちコマンド
         blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
         If blnRet = False Then
             If blnTimeUp = True Then
@@ -460,7 +460,7 @@ Module basCAD処理
             strData = "_FILEDIA" & vbCr & _
             "0" & vbCr
             Call MSG送信(hWnd, strData)
-            byte指定待ち = 11
+            byte指定待ち = gcon指定待ち_処理待ちコマンド
             blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
             If blnRet = False Then
                 If blnTimeUp = True Then
@@ -486,7 +486,7 @@ Module basCAD処理
             strData = "_ISAVEBAK" & vbCr & _
             "0" & vbCr
             Call MSG送信(hWnd, strData)
-            byte指定待ち = 11
+            byte指定待ち = gcon指定待ち_処理待ちコマンド
             blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
             If blnRet = False Then
                 If blnTimeUp = True Then
@@ -512,7 +512,7 @@ Module basCAD処理
             strData = "_PROXYNOTICE" & vbCr & _
             "0" & vbCr
             Call MSG送信(hWnd, strData)
-            byte指定待ち = 11
+            byte指定待ち = gcon指定待ち_処理待ちコマンド
             blnRet = 指定待ち(byte指定待ち, strGet, blnTimeUp)
             If blnRet = False Then
                 If blnTimeUp = True Then
@@ -606,7 +606,7 @@ Module basCAD処理
 
         Call MSG送信(hWnd, strコマンド)
 
-        byte指定待ち = 5
+        byte指定待ち = gcon指定待ち_確認_コマンド
         blnRet = 指定待ち(byte指定待ち, strコマンド, blnTimeUp)
         If blnRet = False Then
             If blnTimeUp = True Then
@@ -1001,16 +1001,16 @@ Module basCAD処理
     '*　AutoCadLtの表示
     '**********************************************************************************
     Sub AutoCadLt表示(ByVal hWnd As Integer)
-        Dim lngRet As Boolean
+        Dim blnRet As Boolean
 
-        lngRet = IsIcon(hWnd)
-        If lngRet Then
-            lngRet = ShowW(hWnd, 9)
+        blnRet = IsIcon(hWnd)
+        If blnRet Then
+            blnRet = ShowW(hWnd, SW_RESTORE)
         End If
 
-        ' Insert-after 0 (HWND_TOP) with flags 3 (SWP_NOSIZE | SWP_NOMOVE) only brings the window
-        ' to the front; a minimized window is restored first.
-        lngRet = CBool(SetWindowPos(hWnd, 0, 0, 0, 0, 0, 3))
+        ' HWND_TOP with SWP_NOSIZE Or SWP_NOMOVE only brings the window to the front; a minimized
+        ' window is restored first.
+        blnRet = CBool(SetWindowPos(hWnd, HWND_TOP, 0, 0, 0, 0, SWP_NOSIZE Or SWP_NOMOVE))
 
     End Sub
 
@@ -1019,14 +1019,14 @@ Module basCAD処理
     '**********************************************************************************
     Sub CadTool表示(ByVal hWnd As Integer)
         'CadToolの表示
-        Dim lngRet As Boolean
+        Dim blnRet As Boolean
 
-        lngRet = IsIcon(hWnd)
-        If lngRet Then
-            lngRet = ShowW(hWnd, 9)
+        blnRet = IsIcon(hWnd)
+        If blnRet Then
+            blnRet = ShowW(hWnd, SW_RESTORE)
         End If
 
-        lngRet = CBool(SetWindowPos(hWnd, 0, 0, 0, 0, 0, 3))
+        blnRet = CBool(SetWindowPos(hWnd, HWND_TOP, 0, 0, 0, 0, SWP_NOSIZE Or SWP_NOMOVE))
     End Sub
     '**********************************************************************************
     '*　特定のウィンドウのハンドルを獲得するために列挙するコールバック関数
@@ -1182,11 +1182,11 @@ Module basCAD処理
         If Left(str, 9) = "Headlands" Then
 
             '"Headlands"という子ウィンドウのテキストを取得する
-            lngLength = SendMessage(hWnd, &HE, 0, 0)
+            lngLength = SendMessage(hWnd, WM_GETTEXTLENGTH, 0, 0)
             str = Space(lngLength)
-            ' &HE and &HD are WM_GETTEXTLENGTH and WM_GETTEXT. The child's content, not its title,
-            ' becomes the prompt text. Enumeration stops at the first "Headlands" child.
-            l = SendMessageString(hWnd, &HD, lngLength + 1, str)
+            ' The child's content, not its title, becomes the prompt text. Enumeration stops at the
+            ' first "Headlands" child.
+            l = SendMessageString(hWnd, WM_GETTEXT, lngLength + 1, str)
             mstrCommand = str
             mblnCommand = True
             EnumChildComProc = False
@@ -1215,9 +1215,9 @@ Module basCAD処理
         If Left(str, 8) = "MountTam" Then
 
             '"MountTam"という子ウィンドウのテキストを取得する
-            lngLength = SendMessage(hWnd, &HE, 0, 0)
+            lngLength = SendMessage(hWnd, WM_GETTEXTLENGTH, 0, 0)
             str = Space(lngLength)
-            l = SendMessageString(hWnd, &HD, lngLength + 1, str)
+            l = SendMessageString(hWnd, WM_GETTEXT, lngLength + 1, str)
             mstrHistory = str
             mblnHistory = True
             EnumChildTexProc = False
@@ -1518,7 +1518,7 @@ Module basCAD処理
         ' the global pair for byt点番号.
         Dim bytret As Byte
         Dim strコマンド As String
-        Dim bln二文字目 As Boolean
+        Dim bln座標取得 As Boolean
         Dim blnRet As Boolean
         Dim blnTimeUp As Boolean
         Dim byte指定待ち As Byte
@@ -1535,13 +1535,13 @@ Module basCAD処理
         ' bytCADバージョン 0 asks the CAD, 1 forces pre-2007, and any other value forces 2007 or later.
         ' The result is kept in gbln2007以降.
         Select Case gstuオプション.bytCADバージョン
-            Case 0
+            Case gconCADバージョン確認_自動判定
                 blnRet = CADバージョン確認(hWnd, b2007以降)
                 If blnRet = False Then
                     Exit Sub
                 End If
                 gbln2007以降 = b2007以降
-            Case 1
+            Case gconCADバージョン確認_2007未満
                 gbln2007以降 = False
             Case Else
                 gbln2007以降 = True
@@ -1550,7 +1550,7 @@ Module basCAD処理
         'ID取得コマンドを発行
         strコマンド = "ID" & vbCr
         Call MSG送信(hWnd, strコマンド)
-        byte指定待ち = 0
+        byte指定待ち = gcon指定待ち_座標
         blnRet = 指定待ち(byte指定待ち, strコマンド, blnTimeUp)
         If blnRet = False Then
             If blnTimeUp = True Then
@@ -1562,19 +1562,19 @@ Module basCAD処理
             End If
         End If
 
-        ' Values outside 1 to 4 store nothing and leave bln二文字目 False, so the tool window is not
+        ' Values outside 1 to 4 store nothing and leave bln座標取得 False, so the tool window is not
         ' brought back.
         Select Case byt点番号
             Case 1
-                bln二文字目 = 座標取得(strコマンド, gsng基準点1X, gsng基準点1Y)
+                bln座標取得 = 座標取得(strコマンド, gsng基準点1X, gsng基準点1Y)
             Case 2
-                bln二文字目 = 座標取得(strコマンド, gsng基準点2X, gsng基準点2Y)
+                bln座標取得 = 座標取得(strコマンド, gsng基準点2X, gsng基準点2Y)
             Case 3
-                bln二文字目 = 座標取得(strコマンド, gsng基準点3X, gsng基準点3Y)
+                bln座標取得 = 座標取得(strコマンド, gsng基準点3X, gsng基準点3Y)
             Case 4
-                bln二文字目 = 座標取得(strコマンド, gsng基準点4X, gsng基準点4Y)
+                bln座標取得 = 座標取得(strコマンド, gsng基準点4X, gsng基準点4Y)
         End Select
-        If bln二文字目 = True Then
+        If bln座標取得 = True Then
             CadTool表示(obj.Handle.ToInt32)
         End If
         Call CADバージョン記録()
@@ -1603,9 +1603,9 @@ Module basCAD処理
 
         '指定方法によって選択オブジェクトを設定
         Select Case byt種類
-            Case 0
+            Case gconオブジェクト指定_半径
                 str指定方法 = "_DIMRADIUS" & vbCr
-            Case 1
+            Case gconオブジェクト指定_直径
                 str指定方法 = "_DIMDIAMETER" & vbCr
             Case Else
                 str指定方法 = "_DIMANGULAR" & vbCr
@@ -1613,17 +1613,17 @@ Module basCAD処理
 
         Call MSG送信(hWnd, str指定方法)
         '寸法線の位置を指定するコマンドラインが出るまでまつ
-        If byt種類 = 2 Then
-            byte指定待ち = 2
+        If byt種類 = gconオブジェクト指定_角度 Then
+            byte指定待ち = gcon指定待ち_角度
             blnRet = 指定待ち(byte指定待ち, str指定方法, blnTimeUp)
         Else
-            byte指定待ち = 1
+            byte指定待ち = gcon指定待ち_径
             blnRet = 指定待ち(byte指定待ち, str指定方法, blnTimeUp)
         End If
 
         If blnRet = False Then
             If blnTimeUp = True Then
-                If byt種類 = 2 Then
+                If byt種類 = gconオブジェクト指定_角度 Then
                     bytret = MsgBox("円弧、円、線分を取得できません", MsgBoxStyle.Information, "基準点指定")
                 Else
                     bytret = MsgBox("円弧または円を取得できません", MsgBoxStyle.Information, "基準点指定")
@@ -1649,23 +1649,23 @@ Module basCAD処理
 
         ' Maps 0 to wait code 3, 1 to 4, 2 and 3 to 5, and 4 to 6. Other values leave wait code 0.
         Select Case byt反応確認
-            Case 2, 3
-                byte指定待ち = 5
-            Case 0
-                byte指定待ち = 3
-            Case 1
-                byte指定待ち = 4
-            Case 4
-                byte指定待ち = 6
+            Case gcon反応確認_面取り終了, gcon反応確認_スタイル終了
+                byte指定待ち = gcon指定待ち_確認_コマンド
+            Case gcon反応確認_2本目線
+                byte指定待ち = gcon指定待ち_確認_2本目線
+            Case gcon反応確認_2つ目オブジェクト
+                byte指定待ち = gcon指定待ち_確認_2つ目オブジェクト
+            Case gcon反応確認_縦書き
+                byte指定待ち = gcon指定待ち_確認_縦書き
         End Select
         strコマンド = ""
         blnRet = 指定待ち(byte指定待ち, strコマンド, blnTimeUp)
         If blnRet = False Then
             If blnTimeUp = True Then
                 Select Case byt反応確認
-                    Case 0, 1
+                    Case gcon反応確認_2本目線, gcon反応確認_2つ目オブジェクト
                         bytret = MsgBox("１点目の線分を取得できません", MsgBoxStyle.Information, "基準点指定")
-                    Case 2
+                    Case gcon反応確認_面取り終了
                         bytret = MsgBox("２点目の線分を取得できません", MsgBoxStyle.Information, "基準点指定")
                 End Select
             End If
@@ -1740,29 +1740,29 @@ Module basCAD処理
     '**********************************************************************************
     Function 変数取得(ByRef str文字列 As String, ByRef str変数 As String) As Boolean
         '文字数ベースで位置を求める
-        Dim intServer As Integer
-        Dim intIndex As Integer
+        Dim int左位置 As Integer
+        Dim int右位置 As Integer
 
-        '"<"がある場所をintServerに返す
+        '"<"がある場所をint左位置に返す
 
-        intServer = str文字列.LastIndexOf("<")
+        int左位置 = str文字列.LastIndexOf("<")
 
-        If intServer = -1 Then
+        If int左位置 = -1 Then
             変数取得 = False
             Exit Function
         End If
 
-        '">"がある場所をintIndexに返す
-        intIndex = str文字列.LastIndexOf(">")
+        '">"がある場所をint右位置に返す
+        int右位置 = str文字列.LastIndexOf(">")
 
-        If intIndex = -1 Then
+        If int右位置 = -1 Then
             変数取得 = False
             Exit Function
         End If
 
         ' Uses the last "<" and the last ">", so "…<1>: 0" gives "1". If the last ">" comes before
         ' the last "<", the length is negative and Substring raises an exception.
-        str変数 = str文字列.Substring(intServer + 1, intIndex - (intServer + 1))
+        str変数 = str文字列.Substring(int左位置 + 1, int右位置 - (int左位置 + 1))
 
         変数取得 = True
     End Function

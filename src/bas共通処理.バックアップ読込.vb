@@ -36,7 +36,7 @@ Partial Module bas共通処理
         Dim bytマイナー番号 As Byte
         Dim bytリビジョン番号 As Byte
 
-        Dim blnバージョンチェックOK As Boolean
+        Dim bln新しいバージョン As Boolean
 
         Try
             ado接続.ConnectionString = bas共通変数.gstr接続文字列.Replace(strクラリスデータパス, strパス名)
@@ -54,19 +54,19 @@ Partial Module bas共通処理
         End Try
 
 
-        blnバージョンチェックOK = False
+        bln新しいバージョン = False
 
         ' Fields are compared major, then minor, then revision, so data 1.3.0 against software
         ' 1.2.9 is rejected. The flag is True when the data is newer.
         If bytメジャー番号 > My.Application.Info.Version.Major Then
-            blnバージョンチェックOK = True
+            bln新しいバージョン = True
         ElseIf bytメジャー番号 = My.Application.Info.Version.Major And bytマイナー番号 > My.Application.Info.Version.Minor Then
-            blnバージョンチェックOK = True
+            bln新しいバージョン = True
         ElseIf bytメジャー番号 = My.Application.Info.Version.Major And bytマイナー番号 = My.Application.Info.Version.Minor And bytリビジョン番号 > My.Application.Info.Version.Revision Then
-            blnバージョンチェックOK = True
+            bln新しいバージョン = True
         End If
 
-        If blnバージョンチェックOK = True Then
+        If bln新しいバージョン = True Then
             Result = MsgBox("ソフトのバージョンより新しいデータファイルは読込出来ません", MsgBoxStyle.Information, "バックアップ読込")
             Exit Sub
         End If

@@ -59,9 +59,9 @@ Partial Module bas出力
         ' Holes are drawn either as figure lines (0) or as inner drawing lines (2), which select
         ' layer handling in ネジ線出力.
         If bln図面内部線 = False Then
-            byt線種類 = 0
+            byt線種類 = gcon線種類_図形線
         Else
-            byt線種類 = 2
+            byt線種類 = gcon線種類_図面内部線
         End If
 
         blnバック_上 = False
@@ -217,7 +217,7 @@ Partial Module bas出力
                                 ' Cone length is the radius difference divided by tan 60. With
                                 ' sng数値1 = 10 and size 3 (4.25), the length is (10 - 4.25) * 0.5 /
                                 ' 1.732 ≈ 1.66.
-                                sng開始X = CSng(sng基準X + Muki * (sng開始径 - sng終了径) * 0.5 / Math.Tan(3.141593 / 180 * 60))
+                                sng開始X = CSng(sng基準X + Muki * (sng開始径 - sng終了径) * 0.5 / Math.Tan(gconPi / 180 * 60))
                                 Call ネジ線出力(LthWnd, sng基準X, sng座標Y, sng座標X, sng開始径, sng開始X, sng終了径, bln縦線, bln短縮表示, sng短縮距離, sng短縮線幅, sng中心X, byt線種類)
                                 sng開始径 = sng終了径
                                 sng座標X = sng開始X
@@ -243,7 +243,7 @@ Partial Module bas出力
                     If bln基準線使用 And stuネジ穴出力.sngPCD > 0 Then
                         sng座標X = sng基準X - Muki * sng余分長さ
                         sng開始X = sng開始X + Muki * sng余分長さ
-                        Call ネジ線出力(LthWnd, sng基準X, sng座標Y, sng座標X, 0, sng開始X, 0, False, bln短縮表示, sng短縮距離, sng短縮線幅, sng中心X, 1)
+                        Call ネジ線出力(LthWnd, sng基準X, sng座標Y, sng座標X, 0, sng開始X, 0, False, bln短縮表示, sng短縮距離, sng短縮線幅, sng中心X, gcon線種類_基準線)
                     End If
             End Select
             Byt_Cnt = CByte(Byt_Cnt + 1)
@@ -442,7 +442,7 @@ Partial Module bas出力
 
         If bln短縮反映 Then
             '基準線の場合はレイヤーと線種尺度を切り替える
-            If byt線種類 = 1 Then '基準線
+            If byt線種類 = gcon線種類_基準線 Then '基準線
                 If gstuオプション.bln基準線レイヤー使用 Then
                     ' Each ControlChars.Cr acts as Enter in the CAD command line. N creates the
                     ' layer if needed, then S makes it current, and the final Enter closes -LAYER.
@@ -461,7 +461,7 @@ Partial Module bas出力
                               sng出力Y.ToString("0.####") & ControlChars.Cr & ControlChars.Cr
                 Call MSG送信(LthWnd, strコマンド)
             Else
-                If byt線種類 = 2 And gstuオプション.bln図面内部線レイヤー使用 Then
+                If byt線種類 = gcon線種類_図面内部線 And gstuオプション.bln図面内部線レイヤー使用 Then
                     strコマンド = "-LAYER" & ControlChars.Cr & "S" & ControlChars.Cr & gstuオプション.str図面内部線レイヤー名 & ControlChars.Cr & ControlChars.Cr
                     Call MSG送信(LthWnd, strコマンド)
                     strコマンド = "CELTSCALE" & ControlChars.Cr & gstuオプション.sng図面内部線線種尺度.ToString("0.####") & ControlChars.Cr
@@ -484,7 +484,7 @@ Partial Module bas出力
 
             If bln反対反映 Then
                 '反対側の線を描く
-                If byt線種類 = 1 Then
+                If byt線種類 = gcon線種類_基準線 Then
                     strコマンド = "_LINE" & ControlChars.Cr & _
                              sng反対始点X.ToString("0.####") & "," & _
                              sng出力Y.ToString("0.####") & ControlChars.Cr & _
@@ -524,7 +524,7 @@ Partial Module bas出力
             ' After centre or inner lines, switch back to the figure layer and scale, but only
             ' when that option is on. Type 0 lines never switch layers, so they land on whatever
             ' layer is current.
-            If byt線種類 = 1 Or byt線種類 = 2 Then
+            If byt線種類 = gcon線種類_基準線 Or byt線種類 = gcon線種類_図面内部線 Then
                 If gstuオプション.bln図形線レイヤー使用 Then
                     strコマンド = "-LAYER" & ControlChars.Cr & "S" & ControlChars.Cr & gstuオプション.str図形線レイヤー名 & ControlChars.Cr & ControlChars.Cr
                     Call MSG送信(LthWnd, strコマンド)

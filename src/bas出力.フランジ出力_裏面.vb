@@ -59,7 +59,7 @@ Partial Module bas出力
         Dim lngカウント As Integer '汎用
 
         Dim adoネジ穴取得 As OleDbDataAdapter
-        Dim adoフランジ穴取得 As OleDbDataAdapter
+        Dim adoフランジ取得 As OleDbDataAdapter
 
         Dim cnn接続 As OleDbConnection = New OleDbConnection
         Dim datデータ As New DataSet
@@ -74,8 +74,8 @@ Partial Module bas出力
         Dim bln向き2 As Boolean
         Dim byt繰り返し As Byte
         Dim byt最後 As Byte
-        Dim byt00 As Byte
-        Dim byt01 As Byte
+        Dim bytPCD数 As Byte
+        Dim byt象限 As Byte
         Dim byt00独自 As Byte
         Dim strCommand As String
         Dim str名称上文字 As String
@@ -94,16 +94,16 @@ Partial Module bas出力
         Dim sng名称幅 As Single
         Dim sng説明幅 As Single
         Dim sng余白幅 As Single
-        Dim frm As bas共通変数.ネジ穴出力()
+        Dim stu穴 As bas共通変数.ネジ穴出力()
 
-        ' sngPCD_処理, arrPCD_処理 and frm each have indexes 0 to 4, one per hole row.
+        ' sngPCD_処理, arrPCD_処理 and stu穴 each have indexes 0 to 4, one per hole row.
         Dim sngPCD_処理() As Single
         ReDim sngPCD_処理(4)
 
         Dim arrPCD_処理 As Long()
         ReDim arrPCD_処理(4)
 
-        frm = New bas共通変数.ネジ穴出力(4) {}
+        stu穴 = New bas共通変数.ネジ穴出力(4) {}
 
         Dim blnPCD As Boolean
 
@@ -116,10 +116,10 @@ Partial Module bas出力
 
         cnn接続.ConnectionString = bas共通変数.gstr接続文字列
 
-        adoフランジ穴取得 = New OleDbDataAdapter("SELECT * FROM TM_フランジ WHERE 図形番号 = " & CStr(lng図形番号) & ";", cnn接続)
+        adoフランジ取得 = New OleDbDataAdapter("SELECT * FROM TM_フランジ WHERE 図形番号 = " & CStr(lng図形番号) & ";", cnn接続)
 
         ' Fill opens and closes the connection itself.
-        adoフランジ穴取得.Fill(datデータ, "TM_フランジ")
+        adoフランジ取得.Fill(datデータ, "TM_フランジ")
         dtv図形.Table = datデータ.Tables("TM_フランジ")
 
         If dtv図形.Count = 0 Then
@@ -350,29 +350,29 @@ Partial Module bas出力
 
                 For lng穴Index = 0 To dtv図形穴.Count - 1
                     rowデータ = dtv図形穴.Item(lng穴Index)
-                    frm(lng穴Index).int番号 = rowデータ.Item("番号")
-                    frm(lng穴Index).bln向き = rowデータ.Item("向き")
-                    frm(lng穴Index).sngPCD = rowデータ.Item("PCD")
-                    frm(lng穴Index).byt穴数 = rowデータ.Item("穴数")
-                    frm(lng穴Index).sng開始角度 = rowデータ.Item("開始角度")
+                    stu穴(lng穴Index).int番号 = rowデータ.Item("番号")
+                    stu穴(lng穴Index).bln向き = rowデータ.Item("向き")
+                    stu穴(lng穴Index).sngPCD = rowデータ.Item("PCD")
+                    stu穴(lng穴Index).byt穴数 = rowデータ.Item("穴数")
+                    stu穴(lng穴Index).sng開始角度 = rowデータ.Item("開始角度")
 
-                    frm(lng穴Index).byt種類 = rowデータ.Item("種類")
-                    frm(lng穴Index).byt形状 = rowデータ.Item("形状")
-                    frm(lng穴Index).byt基準サイズ = rowデータ.Item("基準サイズ")
+                    stu穴(lng穴Index).byt種類 = rowデータ.Item("種類")
+                    stu穴(lng穴Index).byt形状 = rowデータ.Item("形状")
+                    stu穴(lng穴Index).byt基準サイズ = rowデータ.Item("基準サイズ")
 
-                    frm(lng穴Index).sng数値1 = rowデータ.Item("数値1")
-                    frm(lng穴Index).sng数値2 = rowデータ.Item("数値2")
-                    frm(lng穴Index).sng数値3 = rowデータ.Item("数値3")
-                    frm(lng穴Index).sng数値4 = rowデータ.Item("数値4")
+                    stu穴(lng穴Index).sng数値1 = rowデータ.Item("数値1")
+                    stu穴(lng穴Index).sng数値2 = rowデータ.Item("数値2")
+                    stu穴(lng穴Index).sng数値3 = rowデータ.Item("数値3")
+                    stu穴(lng穴Index).sng数値4 = rowデータ.Item("数値4")
 
-                    frm(lng穴Index).bytピッチ表記 = rowデータ.Item("ピッチ表記")
-                    frm(lng穴Index).bytピッチ選択 = rowデータ.Item("ピッチ選択")
-                    frm(lng穴Index).bytネジ方向表記 = rowデータ.Item("ネジ方向表記")
+                    stu穴(lng穴Index).bytピッチ表記 = rowデータ.Item("ピッチ表記")
+                    stu穴(lng穴Index).bytピッチ選択 = rowデータ.Item("ピッチ選択")
+                    stu穴(lng穴Index).bytネジ方向表記 = rowデータ.Item("ネジ方向表記")
 
                     'センター穴加工・外径
-                    If frm(lng穴Index).byt種類 = 7 Then
-                        frm(lng穴Index).sngPCD = 0
-                        frm(lng穴Index).byt穴数 = 1
+                    If stu穴(lng穴Index).byt種類 = 7 Then
+                        stu穴(lng穴Index).sngPCD = 0
+                        stu穴(lng穴Index).byt穴数 = 1
                     End If
 
                     byt最後 = byt最後 + 1
@@ -382,70 +382,70 @@ Partial Module bas出力
             End If
 
             If byt最後 > 0 Then
-                byt00 = 0
+                bytPCD数 = 0
                 sng基準位置 = 0
                 For byt繰り返し = 0 To byt最後 - 1
                     bln向き = True '向き
                     bln向き1 = True
                     bln向き2 = False
-                    Select Case frm(byt繰り返し).byt種類
+                    Select Case stu穴(byt繰り返し).byt種類
                         ' sngT1 is the diameter of the main circle, sngT2 that of the second
                         ' circle drawn while bln向き1 stays True, and sngT3 that of the third circle
                         ' drawn when bln向き2 is True. sng図面寸法 sets the length of the reference
                         ' line. sngT2 keeps an earlier row's value when not set here.
                         Case 0, 1
                             'ネジ穴φ表示 加工穴径φ
-                            sngT1 = frm(byt繰り返し).sng数値1
-                            sngT2 = frm(byt繰り返し).sng数値2
+                            sngT1 = stu穴(byt繰り返し).sng数値1
+                            sngT2 = stu穴(byt繰り返し).sng数値2
                             sng図面寸法 = sngT1
-                            If Not (frm(byt繰り返し).bln向き) And frm(byt繰り返し).byt種類 = 0 Then bln向き = False
+                            If Not (stu穴(byt繰り返し).bln向き) And stu穴(byt繰り返し).byt種類 = 0 Then bln向き = False
 
                         Case 2, 3
                             'キリ穴φ
-                            sngT1 = frm(byt繰り返し).sng数値1
-                            sng図面寸法 = frm(byt繰り返し).sng数値1
+                            sngT1 = stu穴(byt繰り返し).sng数値1
+                            sng図面寸法 = stu穴(byt繰り返し).sng数値1
                             bln向き1 = False
-                            If Not (frm(byt繰り返し).bln向き) And frm(byt繰り返し).byt種類 = 2 Then bln向き = False
+                            If Not (stu穴(byt繰り返し).bln向き) And stu穴(byt繰り返し).byt種類 = 2 Then bln向き = False
 
                         Case 4 '六角ボルト沈み穴
-                            If frm(byt繰り返し).bln向き Then
-                                sngT1 = frm(byt繰り返し).sng数値1
-                                sngT2 = frm(byt繰り返し).sng数値3
+                            If stu穴(byt繰り返し).bln向き Then
+                                sngT1 = stu穴(byt繰り返し).sng数値1
+                                sngT2 = stu穴(byt繰り返し).sng数値3
                             Else
-                                sngT1 = frm(byt繰り返し).sng数値3
+                                sngT1 = stu穴(byt繰り返し).sng数値3
                                 bln向き1 = False
                             End If
                             sng図面寸法 = sngT1
                         Case 5 '皿ビス沈み穴
-                            If frm(byt繰り返し).bln向き Then
-                                sngT1 = frm(byt繰り返し).sng数値2
-                                sngT2 = frm(byt繰り返し).sng数値3
+                            If stu穴(byt繰り返し).bln向き Then
+                                sngT1 = stu穴(byt繰り返し).sng数値2
+                                sngT2 = stu穴(byt繰り返し).sng数値3
                             Else
-                                sngT1 = frm(byt繰り返し).sng数値3
+                                sngT1 = stu穴(byt繰り返し).sng数値3
                                 bln向き1 = False
                             End If
                             sng図面寸法 = sngT1
 
                         Case 6 'テーパプラグ
-                            If frm(byt繰り返し).bln向き Then
-                                sngT1 = frm(byt繰り返し).sng数値1
-                                sngT2 = frm(byt繰り返し).sng数値2
+                            If stu穴(byt繰り返し).bln向き Then
+                                sngT1 = stu穴(byt繰り返し).sng数値1
+                                sngT2 = stu穴(byt繰り返し).sng数値2
                             Else
-                                sngT1 = frm(byt繰り返し).sng数値4
+                                sngT1 = stu穴(byt繰り返し).sng数値4
                                 bln向き1 = False
                             End If
                             sng図面寸法 = sngT1
 
                         Case 7 'センター穴加工
 
-                            sngT1 = frm(byt繰り返し).sng数値1 '外径
-                            sngT2 = frm(byt繰り返し).sng数値2
+                            sngT1 = stu穴(byt繰り返し).sng数値1 '外径
+                            sngT2 = stu穴(byt繰り返し).sng数値2
                             sng図面寸法 = sngT1
 
-                            Select Case frm(byt繰り返し).byt形状
+                            Select Case stu穴(byt繰り返し).byt形状
                                 Case 4
                                     'B型センター穴
-                                    Select Case frm(byt繰り返し).byt基準サイズ
+                                    Select Case stu穴(byt繰り返し).byt基準サイズ
 
                                         Case 0
                                             sngT3 = 2.12
@@ -473,7 +473,7 @@ Partial Module bas出力
                                     bln向き2 = True
 
                             End Select
-                            If Not (frm(byt繰り返し).bln向き) Then
+                            If Not (stu穴(byt繰り返し).bln向き) Then
                                 bln向き = False
                             End If
 
@@ -487,11 +487,11 @@ Partial Module bas出力
                         byt00独自 = 0
                         ' With 穴数 0 this loop draws nothing, yet the vertical reference line below
                         ' is still drawn.
-                        Do While byt00独自 < frm(byt繰り返し).byt穴数
+                        Do While byt00独自 < stu穴(byt繰り返し).byt穴数
                             ' "/" is floating division here. Example: 4 holes with start angle 45
                             ' give 45, 135, 225 and 315 before mirroring.
-                            sng穴角度 = 360 * byt00独自 / frm(byt繰り返し).byt穴数 '穴の数で360割る
-                            sng穴角度 = sng穴角度 + frm(byt繰り返し).sng開始角度 '開始角度を足す
+                            sng穴角度 = 360 * byt00独自 / stu穴(byt繰り返し).byt穴数 '穴の数で360割る
+                            sng穴角度 = sng穴角度 + stu穴(byt繰り返し).sng開始角度 '開始角度を足す
 
                             ' Only one wrap is done, so the step angle plus the start angle must
                             ' stay below 720 to land in 0 to 360.
@@ -514,21 +514,21 @@ Partial Module bas出力
                             End If
 
                             'PCD/2の位置に作図
-                            sng寸法半径 = frm(byt繰り返し).sngPCD * 0.5
+                            sng寸法半径 = stu穴(byt繰り返し).sngPCD * 0.5
                             ' The degree angle is scaled by this factor to the radians that
                             ' Math.Cos and Math.Sin take.
-                            sngX = sng基準X + sng寸法半径 * Math.Cos(sng穴角度 * 0.017453294444444444)
-                            sngY = sng基準Y + sng寸法半径 * Math.Sin(sng穴角度 * 0.017453294444444444)
+                            sngX = sng基準X + sng寸法半径 * Math.Cos(sng穴角度 * gconラジアンへ変換)
+                            sngY = sng基準Y + sng寸法半径 * Math.Sin(sng穴角度 * gconラジアンへ変換)
 
                             '基準線の内側の点
-                            sng寸法半径 = frm(byt繰り返し).sngPCD * 0.5 - sng図面寸法 * 0.5 - sng余分長さ
-                            sng起点X = sng基準X + sng寸法半径 * Math.Cos(sng穴角度 * 0.017453294444444444)
-                            sng起点Y = sng基準Y + sng寸法半径 * Math.Sin(sng穴角度 * 0.017453294444444444)
+                            sng寸法半径 = stu穴(byt繰り返し).sngPCD * 0.5 - sng図面寸法 * 0.5 - sng余分長さ
+                            sng起点X = sng基準X + sng寸法半径 * Math.Cos(sng穴角度 * gconラジアンへ変換)
+                            sng起点Y = sng基準Y + sng寸法半径 * Math.Sin(sng穴角度 * gconラジアンへ変換)
 
                             '基準線の外側の点
-                            sng寸法半径 = frm(byt繰り返し).sngPCD * 0.5 + sng図面寸法 * 0.5 + sng余分長さ
-                            sng終点X = sng基準X + sng寸法半径 * Math.Cos(sng穴角度 * 0.017453294444444444)
-                            sng終点Y = sng基準Y + sng寸法半径 * Math.Sin(sng穴角度 * 0.017453294444444444)
+                            sng寸法半径 = stu穴(byt繰り返し).sngPCD * 0.5 + sng図面寸法 * 0.5 + sng余分長さ
+                            sng終点X = sng基準X + sng寸法半径 * Math.Cos(sng穴角度 * gconラジアンへ変換)
+                            sng終点Y = sng基準Y + sng寸法半径 * Math.Sin(sng穴角度 * gconラジアンへ変換)
 
                             ' The second point given to _CIRCLE is the centre plus the radius on
                             ' Y, so the radius is half the diameter. Example: sngT1 10 at (50,0)
@@ -548,13 +548,13 @@ Partial Module bas出力
                                 MSG送信(LthWnd, strCommand)
                             End If
 
-                            If frm(byt繰り返し).byt種類 = 6 And frm(byt繰り返し).bln向き Then '且つ向き
-                                sng中心Y_after = sngY + frm(byt繰り返し).sng数値4 * 0.5
+                            If stu穴(byt繰り返し).byt種類 = 6 And stu穴(byt繰り返し).bln向き Then '且つ向き
+                                sng中心Y_after = sngY + stu穴(byt繰り返し).sng数値4 * 0.5
                                 strCommand = "_CIRCLE " & sngX.ToString("0.####") & "," & sngY.ToString("0.####") & vbCr & sngX.ToString("0.####") & "," & sng中心Y_after.ToString("0.####") & vbCr
                                 MSG送信(LthWnd, strCommand)
                             End If
 
-                            If bln基準線 And frm(byt繰り返し).sngPCD > 0 Then
+                            If bln基準線 And stu穴(byt繰り返し).sngPCD > 0 Then
                                 ' Holes at exactly 0, 90, 180 or 270 get no radial line, since
                                 ' those directions lie on the horizontal and vertical reference
                                 ' lines drawn at the end. Centre holes (PCD 0) get none.
@@ -575,20 +575,20 @@ Partial Module bas出力
                         If bln基準線 Then
                             ' One vertical line runs from the centre up to PCD/2 for each distinct
                             ' PCD. Rows with the same PCD follow each other after the sort.
-                            If sng基準位置 <> frm(byt繰り返し).sngPCD Then
+                            If sng基準位置 <> stu穴(byt繰り返し).sngPCD Then
                                 '縦基準線を書く
-                                基準線出力(LthWnd, 1, sng基準X, sng基準Y, sng基準X, sng基準Y + frm(byt繰り返し).sngPCD * 0.5, 0, 0)
-                                sng基準位置 = frm(byt繰り返し).sngPCD
+                                基準線出力(LthWnd, 1, sng基準X, sng基準Y, sng基準X, sng基準Y + stu穴(byt繰り返し).sngPCD * 0.5, 0, 0)
+                                sng基準位置 = stu穴(byt繰り返し).sngPCD
                             End If
 
                         End If
 
                         ' Only rows whose 向き is True get a PCD dimension and a leader note. Their
-                        ' 番号 and PCD are queued at index byt00.
-                        If frm(byt繰り返し).bln向き Then '向きなら
-                            arrPCD_処理(byt00) = frm(byt繰り返し).int番号
-                            sngPCD_処理(byt00) = frm(byt繰り返し).sngPCD
-                            byt00 = byt00 + 1
+                        ' 番号 and PCD are queued at index bytPCD数.
+                        If stu穴(byt繰り返し).bln向き Then '向きなら
+                            arrPCD_処理(bytPCD数) = stu穴(byt繰り返し).int番号
+                            sngPCD_処理(bytPCD数) = stu穴(byt繰り返し).sngPCD
+                            bytPCD数 = bytPCD数 + 1
                         End If
 
 
@@ -639,7 +639,7 @@ Partial Module bas出力
 
                     '寸法を書く
                     byt繰り返し = 0
-                    Do While byt繰り返し < byt00
+                    Do While byt繰り返し < bytPCD数
                         blnPCD = True
                         If byt繰り返し > 0 Then
                             ' A PCD equal to the previous queued one is already dimensioned. Only
@@ -708,57 +708,57 @@ Partial Module bas出力
                         End If
 
 
-                        byt01 = 1
+                        byt象限 = 1
                         bln象限 = False
                         int基準面 = 0 '検索を始める行
 
                         'その下穴番号の行を探す
                         For byt00独自 = int基準面 To byt最後 - 1
-                            If frm(byt00独自).int番号 = arrPCD_処理(byt繰り返し) Then Exit For
+                            If stu穴(byt00独自).int番号 = arrPCD_処理(byt繰り返し) Then Exit For
                         Next
 
                         ' A centre hole has PCD 0, so its note gets start angle 45, which mirrors
                         ' to 135.
-                        If frm(byt00独自).sngPCD = 0 Then
-                            frm(byt00独自).sng開始角度 = 45
+                        If stu穴(byt00独自).sngPCD = 0 Then
+                            stu穴(byt00独自).sng開始角度 = 45
                         End If
 
                         ' The stored start angle is mirrored in place, the same way as the hole
                         ' angles above. The drawing loop has already used the unmirrored value, so
                         ' this step must stay after it.
-                        If frm(byt00独自).sng開始角度 = 0 Then
-                            frm(byt00独自).sng開始角度 = 180
-                        ElseIf frm(byt00独自).sng開始角度 = 180 Then
-                            frm(byt00独自).sng開始角度 = 0
-                        ElseIf frm(byt00独自).sng開始角度 < 180 Then
-                            frm(byt00独自).sng開始角度 = 180 - frm(byt00独自).sng開始角度
+                        If stu穴(byt00独自).sng開始角度 = 0 Then
+                            stu穴(byt00独自).sng開始角度 = 180
+                        ElseIf stu穴(byt00独自).sng開始角度 = 180 Then
+                            stu穴(byt00独自).sng開始角度 = 0
+                        ElseIf stu穴(byt00独自).sng開始角度 < 180 Then
+                            stu穴(byt00独自).sng開始角度 = 180 - stu穴(byt00独自).sng開始角度
                         Else
-                            frm(byt00独自).sng開始角度 = 360 - frm(byt00独自).sng開始角度 + 180
+                            stu穴(byt00独自).sng開始角度 = 360 - stu穴(byt00独自).sng開始角度 + 180
                         End If
-                        ' Quadrants are tried in the order 1, 2, 4, 3. After 3, byt01 becomes 5,
+                        ' Quadrants are tried in the order 1, 2, 4, 3. After 3, byt象限 becomes 5,
                         ' which ends the loop. blnシンボル marks a quadrant already given to a note,
                         ' so two notes do not share one.
-                        Do While byt01 <= 4
+                        Do While byt象限 <= 4
 
                             '空いている象限を探す
-                            If Not (blnシンボル(byt01)) Then
-                                bln象限 = 象限指定角度取得(frm(byt00独自).byt穴数, frm(byt00独自).sng開始角度, byt01, sng引出角度)
+                            If Not (blnシンボル(byt象限)) Then
+                                bln象限 = 象限指定角度取得(stu穴(byt00独自).byt穴数, stu穴(byt00独自).sng開始角度, byt象限, sng引出角度)
 
                                 If bln象限 = True Then
-                                    blnシンボル(byt01) = True
+                                    blnシンボル(byt象限) = True
                                     Exit Do
                                 End If
                             End If
 
-                            Select Case byt01
+                            Select Case byt象限
                                 Case 1
-                                    byt01 = 2
+                                    byt象限 = 2
                                 Case 2
-                                    byt01 = 4
+                                    byt象限 = 4
                                 Case 3
-                                    byt01 = 5
+                                    byt象限 = 5
                                 Case Else
-                                    byt01 = 3
+                                    byt象限 = 3
                             End Select
 
                         Loop
@@ -767,31 +767,31 @@ Partial Module bas出力
                         ' first free quadrant in the order 1 to 4. When all four are taken,
                         ' quadrant 4 is used again.
                         If bln象限 = False Then
-                            sng引出角度 = frm(byt00独自).sng開始角度
+                            sng引出角度 = stu穴(byt00独自).sng開始角度
                             If Not (blnシンボル(1)) Then
-                                byt01 = 1
+                                byt象限 = 1
                             ElseIf Not (blnシンボル(2)) Then
-                                byt01 = 2
+                                byt象限 = 2
                             ElseIf Not (blnシンボル(3)) Then
-                                byt01 = 3
+                                byt象限 = 3
                             Else
-                                byt01 = 4
+                                byt象限 = 4
                             End If
 
                         End If
 
                         '下穴の文字列作成
-                        If frm(byt00独自).byt穴数 > 1 Then
+                        If stu穴(byt00独自).byt穴数 > 1 Then
                             ' The "n-" prefix is added only for more than one hole. Example: 4
                             ' holes give "4-" before the screw name.
-                            strフランジ穴 = Format(frm(byt00独自).byt穴数, "") & "-"
+                            strフランジ穴 = Format(stu穴(byt00独自).byt穴数, "") & "-"
                         Else
                             strフランジ穴 = ""
                         End If
 
                         str印刷 = ""
 
-                        Select Case frm(byt00独自).byt種類 'ネジ穴種類により記入
+                        Select Case stu穴(byt00独自).byt種類 'ネジ穴種類により記入
 
                             '深めのタップ穴加工
                             'メネジ穴
@@ -800,25 +800,25 @@ Partial Module bas出力
                             Case 0, 1, 4, 5
                                 ' Option Strict Off lets the Single screw diameter be assigned to
                                 ' this string.
-                                strネジ説明名 = gstuネジサイズ(frm(byt00独自).byt基準サイズ).sngネジ径
+                                strネジ説明名 = gstuネジサイズ(stu穴(byt00独自).byt基準サイズ).sngネジ径
                                 strフランジ穴 = strフランジ穴 & "M" & strネジ説明名
 
-                                Select Case frm(byt00独自).byt種類
+                                Select Case stu穴(byt00独自).byt種類
                                     Case 0, 1
                                         strフランジ穴 = strフランジ穴 & "タップ"
-                                        If frm(byt00独自).bytピッチ表記 = 1 Then
-                                            strフランジ穴 = strフランジ穴 & "×P" & ピッチ出力(frm(byt00独自).byt基準サイズ, True, frm(byt00独自).bytピッチ選択)
-                                        ElseIf frm(byt00独自).bytピッチ表記 = 2 Then
-                                            strフランジ穴 = strフランジ穴 & "×P" & ピッチ出力(frm(byt00独自).byt基準サイズ, False, frm(byt00独自).bytピッチ選択)
+                                        If stu穴(byt00独自).bytピッチ表記 = gconピッチ表記_並目ネジ Then
+                                            strフランジ穴 = strフランジ穴 & "×P" & ピッチ出力(stu穴(byt00独自).byt基準サイズ, True, stu穴(byt00独自).bytピッチ選択)
+                                        ElseIf stu穴(byt00独自).bytピッチ表記 = gconピッチ表記_細目ネジ Then
+                                            strフランジ穴 = strフランジ穴 & "×P" & ピッチ出力(stu穴(byt00独自).byt基準サイズ, False, stu穴(byt00独自).bytピッチ選択)
                                         End If
-                                        If frm(byt00独自).bytネジ方向表記 = 1 Then
+                                        If stu穴(byt00独自).bytネジ方向表記 = gconネジ切り表記_右ネジ Then
                                             strフランジ穴 = strフランジ穴 & " 右ネジ"
-                                        ElseIf frm(byt00独自).bytネジ方向表記 = 2 Then
+                                        ElseIf stu穴(byt00独自).bytネジ方向表記 = gconネジ切り表記_左ネジ Then
                                             strフランジ穴 = strフランジ穴 & " 左ネジ"
 
                                         End If
-                                        If frm(byt00独自).byt種類 = 0 Then
-                                            str印刷 = "深さ" & Format(frm(byt00独自).sng数値3, "") & "mm"
+                                        If stu穴(byt00独自).byt種類 = 0 Then
+                                            str印刷 = "深さ" & Format(stu穴(byt00独自).sng数値3, "") & "mm"
                                         Else
                                             'ネジ穴が貫通のとき
                                             str印刷 = "貫通"
@@ -826,34 +826,34 @@ Partial Module bas出力
                                         ' The leader starts at the outer edge of the hole along
                                         ' its ray, PCD/2 + diameter/2. Example: PCD 100 and 数値1 10
                                         ' give radius 55.
-                                        sng寸法半径 = frm(byt00独自).sngPCD * 0.5 + (frm(byt00独自).sng数値1 * 0.5)
+                                        sng寸法半径 = stu穴(byt00独自).sngPCD * 0.5 + (stu穴(byt00独自).sng数値1 * 0.5)
 
                                     Case 4
                                         strフランジ穴 = strフランジ穴 & " CSボルト沈め穴"
-                                        str印刷 = "沈め深さ" & Format(frm(byt00独自).sng数値2, "") & "mm"
-                                        sng寸法半径 = frm(byt00独自).sngPCD * 0.5 + (frm(byt00独自).sng数値1 * 0.5)
+                                        str印刷 = "沈め深さ" & Format(stu穴(byt00独自).sng数値2, "") & "mm"
+                                        sng寸法半径 = stu穴(byt00独自).sngPCD * 0.5 + (stu穴(byt00独自).sng数値1 * 0.5)
 
                                     Case 5
                                         strフランジ穴 = strフランジ穴 & " 皿ビス沈め穴"
-                                        If frm(byt00独自).sng数値1 > 0 Then
-                                            str印刷 = "沈め深さ" & Format(frm(byt00独自).sng数値1, "") & "mm"
+                                        If stu穴(byt00独自).sng数値1 > 0 Then
+                                            str印刷 = "沈め深さ" & Format(stu穴(byt00独自).sng数値1, "") & "mm"
                                         End If
-                                        sng寸法半径 = frm(byt00独自).sngPCD * 0.5 + (frm(byt00独自).sng数値2 * 0.5)
+                                        sng寸法半径 = stu穴(byt00独自).sngPCD * 0.5 + (stu穴(byt00独自).sng数値2 * 0.5)
 
                                 End Select
 
                             Case 2, 3
-                                strフランジ穴 = strフランジ穴 & "φ" & Format(frm(byt00独自).sng数値1, "") & "キリ穴"
+                                strフランジ穴 = strフランジ穴 & "φ" & Format(stu穴(byt00独自).sng数値1, "") & "キリ穴"
 
-                                If frm(byt00独自).byt種類 = 2 Then
-                                    str印刷 = "深さ" & Format(frm(byt00独自).sng数値2, "") & "mm"
+                                If stu穴(byt00独自).byt種類 = 2 Then
+                                    str印刷 = "深さ" & Format(stu穴(byt00独自).sng数値2, "") & "mm"
                                 Else
                                     'キリ穴が貫通のとき
                                     str印刷 = "貫通"
                                 End If
-                                sng寸法半径 = frm(byt00独自).sngPCD * 0.5 + (frm(byt00独自).sng数値1 * 0.5)
+                                sng寸法半径 = stu穴(byt00独自).sngPCD * 0.5 + (stu穴(byt00独自).sng数値1 * 0.5)
                             Case 6
-                                Select Case frm(byt00独自).bytネジ方向表記
+                                Select Case stu穴(byt00独自).bytネジ方向表記
                                     Case 0
                                         strネジ方向 = ""
                                         strネジ方向名 = ""
@@ -865,11 +865,11 @@ Partial Module bas出力
                                         strネジ方向名 = " 左"
                                 End Select
 
-                                str名称前文字 = gstuテーパプラグ(frm(byt00独自).byt基準サイズ).str名称前文字
-                                str名称上文字 = gstuテーパプラグ(frm(byt00独自).byt基準サイズ).str名称上文字
-                                str名称下文字 = gstuテーパプラグ(frm(byt00独自).byt基準サイズ).str名称下文字
+                                str名称前文字 = gstuテーパプラグ(stu穴(byt00独自).byt基準サイズ).str名称前文字
+                                str名称上文字 = gstuテーパプラグ(stu穴(byt00独自).byt基準サイズ).str名称上文字
+                                str名称下文字 = gstuテーパプラグ(stu穴(byt00独自).byt基準サイズ).str名称下文字
 
-                                Select Case frm(byt00独自).byt基準サイズ
+                                Select Case stu穴(byt00独自).byt基準サイズ
 
                                     ' Sizes 6 and 9 use the front name alone. The other sizes add
                                     ' the MText stacked text "\S上#下;". The widths below are then
@@ -886,7 +886,7 @@ Partial Module bas出力
                                 str印刷 = "(PT" & strネジ説明名 & strネジ方向名 & ")"
 
                                 If Not blnGコード無視 Then
-                                    sng名称幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, If(frm(byt00独自).byt穴数 > 1, Format(frm(byt00独自).byt穴数, "") & "-", "") & "Rc" & str名称前文字 & strネジ方向)
+                                    sng名称幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, If(stu穴(byt00独自).byt穴数 > 1, Format(stu穴(byt00独自).byt穴数, "") & "-", "") & "Rc" & str名称前文字 & strネジ方向)
                                     sng名称幅 = sng名称幅 + 文字幅計算(2, stu引出線用.sng文字サイズ * stu引出線用.sng文字サイズ尺度, str名称上文字 & str名称下文字)
                                     sng説明幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, "(PT" & str名称前文字 & strネジ方向名 & ")")
                                     sng説明幅 = sng説明幅 + 文字幅計算(2, stu引出線用.sng文字サイズ * stu引出線用.sng文字サイズ尺度, str名称上文字 & str名称下文字)
@@ -898,11 +898,11 @@ Partial Module bas出力
 
                                 End If
 
-                                sng寸法半径 = frm(byt00独自).sngPCD * 0.5 + (frm(byt00独自).sng数値1 * 0.5)
+                                sng寸法半径 = stu穴(byt00独自).sngPCD * 0.5 + (stu穴(byt00独自).sng数値1 * 0.5)
 
                             Case 7
                                 'センター穴加工
-                                Select Case frm(byt00独自).byt形状
+                                Select Case stu穴(byt00独自).byt形状
                                     Case 0
                                         strフランジ穴 = strフランジ穴 & "60°センター穴加工"
                                     Case 1
@@ -920,17 +920,17 @@ Partial Module bas出力
 
                                 ' A centre hole's leader starts at radius 数値1/2 from the flange
                                 ' centre.
-                                sng寸法半径 = frm(byt00独自).sng数値1 * 0.5
+                                sng寸法半径 = stu穴(byt00独自).sng数値1 * 0.5
 
                         End Select
 
                         '下穴座標
-                        sng点X = sng基準X + sng寸法半径 * Math.Cos(sng引出角度 * 0.017453294444444444)
-                        sng点Y = sng基準Y + sng寸法半径 * Math.Sin(sng引出角度 * 0.017453294444444444)
+                        sng点X = sng基準X + sng寸法半径 * Math.Cos(sng引出角度 * gconラジアンへ変換)
+                        sng点Y = sng基準Y + sng寸法半径 * Math.Sin(sng引出角度 * gconラジアンへ変換)
 
                         ' Quadrants 1 and 2 put the note above the outline, and quadrants 3 and 4
                         ' put it below.
-                        Select Case byt01
+                        Select Case byt象限
                             Case 1, 2
                                 sngY = sng基準Y + stuフランジチェック.sng最大径 * 0.5 + sng寸法開始縦余分 * 0.5 + sng文字高さ + stu引出線用.sng文字オフセット * 2
                             Case Else
@@ -940,7 +940,7 @@ Partial Module bas出力
                         ' Quadrants 1 and 4 start the text on the left (TL), and quadrants 2 and 3
                         ' on the right (TR). This must match the justification chosen for -MTEXT
                         ' below.
-                        Select Case byt01
+                        Select Case byt象限
                             Case 1, 4
                                 '始点左
                                 sngX = sng点X + sng寸法開始横余分
@@ -948,7 +948,7 @@ Partial Module bas出力
                                 ' is left as it is.
                                 If Not (str印刷 = "") Then
                                     'ネジ穴の六角沈み穴深さなどの記入
-                                    If Not (frm(byt00独自).byt種類 = 6) Then
+                                    If Not (stu穴(byt00独自).byt種類 = 6) Then
                                         'テーパプラグは名称自体を記入するため
                                         sng名称幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, strフランジ穴)
                                         sng説明幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, str印刷)
@@ -982,7 +982,7 @@ Partial Module bas出力
                                 If Not (str印刷 = "") Then
                                     'ネジ穴の六角沈み穴深さなどの記入
 
-                                    If Not (frm(byt00独自).byt種類 = 6) Then
+                                    If Not (stu穴(byt00独自).byt種類 = 6) Then
                                         'テーパプラグは名称自体を記入するため
                                         sng名称幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, strフランジ穴)
                                         sng説明幅 = 文字幅計算(2, stu引出線用.sng文字サイズ, str印刷)
@@ -1030,7 +1030,7 @@ Partial Module bas出力
 
                         ' The MTEXT sits one text offset below and beside the leader end, toward
                         ' the side its justification faces.
-                        Select Case byt01
+                        Select Case byt象限
                             Case 1, 4
                                 strCommand = "TL"
                                 sngX = sngX + stu引出線用.sng文字オフセット

@@ -29,7 +29,7 @@ Partial Module bas出力
         Dim sng中繰り径 As Single
         Dim sng中繰り長さ As Single
         Dim stuスナップ As 作図ツール.bas共通変数.スナップ渡し
-        Dim lngスナップ径 As Single
+        Dim sngスナップ段幅 As Single
         Dim sng基準値 As Single
         Dim sngスナップ深さ As Single
         Dim sngスナップ内径 As Single
@@ -72,13 +72,13 @@ Partial Module bas出力
         ' Case Else takes 2 and any other value, with the counterbore diameter as reference.
         Select Case stuスナップ.byt基準位置
             Case 0  '開先
-                lngスナップ径 = stuフランジチェック.sng開先幅
+                sngスナップ段幅 = stuフランジチェック.sng開先幅
                 sng基準値 = sng内径
             Case 1  '中繰り（2段目内径）
-                lngスナップ径 = stuフランジチェック.sng中繰りまでの幅
+                sngスナップ段幅 = stuフランジチェック.sng中繰りまでの幅
                 sng基準値 = sng二段目内径
             Case Else   '全長
-                lngスナップ径 = sng全長
+                sngスナップ段幅 = sng全長
                 sng基準値 = sng中繰り径
         End Select
         ' Only the groove depth from this lookup is used below.

@@ -332,7 +332,7 @@ Partial Module bas出力
                 ' first send of a style checks for an unusable font and probes for the
                 ' vertical-text prompt.
                 If bln新規 = False Then
-                    bln反応あり = 反応確認(3)   'Selection or New or Other
+                    bln反応あり = 反応確認(gcon反応確認_スタイル終了)   'Selection or New or Other
                     If bln反応あり Then
                         Result = MsgBox("フォント[" & str文字フォント & "]は使用できません", MsgBoxStyle.Information, "クララ")
                         Return False
@@ -352,9 +352,9 @@ Partial Module bas出力
                     ' The vertical-text prompt only appears for some fonts. It is detected from
                     ' the responses, and the result is stored in bln縦書き確認有り so later sends answer
                     ' "N" without probing.
-                    bln反応あり = 反応確認(3)   'Selection or New or Other
+                    bln反応あり = 反応確認(gcon反応確認_スタイル終了)   'Selection or New or Other
                     If bln反応あり = False Then   'SelectionがNothingだった場合
-                        bln反応あり = 反応確認(4)   'Continue
+                        bln反応あり = 反応確認(gcon反応確認_縦書き)   'Continue
                         If bln反応あり = True Then
                             MSG送信(LthWnd, "N" & vbCr)
                             bln縦書き実行 = True
@@ -402,16 +402,16 @@ Partial Module bas出力
                 ' the first call ever sends -STYLE here.
                 str = "-STYLE" & vbCr & vbCr & str文字フォント & vbCr
                 MSG送信(LthWnd, str)
-                bln反応あり = 反応確認(3)   'Selection or New or Other
+                bln反応あり = 反応確認(gcon反応確認_スタイル終了)   'Selection or New or Other
                 If bln反応あり = True Then
                     Result = MsgBox("フォント[" & str文字フォント & "]は使用できません", MsgBoxStyle.Information, "クララ")
                     Return False
                 End If
                 str = "0" & vbCr & vbCr & vbCr & "N" & vbCr & "N" & vbCr
                 MSG送信(LthWnd, str)
-                bln反応あり = 反応確認(3)   'Selection or New or Other
+                bln反応あり = 反応確認(gcon反応確認_スタイル終了)   'Selection or New or Other
                 If bln反応あり = False Then
-                    bln反応あり = 反応確認(4)   'Continue
+                    bln反応あり = 反応確認(gcon反応確認_縦書き)   'Continue
                     If bln反応あり = True Then
                         MSG送信(LthWnd, "N" & vbCr)
                     End If

@@ -1302,7 +1302,7 @@ Partial Module bas出力
                         If dbl傾き < -0.7 Then
                             dbl角度 = bas共通処理.度数算出(stu現軸.sng根元側径 - stu現軸.sng先端側径, stu現軸.sng長さ, 0, 0)
                             dbl角度 = (dbl角度 - 270) * 0.5 + 270
-                            sng先端寸法相対X = stu現軸.sng先端角の大きさ * Math.Cos(dbl角度 * 0.017453294444444444)
+                            sng先端寸法相対X = stu現軸.sng先端角の大きさ * Math.Cos(dbl角度 * gconラジアンへ変換)
                             sng先端寸法相対Y = -Math.Sqrt(stu現軸.sng先端角の大きさ ^ 2 - sng先端寸法相対X ^ 2)
                         Else
                             sng先端寸法相対Y = -stu現軸.sng先端角の大きさ * 0.7071
@@ -1313,7 +1313,7 @@ Partial Module bas出力
                         If dbl傾き > 0.7 Then
                             dbl角度 = bas共通処理.度数算出(stu現軸.sng根元側径 - stu現軸.sng先端側径, stu現軸.sng長さ, 0, 0)
                             dbl角度 = 90 - (90 - dbl角度) * 0.5
-                            sng先端寸法相対X = stu現軸.sng先端角の大きさ * Math.Cos(dbl角度 * 0.017453294444444444)
+                            sng先端寸法相対X = stu現軸.sng先端角の大きさ * Math.Cos(dbl角度 * gconラジアンへ変換)
                             sng先端寸法相対Y = Math.Sqrt(stu現軸.sng先端角の大きさ ^ 2 - sng先端寸法相対X ^ 2)
                         Else
                             sng先端寸法相対Y = stu現軸.sng先端角の大きさ * 0.7071
@@ -1544,7 +1544,7 @@ Partial Module bas出力
                         If dbl傾き > 0.7 Then
                             dbl角度 = bas共通処理.度数算出(-1 * (stu現軸.sng根元側径 - stu現軸.sng先端側径), -stu現軸.sng長さ, 0, 0)
                             dbl角度 = 270 - (270 - dbl角度) * 0.5
-                            sng根元寸法相対X = stu現軸.sng根元角の大きさ * Math.Cos(dbl角度 * 0.017453294444444444)
+                            sng根元寸法相対X = stu現軸.sng根元角の大きさ * Math.Cos(dbl角度 * gconラジアンへ変換)
                             sng根元寸法相対Y = -Math.Sqrt(stu現軸.sng根元角の大きさ ^ 2 - sng根元寸法相対X ^ 2)
                         Else
                             sng根元寸法相対Y = -stu現軸.sng根元角の大きさ * 0.7071
@@ -1555,7 +1555,7 @@ Partial Module bas出力
                         If dbl傾き < -0.7 Then
                             dbl角度 = bas共通処理.度数算出(-1 * (stu現軸.sng根元側径 - stu現軸.sng先端側径), -stu現軸.sng長さ, 0, 0)
                             dbl角度 = (dbl角度 - 90) * 0.5 + 90
-                            sng根元寸法相対X = stu現軸.sng根元角の大きさ * Math.Cos(dbl角度 * 0.017453294444444444)
+                            sng根元寸法相対X = stu現軸.sng根元角の大きさ * Math.Cos(dbl角度 * gconラジアンへ変換)
                             sng根元寸法相対Y = Math.Sqrt(stu現軸.sng根元角の大きさ ^ 2 - sng根元寸法相対X ^ 2)
                         Else
                             sng根元寸法相対Y = stu現軸.sng根元角の大きさ * 0.7071
@@ -2944,7 +2944,7 @@ Partial Module bas出力
                                 sng最大半径位置 = struUD(k).sngPCD * 0.5 + struUD(k).sng数値1 * 0.5
                         End Select
 
-                        sng寸法位置 = sng最大半径位置 * Math.Abs(Math.Cos(sng指定角度 * 0.017453294444444444)) + sng寸法開始横余分 + sng引出線長さ - sng最大径 * 0.5
+                        sng寸法位置 = sng最大半径位置 * Math.Abs(Math.Cos(sng指定角度 * gconラジアンへ変換)) + sng寸法開始横余分 + sng引出線長さ - sng最大径 * 0.5
                         Select Case byt象限
                             Case 1, 4
                                 If sng縦方向寸法幅 < sng寸法位置 Then
@@ -3093,7 +3093,7 @@ Partial Module bas出力
                                 sng最大半径位置 = struUD(k).sngPCD * 0.5 + struUD(k).sng数値1 * 0.5
                         End Select
 
-                        sng寸法位置 = sng最大半径位置 * Math.Abs(Math.Cos(sng指定角度 * 0.017453294444444444)) + sng寸法開始横余分 + sng引出線長さ - sng最大径 * 0.5
+                        sng寸法位置 = sng最大半径位置 * Math.Abs(Math.Cos(sng指定角度 * gconラジアンへ変換)) + sng寸法開始横余分 + sng引出線長さ - sng最大径 * 0.5
                         Select Case byt象限
                             Case 1, 4
                                 If sng縦方向寸法幅 < sng寸法位置 Then

@@ -84,7 +84,7 @@ Partial Module bas出力
         Dim sng待避径 As Single
 
         Dim sng穴径 As Single               '穴径
-        Dim swg穴奥行き As Single           '穴の奥行き長さ
+        Dim sng穴奥行き As Single           '穴の奥行き長さ
         Dim sng中繰り径 As Single
         Dim sng中繰り長さ As Single
 
@@ -158,7 +158,7 @@ Partial Module bas出力
         sng寸法X2 = rowCurRow.Item("寸法間余分")
         bln先端穴使用 = rowCurRow.Item("先端穴使用")
         sng穴径 = rowCurRow.Item("先端穴径")
-        swg穴奥行き = rowCurRow.Item("先端穴長さ")
+        sng穴奥行き = rowCurRow.Item("先端穴長さ")
 
         bln中繰り使用 = rowCurRow.Item("中繰り使用")
         sng中繰り径 = rowCurRow.Item("中繰り径")
@@ -196,8 +196,8 @@ Partial Module bas出力
         ' the tip hole is dropped. Otherwise the tip hole is shortened so that hole + 中繰り ≤
         ' 全長. Example: 全長 100, 中繰り 30, hole 80 gives hole 70.
         If bln先端穴使用 Then               '軸センター穴
-            If swg穴奥行き > stu軸チェック.sng全長 Then
-                swg穴奥行き = stu軸チェック.sng全長
+            If sng穴奥行き > stu軸チェック.sng全長 Then
+                sng穴奥行き = stu軸チェック.sng全長
             End If
         End If
 
@@ -208,8 +208,8 @@ Partial Module bas出力
             End If
 
             If bln先端穴使用 Then               '軸センター穴
-                If swg穴奥行き + sng中繰り長さ > stu軸チェック.sng全長 Then
-                    swg穴奥行き = stu軸チェック.sng全長 - sng中繰り長さ
+                If sng穴奥行き + sng中繰り長さ > stu軸チェック.sng全長 Then
+                    sng穴奥行き = stu軸チェック.sng全長 - sng中繰り長さ
                 End If
             End If
         End If
@@ -292,7 +292,7 @@ Partial Module bas出力
             If bln中繰り使用 Then
                 ' The 中繰り circle is drawn only when hole and 中繰り exactly fill 全長 and the 中繰り
                 ' is narrower than the hole.
-                If swg穴奥行き + sng中繰り長さ = stu軸チェック.sng全長 And sng中繰り径 < sng穴径 Then
+                If sng穴奥行き + sng中繰り長さ = stu軸チェック.sng全長 And sng中繰り径 < sng穴径 Then
                     sngPCD = 座標Y + sng中繰り径 * 0.5
                     ' _CIRCLE takes the centre and then a point on the circle. The point (X, Y
                     ' + r) makes r the radius, so half of the stored diameter is used here.
@@ -629,8 +629,8 @@ Partial Module bas出力
 
                         sng穴径 = rowCurRow.Item("PCD") * 0.5
 
-                        sng寸法_始点X = 座標X + sng穴径 * (System.Math.Cos(sng寸法_現在角度 * (3.141593 / 180)))
-                        sng寸法_始点Y = 座標Y + sng穴径 * (System.Math.Sin(sng寸法_現在角度 * (3.141593 / 180)))
+                        sng寸法_始点X = 座標X + sng穴径 * (System.Math.Cos(sng寸法_現在角度 * (gconPi / 180)))
+                        sng寸法_始点Y = 座標Y + sng穴径 * (System.Math.Sin(sng寸法_現在角度 * (gconPi / 180)))
 
                         ' sng穴径 is reused as a radius scratch value. The radial centre line
                         ' runs from PCD/2 − width/2 − 余分 to PCD/2 + width/2 + 余分, and its
@@ -640,13 +640,13 @@ Partial Module bas出力
 
                         If sng穴径 < sng寸法先端 Then sng穴径 = sng寸法先端
 
-                        sng寸法_終点X = 座標X + sng穴径 * (System.Math.Cos(sng寸法_現在角度 * (3.141593 / 180)))
-                        sng寸法_終点Y = 座標Y + sng穴径 * (System.Math.Sin(sng寸法_現在角度 * (3.141593 / 180)))
+                        sng寸法_終点X = 座標X + sng穴径 * (System.Math.Cos(sng寸法_現在角度 * (gconPi / 180)))
+                        sng寸法_終点Y = 座標Y + sng穴径 * (System.Math.Sin(sng寸法_現在角度 * (gconPi / 180)))
 
                         sng穴径 = rowCurRow.Item("PCD") * 0.5 + (Keisu3 * 0.5) + sng寸法余分
 
-                        sng寸法_根元X = 座標X + sng穴径 * (System.Math.Cos(sng寸法_現在角度 * (3.141593 / 180)))
-                        sng寸法_根元Y = 座標Y + sng穴径 * (System.Math.Sin(sng寸法_現在角度 * (3.141593 / 180)))
+                        sng寸法_根元X = 座標X + sng穴径 * (System.Math.Cos(sng寸法_現在角度 * (gconPi / 180)))
+                        sng寸法_根元Y = 座標Y + sng穴径 * (System.Math.Sin(sng寸法_現在角度 * (gconPi / 180)))
 
                         平面穴出力(LthWnd, 座標X, 座標Y, sng寸法先端, 0, sng寸法_始点X, sng寸法_始点Y, Keisu1 * 0.5, (rowCurRow.Item("PCD") * 0.5))
                         If blnPCD逃がし Then 平面穴出力(LthWnd, 座標X, 座標Y, sng寸法先端, 0, sng寸法_始点X, sng寸法_始点Y, Keisu2 * 0.5, (rowCurRow.Item("PCD") * 0.5))
@@ -1043,8 +1043,8 @@ Partial Module bas出力
 
                     End Select
 
-                    sng寸法_終点X = 座標X + (sng寸法_始点X * (System.Math.Cos(sng寸法_現在角度 * (3.141593 / 180))))
-                    sng寸法_終点Y = 座標Y + (sng寸法_始点X * (System.Math.Sin(sng寸法_現在角度 * (3.141593 / 180))))
+                    sng寸法_終点X = 座標X + (sng寸法_始点X * (System.Math.Cos(sng寸法_現在角度 * (gconPi / 180))))
+                    sng寸法_終点Y = 座標Y + (sng寸法_始点X * (System.Math.Sin(sng寸法_現在角度 * (gconPi / 180))))
 
                     ' Landing height: above the shaft for quadrants 1 and 2, below it for 3
                     ' and 4. Example: 座標Y 0, 最大径 100, 開始Y 10, text height 4, offset 1 gives 50

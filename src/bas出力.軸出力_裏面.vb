@@ -455,17 +455,17 @@ Partial Module bas出力
                     End If
                     sng半径 = R1.Item("PCD") * 0.5
                     ' Converts the angle from degrees to radians for Math.Cos and Math.Sin.
-                    sng作業1 = sng中心X + sng半径 * Math.Cos(sng基準角度 * 0.017453294444444444)
-                    sng作業2 = sng中心Y + sng半径 * Math.Sin(sng基準角度 * 0.017453294444444444)
+                    sng作業1 = sng中心X + sng半径 * Math.Cos(sng基準角度 * gconラジアンへ変換)
+                    sng作業2 = sng中心Y + sng半径 * Math.Sin(sng基準角度 * gconラジアンへ変換)
                     ' The reference line runs from 余分長さ inside the hole edge to 余分長さ outside it.
                     ' The inner end is clamped so it never starts inside the hiding radius.
                     sng半径 = R1.Item("PCD") * 0.5 - sng穴幅 * 0.5 - sng余分長さ
                     If sng半径 < sng最大半径 Then sng半径 = sng最大半径
-                    sng点X1 = sng中心X + sng半径 * Math.Cos(sng基準角度 * 0.017453294444444444)
-                    sng点Y1 = sng中心Y + sng半径 * Math.Sin(sng基準角度 * 0.017453294444444444)
+                    sng点X1 = sng中心X + sng半径 * Math.Cos(sng基準角度 * gconラジアンへ変換)
+                    sng点Y1 = sng中心Y + sng半径 * Math.Sin(sng基準角度 * gconラジアンへ変換)
                     sng半径 = R1.Item("PCD") * 0.5 + sng穴幅 * 0.5 + sng余分長さ
-                    sng点X2 = sng中心X + sng半径 * Math.Cos(sng基準角度 * 0.017453294444444444)
-                    sng点Y2 = sng中心Y + sng半径 * Math.Sin(sng基準角度 * 0.017453294444444444)
+                    sng点X2 = sng中心X + sng半径 * Math.Cos(sng基準角度 * gconラジアンへ変換)
+                    sng点Y2 = sng中心Y + sng半径 * Math.Sin(sng基準角度 * gconラジアンへ変換)
                     '実穴出力（裏面）
                     Call 平面穴出力(LthWnd, sng中心X, sng中心Y, sng最大半径, 0.0!, sng作業1, sng作業2,
                              sng数値1 * 0.5, R1.Item("PCD") * 0.5)
@@ -760,8 +760,8 @@ Partial Module bas出力
                         ' radius.
                         sng半径 = R1.Item("数値1") * 0.5
                 End Select
-                sng点X1 = sng中心X + sng半径 * Math.Cos(sng開始角度 * 0.017453294444444444)
-                sng点Y1 = sng中心Y + sng半径 * Math.Sin(sng開始角度 * 0.017453294444444444)
+                sng点X1 = sng中心X + sng半径 * Math.Cos(sng開始角度 * gconラジアンへ変換)
+                sng点Y1 = sng中心Y + sng半径 * Math.Sin(sng開始角度 * gconラジアンへ変換)
                 Select Case byt象限
                     ' Quadrants 1 and 2 put the text above the largest diameter, and quadrants 3
                     ' and 4 put it below.

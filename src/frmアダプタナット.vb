@@ -385,7 +385,7 @@ Public Class frmアダプタナット
     Private Sub データ読込(ByVal bln初期化 As Boolean)
         Dim Data As New System.Data.DataSet
         Dim DataAdapter As New OleDbDataAdapter
-        Dim TagetNo As Long
+        Dim lng作図番号 As Long
         Dim View As New DataView
         Dim DataRow As DataRowView
 
@@ -394,13 +394,13 @@ Public Class frmアダプタナット
         mblnイベント停止 = True
         Try
             If bln初期化 = True Then
-                TagetNo = 0
+                lng作図番号 = 0
             Else
-                TagetNo = 1
+                lng作図番号 = 1
             End If
             ' Row 作図番号 = 0 holds the defaults used by 初期化. Row 1 holds the user's last settings,
             ' and データ書込 only ever writes to row 1.
-            DataAdapter = New OleDbDataAdapter("SELECT * FROM TM_アダプタナット WHERE 作図番号 = " & TagetNo, Connection)
+            DataAdapter = New OleDbDataAdapter("SELECT * FROM TM_アダプタナット WHERE 作図番号 = " & lng作図番号, Connection)
             DataAdapter.Fill(Data, "TM_アダプタナット")
             View.Table = Data.Tables("TM_アダプタナット")
             ' An empty result makes Item(0) throw. The Catch then shows the message, and End stops
@@ -536,7 +536,7 @@ Public Class frmアダプタナット
         Dim sngY0 As Single = sngX1 - 35
         Dim sngY1 As Single = sngX2 + 35
         Dim sngX0_h As Single = 170
-        Dim sndX1_h As Single = sngX0 + 10
+        Dim sngX1_h As Single = sngX0 + 10
         Dim sngX_h As Single = 125
         Dim sngX補助始 As Single = 173
         Dim sngX補助終 As Single = sngX_h - 7
@@ -616,7 +616,7 @@ Public Class frmアダプタナット
         g.DrawLine(BlackPen, sngX0, sngY右補助始, sngX0, sngY1_h)
         g.DrawLine(BlackPen, sngX0_h2, sngY0_h2, sngX1_h2, sngY1_h2)
         ' This is the dash-dot centre line at Y = 250, drawn with the first dash pattern.
-        g.DrawLine(RedPen, sngX0_h, 250, sndX1_h, 250)
+        g.DrawLine(RedPen, sngX0_h, 250, sngX1_h, 250)
         ' The pen is reused with a shorter pattern for the hidden bore edges below, so this change
         ' must stay after the centre line.
         With RedPen
@@ -748,12 +748,9 @@ Public Class frmアダプタナット
 
     Private Sub btn基準点_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
     btn基準点1.Click
-        Dim bytIndex As Byte
-
         ' The form is disabled so that no other button can act while the point is being picked.
         Me.Enabled = False
-        bytIndex = 1
-        Call 基準点指定(Me, bytIndex)
+        Call 基準点指定(Me, 1)
         Me.Enabled = True
 
     End Sub

@@ -515,7 +515,7 @@ Public Class frmアダプタワッシャ
         データ書込()
         bas共通処理.基準点書込()
         Dim strMSG As String
-        Dim lngAPI_Err As Long
+        Dim lngHandle As Long
         Dim sng外径R As Single          '外径
         Dim sng内径R As Single          '内径
         Dim sng斜め径R As Single
@@ -596,49 +596,49 @@ Public Class frmアダプタワッシャ
 
         ' 命令準備 returning 0 stops before any command is sent. The settings and reference point have
         ' already been saved above.
-        lngAPI_Err = 命令準備()
-        If lngAPI_Err = 0 Then Exit Sub
+        lngHandle = 命令準備()
+        If lngHandle = 0 Then Exit Sub
 
 
         ' Each command sends "_LINE", the start point and the end point, and the final empty vbCr
         ' ends the LINE command. "0.####" writes up to 4 decimals with no trailing zeros.
         strMSG = "_LINE" & vbCr & sng基準点1_1X.ToString("0.####") & "," & sng基準点5_2Y.ToString("0.####") & vbCr & _
                  sng基準点1_1X.ToString("0.####") & "," & sng基準点3_1Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点1_1X.ToString("0.####") & "," & sng基準点6_2Y.ToString("0.####") & vbCr & _
                  sng基準点1_1X.ToString("0.####") & "," & sng基準点4_1Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点2_1X.ToString("0.####") & "," & sng基準点3_2Y.ToString("0.####") & vbCr & _
                  sng基準点2_1X.ToString("0.####") & "," & sng基準点3_1Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点2_1X.ToString("0.####") & "," & sng基準点4_2Y.ToString("0.####") & vbCr & _
                  sng基準点2_1X.ToString("0.####") & "," & sng基準点4_1Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点3_1X.ToString("0.####") & "," & sng基準点5_1Y.ToString("0.####") & vbCr & _
                  sng基準点1_1X.ToString("0.####") & "," & sng基準点5_2Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点3_1X.ToString("0.####") & "," & sng基準点6_1Y.ToString("0.####") & vbCr & _
                  sng基準点1_1X.ToString("0.####") & "," & sng基準点6_2Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点4_1X.ToString("0.####") & "," & sng基準点1_2Y.ToString("0.####") & vbCr & _
                  sng基準点2_1X.ToString("0.####") & "," & sng基準点3_2Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点4_1X.ToString("0.####") & "," & sng基準点2_2Y.ToString("0.####") & vbCr & _
                  sng基準点2_1X.ToString("0.####") & "," & sng基準点4_2Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点3_1X.ToString("0.####") & "," & sng基準点5_1Y.ToString("0.####") & vbCr & _
                  sng基準点4_1X.ToString("0.####") & "," & sng基準点1_2Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点3_1X.ToString("0.####") & "," & sng基準点6_1Y.ToString("0.####") & vbCr & _
                  sng基準点4_1X.ToString("0.####") & "," & sng基準点2_2Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
 
         strMSG = "_LINE" & vbCr & sng基準点1_1X.ToString("0.####") & "," & sng基準点3_1Y.ToString("0.####") & vbCr & _
                  sng基準点2_1X.ToString("0.####") & "," & sng基準点3_1Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
         strMSG = "_LINE" & vbCr & sng基準点1_1X.ToString("0.####") & "," & sng基準点4_1Y.ToString("0.####") & vbCr & _
                  sng基準点2_1X.ToString("0.####") & "," & sng基準点4_1Y.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngAPI_Err, strMSG)
+        MSG送信(lngHandle, strMSG)
 
         ' After drawing, the reference X moves to the opposite face so the next part can start
         ' there, while Y stays the same. With a width of 1.2 at X = 100, a left reference moves to

@@ -753,11 +753,11 @@ Public Class frmキー
 #End Region
 
     Private Sub btn初期化_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn初期化.Click
-        Dim edtMgsBoxResult As MsgBoxResult
+        Dim edtMsgBoxResult As MsgBoxResult
 
-        edtMgsBoxResult = MsgBox("初期化しますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "初期化")
+        edtMsgBoxResult = MsgBox("初期化しますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "初期化")
 
-        If edtMgsBoxResult = MsgBoxResult.No Then Exit Sub
+        If edtMsgBoxResult = MsgBoxResult.No Then Exit Sub
 
         データ読込(True)
         状態変更()
@@ -800,7 +800,7 @@ Public Class frmキー
         Dim sng文字幅 As Single
         Dim sng文字幅1 As Single
         Dim str幅公差表示 As String
-        Dim sng空白幅累計 As String
+        Dim str空白幅累計 As String
         Dim str空白 As String
         Dim stu寸法 As 寸法
         Dim stu引出線 As 寸法
@@ -1146,14 +1146,14 @@ Public Class frmキー
             ' under it by -MTEXT later.
             str空白 = ""
             If sng文字幅1 > sng文字幅 Then
-                sng空白幅累計 = CStr(0)
+                str空白幅累計 = CStr(0)
                 ' Adds one space at a time and measures the spaces plus "_". It stops once the
                 ' size text plus spaces is at least as wide as the label. The last space then
                 ' becomes "\~", the MTEXT non-breaking space.
-                Do Until sng文字幅 + CDbl(sng空白幅累計) >= sng文字幅1
+                Do Until sng文字幅 + CDbl(str空白幅累計) >= sng文字幅1
                     strCmd = str空白 & "_"
                     str空白 = str空白 & " "
-                    sng空白幅累計 = CStr(文字幅計算(2, stu引出線.sng文字サイズ, strCmd))
+                    str空白幅累計 = CStr(文字幅計算(2, stu引出線.sng文字サイズ, strCmd))
                 Loop
                 str空白 = str空白.Substring(0, str空白.Length - 1) & "\~"
             End If

@@ -229,7 +229,7 @@ Partial Public Class frmネジ穴
         lblピッチ表記.Enabled = blnピッチ        'ピッチ　ラベル
         cboピッチ表記.Enabled = blnピッチ        'ピッチ
         ' The pitch value is only enabled when the notation is not 無し (index 0).
-        If chk引出線使用.Checked = True And cboピッチ表記.SelectedIndex <> 0 _
+        If chk引出線使用.Checked = True And cboピッチ表記.SelectedIndex <> gconピッチ表記_無し _
         And (cbo図形種類.SelectedIndex = 0 Or cbo図形種類.SelectedIndex = 1) Then
             blnピッチ1 = True
         Else
@@ -430,14 +430,14 @@ Partial Public Class frmネジ穴
         Dim sngテーパ角度 As Single
         If cbo形状.SelectedIndex = 4 Then
             'B型
-            sngB型下穴深さ = (msngB型中間径 - msng底径) * 0.5 / Math.Tan(30 * (3.141593 / 180))
+            sngB型下穴深さ = (msngB型中間径 - msng底径) * 0.5 / Math.Tan(30 * (gconPi / 180))
             ' This reuses the variable as the outer cone length, which is whatever depth is left
             ' after the drill length and the inner cone. With depth 5 and drill length 2 it is 5 −
             ' (1.732 + 2) = 1.268.
             sngB型下穴深さ = msngネジ深さ - (sngB型下穴深さ + msng下穴深さ)
             ' The outer cone widens at 60° from the axis, so the diameter grows by twice length ×
             ' tan 60°. From the numbers above it is 4 + 1.268 × 1.732 × 2 = 8.392.
-            msngネジ径 = msngB型中間径 + sngB型下穴深さ * Math.Tan(60 * (3.141593 / 180)) * 2
+            msngネジ径 = msngB型中間径 + sngB型下穴深さ * Math.Tan(60 * (gconPi / 180)) * 2
         Else
             Select Case cbo形状.SelectedIndex
                 Case 0, 5
@@ -452,7 +452,7 @@ Partial Public Class frmネジ穴
             ' The taper angle is taken from the axis, so the diameter grows by 2 × tan(angle) per
             ' unit of depth past the drill length. With bottom 2, depth 3, drill length 2 and 30°,
             ' the diameter is 2 + 1 × 0.5774 × 2 = 3.155.
-            msngネジ径 = msng底径 + ((msngネジ深さ - msng下穴深さ) * Math.Tan(sngテーパ角度 * (3.141593 / 180)) * 2)
+            msngネジ径 = msng底径 + ((msngネジ深さ - msng下穴深さ) * Math.Tan(sngテーパ角度 * (gconPi / 180)) * 2)
         End If
         ' The value is rounded to three decimals before display so Single noise does not show in
         ' the text box. For example, 3.15470 becomes 3.155.
@@ -472,11 +472,11 @@ Partial Public Class frmネジ穴
         Dim sngテーパ角度 As Single
         If cbo形状.SelectedIndex = 4 Then
             'B型
-            sngB型下穴深さ = (msngB型中間径 - msng底径) * 0.5 / Math.Tan(30 * (3.141593 / 180))
+            sngB型下穴深さ = (msngB型中間径 - msng底径) * 0.5 / Math.Tan(30 * (gconPi / 180))
             ' This is the inverse of センター深さ変更. Diameter 8.392 gives back depth 2 + 1.732 + (8.392
             ' − 4) × 0.5 / 1.732 = 5. Both methods must change together, or editing one field will
             ' not round-trip through the other.
-            msngネジ深さ = msng下穴深さ + sngB型下穴深さ + ((msngネジ径 - msngB型中間径) * 0.5 / Math.Tan(60 * (3.141593 / 180)))
+            msngネジ深さ = msng下穴深さ + sngB型下穴深さ + ((msngネジ径 - msngB型中間径) * 0.5 / Math.Tan(60 * (gconPi / 180)))
         Else
             Select Case cbo形状.SelectedIndex
                 Case 0, 5
@@ -491,7 +491,7 @@ Partial Public Class frmネジ穴
 
             ' This is the inverse of the diameter formula in センター深さ変更. The angle table in both
             ' methods must stay identical.
-            msngネジ深さ = msng下穴深さ + ((msngネジ径 - msng底径) * 0.5 / Math.Tan(sngテーパ角度 * (3.141593 / 180)))
+            msngネジ深さ = msng下穴深さ + ((msngネジ径 - msng底径) * 0.5 / Math.Tan(sngテーパ角度 * (gconPi / 180)))
         End If
         msngネジ深さ = Math.Round(msngネジ深さ * 1000) * 0.001
         txtネジ深さ.Text = msngネジ深さ
@@ -535,25 +535,25 @@ Partial Public Class frmネジ穴
                         msngB型中間径 = sngB型中間径
                         'B型
                         Dim sng下穴B As Single
-                        sng下穴B = (sngB型中間径 - msng底径) * 0.5 / Math.Tan(30 * (3.141593 / 180))
+                        sng下穴B = (sngB型中間径 - msng底径) * 0.5 / Math.Tan(30 * (gconPi / 180))
                         Dim sng上下穴B As Single
-                        sng上下穴B = (sngネジ径 - sngB型中間径) * 0.5 / Math.Tan(60 * (3.141593 / 180))
+                        sng上下穴B = (sngネジ径 - sngB型中間径) * 0.5 / Math.Tan(60 * (gconPi / 180))
                         ' The outer cone length is cut to two-thirds of its table value, so the
                         ' drawn outer diameter becomes intermediate + 2/3 × (table −
                         ' intermediate). With table 8 and intermediate 4 the length is (8 − 4) ×
                         ' 0.5 / tan 60° = 1.155, which becomes 0.770, giving a diameter of 6.667.
                         sng上下穴B = (sng上下穴B * 2) / 3    '見た目の最小半径よりみため上が小さくなる
-                        msngネジ径 = sngB型中間径 + sng上下穴B * Math.Tan(60 * (3.141593 / 180)) * 2
+                        msngネジ径 = sngB型中間径 + sng上下穴B * Math.Tan(60 * (gconPi / 180)) * 2
                         msngネジ深さ = msng下穴深さ + sng下穴B + sng上下穴B
                     Case 5
                         sngネジ径 = gstuセンター穴C(cbo基準サイズ_センターC.SelectedIndex).sngテーパ穴径
                         msng底径 = gstuセンター穴C(cbo基準サイズ_センターC.SelectedIndex).sng下穴径
                         msng下穴深さ = gstuセンター穴C(cbo基準サイズ_センターC.SelectedIndex).sng下穴長さ
                         Dim sng下穴C As Single
-                        sng下穴C = (sngネジ径 - msng底径) * 0.5 / Math.Tan(30 * (3.141593 / 180))
+                        sng下穴C = (sngネジ径 - msng底径) * 0.5 / Math.Tan(30 * (gconPi / 180))
                         ' This reverses the line above, so type C keeps the table diameter (up to
                         ' Single rounding) with no two-thirds cut, unlike types A and B.
-                        msngネジ径 = msng底径 + sng下穴C * Math.Tan(30 * (3.141593 / 180)) * 2
+                        msngネジ径 = msng底径 + sng下穴C * Math.Tan(30 * (gconPi / 180)) * 2
                         msngネジ深さ = msng下穴深さ + sng下穴C
                     Case Else
                         msng底径 = gstuセンター穴A(cbo基準サイズ_センターA.SelectedIndex).sng下穴径
@@ -570,12 +570,12 @@ Partial Public Class frmネジ穴
                                 sngテーパ角 = 45
                         End Select
                         Dim sng下穴 As Single
-                        sng下穴 = (sngネジ径 - msng底径) * 0.5 / Math.Tan(sngテーパ角 * (3.141593 / 180))
+                        sng下穴 = (sngネジ径 - msng底径) * 0.5 / Math.Tan(sngテーパ角 * (gconPi / 180))
                         ' The same two-thirds cut applies to type A, so the diameter becomes
                         ' bottom + 2/3 × (table − bottom). With bottom 2 and table 5 the result is
                         ' 4.
                         sng下穴 = (sng下穴 * 2) / 3    '見た目の最小半径よりみため上が小さくなる
-                        msngネジ径 = msng底径 + sng下穴 * Math.Tan(sngテーパ角 * (3.141593 / 180)) * 2
+                        msngネジ径 = msng底径 + sng下穴 * Math.Tan(sngテーパ角 * (gconPi / 180)) * 2
                         msngネジ深さ = msng下穴深さ + sng下穴
                 End Select
             Case Else
@@ -643,7 +643,7 @@ Partial Public Class frmネジ穴
                 '項目を一旦リセット
                 cboピッチ.Items.Clear()
                 '細目ピッチ設定始まり
-                If cboピッチ表記.SelectedIndex = 2 Then
+                If cboピッチ表記.SelectedIndex = gconピッチ表記_細目ネジ Then
                     ' Only index 2 (細目ネジ) uses the fine table. Indexes 0 and 1 both fill the
                     ' coarse value, and 状態変更 decides whether it is shown.
                     Select Case cbo基準サイズ.SelectedIndex

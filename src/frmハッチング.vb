@@ -384,9 +384,9 @@ Public Class frmハッチング
                     '入力値異常
                     If IsNumeric(.Text) Then
                         If CDbl(.Text) > 360 Then
-                            msng角度 = CDbl(360)
+                            msng角度 = 360
                         ElseIf CDbl(.Text) < 0 Then
-                            msng角度 = CDbl(0)
+                            msng角度 = 0
                         Else
                             msng角度 = .Text
                         End If
@@ -397,9 +397,9 @@ Public Class frmハッチング
                     '入力値異常
                     If IsNumeric(.Text) Then
                         If CDbl(.Text) > 99.999F Then
-                            msng尺度 = CDbl(99.999)
+                            msng尺度 = 99.999
                         ElseIf CDbl(.Text) < 0.001F Then
-                            msng尺度 = CDbl(0.001)
+                            msng尺度 = 0.001
                         Else
                             msng尺度 = .Text
                         End If

@@ -405,7 +405,7 @@ Public Class frmベアリング
         Dim sng基準Y2 As Single
         Dim sng第1Y1 As Single
         Dim sng第1Y2 As Single
-        Dim lngClientID As Long
+        Dim lngHandle As Long
 
         データ書込()
         基準点書込()
@@ -425,61 +425,61 @@ Public Class frmベアリング
         sng第1Y1 = gsng基準点1Y + (sng内径 * 0.5)
         sng第1Y2 = gsng基準点1Y - (sng内径 * 0.5)
         ' A result of 0 sends nothing, but the settings have already been saved above.
-        lngClientID = 命令準備()
-        If lngClientID = 0 Then Exit Sub
+        lngHandle = 命令準備()
+        If lngHandle = 0 Then Exit Sub
 
         ' Each command is _LINE, start point, end point, then a blank line to end it, all
         ' separated by CR.
         str文字列 = "_LINE" & vbCr & gsng基準点1X.ToString("0.####") & "," & sng基準Y1.ToString("0.####") & vbCr & _
                                     gsng基準点1X.ToString("0.####") & "," & sng第1Y1.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         str文字列 = "_LINE" & vbCr & gsng基準点1X.ToString("0.####") & "," & sng基準Y2.ToString("0.####") & vbCr & _
                                     gsng基準点1X.ToString("0.####") & "," & sng第1Y2.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
 
         str文字列 = "_LINE" & vbCr & sng基準X.ToString("0.####") & "," & sng基準Y1.ToString("0.####") & vbCr & _
                                     sng基準X.ToString("0.####") & "," & sng第1Y1.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         str文字列 = "_LINE" & vbCr & sng基準X.ToString("0.####") & "," & sng基準Y2.ToString("0.####") & vbCr & _
                                     sng基準X.ToString("0.####") & "," & sng第1Y2.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         ' These four are the outer and bore edges along the width.
         str文字列 = "_LINE" & vbCr & gsng基準点1X.ToString("0.####") & "," & sng基準Y1.ToString("0.####") & vbCr & _
                                     sng基準X.ToString("0.####") & "," & sng基準Y1.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         str文字列 = "_LINE" & vbCr & gsng基準点1X.ToString("0.####") & "," & sng基準Y2.ToString("0.####") & vbCr & _
                                     sng基準X.ToString("0.####") & "," & sng基準Y2.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         str文字列 = "_LINE" & vbCr & gsng基準点1X.ToString("0.####") & "," & sng第1Y1.ToString("0.####") & vbCr & _
                                     sng基準X.ToString("0.####") & "," & sng第1Y1.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         str文字列 = "_LINE" & vbCr & gsng基準点1X.ToString("0.####") & "," & sng第1Y2.ToString("0.####") & vbCr & _
                                     sng基準X.ToString("0.####") & "," & sng第1Y2.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         ' These four are the diagonals that cross each half section, as in the on-screen preview.
         str文字列 = "_LINE" & vbCr & sng基準X.ToString("0.####") & "," & sng基準Y1.ToString("0.####") & vbCr & _
                                     gsng基準点1X.ToString("0.####") & "," & sng第1Y1.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         str文字列 = "_LINE" & vbCr & sng基準X.ToString("0.####") & "," & sng基準Y2.ToString("0.####") & vbCr & _
                                     gsng基準点1X.ToString("0.####") & "," & sng第1Y2.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         str文字列 = "_LINE" & vbCr & gsng基準点1X.ToString("0.####") & "," & sng基準Y1.ToString("0.####") & vbCr & _
                                     sng基準X.ToString("0.####") & "," & sng第1Y1.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         str文字列 = "_LINE" & vbCr & gsng基準点1X.ToString("0.####") & "," & sng基準Y2.ToString("0.####") & vbCr & _
                                     sng基準X.ToString("0.####") & "," & sng第1Y2.ToString("0.####") & vbCr & vbCr
-        MSG送信(lngClientID, str文字列)
+        MSG送信(lngHandle, str文字列)
 
         ' Only X moves, to the far face, so the next part can be drawn against this one.
         If chk基準点移動.Checked Then

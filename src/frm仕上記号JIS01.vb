@@ -423,13 +423,13 @@ Public Class frm仕上記号JIS01
 
         If KeyAscii = 13 Then
             If TypeOf sender Is TextBox Then
-                Dim hogeTextBox As TextBox = sender
+                Dim txt As TextBox = sender
                 テキスト更新(sender)
                 ' The first Enter commits the value and selects all the text. A second Enter, with
                 ' everything selected, moves to the next control.
-                If hogeTextBox.SelectionLength <> Len(hogeTextBox.Text) Then
-                    hogeTextBox.SelectionStart = 0
-                    hogeTextBox.SelectionLength = Len(hogeTextBox.Text)
+                If txt.SelectionLength <> Len(txt.Text) Then
+                    txt.SelectionStart = 0
+                    txt.SelectionLength = Len(txt.Text)
                 Else
                     タブ管理(sender)
                 End If
@@ -458,8 +458,8 @@ Public Class frm仕上記号JIS01
             txt文字サイズ.Enter, txt文字オフセット.Enter, txt記号サイズ.Enter, _
             txt角度.Enter, _
             txt削り代.Enter
-        Dim hogeTextbox As TextBox = sender
-        hogeTextbox.SelectAll()
+        Dim txt As TextBox = sender
+        txt.SelectAll()
     End Sub
 #End Region
 
@@ -478,13 +478,13 @@ Public Class frm仕上記号JIS01
             txt角度.MouseDown, _
             txt削り代.MouseDown
 
-        Dim hogeTextbox As TextBox = sender
+        Dim txt As TextBox = sender
 
         ' Selects all only on the first click into a box. While mstrTarget still names that box,
         ' further clicks place the caret normally.
-        If mstrTarget <> hogeTextbox.Name Then
-            mstrTarget = hogeTextbox.Name
-            hogeTextbox.SelectAll()
+        If mstrTarget <> txt.Name Then
+            mstrTarget = txt.Name
+            txt.SelectAll()
         End If
 
     End Sub
@@ -505,9 +505,9 @@ Public Class frm仕上記号JIS01
             txt角度.Enter, _
             txt削り代.Enter
 
-        Dim hogeTextbox As TextBox = sender
+        Dim txt As TextBox = sender
 
-        If mstrTarget = hogeTextbox.Name Then
+        If mstrTarget = txt.Name Then
             mstrTarget = ""
         End If
 
@@ -568,45 +568,45 @@ Public Class frm仕上記号JIS01
         ' later Enter or Validating re-parses the text.
         If mbln編集中 = False Then Exit Sub
 
-        Dim hogeTextBox As TextBox = sender
+        Dim txt As TextBox = sender
         Dim sng数値 As Single
 
         ' Dispatch is by the control's Name string, so renaming a textbox in the designer also
         ' requires changing these literals.
-        Select Case hogeTextBox.Name
+        Select Case txt.Name
 
             Case "txt上記述", "txt下記述" '記述
-                hogeTextBox.Text = Microsoft.VisualBasic.Left(hogeTextBox.Text, 30)
+                txt.Text = Microsoft.VisualBasic.Left(txt.Text, 30)
 
             Case "txt文字オフセット" '距離0～99.999扱い
                 ' Non-numeric text leaves the stored value untouched and the box is rewritten from
                 ' it, so bad input reverts. The range is 0 to 99.999: "120" becomes 99.999 and
                 ' "-3" becomes 0.
-                If IsNumeric(hogeTextBox.Text) Then
-                    If hogeTextBox.Text > 99.999F Then
+                If IsNumeric(txt.Text) Then
+                    If txt.Text > 99.999F Then
                         msng文字オフセット = 99.999
-                    ElseIf hogeTextBox.Text < 0 Then
+                    ElseIf txt.Text < 0 Then
                         msng文字オフセット = 0
                     Else
-                        msng文字オフセット = hogeTextBox.Text
+                        msng文字オフセット = txt.Text
                     End If
                 End If
-                hogeTextBox.Text = msng文字オフセット.ToString("0.####")
+                txt.Text = msng文字オフセット.ToString("0.####")
 
             Case "txt角度" '角度-180～180度
-                If IsNumeric(hogeTextBox.Text) Then
-                    If hogeTextBox.Text > 180 Then
+                If IsNumeric(txt.Text) Then
+                    If txt.Text > 180 Then
                         msng角度 = 180
-                    ElseIf hogeTextBox.Text < -180 Then
+                    ElseIf txt.Text < -180 Then
                         msng角度 = -180
                     Else
-                        msng角度 = hogeTextBox.Text
+                        msng角度 = txt.Text
                     End If
                 End If
-                hogeTextBox.Text = msng角度.ToString("0.####")
+                txt.Text = msng角度.ToString("0.####")
 
             Case "txt記号サイズ", "txt文字サイズ"
-                Select Case hogeTextBox.Name
+                Select Case txt.Name
                     Case "txt記号サイズ"
                         ' Preloading the stored value keeps it when the text is not numeric.
                         sng数値 = msng記号サイズ
@@ -614,17 +614,17 @@ Public Class frm仕上記号JIS01
                         sng数値 = msng文字サイズ
                 End Select
 
-                If IsNumeric(hogeTextBox.Text) Then
-                    If hogeTextBox.Text > 99.999F Then
+                If IsNumeric(txt.Text) Then
+                    If txt.Text > 99.999F Then
                         sng数値 = 99.999
-                    ElseIf hogeTextBox.Text < 0.0001F Then
+                    ElseIf txt.Text < 0.0001F Then
                         sng数値 = 0.0001
                     Else
-                        sng数値 = hogeTextBox.Text
+                        sng数値 = txt.Text
                     End If
                 End If
-                hogeTextBox.Text = sng数値.ToString("0.####")
-                Select Case hogeTextBox.Name
+                txt.Text = sng数値.ToString("0.####")
+                Select Case txt.Name
                     Case "txt記号サイズ"
                         msng記号サイズ = sng数値
                     Case Else
@@ -636,7 +636,7 @@ Public Class frm仕上記号JIS01
             ' 99.999, so "0" becomes 0.0001.
             Case Else                      '寸法(0.0001～99.999)
 
-                Select Case hogeTextBox.Name
+                Select Case txt.Name
                     Case "txt上数値"
                         sng数値 = msng上数値
                     Case "txt下数値"
@@ -645,17 +645,17 @@ Public Class frm仕上記号JIS01
                         sng数値 = msng削り代
                 End Select
 
-                If IsNumeric(hogeTextBox.Text) Then
-                    If hogeTextBox.Text > 99.999F Then
+                If IsNumeric(txt.Text) Then
+                    If txt.Text > 99.999F Then
                         sng数値 = 99.999
-                    ElseIf hogeTextBox.Text < 0.0001F Then
+                    ElseIf txt.Text < 0.0001F Then
                         sng数値 = 0.0001
                     Else
-                        sng数値 = hogeTextBox.Text
+                        sng数値 = txt.Text
                     End If
                 End If
-                hogeTextBox.Text = sng数値.ToString("0.####")
-                Select Case hogeTextBox.Name
+                txt.Text = sng数値.ToString("0.####")
+                Select Case txt.Name
                     Case "txt上数値"
                         msng上数値 = sng数値
                     Case "txt下数値"
@@ -898,7 +898,7 @@ Public Class frm仕上記号JIS01
         ' 10 / tan 30° ≈ 17.32 gives legs at 60 degrees for a 30-unit height. With mcon基準位置X 230
         ' the legs end near x 212.68 and 247.32 at y 276, the claw is near x 264.64, y 246, and
         ' the top line runs to about 364.64.
-        sng_オフセット = 10 / Math.Tan(30 * 3.141593 / 180)
+        sng_オフセット = 10 / Math.Tan(30 * gconPi / 180)
         sng_記号左Y = 276
         sng_記号左X = mcon基準位置X - sng_オフセット
         sng_記号右X = mcon基準位置X + sng_オフセット

@@ -480,7 +480,6 @@ Public Class frm仕上記号JIS94ミニ
         Dim Sngx2 As Single
         Dim SngR As Single
         Dim SngX As Single
-        Dim SngTemp As Single
 
         ' Used as X coordinates here: the base line runs from 185 to 385 at y = 225.
         Sngy1 = 185
@@ -488,8 +487,7 @@ Public Class frm仕上記号JIS94ミニ
 
         SngR = 20
         ' The circle's box starts at x = 245 and y = 195 and is 20 wide, centering it at x = 255.
-        SngTemp = 255 - SngR * 0.5
-        SngX = SngTemp
+        SngX = 255 - SngR * 0.5
 
         If Not chk使用.Checked Then
             BasePen.Color = Color.Gray

@@ -65,11 +65,11 @@ Public Class frm付属スナップ溝
         '図形番号毎に処理を分ける
         Select Case gstu選択データ.byt図形種類
 
-            Case 1
+            Case gcon図形_軸
                 mstrテーブル名 = "TM_軸スナップ"
                 lblタイトル.Text = "軸スナップリング溝"
 
-            Case 2
+            Case gcon図形_フランジ
                 mstrテーブル名 = "TM_フランジスナップ"
                 lblタイトル.Text = "フランジスナップリング溝"
 
@@ -90,7 +90,7 @@ Public Class frm付属スナップ溝
         Dim madaサブTBL As OleDb.OleDbDataAdapter
         Dim i As Integer
         Dim lst As C1.Win.C1TrueDBGrid.ValueItemCollection
-        Dim SumFlame As Single
+        Dim sng長さ As Single
 
         Dim setサブ As New DataSet
         Dim vieサブ As New DataView
@@ -115,7 +115,7 @@ Public Class frm付属スナップ溝
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("図形番号", GetType(System.Int64)))
             .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("番号", GetType(System.Int16)))
 
-            If gstu選択データ.byt図形種類 = 1 Then
+            If gstu選択データ.byt図形種類 = gcon図形_軸 Then
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("軸径番号", GetType(System.Byte)))
             Else
                 .Add(New C1.Win.C1TrueDBGrid.C1DataColumn("基準位置", GetType(System.Byte)))
@@ -128,19 +128,19 @@ Public Class frm付属スナップ溝
         End With
 
         With tdbgスナップリング溝
-            .Columns(0).DataField = "通し番号"
-            .Columns(1).DataField = "図形番号"
-            .Columns(2).DataField = "番号"
+            .Columns(mconCol_通し番号).DataField = "通し番号"
+            .Columns(mconCol_図形番号).DataField = "図形番号"
+            .Columns(mconCol_番号).DataField = "番号"
 
-            If gstu選択データ.byt図形種類 = 1 Then
+            If gstu選択データ.byt図形種類 = gcon図形_軸 Then
                 .Columns(3).DataField = "軸径番号"
             Else
                 .Columns(3).DataField = "基準位置"
             End If
-            .Columns(4).DataField = "基準方向"
-            .Columns(5).DataField = "距離"
-            .Columns(6).DataField = "スナップリング使用"
-            .Columns(7).DataField = "ベアリング使用"
+            .Columns(mconCol_基準方向).DataField = "基準方向"
+            .Columns(mconCol_距離).DataField = "距離"
+            .Columns(mconCol_スナップリング使用).DataField = "スナップリング使用"
+            .Columns(mconCol_ベアリング使用).DataField = "ベアリング使用"
 
             .SetDataBinding(vieスナップリング溝, "", True)
 
@@ -167,7 +167,7 @@ Public Class frm付属スナップ溝
         '図形番号毎に処理を分ける
         Select Case gstu選択データ.byt図形種類
 
-            Case 1
+            Case gcon図形_軸
                 madaサブTBL = New OleDb.OleDbDataAdapter("SELECT * FROM TM_軸径 " & _
                                                      "WHERE 図形番号 = " & gstu選択データ.lng図形番号, Connection)
 
@@ -192,7 +192,7 @@ Public Class frm付属スナップ溝
                 End If
 
 
-            Case 2
+            Case gcon図形_フランジ
                 madaサブTBL = New OleDb.OleDbDataAdapter("SELECT * FROM TM_フランジ " & _
                                                      "WHERE 図形番号 = " & gstu選択データ.lng図形番号, Connection)
 
@@ -207,23 +207,23 @@ Public Class frm付属スナップ溝
                     mbln径50以上 = True
                 End If
 
-                SumFlame = drvサブ("全長")
+                sng長さ = drvサブ("全長")
 
                 If drvサブ("二段内径使用") = True Then
-                    SumFlame = drvサブ("一段目長さ")
+                    sng長さ = drvサブ("一段目長さ")
                 ElseIf drvサブ("中繰り使用") = True Then
-                    SumFlame = SumFlame - drvサブ("中繰り長さ")
+                    sng長さ = sng長さ - drvサブ("中繰り長さ")
                 End If
 
-                lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(0), "一段目 φ" & drvサブ("内径") & "×" & SumFlame))
+                lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(0), "一段目 φ" & drvサブ("内径") & "×" & sng長さ))
 
                 If drvサブ("二段内径使用") = True Then
-                    SumFlame = drvサブ("全長") - drvサブ("一段目長さ")
+                    sng長さ = drvサブ("全長") - drvサブ("一段目長さ")
 
                     If drvサブ("中繰り使用") = True Then
-                        SumFlame = SumFlame - drvサブ("中繰り長さ")
+                        sng長さ = sng長さ - drvサブ("中繰り長さ")
                     End If
-                    lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(1), "二段目 φ" & drvサブ("二段目内径") & "×" & SumFlame))
+                    lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(1), "二段目 φ" & drvサブ("二段目内径") & "×" & sng長さ))
                 Else
                     lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(1), "二段目 無し"))
                 End If
@@ -249,22 +249,22 @@ Public Class frm付属スナップ溝
                     mbln径50以上 = True
                 End If
 
-                SumFlame = drvサブ("長さ")
+                sng長さ = drvサブ("長さ")
 
                 If drvサブ("左開先使用") = True Then
-                    SumFlame = SumFlame - drvサブ("左開先長さ")
+                    sng長さ = sng長さ - drvサブ("左開先長さ")
                     If drvサブ("左二段目開先使用") = True Then
-                        SumFlame = SumFlame - drvサブ("左二段目開先長さ")
+                        sng長さ = sng長さ - drvサブ("左二段目開先長さ")
                     End If
                 End If
                 If drvサブ("右開先使用") = True Then
-                    SumFlame = SumFlame - drvサブ("右開先長さ")
+                    sng長さ = sng長さ - drvサブ("右開先長さ")
                     If drvサブ("右二段目開先使用") = True Then
-                        SumFlame = SumFlame - drvサブ("右二段目開先長さ")
+                        sng長さ = sng長さ - drvサブ("右二段目開先長さ")
                     End If
                 End If
 
-                lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(0), "内径 φ" & drvサブ("内径") & "×" & SumFlame))
+                lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(0), "内径 φ" & drvサブ("内径") & "×" & sng長さ))
 
                 If drvサブ("左開先使用") = True Then
                     lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(1), "左開先 φ" & drvサブ("左開先径") & "×" & drvサブ("左開先長さ")))
@@ -297,28 +297,28 @@ Public Class frm付属スナップ溝
         tdbgスナップリング溝.Columns(3).ValueItems.Translate = True
 
 
-        lst = tdbgスナップリング溝.Columns(4).ValueItems.Values
+        lst = tdbgスナップリング溝.Columns(mconCol_基準方向).ValueItems.Values
 
         lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(True), "先端側"))
         lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(False), "根元側"))
 
-        tdbgスナップリング溝.Columns(4).ValueItems.Translate = True
+        tdbgスナップリング溝.Columns(mconCol_基準方向).ValueItems.Translate = True
 
 
-        lst = tdbgスナップリング溝.Columns(6).ValueItems.Values
-
-        lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(True), "使う"))
-        lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(False), "使わない"))
-
-        tdbgスナップリング溝.Columns(6).ValueItems.Translate = True
-
-
-        lst = tdbgスナップリング溝.Columns(7).ValueItems.Values
+        lst = tdbgスナップリング溝.Columns(mconCol_スナップリング使用).ValueItems.Values
 
         lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(True), "使う"))
         lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(False), "使わない"))
 
-        tdbgスナップリング溝.Columns(7).ValueItems.Translate = True
+        tdbgスナップリング溝.Columns(mconCol_スナップリング使用).ValueItems.Translate = True
+
+
+        lst = tdbgスナップリング溝.Columns(mconCol_ベアリング使用).ValueItems.Values
+
+        lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(True), "使う"))
+        lst.Add(New C1.Win.C1TrueDBGrid.ValueItem(CStr(False), "使わない"))
+
+        tdbgスナップリング溝.Columns(mconCol_ベアリング使用).ValueItems.Translate = True
 
         With tdbgスナップリング溝.Splits(0)
             For i = 0 To tdbgスナップリング溝.Columns.Count - 1
@@ -346,7 +346,7 @@ Public Class frm付属スナップ溝
         If gstu選択データ.lng図形サブ通し番号 > 0 Then
             For i = 0 To tdbgスナップリング溝.RowCount - 1
 
-                If tdbgスナップリング溝.Item(i, 0) = gstu選択データ.lng図形サブ通し番号 Then
+                If tdbgスナップリング溝.Item(i, mconCol_通し番号) = gstu選択データ.lng図形サブ通し番号 Then
                     Exit For
                 End If
 
@@ -374,7 +374,7 @@ Public Class frm付属スナップ溝
     Private Sub btn削除_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn削除.Click
         Dim i As Integer
 
-        If MsgBoxResult.No = MsgBox(tdbgスナップリング溝.Columns(2).Value & "番スナップリング溝を削除しますか？", _
+        If MsgBoxResult.No = MsgBox(tdbgスナップリング溝.Columns(mconCol_番号).Value & "番スナップリング溝を削除しますか？", _
                           CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question, MsgBoxStyle), "削除") Then
             Exit Sub
         End If
@@ -386,7 +386,7 @@ Public Class frm付属スナップ溝
 
             '全レコードの番号を振り直す
             For i = 0 To tdbgスナップリング溝.RowCount - 1
-                tdbgスナップリング溝.Item(i, 2) = i + 1
+                tdbgスナップリング溝.Item(i, mconCol_番号) = i + 1
             Next
 
             状態変更()
@@ -410,7 +410,7 @@ Public Class frm付属スナップ溝
         Dim mlng通し番号 As Long
         Dim mlngコピー元通し番号 As Long
 
-        If MsgBoxResult.No = (MsgBox(tdbgスナップリング溝.Columns(2).Value & "番スナップリング溝をコピーしますか？", _
+        If MsgBoxResult.No = (MsgBox(tdbgスナップリング溝.Columns(mconCol_番号).Value & "番スナップリング溝をコピーしますか？", _
                           CType(MsgBoxStyle.YesNo + MsgBoxStyle.Information, MsgBoxStyle), "コピー")) Then
             Exit Sub
         End If
@@ -489,7 +489,7 @@ Public Class frm付属スナップ溝
             drw("図形番号") = gstu選択データ.lng図形番号
             drw("番号") = mlng番号
 
-            If gstu選択データ.byt図形種類 = 1 Then
+            If gstu選択データ.byt図形種類 = gcon図形_軸 Then
                 drw("軸径番号") = 1
             Else
                 drw("基準位置") = 0
@@ -537,10 +537,10 @@ Public Class frm付属スナップ溝
         Else
 
             Select Case gstu選択データ.byt図形種類
-                Case 1
+                Case gcon図形_軸
                     Dim frm As New frm軸
                     frm.Show()
-                Case 2
+                Case gcon図形_フランジ
                     Dim frm As New frmフランジ
                     frm.Show()
                 Case Else
@@ -556,7 +556,7 @@ Public Class frm付属スナップ溝
 
     Private Sub tdbgスナップリング溝_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tdbgスナップリング溝.DoubleClick
         If tdbgスナップリング溝.RowCount > 0 Then
-            gstu選択データ.lng図形サブ通し番号 = tdbgスナップリング溝.Columns(0).Value
+            gstu選択データ.lng図形サブ通し番号 = tdbgスナップリング溝.Columns(mconCol_通し番号).Value
 
             Dim mfrm入力 As New frm付属スナップ溝入力
             mfrm入力.Show()

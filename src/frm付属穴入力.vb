@@ -155,7 +155,7 @@ Public Class frm付属穴入力
         cboネジ方向表記.Visible = blnVisible
 
         ' The pitch controls are enabled only for types 0 and 1 with ピッチ表記 other than 無し.
-        If (cbo種類.SelectedIndex = 0 Or cbo種類.SelectedIndex = 1) And cboピッチ表記.SelectedIndex <> 0 Then
+        If (cbo種類.SelectedIndex = 0 Or cbo種類.SelectedIndex = 1) And cboピッチ表記.SelectedIndex <> gconピッチ表記_無し Then
             blnVisible = True
         Else
             blnVisible = False
@@ -212,7 +212,7 @@ Public Class frm付属穴入力
         ' Index 2 of ピッチ表記 gives the fine-pitch list; any other index shows the single coarse
         ' pitch. The case numbers follow the order of gstuネジサイズ, so that table and these cases
         ' must change together. An index beyond 17 leaves the previous text.
-        If cboピッチ表記.SelectedIndex = 2 Then
+        If cboピッチ表記.SelectedIndex = gconピッチ表記_細目ネジ Then
             Select Case cbo基準サイズ.SelectedIndex
                 Case 0
                     lblピッチ_h.Text = 0.25
@@ -468,7 +468,7 @@ Public Class frm付属穴入力
         Connection.ConnectionString = gstr接続文字列
         Dim i As Integer
 
-        If gstu選択データ.byt図形種類 <> 1 Then
+        If gstu選択データ.byt図形種類 <> gcon図形_軸 Then
             lbl軸径番号.Visible = False
             cbo軸径番号.Visible = False
             ' 28 is the row step between 軸径番号 (Top 48) and 種類 (Top 76). Removing the hidden row
@@ -494,7 +494,7 @@ Public Class frm付属穴入力
         End If
 
         Select Case gstu選択データ.byt図形種類
-            Case 1
+            Case gcon図形_軸
                 mstrテーブル名 = "TM_軸穴"
                 lblタイトル.Text = "軸穴入力"
                 Dim setクララ軸径 As New DataSet
@@ -525,7 +525,7 @@ Public Class frm付属穴入力
                     Next
                 End If
 
-            Case 2
+            Case gcon図形_フランジ
                 mstrテーブル名 = "TM_フランジ穴"
                 lblタイトル.Text = "フランジ穴入力"
             Case Else
@@ -637,7 +637,7 @@ Public Class frm付属穴入力
             msng数値4 = drv付属穴("数値4")
             mintピッチ選択 = drv付属穴("ピッチ選択")
 
-            If gstu選択データ.byt図形種類 = 1 Then
+            If gstu選択データ.byt図形種類 = gcon図形_軸 Then
                 ' The stored 番号 minus 1 is used as the combo index. This assumes the 番号 values run
                 ' 1, 2, 3 … in sort order.
                 cbo軸径番号.SelectedIndex = drv付属穴("軸径番号") - 1
@@ -713,7 +713,7 @@ Public Class frm付属穴入力
             view付属穴.Table = setクララ.Tables(mstrテーブル名)
             drv付属穴 = view付属穴(0)
 
-            If gstu選択データ.byt図形種類 = 1 Then
+            If gstu選択データ.byt図形種類 = gcon図形_軸 Then
                 ' Stored 1-based, while the combo index is 0-based.
                 drv付属穴("軸径番号") = cbo軸径番号.SelectedIndex + 1
             End If

@@ -204,7 +204,7 @@ Public Class frm円弧溝
         Dim ds As New DataSet
         Dim da As New OleDb.OleDbDataAdapter
         Dim dv As New DataView
-        Dim byt作図番号 As Long
+        Dim lng作図番号 As Long
         Dim drv As DataRowView
 
         ' Keeps the SelectedIndex assignment below from running 状態変更. Callers must therefore call
@@ -212,13 +212,13 @@ Public Class frm円弧溝
         mblnイベント停止 = True
         Try
             If bln初期化 Then
-                byt作図番号 = 0
+                lng作図番号 = 0
             Else
-                byt作図番号 = 1
+                lng作図番号 = 1
             End If
 
             '' ＳＱＬ文
-            da = New OleDb.OleDbDataAdapter("SELECT * FROM TM_円弧溝 WHERE 作図番号 = " & byt作図番号, Connection)
+            da = New OleDb.OleDbDataAdapter("SELECT * FROM TM_円弧溝 WHERE 作図番号 = " & lng作図番号, Connection)
             da.Fill(ds, "TM_円弧溝")
             dv.Table = ds.Tables("TM_円弧溝")
 

@@ -288,7 +288,7 @@ Public Class frm垂線
         Dim sng傾きB As Double
         Dim sng切片d As Double
         Dim sng切片f As Double
-        Dim strlmh As Integer
+        Dim int符号 As Integer
         Dim sngx As Double
         Dim sngy As Double
 
@@ -346,17 +346,17 @@ Public Class frm垂線
             sng傾きB = -1 / sng傾きA
             sng切片d = sng基準点1Y - (sng傾きB * sng基準点1X)
             sng切片f = sng基準点2Y - (sng傾きB * sng基準点2X)
-            ' strlmh picks the side relative to travel from point 1 to point 2. 右 with
+            ' int符号 picks the side relative to travel from point 1 to point 2. 右 with
             ' (0,0)→(10,10) gives +x, so the offset lands at (3.5355,-3.5355).
             If (sng基準点1Y < sng基準点2Y And Not rdo垂線の向き_1.Checked) _
             Or (sng基準点1Y > sng基準点2Y And rdo垂線の向き_1.Checked) Then
-                strlmh = 1
+                int符号 = 1
             Else
-                strlmh = (-1)
+                int符号 = (-1)
             End If
             ' This offset has length exactly msng垂線距離 along the perpendicular. For (0,0)→(10,10)
             ' with distance 5: B=-1, so sngx=±3.5355 and sngy=∓3.5355.
-            sngx = strlmh * Math.Sqrt(Math.Abs(Val(msng垂線距離) ^ 2 / _
+            sngx = int符号 * Math.Sqrt(Math.Abs(Val(msng垂線距離) ^ 2 / _
                         (sng傾きB ^ 2 + 1)))
             sngy = sng傾きB * sngx
             sng始点X = sng基準点1X + sngx

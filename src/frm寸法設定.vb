@@ -370,11 +370,11 @@ Public Class frm寸法設定
         Dim sng寸法線右端X As Single = 335
         '文字
         Dim sng寸法値Y As Single = 188
-        Dim sng文字サイズ尺法Y As Single = sng寸法値Y - 10
+        Dim sng文字サイズ尺度Y As Single = sng寸法値Y - 10
         Dim sng起点オフセットY As Single = 216
         '起点オフセット
-        Dim sng起点オフセット寸法線上端Y As Single = CSng(sng寸法値Y - 3)
-        Dim sng起点オフセット寸法線下端Y As Single = CSng(sng寸法値Y + 3)
+        Dim sng起点オフセット寸法線上端Y As Single = sng寸法値Y - 3
+        Dim sng起点オフセット寸法線下端Y As Single = sng寸法値Y + 3
         '文字矢印間
         Dim sng文字寸法線左端X As Single = 240
         ' 335 - 15 = 320, the inner end of the right arrowhead.
@@ -401,8 +401,8 @@ Public Class frm寸法設定
         g.DrawLine(p, sng寸法線右端X, 223, sng寸法線右端X, sng寸法線左端X)
 
         g.DrawLine(p, 225, sng寸法値Y, sng寸法線右端X, sng寸法値Y)		'	直径寸法線
-        g.DrawLine(p, 225, sng文字サイズ尺法Y, 225, sng起点オフセットY)
-        g.DrawLine(p, sng寸法線右端X, sng文字サイズ尺法Y, sng寸法線右端X, sng起点オフセットY)
+        g.DrawLine(p, 225, sng文字サイズ尺度Y, 225, sng起点オフセットY)
+        g.DrawLine(p, sng寸法線右端X, sng文字サイズ尺度Y, sng寸法線右端X, sng起点オフセットY)
 
         ' From (225,188) to (240,185) and (240,191) forms the left arrowhead.
         g.DrawLine(p, 225, sng寸法値Y, sng文字寸法線左端X, sng起点オフセット寸法線上端Y)			'	文字オフセット寸法

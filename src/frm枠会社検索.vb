@@ -490,8 +490,8 @@ Public Class frm枠会社検索
     Private Sub 履歴入力(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn履歴入力.Click, tdbg履歴.DoubleClick
         If tdbg履歴.RowCount > 0 Then
             ' Columns 0 and 1 are the number and name columns set up in frmLoad.
-            gstu選択データ.int会社番号 = tdbg履歴.Item(tdbg履歴.Bookmark, 0)
-            gstu選択データ.str会社名 = CType(IIf(IsDBNull(tdbg履歴.Item(tdbg履歴.Bookmark, 1)), "", tdbg履歴(tdbg履歴.Bookmark, 1)), String)
+            gstu選択データ.int会社番号 = tdbg履歴.Item(tdbg履歴.Bookmark, mconCol_履歴_番号)
+            gstu選択データ.str会社名 = CType(IIf(IsDBNull(tdbg履歴.Item(tdbg履歴.Bookmark, mconCol_履歴_社名)), "", tdbg履歴(tdbg履歴.Bookmark, mconCol_履歴_社名)), String)
             gstu選択データ.bln変更 = True
             Me.Close()
         End If

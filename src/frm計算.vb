@@ -8,8 +8,8 @@ Public Class frm計算
         hp.SetHelpKeyword(Me, "204000")
         '重量の表示
         lbl重量1_h.Text = gdbl重量.ToString("0.####")
-        ' 9.80665 converts kgf to N.
-        lbl重量2_h.Text = (gdbl重量 * 9.80665).ToString("0.####")
+        ' gconNtokg converts kgf to N.
+        lbl重量2_h.Text = (gdbl重量 * gconNtokg).ToString("0.####")
         '慣性モーメントGの表示
         lbl慣性モーメントG1_h.Text = (gdbl慣性モーメント * 40000.0#).ToString("0.####")
         ' GD2 is four times J, and the stored value is J in kg・m2, so the cm2 columns add a factor
@@ -20,9 +20,9 @@ Public Class frm計算
         lbl慣性モーメントJ2_h.Text = gdbl慣性モーメント.ToString("0.####")
         'トルクの表示
         lblトルク1_h.Text = gdblトルク.ToString("0.####")
-        lblトルク2_h.Text = (gdblトルク * 9.80665).ToString("0.####")
+        lblトルク2_h.Text = (gdblトルク * gconNtokg).ToString("0.####")
         'ユーザー定義のゴムの表示
-        If gstu選択データ.byt図形種類 = 3 And gdblゴム重量 > 0.0# Then
+        If gstu選択データ.byt図形種類 = gcon図形_ロール And gdblゴム重量 > 0.0# Then
             lbl重量.Text = "総重量"
             lbl芯金重量.Enabled = True
             lbl芯金重量1_h.Enabled = True
@@ -35,9 +35,9 @@ Public Class frm計算
             lblゴム重量2_h.Enabled = True
             lblゴム重量2_単位.Enabled = True
             lbl芯金重量1_h.Text = gdbl芯金重量.ToString("0.####")
-            lbl芯金重量2_h.Text = (gdbl芯金重量 * 9.80665).ToString("0.####")
+            lbl芯金重量2_h.Text = (gdbl芯金重量 * gconNtokg).ToString("0.####")
             lblゴム重量1_h.Text = gdblゴム重量.ToString("0.####")
-            lblゴム重量2_h.Text = (gdblゴム重量 * 9.80665).ToString("0.####")
+            lblゴム重量2_h.Text = (gdblゴム重量 * gconNtokg).ToString("0.####")
         End If
 
     End Sub
@@ -46,10 +46,10 @@ Public Class frm計算
         Me.Cursor = Cursors.WaitCursor
         ' Types 1 and 2 return to shaft or flange input; any other value returns to roll input.
         Select Case gstu選択データ.byt図形種類
-            Case Is = 1
+            Case Is = gcon図形_軸
                 Dim f As New frm軸
                 f.Show()
-            Case Is = 2
+            Case Is = gcon図形_フランジ
                 Dim f As New frmフランジ
                 f.Show()
             Case Else

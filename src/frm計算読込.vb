@@ -60,7 +60,7 @@ Public Class frm計算読込
             Case 2      ' tf
                 lbl芯金重量_h.Text = (gdbl芯金重量 * 0.001).ToString("0.####")
             Case Else   ' N
-                lbl芯金重量_h.Text = (gdbl芯金重量 * 9.80665).ToString("0.####")
+                lbl芯金重量_h.Text = (gdbl芯金重量 * gconNtokg).ToString("0.####")
         End Select
         Select Case cboゴム単位.SelectedIndex
             Case 0      ' gf
@@ -70,7 +70,7 @@ Public Class frm計算読込
             Case 2      ' tf
                 lblゴム重量_h.Text = (gdblゴム重量 * 0.001).ToString("0.####")
             Case Else   ' N
-                lblゴム重量_h.Text = (gdblゴム重量 * 9.80665).ToString("0.####")
+                lblゴム重量_h.Text = (gdblゴム重量 * gconNtokg).ToString("0.####")
         End Select
 
         Select Case cbo総重量単位.SelectedIndex
@@ -81,7 +81,7 @@ Public Class frm計算読込
             Case 2      ' tf
                 lbl総重量_h.Text = (gdbl重量 * 0.001).ToString("0.####")
             Case Else   ' N
-                lbl総重量_h.Text = (gdbl重量 * 9.80665).ToString("0.####")
+                lbl総重量_h.Text = (gdbl重量 * gconNtokg).ToString("0.####")
         End Select
         Select Case cbo慣性モーメント単位.SelectedIndex
             Case 0      ' kgf･cm2
