@@ -35,7 +35,7 @@ Partial Module bas共通処理
             If .byt公差 Then
                 ' \H...x; scales text height by sng文字サイズ尺度 for the tolerance part only.
                 strバック上書き = strバック上書き & .str中文字 & "\H" & sng文字サイズ尺度 & "x;"
-                If .byt公差 = 1 Then
+                If .byt公差 = gcon上下公差_一つ Then
                     ' Symmetric tolerance uses only the upper value, with its sign dropped.
                     strバック上書き = strバック上書き & "±" & Math.Abs(.sng上数値)
                 Else
@@ -112,7 +112,7 @@ Partial Module bas共通処理
         Dim strA As String
 
         stu寸法.str前文字 = "" : stu寸法.str中文字 = "" : stu寸法.str後文字 = ""
-        stu寸法.bln数値置き換え使用 = False : stu寸法.sng置き換え = 0 : stu寸法.byt公差 = 0
+        stu寸法.bln数値置き換え使用 = False : stu寸法.sng置き換え = 0 : stu寸法.byt公差 = gcon上下公差_無し
         stu寸法.sng上数値 = 0 : stu寸法.sng下数値 = 0
 
         ' The standard tolerance from 規格公差 replaces the manual values passed in.
@@ -133,7 +133,7 @@ Partial Module bas共通処理
             ' bracket, and only type 2 adds the lower one, e.g. [+0.1][-0.05].
             If stu寸法.byt公差 Then
                 strA = strA & .str中文字 & "["
-                If stu寸法.byt公差 = 1 Then
+                If stu寸法.byt公差 = gcon上下公差_一つ Then
                     strA = strA & "±" & stu寸法.sng上数値
                 Else
                     If stu寸法.sng上数値 > 0 Then
@@ -143,7 +143,7 @@ Partial Module bas共通処理
                     End If
                 End If
                 strA = strA & "]"
-                If stu寸法.byt公差 = 2 Then
+                If stu寸法.byt公差 = gcon上下公差_上下 Then
                     strA = strA & "["
                     If stu寸法.sng下数値 > 0 Then
                         strA = strA & "+" & stu寸法.sng下数値
@@ -177,28 +177,28 @@ Partial Module bas共通処理
             ' The output format depends on the drawing option: 2 is count-based; 1 and any other
             ' value join symbol parts with "+".
             Select Case gstuオプション.byt図面内仕上記号
-                Case 2
+                Case gcon図面内仕上記号_JIS70
                     ' Symbol count plus one, e.g. 2 becomes "3". 表記 1 replaces it with "～", and 5
                     ' adds both G and the roughness.
                     strA = Format(.byt記号数 + 1, "")
                     Select Case .byt表記
-                        Case 1
+                        Case gcon仕上表記_波線
                             strA = "～"
-                        Case 2, 5
+                        Case gcon仕上表記_G, gcon仕上表記_GとS
                             strA = strA & "+G"
-                        Case 3
+                        Case gcon仕上表記_バフ
                             strA = strA & "+バフ"
-                        Case 4
+                        Case gcon仕上表記_S
                             strA = strA & "+" & .sng粗さ & "S"
                     End Select
-                    If .byt表記 = 5 Then
+                    If .byt表記 = gcon仕上表記_GとS Then
                         strA = strA & "+" & .sng粗さ & "S"
                     End If
-                Case 1
+                Case gcon図面内仕上記号_JIS94
                     Select Case .byt記号数
-                        Case 0
+                        Case gcon指示記号_除去有り
                             strA = "除去有+"
-                        Case 1
+                        Case gcon指示記号_除去無し
                             strA = "除去無+"
                         Case Else
                             strA = "除去不問+"
@@ -214,60 +214,60 @@ Partial Module bas共通処理
                         strA = strA & "削" & .sng粗さ & "+"
                     End If
                     Select Case .byt筋目方向
-                        Case 1
+                        Case gcon筋目方向_平行
                             strA = strA & "=+"
-                        Case 2
+                        Case gcon筋目方向_直角
                             strA = strA & "⊥+"
-                        Case 3
+                        Case gcon筋目方向_交差
                             strA = strA & "X+"
-                        Case 4
+                        Case gcon筋目方向_多方向
                             strA = strA & "M+"
-                        Case 5
+                        Case gcon筋目方向_同心円状
                             strA = strA & "C+"
-                        Case 6
+                        Case gcon筋目方向_放射状
                             strA = strA & "R+"
-                        Case 7
+                        Case gcon筋目方向_粒子状
                             strA = strA & "P+"
                     End Select
                     ' 表記 values 2 to 6 add nothing in this branch.
                     Select Case .byt表記
-                        Case 1
+                        Case gcon加工方法_G
                             strA = strA & "G+"
-                        Case 7
+                        Case gcon加工方法_L
                             strA = strA & "L+"
-                        Case 8
+                        Case gcon加工方法_D
                             strA = strA & "D+"
-                        Case 9
+                        Case gcon加工方法_B
                             strA = strA & "B+"
-                        Case 10
+                        Case gcon加工方法_M
                             strA = strA & "M+"
-                        Case 11
+                        Case gcon加工方法_P
                             strA = strA & "P+"
-                        Case 12
+                        Case gcon加工方法_SH
                             strA = strA & "SH+"
-                        Case 13
+                        Case gcon加工方法_BR
                             strA = strA & "BR+"
-                        Case 14
+                        Case gcon加工方法_SW
                             strA = strA & "SW+"
-                        Case 15
+                        Case gcon加工方法_TC
                             strA = strA & "TC+"
-                        Case 16
+                        Case gcon加工方法_GBL
                             strA = strA & "GBL+"
-                        Case 17
+                        Case gcon加工方法_GH
                             strA = strA & "GH+"
-                        Case 18
+                        Case gcon加工方法_FL
                             strA = strA & "FL+"
-                        Case 19
+                        Case gcon加工方法_FR
                             strA = strA & "FR+"
-                        Case 20
+                        Case gcon加工方法_FF
                             strA = strA & "FF+"
-                        Case 21
+                        Case gcon加工方法_C
                             strA = strA & "C+"
-                        Case 22
+                        Case gcon加工方法_CD
                             strA = strA & "CD+"
-                        Case 23
+                        Case gcon加工方法_FD
                             strA = strA & "FD+"
-                        Case 24
+                        Case gcon加工方法_RL
                             strA = strA & "RL+"
                     End Select
                     If .str上記述 <> "" Then
@@ -282,91 +282,91 @@ Partial Module bas共通処理
                     End If
                 Case Else
                     Select Case .byt記号数
-                        Case 0
+                        Case gcon指示記号_除去有り
                             strA = "除去有+"
-                        Case 1
+                        Case gcon指示記号_除去無し
                             strA = "除去無+"
                         Case Else
                             strA = "除去不問+"
                     End Select
                     If .bln削り代出力 Then strA = strA & "削" & .sng粗さ & "+"
                     Select Case .byt筋目方向
-                        Case 1
+                        Case gcon筋目方向_平行
                             strA = strA & "=+"
-                        Case 2
+                        Case gcon筋目方向_直角
                             strA = strA & "⊥+"
-                        Case 3
+                        Case gcon筋目方向_交差
                             strA = strA & "X+"
-                        Case 4
+                        Case gcon筋目方向_多方向
                             strA = strA & "M+"
-                        Case 5
+                        Case gcon筋目方向_同心円状
                             strA = strA & "C+"
-                        Case 6
+                        Case gcon筋目方向_放射状
                             strA = strA & "R+"
-                        Case 7
+                        Case gcon筋目方向_粒子状
                             strA = strA & "P+"
                     End Select
 
                     ' Parameters 1 to 3 prefix the value with Ra, Rz or Rzjis; 4 uses the free
                     ' text instead.
                     Select Case .byt上パラメータ
-                        Case 1
+                        Case gconパラメータ_Ra
                             strA = strA & "Ra" & Format(.sng上数値, "") & "+"
-                        Case 2
+                        Case gconパラメータ_Rz
                             strA = strA & "Rz" & Format(.sng上数値, "") & "+"
-                        Case 3
+                        Case gconパラメータ_Rzjis
                             strA = strA & "Rzjis" & Format(.sng上数値, "") & "+"
-                        Case 4
+                        Case gconパラメータ_記述
                             If .str上記述 <> "" Then strA = strA & .str上記述 & "+"
                     End Select
                     Select Case .byt下パラメータ
-                        Case 1
+                        Case gconパラメータ_Ra
                             strA = strA & "Ra" & Format(.sng下数値, "") & "+"
-                        Case 2
+                        Case gconパラメータ_Rz
                             strA = strA & "Rz" & Format(.sng下数値, "") & "+"
-                        Case 3
+                        Case gconパラメータ_Rzjis
                             strA = strA & "Rzjis" & Format(.sng下数値, "") & "+"
-                        Case 4
+                        Case gconパラメータ_記述
                             If .str下記述 <> "" Then strA = strA & .str下記述 & "+"
                     End Select
                     Select Case .byt表記
-                        Case 1
+                        Case gcon加工方法_G
                             strA = strA & "G"
-                        Case 7
+                        Case gcon加工方法_L
                             strA = strA & "L"
-                        Case 8
+                        Case gcon加工方法_D
                             strA = strA & "D"
-                        Case 9
+                        Case gcon加工方法_B
                             strA = strA & "B"
-                        Case 10
+                        Case gcon加工方法_M
                             strA = strA & "M"
-                        Case 11
+                        Case gcon加工方法_P
                             strA = strA & "P"
-                        Case 12
+                        Case gcon加工方法_SH
                             strA = strA & "SH"
-                        Case 13
+                        Case gcon加工方法_BR
                             strA = strA & "BR"
-                        Case 14
+                        Case gcon加工方法_SW
                             strA = strA & "SW"
-                        Case 15
+                        Case gcon加工方法_TC
                             strA = strA & "TC"
-                        Case 16
+                        Case gcon加工方法_GBL
                             strA = strA & "GBL"
-                        Case 17
+                        Case gcon加工方法_GH
                             strA = strA & "GH"
-                        Case 18
+                        Case gcon加工方法_FL
                             strA = strA & "FL"
-                        Case 19
+                        Case gcon加工方法_FR
                             strA = strA & "FR"
-                        Case 20
+                        Case gcon加工方法_FF
                             strA = strA & "FF"
-                        Case 21
+                        Case gcon加工方法_C
                             strA = strA & "C"
-                        Case 22
+                        Case gcon加工方法_CD
                             strA = strA & "CD"
-                        Case 23
+                        Case gcon加工方法_FD
                             strA = strA & "FD"
-                        Case 24
+                        Case gcon加工方法_RL
                             strA = strA & "RL"
                     End Select
                     ' Here the last part may end without "+", so the separator is trimmed only
@@ -577,28 +577,27 @@ Exit仕上文:
         Dim epsilon As Double
         Dim i As Long
         Dim dY As Double
-        Dim Y_1 As Double
+        Dim Y As Double
         Dim dx As Double
-        Dim M_a As Long
-        Dim n As Double
+        Dim k As Long
 
         epsilon = 0.00001
         i = 0
 
         For i = 0 To limit - 1
-            Y_1 = 0
+            Y = 0
             dY = 0
-            For M_a = 0 To nc
+            For k = 0 To nc
                 ' VB's ^ gives 0^0 = 1, so the constant term is counted when nearX is 0.
-                Y_1 = Y_1 + cValue(M_a) * nearX ^ M_a
-                If M_a <> 0 Then
-                    dY = dY + M_a * cValue(M_a) * nearX ^ (M_a - 1)
+                Y = Y + cValue(k) * nearX ^ k
+                If k <> 0 Then
+                    dY = dY + k * cValue(k) * nearX ^ (k - 1)
                 End If
             Next
 
             ' Converged once |f(x)| is below |neZero|. The current x is returned, not a further
             ' step.
-            If Math.Abs(Y_1) < Math.Abs(neZero) Then
+            If Math.Abs(Y) < Math.Abs(neZero) Then
                 nAns = nearX
                 GoTo Exit_Newton
             End If
@@ -611,9 +610,8 @@ Exit仕上文:
 
             ' With the next line this is x - f(x)/f'(x). Example x^2-2 from 1: f=-1, f'=2, next
             ' x=1.5.
-            dY = Y_1 - (dx * nearX)
-            n = -dY / dx
-            nearX = n
+            dY = Y - (dx * nearX)
+            nearX = -dY / dx
 
         Next i
         ' Reached when limit steps pass without convergence, and also when limit is 0 or less.
@@ -658,12 +656,12 @@ Exit_Newton:
             ' the centre in Z and places it in 90 to 270. Example offset (1,-1): -45° + 180 =
             ' 135°.
             If dblRX > dblR中心X And dblRZ < dblR中心Z Or dblRX < dblR中心X And dblRZ < dblR中心Z Then
-                dblR = 3.141593 + dblR
+                dblR = gconPi + dblR
             ElseIf dblRX < dblR中心X And dblRZ > dblR中心Z Then
                 ' Upper-left quadrant: the negative Atan plus a full turn gives 270 to 360.
-                dblR = (3.141593 * 2) + dblR
+                dblR = (gconPi * 2) + dblR
             End If
-            dblR = dblR * (180 / 3.141593)
+            dblR = dblR * (180 / gconPi)
         End If
 
         度数算出 = dblR

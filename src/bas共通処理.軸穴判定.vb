@@ -50,8 +50,8 @@ Partial Module bas共通処理
         Dim sng残り長さ As Single
         Dim sng指定長さ As Single
         Dim sng中繰り全長判定穴長さ As Single
-        Dim dv_Movie As New DataView
-        Dim dv_Move As New DataView
+        Dim dv_bar As New DataView
+        Dim dv軸径 As New DataView
 
         sng穴半径 = sngPCD * 0.5
 
@@ -62,14 +62,14 @@ Partial Module bas共通処理
         ' is returned.
         adp_bar = New OleDb.OleDbDataAdapter("SELECT * FROM TM_軸 WHERE 図形番号 = " & lng図形番号 & ";", cn)
         adp_bar.Fill(ds, "TM_軸")
-        dv_Movie.Table = ds.Tables("TM_軸")
+        dv_bar.Table = ds.Tables("TM_軸")
 
-        If dv_Movie.Count = 0 Then
+        If dv_bar.Count = 0 Then
             Result = MsgBox("軸テーブルに異常があります", MsgBoxStyle.Critical, "異常終了")
             軸穴判定 = False
             Exit Function
         Else
-            rec_bar = dv_Movie.Item(0)
+            rec_bar = dv_bar.Item(0)
         End If
 
         bln軸の向き = rec_bar.Item("軸の向き")
@@ -91,10 +91,10 @@ Partial Module bas共通処理
         sng中繰り奥角の大きさ = rec_bar.Item("中繰り奥角の大きさ")
 
         ' A chamfer of size zero counts as no chamfer, so the "処理 > 0" tests below skip it.
-        If sng先端穴先角の大きさ = 0 Then byt先端穴先角処理 = 0
-        If sng先端穴奥角の大きさ = 0 Then byt先端穴奥角処理 = 0
-        If sng中繰り先角の大きさ = 0 Then byt中繰り先角処理 = 0
-        If sng中繰り奥角の大きさ = 0 Then byt中繰り奥角処理 = 0
+        If sng先端穴先角の大きさ = 0 Then byt先端穴先角処理 = gcon角処理_無し
+        If sng先端穴奥角の大きさ = 0 Then byt先端穴奥角処理 = gcon角処理_無し
+        If sng中繰り先角の大きさ = 0 Then byt中繰り先角処理 = gcon角処理_無し
+        If sng中繰り奥角の大きさ = 0 Then byt中繰り奥角処理 = gcon角処理_無し
 
         '軸全長との干渉チェック
         If bln中繰り使用 Then
@@ -114,10 +114,10 @@ Partial Module bas共通処理
         軸穴判定 = False
         sng軸の長さ = 0
         sng中繰り全長判定穴長さ = 0
-        ' Despite the names, sng穴半径内 is the farthest a hole reaches from the axis and sng穴半径外 the
+        ' sng穴半径外 is the farthest a hole reaches from the axis and sng穴半径内 the
         ' nearest. With PCD 100 and hole 10 they are 55 and 45, around a pitch radius of 50.
-        sng穴半径内 = sng穴半径 + (sng穴径 * 0.5)
-        sng穴半径外 = sng穴半径 - (sng穴径 * 0.5)
+        sng穴半径外 = sng穴半径 + (sng穴径 * 0.5)
+        sng穴半径内 = sng穴半径 - (sng穴径 * 0.5)
         If stu軸チェック用.bln左軸 Then
             tblName = "TP_軸径"
         Else
@@ -126,11 +126,11 @@ Partial Module bas共通処理
         'ボードの軸テーブルから必要レコードを抜き出す。
         adp = New OleDb.OleDbDataAdapter("SELECT * FROM " & tblName, cn)
         adp.Fill(ds, tblName)
-        dv_Move.Table = ds.Tables(tblName)
+        dv軸径.Table = ds.Tables(tblName)
         ' Both walks assume the rows are in step order. Without this sort the length sums and the
         ' previous and next step pairs would not match.
-        dv_Move.Sort = "番号"
-        If dv_Move.Count = 0 Then
+        dv軸径.Sort = "番号"
+        If dv軸径.Count = 0 Then
             Result = MsgBox("軸テーブルに異常があります", MsgBoxStyle.Critical, "異常終了")
             軸穴判定 = False
             Exit Function
@@ -141,7 +141,7 @@ Partial Module bas共通処理
             ' straddles its radius.
             If lng軸径番号 = 1 Then
                 If bln先端穴使用 Then
-                    If sng穴半径内 >= sng先端穴半径 And sng穴半径外 <= sng先端穴半径 Then
+                    If sng穴半径外 >= sng先端穴半径 And sng穴半径内 <= sng先端穴半径 Then
                         strエラー = "の" & str穴名 & "が先端穴にかかっています"
                         Exit Function
                     End If
@@ -149,16 +149,16 @@ Partial Module bas共通処理
             Else
                 ' This sums the lengths of the steps before the previous step. If no row has
                 ' number lng軸径番号 - 1, lng行 ends at Count and the table is reported as broken.
-                For lng行 = 0 To dv_Move.Count - 1
-                    If dv_Move.Item(lng行).Item("番号") = lng軸径番号 - 1 Then Exit For
-                    sng軸の長さ = sng軸の長さ + dv_Move.Item(lng行).Item("長さ")
+                For lng行 = 0 To dv軸径.Count - 1
+                    If dv軸径.Item(lng行).Item("番号") = lng軸径番号 - 1 Then Exit For
+                    sng軸の長さ = sng軸の長さ + dv軸径.Item(lng行).Item("長さ")
                 Next
-                If lng行 > dv_Move.Count - 1 Then
+                If lng行 > dv軸径.Count - 1 Then
                     Result = MsgBox("軸テーブルに異常があります", MsgBoxStyle.Critical, "異常終了")
                     軸穴判定 = False
                     Exit Function
                 End If
-                rec_bar = dv_Move.Item(lng行)
+                rec_bar = dv軸径.Item(lng行)
                 stu軸データ前.lng番号 = rec_bar.Item("番号")
                 stu軸データ前.sng先端側径 = rec_bar.Item("先端側径")
                 stu軸データ前.sng根元側径 = rec_bar.Item("根元側径")
@@ -168,26 +168,26 @@ Partial Module bas共通処理
                 stu軸データ前.sng根元角の大きさ = rec_bar.Item("根元角の大きさ")
                 stu軸データ前.sng長さ = rec_bar.Item("長さ")
                 sng軸の長さ = sng軸の長さ + stu軸データ前.sng長さ
-                sng前軸相対Y = dv_Move.Item(lng行).Item("根元外相対Y")
+                sng前軸相対Y = dv軸径.Item(lng行).Item("根元外相対Y")
                 lng行 = lng行 + 1
                 ' If the previous step's root is at least as large as this step's tip, there is no
                 ' shoulder face for the holes.
-                If stu軸データ前.sng根元側径 >= dv_Move.Item(lng行).Item("先端側径") Then
+                If stu軸データ前.sng根元側径 >= dv軸径.Item(lng行).Item("先端側径") Then
                     strエラー = "を配置する場所がありません"
                     Exit Function
                 ElseIf sng穴半径 <= stu軸データ前.sng根元側径 Then
                     strエラー = "のPCDを前軸の根元側径より大きくして下さい"
                     Exit Function
-                ElseIf sng穴半径外 <= stu軸データ前.sng根元側径 Then
+                ElseIf sng穴半径内 <= stu軸データ前.sng根元側径 Then
                     strエラー = "の" & str穴名 & "が前軸の根元側径にかかっています"
                     Exit Function
-                ElseIf stu軸データ前.byt根元角処理 > 0 AndAlso sng穴半径外 <= stu軸データ前.sng根元側径 + sng前軸相対Y Then
+                ElseIf stu軸データ前.byt根元角処理 > 0 AndAlso sng穴半径内 <= stu軸データ前.sng根元側径 + sng前軸相対Y Then
                     strエラー = "の" & str穴名 & "が前軸の根元側角処理にかかっています"
                     Exit Function
                 End If
             End If
-            Do Until lng行 > dv_Move.Count - 1
-                rec_bar = dv_Move.Item(lng行)
+            Do Until lng行 > dv軸径.Count - 1
+                rec_bar = dv軸径.Item(lng行)
                 stu軸データ後.lng番号 = rec_bar.Item("番号")
                 stu軸データ後.sng先端側径 = rec_bar.Item("先端側径")
                 stu軸データ後.sng根元側径 = rec_bar.Item("根元側径")
@@ -205,20 +205,20 @@ Partial Module bas共通処理
                 If sng穴半径 >= stu軸データ後.sng先端側径 Then
                     strエラー = "のPCDを" & stu軸データ後.lng番号 & "番軸の先端側径より小さくして下さい"
                     Exit Function
-                ElseIf sng穴半径内 >= stu軸データ後.sng先端側径 Then
+                ElseIf sng穴半径外 >= stu軸データ後.sng先端側径 Then
                     strエラー = "の" & str穴名 & "が" & stu軸データ後.lng番号 & "番軸の先端側径にかかっています"
                     Exit Function
-                ElseIf stu軸データ後.byt先端角処理 > 0 AndAlso sng穴半径内 >= stu軸データ後.sng先端側径 + sng後軸相対Y Then
+                ElseIf stu軸データ後.byt先端角処理 > 0 AndAlso sng穴半径外 >= stu軸データ後.sng先端側径 + sng後軸相対Y Then
                     strエラー = "の" & str穴名 & "が" & stu軸データ後.lng番号 & "番軸の先端側の角処理にかかっています"
                     Exit Function
-                ElseIf bln中繰り使用 AndAlso sng穴半径外 <= sng中繰り半径 Then
+                ElseIf bln中繰り使用 AndAlso sng穴半径内 <= sng中繰り半径 Then
                     ' The bore takes up the last sng中繰り長さ of the total length. With total 200,
                     ' bore 50 and 170 walked, the bore starts at 150, which is 20 into a 40 long
                     ' step, so a blind hole with 25 depth left reaches it.
                     If stu軸チェック用.sng全長 - sng中繰り長さ < sng軸の長さ Then
                         sng残り長さ = sng軸の長さ - (stu軸チェック用.sng全長 - sng中繰り長さ)
                         If bln貫通 Then
-                            If sng穴半径内 >= sng中繰り半径 Then
+                            If sng穴半径外 >= sng中繰り半径 Then
                                 strエラー = "の" & str穴名 & "が中繰り径にかかっています"
                                 Exit Function
                             End If
@@ -241,10 +241,10 @@ Partial Module bas共通処理
                     If sng穴半径 >= stu軸データ後.sng根元側径 Then
                         strエラー = "のPCDを" & stu軸データ後.lng番号 & "番軸の根元側径より小さくして下さい"
                         Exit Function
-                    ElseIf sng穴半径内 >= stu軸データ後.sng根元側径 Then
+                    ElseIf sng穴半径外 >= stu軸データ後.sng根元側径 Then
                         strエラー = "の" & str穴名 & "が" & stu軸データ後.lng番号 & "番軸の根元側径にかかっています"
                         Exit Function
-                    ElseIf lng行 > dv_Move.Count - 1 Then
+                    ElseIf lng行 > dv軸径.Count - 1 Then
                         If (Not bln貫通) And sng穴長さ > sng中繰り全長判定穴長さ Then
                             strエラー = "の" & str穴名 & "の深さを" & sng中繰り全長判定穴長さ & "より小さくして下さい"
                             Exit Function
@@ -252,7 +252,7 @@ Partial Module bas共通処理
                     ElseIf bln貫通 Then
                         ' A through hole stops the walk once its nearest edge reaches the tip size
                         ' of the next step.
-                        If sng穴半径外 >= dv_Move.Item(lng行).Item("先端側径") Then Exit Do
+                        If sng穴半径内 >= dv軸径.Item(lng行).Item("先端側径") Then Exit Do
                     ElseIf sng穴長さ = sng中繰り全長判定穴長さ Then
                         Exit Do
                     End If
@@ -263,7 +263,7 @@ Partial Module bas共通処理
                         ' narrow towards the root are tested here.
                         dbl前中心点からの傾き = (stu軸データ後.sng根元側径 - stu軸データ後.sng先端側径) / stu軸データ後.sng長さ
                         sng先端穴外半径外 = sng指定長さ * dbl前中心点からの傾き + stu軸データ後.sng先端側径
-                        If sng穴半径内 >= sng先端穴外半径外 Then
+                        If sng穴半径外 >= sng先端穴外半径外 Then
                             'エラーメッセージ出して中止
                             strエラー = "の" & str穴名 & "が" & stu軸データ後.lng番号 & "番軸の外径にかかっています"
                             Exit Function
@@ -276,27 +276,27 @@ Partial Module bas共通処理
 
 
             '前後入れ替え
-            lng行 = dv_Move.Count - 1
+            lng行 = dv軸径.Count - 1
             ' This walks from the other end. The last step has nothing beyond it, so only the bore
             ' is tested, when the ring straddles its radius.
-            If lng軸径番号 = dv_Move.Item(lng行).Item("番号") Then
+            If lng軸径番号 = dv軸径.Item(lng行).Item("番号") Then
                 If bln中繰り使用 Then
-                    If sng穴半径内 >= sng中繰り半径 And sng穴半径外 <= sng中繰り半径 Then
+                    If sng穴半径外 >= sng中繰り半径 And sng穴半径内 <= sng中繰り半径 Then
                         strエラー = "の" & str穴名 & "が中繰りにかかっています"
                         Exit Function
                     End If
                 End If
             Else
-                For lng行 = dv_Move.Count - 1 To 0 Step -1
-                    If dv_Move.Item(lng行).Item("番号") = lng軸径番号 + 1 Then Exit For
-                    sng軸の長さ = sng軸の長さ + dv_Move.Item(lng行).Item("長さ")
+                For lng行 = dv軸径.Count - 1 To 0 Step -1
+                    If dv軸径.Item(lng行).Item("番号") = lng軸径番号 + 1 Then Exit For
+                    sng軸の長さ = sng軸の長さ + dv軸径.Item(lng行).Item("長さ")
                 Next
                 If lng行 < 0 Then
                     Result = MsgBox("軸テーブルに異常があります", MsgBoxStyle.Critical, "異常終了")
                     軸穴判定 = False
                     Exit Function
                 End If
-                rec_bar = dv_Move.Item(lng行)
+                rec_bar = dv軸径.Item(lng行)
                 stu軸データ前.lng番号 = rec_bar.Item("番号")
                 stu軸データ前.sng先端側径 = rec_bar.Item("先端側径")
                 stu軸データ前.sng根元側径 = rec_bar.Item("根元側径")
@@ -308,16 +308,16 @@ Partial Module bas共通処理
                 sng軸の長さ = sng軸の長さ + stu軸データ前.sng長さ
                 sng前軸相対Y = rec_bar.Item("先端外相対Y")
                 lng行 = lng行 - 1
-                If stu軸データ前.sng先端側径 >= dv_Move.Item(lng行).Item("根元側径") Then
+                If stu軸データ前.sng先端側径 >= dv軸径.Item(lng行).Item("根元側径") Then
                     strエラー = "を配置する場所がありません"
                     Exit Function
                 ElseIf sng穴半径 <= stu軸データ前.sng先端側径 Then
                     strエラー = "のPCDを前軸の先端側径より大きくして下さい"
                     Exit Function
-                ElseIf sng穴半径外 <= stu軸データ前.sng先端側径 Then
+                ElseIf sng穴半径内 <= stu軸データ前.sng先端側径 Then
                     strエラー = "の" & str穴名 & "が前軸の先端側径にかかっています"
                     Exit Function
-                ElseIf stu軸データ前.byt先端角処理 > 0 AndAlso sng穴半径外 <= stu軸データ前.sng先端側径 + sng前軸相対Y Then
+                ElseIf stu軸データ前.byt先端角処理 > 0 AndAlso sng穴半径内 <= stu軸データ前.sng先端側径 + sng前軸相対Y Then
                     strエラー = "の" & str穴名 & "が前軸の先端側角処理にかかっています"
                     Exit Function
                 End If
@@ -325,7 +325,7 @@ Partial Module bas共通処理
             ' This mirrors the forward loop: tip and root swap roles, and the end hole takes the
             ' place of the bore.
             Do Until lng行 < 0
-                rec_bar = dv_Move.Item(lng行)
+                rec_bar = dv軸径.Item(lng行)
                 stu軸データ後.lng番号 = rec_bar.Item("番号")
                 stu軸データ後.sng先端側径 = rec_bar.Item("先端側径")
                 stu軸データ後.sng根元側径 = rec_bar.Item("根元側径")
@@ -343,17 +343,17 @@ Partial Module bas共通処理
                 If sng穴半径 >= stu軸データ後.sng根元側径 Then
                     strエラー = "のPCDを" & stu軸データ後.lng番号 & "番軸の根元側径より小さくして下さい"
                     Exit Function
-                ElseIf sng穴半径内 >= stu軸データ後.sng根元側径 Then
+                ElseIf sng穴半径外 >= stu軸データ後.sng根元側径 Then
                     strエラー = "の" & str穴名 & "が" & stu軸データ後.lng番号 & "番軸の根元側径にかかっています"
                     Exit Function
-                ElseIf stu軸データ後.byt根元角処理 > 0 AndAlso sng穴半径内 >= stu軸データ後.sng根元側径 + sng前軸相対Y Then
+                ElseIf stu軸データ後.byt根元角処理 > 0 AndAlso sng穴半径外 >= stu軸データ後.sng根元側径 + sng前軸相対Y Then
                     strエラー = "の" & str穴名 & "が" & stu軸データ後.lng番号 & "番軸の根元側の角処理にかかっています"
                     Exit Function
-                ElseIf bln先端穴使用 AndAlso sng穴半径外 <= sng先端穴半径 Then
+                ElseIf bln先端穴使用 AndAlso sng穴半径内 <= sng先端穴半径 Then
                     If stu軸チェック用.sng全長 - sng先端穴長さ < sng軸の長さ Then
                         sng残り長さ = sng軸の長さ - (stu軸チェック用.sng全長 - sng先端穴長さ)
                         If bln貫通 Then
-                            If sng穴半径内 >= sng先端穴半径 Then
+                            If sng穴半径外 >= sng先端穴半径 Then
                                 strエラー = "の" & str穴名 & "が先端穴径にかかっています"
                                 Exit Function
                             End If
@@ -373,7 +373,7 @@ Partial Module bas共通処理
                     If sng穴半径 >= stu軸データ後.sng先端側径 Then
                         strエラー = "のPCDを" & stu軸データ後.lng番号 & "番軸の先端側径より小さくして下さい"
                         Exit Function
-                    ElseIf sng穴半径内 >= stu軸データ後.sng先端側径 Then
+                    ElseIf sng穴半径外 >= stu軸データ後.sng先端側径 Then
                         strエラー = "の" & str穴名 & "が" & stu軸データ後.lng番号 & "番軸の先端側径にかかっています"
                         Exit Function
                     ElseIf lng行 < 0 Then
@@ -382,7 +382,7 @@ Partial Module bas共通処理
                             Exit Function
                         End If
                     ElseIf bln貫通 Then
-                        If sng穴半径外 >= dv_Move.Item(lng行).Item("根元側径") Then Exit Do
+                        If sng穴半径内 >= dv軸径.Item(lng行).Item("根元側径") Then Exit Do
                     ElseIf sng穴長さ = sng中繰り全長判定穴長さ Then
                         Exit Do
                     End If
@@ -392,7 +392,7 @@ Partial Module bas共通処理
                     If stu軸データ後.sng先端側径 < stu軸データ後.sng根元側径 Then
                         dbl前中心点からの傾き = (stu軸データ後.sng先端側径 - stu軸データ後.sng根元側径) / stu軸データ後.sng長さ
                         sng先端穴外半径外 = sng指定長さ * dbl前中心点からの傾き + stu軸データ後.sng根元側径
-                        If sng穴半径内 >= sng先端穴外半径外 Then
+                        If sng穴半径外 >= sng先端穴外半径外 Then
                             'エラーメッセージ出して中止
                             strエラー = "の" & str穴名 & "が" & stu軸データ後.lng番号 & "番軸の外径にかかっています"
                             Exit Function
@@ -418,7 +418,7 @@ Partial Module bas共通処理
         Dim da As OleDb.OleDbDataAdapter
         Dim rec_bar As DataRowView
         Dim ds As New DataSet
-        Dim dv_Movie As New DataView
+        Dim dv_bar As New DataView
         Dim cb As New OleDb.OleDbCommandBuilder
 
 
@@ -429,8 +429,8 @@ Partial Module bas共通処理
             da = New OleDb.OleDbDataAdapter("SELECT * FROM TM_基準点 WHERE 番号 = 1;", cn)
             da.Fill(ds, "TM_基準点")
 
-            dv_Movie.Table = ds.Tables("TM_基準点")
-            rec_bar = dv_Movie.Item(0)
+            dv_bar.Table = ds.Tables("TM_基準点")
+            rec_bar = dv_bar.Item(0)
             rec_bar.Item("基準点1X") = 作図ツール.bas共通変数.gsng基準点1X
             rec_bar.Item("基準点1Y") = 作図ツール.bas共通変数.gsng基準点1Y
             rec_bar.Item("基準点2X") = 作図ツール.bas共通変数.gsng基準点2X
@@ -463,7 +463,7 @@ Partial Module bas共通処理
         Dim da As OleDb.OleDbDataAdapter
         Dim rec_bar As DataRowView
         Dim ds As New DataSet
-        Dim dv_Movie As New DataView
+        Dim dv_bar As New DataView
 
 
         Try
@@ -473,8 +473,8 @@ Partial Module bas共通処理
             da = New OleDb.OleDbDataAdapter("SELECT * FROM TM_基準点 WHERE 番号 = 1;", cn)
             da.Fill(ds, "TM_基準点")
 
-            dv_Movie.Table = ds.Tables("TM_基準点")
-            rec_bar = dv_Movie.Item(0)
+            dv_bar.Table = ds.Tables("TM_基準点")
+            rec_bar = dv_bar.Item(0)
             作図ツール.bas共通変数.gsng基準点1X = rec_bar.Item("基準点1X")
             作図ツール.bas共通変数.gsng基準点1Y = rec_bar.Item("基準点1Y")
             作図ツール.bas共通変数.gsng基準点2X = rec_bar.Item("基準点2X")

@@ -194,7 +194,7 @@ Partial Module bas出力
         Dim lngコマンド受付 As Long
         Dim strコマンド As String
         Dim str変数値 As String
-        Dim blnORGLEAD As Boolean
+        Dim bln時間切れ As Boolean
         Dim strディレクトリ As String
         Dim blnオートキャド存在 As Boolean
 
@@ -226,12 +226,12 @@ Partial Module bas出力
         End If
 
         strコマンド = ""
-        ' At every wait, a True blnORGLEAD asks the user to bring CAD to the command prompt;
+        ' At every wait, a True bln時間切れ asks the user to bring CAD to the command prompt;
         ' otherwise it asks the user to start AutoCAD or AutoCAD LT.
-        bln待機 = 指定待ち(11, strコマンド, blnORGLEAD)
+        bln待機 = 指定待ち(gcon指定待ち_処理待ちコマンド, strコマンド, bln時間切れ)
 
         If bln待機 = False Then
-            If blnORGLEAD = True Then
+            If bln時間切れ = True Then
                 bytコード = CByte(MsgBox("CAD をコマンド受付状態にして下さい", MsgBoxStyle.Information, "DXF変換"))
             Else
                 bytコード = CByte(MsgBox("AutoCAD か AutoCADLT を起動して下さい", MsgBoxStyle.Information, "DXF変換"))
@@ -260,10 +260,10 @@ Partial Module bas出力
                 strコマンド = "_FILEDIA" & vbCr & "0" & vbCr
                 MSG送信(CInt(lngコマンド受付), strコマンド)
 
-                bln待機 = 指定待ち(11, strコマンド, blnORGLEAD)
+                bln待機 = 指定待ち(gcon指定待ち_処理待ちコマンド, strコマンド, bln時間切れ)
 
                 If bln待機 = False Then
-                    If blnORGLEAD = True Then
+                    If bln時間切れ = True Then
                         bytコード = CByte(MsgBox("FILEDIAの設定が完了出来ません", MsgBoxStyle.Information, "DXF変換"))
                         Exit Function
                     Else
@@ -290,9 +290,9 @@ Partial Module bas出力
                 strコマンド = "_ISAVEBAK" & vbCr & "0" & vbCr
                 MSG送信(CInt(lngコマンド受付), strコマンド)
 
-                bln待機 = 指定待ち(11, strコマンド, blnORGLEAD)
+                bln待機 = 指定待ち(gcon指定待ち_処理待ちコマンド, strコマンド, bln時間切れ)
                 If bln待機 = False Then
-                    If blnORGLEAD = True Then
+                    If bln時間切れ = True Then
                         bytコード = CByte(MsgBox("ISAVEBAKの設定が完了出来ません", MsgBoxStyle.Information, "連続印刷"))
                         Exit Function
                     Else
@@ -315,9 +315,9 @@ Partial Module bas出力
                 strコマンド = "_PROXYNOTICE" & vbCr & "0" & vbCr
                 MSG送信(CInt(lngコマンド受付), strコマンド)
 
-                bln待機 = 指定待ち(11, strコマンド, blnORGLEAD)
+                bln待機 = 指定待ち(gcon指定待ち_処理待ちコマンド, strコマンド, bln時間切れ)
                 If bln待機 = False Then
-                    If blnORGLEAD = True Then
+                    If bln時間切れ = True Then
                         bytコード = CByte(MsgBox("PROXYNOTICEの設定が完了出来ません", MsgBoxStyle.Information, "連続印刷"))
                         Exit Function
                     Else
@@ -354,10 +354,10 @@ Partial Module bas出力
             strコマンド = str出力デバイス & vbCr
             MSG送信(CInt(lngコマンド受付), strコマンド)
 
-            bln待機 = 指定待ち(8, strコマンド, blnORGLEAD)
+            bln待機 = 指定待ち(gcon指定待ち_確認_出力デバイス, strコマンド, bln時間切れ)
 
             If bln待機 = False Then
-                If blnORGLEAD Then
+                If bln時間切れ Then
                     bytコード = CByte(MsgBox("指定不可能な出力デバイスです", MsgBoxStyle.Information, "連続印刷"))
                     Exit Function
                 Else
@@ -369,10 +369,10 @@ Partial Module bas出力
             strコマンド = str用紙サイズ & vbCr
             MSG送信(CInt(lngコマンド受付), strコマンド)
 
-            bln待機 = 指定待ち(9, strコマンド, blnORGLEAD)
+            bln待機 = 指定待ち(gcon指定待ち_確認_用紙サイズ, strコマンド, bln時間切れ)
 
             If bln待機 = False Then
-                If blnORGLEAD = True Then
+                If bln時間切れ = True Then
                     bytコード = CByte(MsgBox("指定不可能な用紙サイズです", MsgBoxStyle.Information, "連続印刷"))
                     Exit Function
                 Else
@@ -408,10 +408,10 @@ Partial Module bas出力
             strコマンド = "" & vbCr
             MSG送信(CInt(lngコマンド受付), strコマンド)
 
-            bln待機 = 指定待ち(10, strコマンド, blnORGLEAD)
+            bln待機 = 指定待ち(gcon指定待ち_確認_印刷続行, strコマンド, bln時間切れ)
 
             If bln待機 = False Then
-                If blnORGLEAD = True Then
+                If bln時間切れ = True Then
                     bytコード = CByte(MsgBox("連続印刷が出来ません", MsgBoxStyle.Information, "連続印刷"))
                     Exit Function
                 Else

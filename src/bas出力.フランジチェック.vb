@@ -359,23 +359,23 @@ Partial Module bas出力
         ' A corner whose size is 0 has its treatment switched off, so the range checks below skip
         ' it.
         If (sng左外角の大きさ = 0) Then
-            bytb左外角処理 = 0
+            bytb左外角処理 = gcon角処理_無し
         End If
         If (sng左内角の大きさ = 0) Then
-            bytb左内角処理 = 0
+            bytb左内角処理 = gcon角処理_無し
         End If
         If (sng右外角の大きさ = 0) Then
-            bytb右外角処理 = 0
+            bytb右外角処理 = gcon角処理_無し
         End If
         If (sng右内角の大きさ = 0) Then
-            bytb右内角処理 = 0
+            bytb右内角処理 = gcon角処理_無し
         End If
 
         ' A zero 内径 means a solid part: there is no left inner corner, and bln内径有り goes out as
         ' False. This output is written before any check, so it is set even when the function
         ' later returns False.
         If (sng内径 = 0) Then
-            bytb左内角処理 = 0
+            bytb左内角処理 = gcon角処理_無し
             stuフランジチェック.bln内径有り = False
         Else
             stuフランジチェック.bln内径有り = True
@@ -386,46 +386,46 @@ Partial Module bas出力
         ' a counterbore of diameter 0 is not treated as tapered.
         If (blnf中繰り使用 = True) Then
             If (sng中繰り径 = 0) Then
-                bytb右内角処理 = 0
+                bytb右内角処理 = gcon角処理_無し
                 bln前段から斜め = False
             End If
         ElseIf (blnf二段内径使用 = True) Then
             If (sng二段目内径 = 0) Then
-                bytb右内角処理 = 0
+                bytb右内角処理 = gcon角処理_無し
             End If
         ElseIf (sng内径 = 0) Then
-            bytb右内角処理 = 0
+            bytb右内角処理 = gcon角処理_無し
         End If
 
         ' The counterbore's back corner is dropped when the counterbore runs 前段から斜め or does not
         ' exist.
         If (sng中繰り奥角の大きさ = 0 Or blnf中繰り使用 = False Or bln前段から斜め = True) Then
-            bytb中繰り奥角処理 = 0
+            bytb中繰り奥角処理 = gcon角処理_無し
         End If
 
         ' The corner at the end of the first bore needs a second bore or a counterbore after it.
         If (sng一段目奥角の大きさ = 0 Or (blnf中繰り使用 = False And blnf二段内径使用 = False)) Then
-            bytb一段目奥角処理 = 0
+            bytb一段目奥角処理 = gcon角処理_無し
         End If
 
         ' The second bore's left corner needs a second bore with a non-zero diameter.
         If (sng二段目左角の大きさ = 0 Or blnf二段内径使用 = False Or sng二段目内径 = 0) Then
-            bytb二段目左角処理 = 0
+            bytb二段目左角処理 = gcon角処理_無し
         End If
 
         ' The second bore's right corner sits against a counterbore, so it needs both a second
         ' bore and a counterbore.
         If (sng二段目右角の大きさ = 0 Or blnf中繰り使用 = False Or blnf二段内径使用 = False Or sng二段目内径 = 0) Then
-            bytb二段目右角処理 = 0
+            bytb二段目右角処理 = gcon角処理_無し
         End If
 
         ' Both flange corners are dropped when there is no flange.
         If (sng鍔右外角の大きさ = 0 Or blng鍔使用 = False) Then
-            bytb鍔右外角処理 = 0
+            bytb鍔右外角処理 = gcon角処理_無し
         End If
 
         If (sng鍔右内角の大きさ = 0 Or blng鍔使用 = False) Then
-            bytb鍔右内角処理 = 0
+            bytb鍔右内角処理 = gcon角処理_無し
         End If
 
         sngデータ1 = 0
@@ -1053,7 +1053,7 @@ Partial Module bas出力
             End If
 
             ' Any toleranced groove distance widens the side view's groove row to sng文字X間隔.
-            If (stuTM_フランジスナップ(lngl).byt公差 = 2) Then
+            If (stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下) Then
                 blnスナップ公差 = True
             End If
 
@@ -1078,12 +1078,12 @@ Partial Module bas出力
                     If (stuTM_フランジスナップ(lngl).bln基準方向 = True) Then
                         If (blnf二段内径使用 = True Or blnf中繰り使用 = True) Then
                             '二段目以降が存在するフランジの時
-                            If (bytb一段目奥角処理 <> 0) And (stuTM_フランジスナップ(lngl).sng距離 > sng開先長さ - sng一段目奥角の大きさ) Then
+                            If (bytb一段目奥角処理 <> gcon角処理_無し) And (stuTM_フランジスナップ(lngl).sng距離 > sng開先長さ - sng一段目奥角の大きさ) Then
                                 bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝が１段目奥角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                                 Return False
                             End If
                         Else
-                            If (bytb右内角処理 <> 0) And (stuTM_フランジスナップ(lngl).sng距離 > sng開先長さ - sng右内角の大きさ) Then
+                            If (bytb右内角処理 <> gcon角処理_無し) And (stuTM_フランジスナップ(lngl).sng距離 > sng開先長さ - sng右内角の大きさ) Then
                                 bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝が右内角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                                 Return False
                             End If
@@ -1097,7 +1097,7 @@ Partial Module bas出力
                             sngスナップ基準寸法径 = sng外径
                         End If
                     Else
-                        If (bytb左内角処理 <> 0) And (stuTM_フランジスナップ(lngl).sng距離 > sng開先長さ - sng左内角の大きさ) Then
+                        If (bytb左内角処理 <> gcon角処理_無し) And (stuTM_フランジスナップ(lngl).sng距離 > sng開先長さ - sng左内角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝が左内角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
@@ -1132,12 +1132,12 @@ Partial Module bas出力
                     End If
                     If (stuTM_フランジスナップ(lngl).bln基準方向 = True) Then
                         If (blnf中繰り使用 = True) Then
-                            If (bytb二段目右角処理 <> 0) And (stuTM_フランジスナップ(lngl).sng距離 > sng二段目長さ - sng二段目右角の大きさ) Then
+                            If (bytb二段目右角処理 <> gcon角処理_無し) And (stuTM_フランジスナップ(lngl).sng距離 > sng二段目長さ - sng二段目右角の大きさ) Then
                                 bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝が２段目右角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                                 Return False
                             End If
                         Else
-                            If (bytb右内角処理 <> 0) And (stuTM_フランジスナップ(lngl).sng距離 > sng二段目長さ - sng右内角の大きさ) Then
+                            If (bytb右内角処理 <> gcon角処理_無し) And (stuTM_フランジスナップ(lngl).sng距離 > sng二段目長さ - sng右内角の大きさ) Then
                                 bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝が右内角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                                 Return False
                             End If
@@ -1150,7 +1150,7 @@ Partial Module bas出力
                             sngスナップ基準寸法径 = sng内径
                         End If
                     Else
-                        If (bytb二段目左角処理 <> 0) And (stuTM_フランジスナップ(lngl).sng距離 > sng二段目長さ - sng二段目左角の大きさ) Then
+                        If (bytb二段目左角処理 <> gcon角処理_無し) And (stuTM_フランジスナップ(lngl).sng距離 > sng二段目長さ - sng二段目左角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝が２段目左角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
@@ -1182,7 +1182,7 @@ Partial Module bas出力
                     End If
 
                     If (stuTM_フランジスナップ(lngl).bln基準方向 = True) Then
-                        If (bytb右内角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 > sng中繰り長さ - sng右内角の大きさ) Then
+                        If (bytb右内角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 > sng中繰り長さ - sng右内角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "番スナップリング溝が右内角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
@@ -1197,7 +1197,7 @@ Partial Module bas出力
                             sngスナップ基準寸法径 = sng内径
                         End If
                     Else
-                        If (bytb中繰り奥角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 > sng中繰り長さ - sng中繰り奥角の大きさ) Then
+                        If (bytb中繰り奥角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 > sng中繰り長さ - sng中繰り奥角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が中繰り奥角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
@@ -1230,18 +1230,18 @@ Partial Module bas出力
                 Case 0
                     '一段目
                     If (stuTM_フランジスナップ(lngl).bln基準方向 = True) Then
-                        If (bytb左内角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng左内角の大きさ) Then
+                        If (bytb左内角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng左内角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が左内角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
                     ElseIf (blnf二段内径使用 = True Or blnf中繰り使用 = True) Then
                         '二段目以降が存在するフランジの時
-                        If (bytb一段目奥角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng一段目奥角の大きさ) Then
+                        If (bytb一段目奥角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng一段目奥角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が１段目奥角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
                     Else
-                        If (bytb右内角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng右内角の大きさ) Then
+                        If (bytb右内角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng右内角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が右内角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
@@ -1273,17 +1273,17 @@ Partial Module bas出力
                 Case 1
                     '二段目
                     If (stuTM_フランジスナップ(lngl).bln基準方向 = True) Then
-                        If (bytb二段目左角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng二段目左角の大きさ) Then
+                        If (bytb二段目左角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng二段目左角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が２段目左角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
                     ElseIf (blnf中繰り使用 = True) Then
-                        If (bytb二段目右角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng二段目右角の大きさ) Then
+                        If (bytb二段目右角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng二段目右角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が２段目右角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
                     Else
-                        If (bytb右内角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng右内角の大きさ) Then
+                        If (bytb右内角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng右内角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が右内角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
@@ -1309,12 +1309,12 @@ Partial Module bas出力
                 Case Else
                     '中繰り
                     If (stuTM_フランジスナップ(lngl).bln基準方向 = True) Then
-                        If (bytb中繰り奥角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng中繰り奥角の大きさ) Then
+                        If (bytb中繰り奥角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng中繰り奥角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が中繰り奥角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
                     Else
-                        If (bytb右内角処理 <> 0 And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng右内角の大きさ) Then
+                        If (bytb右内角処理 <> gcon角処理_無し And stuTM_フランジスナップ(lngl).sng距離 - sngスナップ溝幅 < sng右内角の大きさ) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & stuTM_フランジスナップ(lngl).byt番号 & "スナップリング溝が右内角処理にかかっています", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
@@ -1586,7 +1586,7 @@ Partial Module bas出力
 
             ' Type 7 is always a single hole on the axis: PCD 0 and 穴数 1 are forced, whatever the
             ' row holds.
-            If (stuTM_フランジ穴(lngl).byt種類 = 7) Then
+            If (stuTM_フランジ穴(lngl).byt種類 = gcon穴_センター穴) Then
                 stuTM_フランジ穴(lngl).sngPCD = 0
                 stuTM_フランジ穴(lngl).byt穴数 = 1
             End If
@@ -1603,14 +1603,14 @@ Partial Module bas出力
                 ' and the hole 番号.
                 Select Case stuTM_フランジ穴(bytb).byt種類
 
-                    Case 0, 1
+                    Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴
                         If (stuTM_フランジ穴(bytb).sng数値1 <= stuTM_フランジ穴(bytb).sng数値2) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & "穴" & CStr(stuTM_フランジ穴(bytb).int番号) & "のネジ径を下穴径より大きくして下さい", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
                         End If
                         ' Types 0 and 2 pass False and types 1 and 3 pass True. For types 4 to 6
                         ' the larger diameter passes False and the 下穴 passes True.
-                        If (stuTM_フランジ穴(bytb).byt種類 = 0) Then
+                        If (stuTM_フランジ穴(bytb).byt種類 = gcon穴_ネジ穴) Then
                             bln判定 = False
                         Else
                             bln判定 = True
@@ -1626,8 +1626,8 @@ Partial Module bas出力
                             Return False
                         End If
 
-                    Case 2, 3
-                        If (stuTM_フランジ穴(bytb).byt種類 = 2) Then
+                    Case gcon穴_下穴, gcon穴_貫通穴
+                        If (stuTM_フランジ穴(bytb).byt種類 = gcon穴_下穴) Then
                             bln判定 = False
                         Else
                             bln判定 = True
@@ -1638,7 +1638,7 @@ Partial Module bas出力
                             Return False
                         End If
 
-                    Case 4
+                    Case gcon穴_沈め穴
                         If (stuTM_フランジ穴(bytb).sng数値3 >= stuTM_フランジ穴(bytb).sng数値1) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & "穴" & CStr(stuTM_フランジ穴(bytb).int番号) & "の下穴径をヘッド径より小さくして下さい", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
@@ -1654,7 +1654,7 @@ Partial Module bas出力
                             Return False
                         End If
 
-                    Case 5
+                    Case gcon穴_皿ビス沈め穴
                         If (stuTM_フランジ穴(bytb).sng数値3 >= stuTM_フランジ穴(bytb).sng数値2) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & "穴" & CStr(stuTM_フランジ穴(bytb).int番号) & "の下穴径をテーパ穴径より小さくして下さい", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
@@ -1675,7 +1675,7 @@ Partial Module bas出力
                             Return False
                         End If
 
-                    Case 6
+                    Case gcon穴_テーパプラグ
                         If (stuTM_フランジ穴(bytb).sng数値3 >= stuTM_フランジ穴(bytb).sng数値1) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & "穴" & CStr(stuTM_フランジ穴(bytb).int番号) & "のネジ底径をテーパ穴径より小さくして下さい", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
@@ -1691,7 +1691,7 @@ Partial Module bas出力
                             Return False
                         End If
 
-                    Case 7
+                    Case gcon穴_センター穴
                         If (stuTM_フランジ穴(bytb).sng数値1 <= stuTM_フランジ穴(bytb).sng数値2) Then
                             bas共通変数.Result = MsgBox(stuフランジチェック.strエラー付加 & "穴" & CStr(stuTM_フランジ穴(bytb).int番号) & "のテーパ穴径をドリル径より大きくして下さい", MsgBoxStyle.Information, stuフランジチェック.strエラー場所)
                             Return False
@@ -1769,19 +1769,19 @@ Partial Module bas出力
             ' front and back, 6 all three; any other value draws none. Front and back start as a
             ' 最大径 square, and the side view as 全長 by 最大径.
             Select Case bytb作図種類
-                Case 0, 3, 5, 6
+                Case gcon作図種類_正面図, gcon作図種類_正面図と側面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
                     bln正面図 = True
                     sng正面横幅 = sng最大径
                     sng正面縦幅 = sng最大径
             End Select
             Select Case bytb作図種類
-                Case 1, 3, 4, 6
+                Case gcon作図種類_側面図, gcon作図種類_正面図と側面図, gcon作図種類_側面図と裏面図, gcon作図種類_全図
                     bln側面図 = True
                     sng側面横幅 = sng全長
                     sng側面縦幅 = sng最大径
             End Select
             Select Case bytb作図種類
-                Case 2, 4, 5, 6
+                Case gcon作図種類_裏面図, gcon作図種類_側面図と裏面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
                     bln裏面図 = True
                     sng裏面横幅 = sng最大径
                     sng裏面縦幅 = sng最大径
@@ -1794,7 +1794,7 @@ Partial Module bas出力
             frmダミー1 = New frmダミー
             frmダミー1.Show()
             Try
-            sng文字高さ = bas共通処理.文字高さ計算(2, stuTM_寸法.sng文字サイズ, "Cボ沈")
+            sng文字高さ = bas共通処理.文字高さ計算(gconスタイル_引出線, stuTM_寸法.sng文字サイズ, "Cボ沈")
 
             ' The back view carries the holes whose 向き is True.
             If bln裏面図 Then
@@ -1885,9 +1885,9 @@ Partial Module bas出力
                         ' 2: PCD 80 with 数値1 10 gives 45. Type 5 uses 数値2. Type 7 is always at PCD
                         ' 0 and uses 数値1 alone.
                         Select Case stuTM_フランジ穴(bytb2).byt種類
-                            Case 5
+                            Case gcon穴_皿ビス沈め穴
                                 sng穴外端距離 = stuTM_フランジ穴(bytb2).sngPCD * 0.5 + stuTM_フランジ穴(bytb2).sng数値2 * 0.5
-                            Case 7
+                            Case gcon穴_センター穴
                                 sng穴外端距離 = stuTM_フランジ穴(bytb2).sng数値1 * 0.5
                             Case Else
                                 sng穴外端距離 = stuTM_フランジ穴(bytb2).sngPCD * 0.5 + stuTM_フランジ穴(bytb2).sng数値1 * 0.5
@@ -2035,7 +2035,7 @@ Partial Module bas出力
                         For lngl = 0 To bytスナップ数 - 1
                             If stuTM_フランジスナップ(lngl).byt基準位置 = 0 And stuTM_フランジスナップ(lngl).bln基準方向 Then
                                 bln判定 = True
-                                If stuTM_フランジスナップ(lngl).byt公差 = 2 Then
+                                If stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下 Then
                                     byt外許容寸法数 = byt外許容寸法数 + 1
                                 End If
                                 byt外寸法数 = byt外寸法数 + 1
@@ -2045,7 +2045,7 @@ Partial Module bas出力
                         If Not bln判定 Then
                             For lngl = 0 To bytスナップ数 - 1
                                 If stuTM_フランジスナップ(lngl).byt基準位置 = 0 And Not stuTM_フランジスナップ(lngl).bln基準方向 Then
-                                    If stuTM_フランジスナップ(lngl).byt公差 = 2 Then
+                                    If stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下 Then
                                         byt外許容寸法数 = byt外許容寸法数 + 1
                                     End If
                                     byt外寸法数 = byt外寸法数 + 1
@@ -2067,7 +2067,7 @@ Partial Module bas出力
                         For lngl = 0 To bytスナップ数 - 1
                             If stuTM_フランジスナップ(lngl).byt基準位置 = 1 And stuTM_フランジスナップ(lngl).bln基準方向 Then
                                 bln判定 = True
-                                If stuTM_フランジスナップ(lngl).byt公差 = 2 Then
+                                If stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下 Then
                                     byt外許容寸法数 = byt外許容寸法数 + 1
                                 End If
                                 byt外寸法数 = byt外寸法数 + 1
@@ -2077,7 +2077,7 @@ Partial Module bas出力
                         If Not bln判定 Then
                             For lngl = 0 To bytスナップ数 - 1
                                 If stuTM_フランジスナップ(lngl).byt基準位置 = 1 And Not stuTM_フランジスナップ(lngl).bln基準方向 Then
-                                    If stuTM_フランジスナップ(lngl).byt公差 = 2 Then
+                                    If stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下 Then
                                         byt外許容寸法数 = byt外許容寸法数 + 1
                                     End If
                                     byt外寸法数 = byt外寸法数 + 1
@@ -2118,7 +2118,7 @@ Partial Module bas出力
                         For lngl = 0 To bytスナップ数 - 1
                             If stuTM_フランジスナップ(lngl).byt基準位置 = 2 And Not stuTM_フランジスナップ(lngl).bln基準方向 Then
                                 bln判定 = True
-                                If stuTM_フランジスナップ(lngl).byt公差 = 2 Then
+                                If stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下 Then
                                     byt内許容寸法数 = byt内許容寸法数 + 1
                                 End If
                                 byt内寸法数 = byt内寸法数 + 1
@@ -2128,7 +2128,7 @@ Partial Module bas出力
                         If Not bln判定 Then
                             For lngl = 0 To bytスナップ数 - 1
                                 If stuTM_フランジスナップ(lngl).byt基準位置 = 2 And stuTM_フランジスナップ(lngl).bln基準方向 Then
-                                    If stuTM_フランジスナップ(lngl).byt公差 = 2 Then
+                                    If stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下 Then
                                         byt内許容寸法数 = byt内許容寸法数 + 1
                                     End If
                                     byt内寸法数 = byt内寸法数 + 1
@@ -2151,7 +2151,7 @@ Partial Module bas出力
                         For lngl = 0 To bytスナップ数 - 1
                             If stuTM_フランジスナップ(lngl).byt基準位置 = 1 And Not stuTM_フランジスナップ(lngl).bln基準方向 Then
                                 bln判定 = True
-                                If stuTM_フランジスナップ(lngl).byt公差 = 2 Then
+                                If stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下 Then
                                     byt内許容寸法数 = byt内許容寸法数 + 1
                                 End If
                                 byt内寸法数 = byt内寸法数 + 1
@@ -2161,7 +2161,7 @@ Partial Module bas出力
                         If Not bln判定 Then
                             For lngl = 0 To bytスナップ数 - 1
                                 If stuTM_フランジスナップ(lngl).byt基準位置 = 1 And stuTM_フランジスナップ(lngl).bln基準方向 Then
-                                    If stuTM_フランジスナップ(lngl).byt公差 = 2 Then
+                                    If stuTM_フランジスナップ(lngl).byt公差 = gcon上下公差_上下 Then
                                         byt内許容寸法数 = byt内許容寸法数 + 1
                                     End If
                                     byt内寸法数 = byt内寸法数 + 1
@@ -2607,9 +2607,9 @@ Partial Module bas出力
                             End If
                         End If
                         Select Case stuTM_フランジ穴(bytb2).byt種類
-                            Case 5
+                            Case gcon穴_皿ビス沈め穴
                                 sng穴外端距離 = stuTM_フランジ穴(bytb2).sngPCD * 0.5 + stuTM_フランジ穴(bytb2).sng数値2 * 0.5
-                            Case 7
+                            Case gcon穴_センター穴
                                 sng穴外端距離 = stuTM_フランジ穴(bytb2).sng数値1 * 0.5
                             Case Else
                                 sng穴外端距離 = stuTM_フランジ穴(bytb2).sngPCD * 0.5 + stuTM_フランジ穴(bytb2).sng数値1 * 0.5

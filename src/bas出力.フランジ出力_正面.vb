@@ -19,7 +19,7 @@ Partial Module bas出力
 		Dim Ds_FLG As New DataSet
 		Dim Rv_FLG As System.Data.DataRowView
 		Dim str発行終端 As String
-		Dim NewSpace As String
+		Dim strコマンド As String
 		Dim strタグ As String
 		Dim lng回数 As Long
 
@@ -30,7 +30,7 @@ Partial Module bas出力
 		Dim sng穴径(4) As Single
 		Dim 穴数出力(4) As Boolean
 
-		Dim 外径中繰り径親 As Single
+		Dim sng円周点Y As Single
 		Dim sng寸法始点Y As Single
 		Dim bln結果 As Boolean
 		Dim int方向 As Integer
@@ -48,7 +48,7 @@ Partial Module bas出力
 		Dim bln指定 As Boolean
 		Dim bln立面図あり As Boolean
 
-		Dim byt推移 As Byte
+		Dim byt作図種類 As Byte
 		Dim byt段数 As Byte
 		Dim byt回数 As Byte
 		Dim byt穴 As Byte
@@ -73,7 +73,7 @@ Partial Module bas出力
 		Dim sng位置計算 As Single
 		Dim sng寸法間隔 As Single
 		Dim sng寸法幅 As Single
-		Dim f外径中心値 As Single
+		Dim sng描画済みPCD As Single
 		Dim sng穴中央 As Single
 		Dim sng穴開始 As Single
 		Dim sng穴中央径 As Single
@@ -127,7 +127,7 @@ Partial Module bas出力
 
 		Rv_FLG = Tbl_FLG.Item(0)
 		bln基準面 = Rv_FLG("基準点1")
-		byt推移 = Rv_FLG("作図種類")
+		byt作図種類 = Rv_FLG("作図種類")
 		sng図間距離 = Rv_FLG("図間距離")
 		sng外径 = Rv_FLG("外径")
 		sng内径 = Rv_FLG("内径")
@@ -241,12 +241,12 @@ Partial Module bas出力
 
 		If bln寸法 = True Then
 
-			bln結果 = 文字スタイル設定(LthWnd, 4)
+			bln結果 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 			If bln結果 = False Then Return False
 
 			bln結果 = 設定出力_寸法サブ(LthWnd)
 			If bln結果 = False Then Return False
-			bln結果 = 設定出力_寸法(LthWnd, st寸法, 0)
+			bln結果 = 設定出力_寸法(LthWnd, st寸法, 設定出力寸法_寸法)
 			If bln結果 = False Then Return False
 			' 0 records that the dimension style is current and 1 that the leader style is. A
 			' style is resent only when this value changes.
@@ -257,20 +257,20 @@ Partial Module bas出力
 		If gstuオプション.bln図形線レイヤー使用 = True Then
 
 			'図形線の線レイヤーを設定して置く
-			NewSpace = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
-			MSG送信(LthWnd, NewSpace)
+			strコマンド = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
+			MSG送信(LthWnd, strコマンド)
 
-			NewSpace = "CELTSCALE" & vbCr & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
-			MSG送信(LthWnd, NewSpace)
+			strコマンド = "CELTSCALE" & vbCr & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
+			MSG送信(LthWnd, strコマンド)
 
 		End If
 
 		'外径を表示
 		If sng文字幅 = 0 Or stuフランジチェック.sng最大径 > sng文字幅 Or stuフランジチェック.sng最大径 < sng文字列 Then
-			外径中繰り径親 = sng位置計算 + stuフランジチェック.sng最大径 * 0.5
+			sng円周点Y = sng位置計算 + stuフランジチェック.sng最大径 * 0.5
 			'外径円の外径出力（正面）
-			NewSpace = "_CIRCLE " & sng中心X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & 外径中繰り径親.ToString("0.####") & vbCr
-			MSG送信(LthWnd, NewSpace)
+			strコマンド = "_CIRCLE " & sng中心X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & sng円周点Y.ToString("0.####") & vbCr
+			MSG送信(LthWnd, strコマンド)
 		End If
 
 		' Inner circles are drawn only when the inner diameter is positive. The counterbore is
@@ -280,26 +280,26 @@ Partial Module bas出力
 
 			'中繰り径円の外径出力（正面）
 			If (bln中繰り使用 = True And sng中繰り径 < sng内径 And sng中繰り径 > 0) And (bln二段内径使用 = False Or bln二段内径使用 = True And sng二段内径 > sng中繰り径) And (sng文字幅 = 0 Or sng中繰り径 > sng文字幅 Or sng中繰り径 < sng文字列) Then
-				外径中繰り径親 = sng位置計算 + sng中繰り径 * 0.5
+				sng円周点Y = sng位置計算 + sng中繰り径 * 0.5
 				'中繰り径円の外径を出力（正面）
-				NewSpace = "_CIRCLE " & sng中心X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & 外径中繰り径親.ToString("0.####") & vbCr
-				MSG送信(LthWnd, NewSpace)
+				strコマンド = "_CIRCLE " & sng中心X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & sng円周点Y.ToString("0.####") & vbCr
+				MSG送信(LthWnd, strコマンド)
 			End If
 
 			'二段内径円の外径出力（正面）
 			If bln二段内径使用 = True And sng二段内径 < sng内径 And sng二段内径 > 0 And (sng文字幅 = 0 Or sng二段内径 > sng文字幅 Or sng二段内径 < sng文字列) Then
-				外径中繰り径親 = sng位置計算 + sng二段内径 * 0.5
+				sng円周点Y = sng位置計算 + sng二段内径 * 0.5
 				'二段内径円の外径を出力（正面）
-				NewSpace = "_CIRCLE " & sng中心X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & 外径中繰り径親.ToString("0.####") & vbCr
-				MSG送信(LthWnd, NewSpace)
+				strコマンド = "_CIRCLE " & sng中心X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & sng円周点Y.ToString("0.####") & vbCr
+				MSG送信(LthWnd, strコマンド)
 			End If
 
 			'内径円の外径出力（正面）
 			If (sng文字幅 = 0 Or sng内径 > sng文字幅 Or sng内径 < sng文字列) Then
-				外径中繰り径親 = sng位置計算 + sng内径 * 0.5
+				sng円周点Y = sng位置計算 + sng内径 * 0.5
 				'内径円の外径を出力（正面）
-				NewSpace = "_CIRCLE" & vbCr & sng中心X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & 外径中繰り径親.ToString("0.####") & vbCr
-				MSG送信(LthWnd, NewSpace)
+				strコマンド = "_CIRCLE" & vbCr & sng中心X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & sng円周点Y.ToString("0.####") & vbCr
+				MSG送信(LthWnd, strコマンド)
 			End If
 
 		End If
@@ -342,7 +342,7 @@ Partial Module bas出力
 			stu穴出力(CInt(lng回数)).bytネジ方向表記 = Rv_FLG("ネジ方向表記")
 
 			'センター穴の時はPCDを０、穴数を１に設定
-			If stu穴出力(CInt(lng回数)).byt種類 = 7 Then
+			If stu穴出力(CInt(lng回数)).byt種類 = gcon穴_センター穴 Then
 				' A center hole becomes one hole at PCD 0, so it is drawn at the flange
 				' center.
 				stu穴出力(CInt(lng回数)).sngPCD = 0
@@ -354,7 +354,7 @@ Partial Module bas出力
 		If byt段数 > 0 Then
 
 			byt選択文字開始 = 0
-			f外径中心値 = 0
+			sng描画済みPCD = 0
 
 			byt回数 = 0
 			Do While byt回数 < byt段数
@@ -369,19 +369,19 @@ Partial Module bas出力
 					' only while bln穴開始出力 is True. sng穴中央径 is the width used for band tests
 					' and radial line length. When bln穴中抜き is False, the row is neither drawn
 					' nor dimensioned in this view.
-					Case 0, 1
+					Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴
 						sng穴中央 = stu穴出力(byt回数).sng数値1
 						sng穴開始 = stu穴出力(byt回数).sng数値2
 						sng穴中央径 = sng穴中央
 						'非指定方向が向き
-						If stu穴出力(byt回数).bln向き = True And stu穴出力(byt回数).byt種類 = 0 Then bln穴中抜き = False
-					Case 2, 3
+						If stu穴出力(byt回数).bln向き = True And stu穴出力(byt回数).byt種類 = gcon穴_ネジ穴 Then bln穴中抜き = False
+					Case gcon穴_下穴, gcon穴_貫通穴
 						sng穴中央 = stu穴出力(byt回数).sng数値1
 						sng穴中央径 = stu穴出力(byt回数).sng数値1
 						bln穴開始出力 = False
 						'非指定方向が向き
-						If stu穴出力(byt回数).bln向き = True And stu穴出力(byt回数).byt種類 = 2 Then bln穴中抜き = False
-					Case 4
+						If stu穴出力(byt回数).bln向き = True And stu穴出力(byt回数).byt種類 = gcon穴_下穴 Then bln穴中抜き = False
+					Case gcon穴_沈め穴
 						If stu穴出力(byt回数).bln向き = False Then
 							sng穴中央 = stu穴出力(byt回数).sng数値1
 							sng穴開始 = stu穴出力(byt回数).sng数値3
@@ -390,7 +390,7 @@ Partial Module bas出力
 							bln穴開始出力 = False
 						End If
 						sng穴中央径 = sng穴中央
-					Case 5
+					Case gcon穴_皿ビス沈め穴
 						If stu穴出力(byt回数).bln向き = False Then
 							sng穴中央 = stu穴出力(byt回数).sng数値2
 							sng穴開始 = stu穴出力(byt回数).sng数値3
@@ -399,7 +399,7 @@ Partial Module bas出力
 							bln穴開始出力 = False
 						End If
 						sng穴中央径 = sng穴中央
-					Case 6
+					Case gcon穴_テーパプラグ
 						If stu穴出力(byt回数).bln向き = False Then
 							sng穴中央 = stu穴出力(byt回数).sng数値1
 							sng穴開始 = stu穴出力(byt回数).sng数値2
@@ -408,7 +408,7 @@ Partial Module bas出力
 							bln穴開始出力 = False
 						End If
 						sng穴中央径 = sng穴中央
-					Case 7
+					Case gcon穴_センター穴
 						sng穴中央 = stu穴出力(byt回数).sng数値1
 						sng穴開始 = stu穴出力(byt回数).sng数値2
 						sng穴中央径 = sng穴中央
@@ -471,7 +471,7 @@ Partial Module bas出力
 						' same hole center.
 						If bln穴開始出力 = True Then 平面穴出力(LthWnd, sng中心X, sng位置計算, sng文字幅 * 0.5, sng文字列 * 0.5, sng穴中心X, sng穴中心Y, sng穴開始 * 0.5, stu穴出力(byt回数).sngPCD * 0.5)
 						If blnB型 = True Then 平面穴出力(LthWnd, sng中心X, sng位置計算, sng文字幅 * 0.5, sng文字列 * 0.5, sng穴中心X, sng穴中心Y, sngセンター穴径 * 0.5, stu穴出力(byt回数).sngPCD * 0.5)
-						If stu穴出力(byt回数).byt種類 = 6 And stu穴出力(byt回数).bln向き = False Then 平面穴出力(LthWnd, sng中心X, sng位置計算, sng文字幅 * 0.5, sng文字列 * 0.5, sng穴中心X, sng穴中心Y, stu穴出力(byt回数).sng数値4 * 0.5, stu穴出力(byt回数).sngPCD * 0.5)
+						If stu穴出力(byt回数).byt種類 = gcon穴_テーパプラグ And stu穴出力(byt回数).bln向き = False Then 平面穴出力(LthWnd, sng中心X, sng位置計算, sng文字幅 * 0.5, sng文字列 * 0.5, sng穴中心X, sng穴中心Y, stu穴出力(byt回数).sng数値4 * 0.5, stu穴出力(byt回数).sngPCD * 0.5)
 						bln指定 = False
 
 						' The radial line runs from the hole's inner edge minus sng余分中央 to its
@@ -500,7 +500,7 @@ Partial Module bas出力
 									Case 270
 									Case Else
 										'基準線を出力
-										基準線出力(LthWnd, 0, sngPx1, sngPy1, sngPx2, sngPy2, 0, 0)
+										基準線出力(LthWnd, gcon基準線_直線, sngPx1, sngPy1, sngPx2, sngPy2, 0, 0)
 								End Select
 							End If
 						End If
@@ -527,7 +527,7 @@ Partial Module bas出力
 										Case 270
 										Case Else
 											'基準線を出力
-											基準線出力(LthWnd, 0, sngPx1, sngPy1, sngPx2, sngPy2, 0, 0)
+											基準線出力(LthWnd, gcon基準線_直線, sngPx1, sngPy1, sngPx2, sngPy2, 0, 0)
 									End Select
 								End If
 							End If
@@ -538,10 +538,10 @@ Partial Module bas出力
 
 					' The pitch circle is drawn only when the PCD exceeds the band. The last
 					' PCD drawn is remembered, so equal neighbouring PCDs are drawn once.
-					If bln余分基準線出力 = True And stu穴出力(byt回数).sngPCD > sng文字幅 And f外径中心値 <> stu穴出力(byt回数).sngPCD Then
+					If bln余分基準線出力 = True And stu穴出力(byt回数).sngPCD > sng文字幅 And sng描画済みPCD <> stu穴出力(byt回数).sngPCD Then
 						'中心点を出力
-						基準線出力(LthWnd, 1, sng中心X, sng位置計算, sng中心X, sng位置計算 + stu穴出力(byt回数).sngPCD * 0.5, 0, 0)
-						f外径中心値 = stu穴出力(byt回数).sngPCD
+						基準線出力(LthWnd, gcon基準線_円, sng中心X, sng位置計算, sng中心X, sng位置計算 + stu穴出力(byt回数).sngPCD * 0.5, 0, 0)
+						sng描画済みPCD = stu穴出力(byt回数).sngPCD
 					End If
 
 					'寸法出力用に穴を記録
@@ -576,11 +576,11 @@ Partial Module bas出力
 				If gstuオプション.bln寸法線レイヤー使用 = True Then
 
 					'レイヤーを寸法レイヤーに設定しておく
-					NewSpace = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr
-					MSG送信(LthWnd, NewSpace)
+					strコマンド = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr
+					MSG送信(LthWnd, strコマンド)
 
-					NewSpace = "CELTSCALE" & vbCr & gstuオプション.sng寸法線線種尺度.ToString("0.####") & vbCr
-					MSG送信(LthWnd, NewSpace)
+					strコマンド = "CELTSCALE" & vbCr & gstuオプション.sng寸法線線種尺度.ToString("0.####") & vbCr
+					MSG送信(LthWnd, strコマンド)
 
 				End If
 
@@ -597,9 +597,9 @@ Partial Module bas出力
 
 				'同一PCDを２回出さない
 				'PCD用の寸法方向指定
-				NewSpace = "_DIMPOST" & vbCr & "PCD<>" & vbCr
+				strコマンド = "_DIMPOST" & vbCr & "PCD<>" & vbCr
 				' Dimension text from here on is prefixed with "PCD".
-				MSG送信(LthWnd, NewSpace)
+				MSG送信(LthWnd, strコマンド)
 
 				byt回数 = 0
 				Do While byt回数 < byt選択文字開始
@@ -617,17 +617,17 @@ Partial Module bas出力
 
 						If byt寸法出力変化 <> 0 Then
 							'文字スタイル設定
-							bln結果 = 文字スタイル設定(LthWnd, 4)
+							bln結果 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 							If bln結果 = False Then frmダミー画面.Close() : Return False
-							bln結果 = 設定出力_寸法(LthWnd, st寸法, 0)
+							bln結果 = 設定出力_寸法(LthWnd, st寸法, 設定出力寸法_寸法)
 							If bln結果 = False Then frmダミー画面.Close() : Return False
 							byt寸法出力変化 = 0
 						End If
 
 						sng寸法始点Y = sng位置計算 - sng穴径(byt回数) * 0.5
-						外径中繰り径親 = sng位置計算 + sng穴径(byt回数) * 0.5
-						NewSpace = "_DIMLINEAR" & vbCr & sng中心X.ToString("0.####") & "," & sng寸法始点Y.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & 外径中繰り径親.ToString("0.####") & vbCr & "V" & vbCr & sng寸法位置X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr
-						MSG送信(LthWnd, NewSpace)
+						sng円周点Y = sng位置計算 + sng穴径(byt回数) * 0.5
+						strコマンド = "_DIMLINEAR" & vbCr & sng中心X.ToString("0.####") & "," & sng寸法始点Y.ToString("0.####") & vbCr & sng中心X.ToString("0.####") & "," & sng円周点Y.ToString("0.####") & vbCr & "V" & vbCr & sng寸法位置X.ToString("0.####") & "," & sng位置計算.ToString("0.####") & vbCr
+						MSG送信(LthWnd, strコマンド)
 
 						' Example: spacing 3.5 plus an extra gap of 5 moves each next
 						' dimension 8.5 to the right.
@@ -637,9 +637,9 @@ Partial Module bas出力
 
 					If byt寸法出力変化 <> 1 Then
 						'文字スタイル設定
-						bln結果 = 文字スタイル設定(LthWnd, 2)
+						bln結果 = 文字スタイル設定(LthWnd, gconスタイル_引出線)
 						If bln結果 = False Then frmダミー画面.Close() : Return False
-						bln結果 = 設定出力_寸法(LthWnd, st引出線, 1)
+						bln結果 = 設定出力_寸法(LthWnd, st引出線, 設定出力寸法_引出線)
 						If bln結果 = False Then frmダミー画面.Close() : Return False
 						byt寸法出力変化 = 1
 					End If
@@ -718,23 +718,23 @@ Partial Module bas出力
 					str1ケガキ確認 = ""
 
 					Select Case stu穴出力(byt穴).byt種類
-						Case 0, 1, 4, 5
+						Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴, gcon穴_沈め穴, gcon穴_皿ビス沈め穴
 							str新名称 = gstuネジサイズ(stu穴出力(byt穴).byt基準サイズ).sngネジ径
 							str1穴名 = str1穴名 & "M" & str新名称
 							Select Case stu穴出力(byt穴).byt種類
-								Case 0, 1
+								Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴
 									str1穴名 = str1穴名 & "タップ"
-									If stu穴出力(byt穴).bytピッチ表記 = 1 Then
+									If stu穴出力(byt穴).bytピッチ表記 = gconピッチ表記_並目ネジ Then
 										str1穴名 = str1穴名 & "×P" & ピッチ出力(stu穴出力(byt穴).byt基準サイズ, True, stu穴出力(byt穴).bytピッチ選択)
-									ElseIf stu穴出力(byt穴).bytピッチ表記 = 2 Then
+									ElseIf stu穴出力(byt穴).bytピッチ表記 = gconピッチ表記_細目ネジ Then
 										str1穴名 = str1穴名 & "×P" & ピッチ出力(stu穴出力(byt穴).byt基準サイズ, False, stu穴出力(byt穴).bytピッチ選択)
 									End If
-									If stu穴出力(byt穴).bytネジ方向表記 = 1 Then
+									If stu穴出力(byt穴).bytネジ方向表記 = gconネジ切り表記_右ネジ Then
 										str1穴名 = str1穴名 & " 右ネジ"
-									ElseIf stu穴出力(byt穴).bytネジ方向表記 = 2 Then
+									ElseIf stu穴出力(byt穴).bytネジ方向表記 = gconネジ切り表記_左ネジ Then
 										str1穴名 = str1穴名 & " 左ネジ"
 									End If
-									If stu穴出力(byt穴).byt種類 = 0 Then
+									If stu穴出力(byt穴).byt種類 = gcon穴_ネジ穴 Then
 										str1ケガキ確認 = "深さ" & Format(stu穴出力(byt穴).sng数値3, "") & "mm"
 									Else
 										str1ケガキ確認 = "貫通"
@@ -742,11 +742,11 @@ Partial Module bas出力
 									' The leader arrow touches the hole's outer edge, at the
 									' PCD radius plus half the hole diameter.
 									sng穴位置計算 = stu穴出力(byt穴).sngPCD * 0.5 + stu穴出力(byt穴).sng数値1 * 0.5
-								Case 4
+								Case gcon穴_沈め穴
 									str1穴名 = str1穴名 & " CSボルト沈め穴"
 									str1ケガキ確認 = "沈め深さ" & Format(stu穴出力(byt穴).sng数値2, "") & "mm"
 									sng穴位置計算 = stu穴出力(byt穴).sngPCD * 0.5 + stu穴出力(byt穴).sng数値1 * 0.5
-								Case 5
+								Case gcon穴_皿ビス沈め穴
 									str1穴名 = str1穴名 & " 皿ビス沈め穴"
 									If stu穴出力(byt穴).sng数値1 > 0 Then
 										str1ケガキ確認 = "沈め深さ" & Format(stu穴出力(byt穴).sng数値1, "") & "mm"
@@ -754,26 +754,26 @@ Partial Module bas出力
 									sng穴位置計算 = stu穴出力(byt穴).sngPCD * 0.5 + stu穴出力(byt穴).sng数値2 * 0.5
 							End Select
 
-						Case 2, 3
+						Case gcon穴_下穴, gcon穴_貫通穴
 							str1穴名 = str1穴名 & "φ" & Format(stu穴出力(byt穴).sng数値1, "") & "キリ穴"
-							If stu穴出力(byt穴).byt種類 = 2 Then
+							If stu穴出力(byt穴).byt種類 = gcon穴_下穴 Then
 								str1ケガキ確認 = "深さ" & Format(stu穴出力(byt穴).sng数値2, "") & "mm"
 							Else
 								str1ケガキ確認 = "貫通"
 							End If
 							sng穴位置計算 = stu穴出力(byt穴).sngPCD * 0.5 + stu穴出力(byt穴).sng数値1 * 0.5
 
-						Case 6
+						Case gcon穴_テーパプラグ
 
 							'ネジ方向の表記を設定
 							Select Case stu穴出力(byt穴).bytネジ方向表記
-								Case 0
+								Case gconネジ切り表記_無し
 									str1穴方向 = ""
 									str2穴方向 = ""
-								Case 1
+								Case gconネジ切り表記_右ネジ
 									str1穴方向 = " 右ネジ"
 									str2穴方向 = " 右"
-								Case 2
+								Case gconネジ切り表記_左ネジ
 									str1穴方向 = " 左ネジ"
 									str2穴方向 = " 左"
 							End Select
@@ -811,7 +811,7 @@ Partial Module bas出力
 
 							sng穴位置計算 = stu穴出力(byt穴).sngPCD * 0.5 + stu穴出力(byt穴).sng数値1 * 0.5
 
-						Case 7
+						Case gcon穴_センター穴
 							Select Case stu穴出力(byt穴).byt形状
 								Case 0
 									str1穴名 = str1穴名 & "60°センター穴加工"
@@ -849,7 +849,7 @@ Partial Module bas出力
 							' run to the left.
 							sngPx2 = sngPx1 + sng寸法開始横余分
 							If str1ケガキ確認 <> "" Then
-								If stu穴出力(byt穴).byt種類 <> 6 Then
+								If stu穴出力(byt穴).byt種類 <> gcon穴_テーパプラグ Then
 									sng文字選択1 = 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ, str1穴名)
 									sng文字選択2 = 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ, str1ケガキ確認)
 								End If
@@ -874,7 +874,7 @@ Partial Module bas出力
 						Case Else
 							sngPx2 = sngPx1 - sng寸法開始横余分
 							If str1ケガキ確認 <> "" Then
-								If stu穴出力(byt穴).byt種類 <> 6 Then
+								If stu穴出力(byt穴).byt種類 <> gcon穴_テーパプラグ Then
 									sng文字選択1 = 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ, str1穴名)
 									sng文字選択2 = 文字幅計算(テキスト種類.寸法文字, st引出線.sng文字サイズ, str1ケガキ確認)
 								End If
@@ -903,10 +903,10 @@ Partial Module bas出力
 					End Select
 
 					'PCD寸法出力
-					NewSpace = "_LEADER" & vbCr & sngPx1.ToString("0.####") & "," & sngPy1.ToString("0.####") & vbCr & sngPx2.ToString("0.####") & "," & sngPy2.ToString("0.####") & vbCr & vbCr & str1穴名 & vbCr & vbCr
+					strコマンド = "_LEADER" & vbCr & sngPx1.ToString("0.####") & "," & sngPy1.ToString("0.####") & vbCr & sngPx2.ToString("0.####") & "," & sngPy2.ToString("0.####") & vbCr & vbCr & str1穴名 & vbCr & vbCr
 					' The leader's first line is the hole name. The depth or through note is
 					' written separately as MTEXT below it.
-					MSG送信(LthWnd, NewSpace)
+					MSG送信(LthWnd, strコマンド)
 
 					'文字を出力
 					sngPy2 = sngPy2 - st引出線.sng文字オフセット
@@ -922,8 +922,8 @@ Partial Module bas出力
 
 					' TL or TR anchors the note on the leader side, and \A1; aligns the text
 					' to the middle.
-					NewSpace = "-MTEXT" & vbCr & sngPx2.ToString("0.####") & "," & sngPy2.ToString("0.####") & vbCr & "J" & vbCr & strタグ & vbCr & "H" & vbCr & st引出線.sng文字サイズ.ToString("0.####") & vbCr & sngPx2.ToString("0.####") & "," & sngPy2.ToString("0.####") & vbCr & "\A1;" & str1ケガキ確認 & vbCr & vbCr
-					MSG送信(LthWnd, NewSpace)
+					strコマンド = "-MTEXT" & vbCr & sngPx2.ToString("0.####") & "," & sngPy2.ToString("0.####") & vbCr & "J" & vbCr & strタグ & vbCr & "H" & vbCr & st引出線.sng文字サイズ.ToString("0.####") & vbCr & sngPx2.ToString("0.####") & "," & sngPy2.ToString("0.####") & vbCr & "\A1;" & str1ケガキ確認 & vbCr & vbCr
+					MSG送信(LthWnd, strコマンド)
 
 					'キャンセルチェック
 					SleepWait(0)
@@ -943,11 +943,11 @@ Partial Module bas出力
 				If gstuオプション.bln図形線レイヤー使用 = True Then
 
 					'レイヤーを図形線レイヤーに設定しておく
-					NewSpace = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
-					MSG送信(LthWnd, NewSpace)
+					strコマンド = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
+					MSG送信(LthWnd, strコマンド)
 
-					NewSpace = "CELTSCALE" & vbCr & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
-					MSG送信(LthWnd, NewSpace)
+					strコマンド = "CELTSCALE" & vbCr & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
+					MSG送信(LthWnd, strコマンド)
 
 				End If
 
@@ -959,8 +959,8 @@ Partial Module bas出力
 
 		'基準線出力
 		If bln基準線使用 = True Then
-			基準線出力(LthWnd, 0, sng中心X, sng位置計算 + (stuフランジチェック.sng最大径 * 0.5 + sng余分中央), sng中心X, sng位置計算 - (stuフランジチェック.sng最大径 * 0.5 + sng余分中央), 0, 0)
-			基準線出力(LthWnd, 0, sng中心X + (stuフランジチェック.sng最大径 * 0.5 + sng余分中央), sng位置計算, sng中心X - (stuフランジチェック.sng最大径 * 0.5 + sng余分中央), sng位置計算, 0, 0)
+			基準線出力(LthWnd, gcon基準線_直線, sng中心X, sng位置計算 + (stuフランジチェック.sng最大径 * 0.5 + sng余分中央), sng中心X, sng位置計算 - (stuフランジチェック.sng最大径 * 0.5 + sng余分中央), 0, 0)
+			基準線出力(LthWnd, gcon基準線_直線, sng中心X + (stuフランジチェック.sng最大径 * 0.5 + sng余分中央), sng位置計算, sng中心X - (stuフランジチェック.sng最大径 * 0.5 + sng余分中央), sng位置計算, 0, 0)
 		End If
 
 		Return True

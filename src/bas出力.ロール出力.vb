@@ -12,7 +12,7 @@ Partial Module bas出力
     ''' </summary>
     Public Function ロール出力(ByVal LthWnd As Long, ByVal sng基準X As Single, ByVal sng基準Y As Single, ByVal lng図形番号 As Long, ByVal stuロールチェック As ロールチェック用) As Boolean
 
-        Dim OleDbDataAdapter_Renamed As System.Data.OleDb.OleDbDataAdapter
+        Dim da_Roll As System.Data.OleDb.OleDbDataAdapter
         Dim adoCon As New System.Data.OleDb.OleDbConnection
         Dim cmdCmdBldr As New System.Data.OleDb.OleDbCommandBuilder
         Dim rsRoll As New DataSet
@@ -43,8 +43,8 @@ Partial Module bas出力
         End With
 
         'ロールテーブルのとり込み
-        OleDbDataAdapter_Renamed = New System.Data.OleDb.OleDbDataAdapter("SELECT * FROM TM_ロール WHERE 図形番号 = " & lng図形番号 & ";", adoCon)
-        OleDbDataAdapter_Renamed.Fill(rsRoll, "TM_ロール")
+        da_Roll = New System.Data.OleDb.OleDbDataAdapter("SELECT * FROM TM_ロール WHERE 図形番号 = " & lng図形番号 & ";", adoCon)
+        da_Roll.Fill(rsRoll, "TM_ロール")
         dv_Roll.Table = rsRoll.Tables("TM_ロール")
         If dv_Roll.Count = 0 Then
             Result = MsgBox("ロールテーブルに異常があります", MsgBoxStyle.Critical, "異常終了")
@@ -60,7 +60,7 @@ Partial Module bas出力
         '正面・側面・裏面・装飾面の出力指示の信号
         Select Case int作図種類
             '正面
-            Case 0, 3, 5, 6
+            Case gcon作図種類_正面図, gcon作図種類_正面図と側面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
                 bln正面出力 = True
             Case Else
                 bln正面出力 = False
@@ -68,16 +68,16 @@ Partial Module bas出力
 
         '側面左・側面右
         Select Case int作図種類
-            Case 1, 3, 4, 6
+            Case gcon作図種類_側面図, gcon作図種類_正面図と側面図, gcon作図種類_側面図と裏面図, gcon作図種類_全図
                 bln側面出力 = True
             Case Else
                 bln側面出力 = False
         End Select
         Select Case int作図種類
             '裏面
-            Case 2, 4, 5, 6
+            Case gcon作図種類_裏面図, gcon作図種類_側面図と裏面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
                 bln裏面出力 = True
-            Case 3 '正面・裏面のみの形状には現在存在しない
+            Case gcon作図種類_正面図と側面図 '正面・裏面のみの形状には現在存在しない
                 bln裏面出力 = False
             Case Else
                 bln裏面出力 = False
@@ -122,7 +122,7 @@ Partial Module bas出力
                                 ByVal sng右ハメ径 As Single, _
                                 ByVal sngPCD As Single, ByVal bln向き As Boolean, ByVal sng穴径 As Single, ByVal bln貫通 As Boolean, ByVal sng穴長さ As Single, ByVal str穴名 As String, ByRef strエラー As String) As Boolean
 
-        Dim OleDbDataAdapter_Renamed As System.Data.OleDb.OleDbDataAdapter
+        Dim da_Roll As System.Data.OleDb.OleDbDataAdapter
         Dim adoCon As New System.Data.OleDb.OleDbConnection
         Dim rsRoll As New DataSet
         Dim dv_Roll As New DataView
@@ -185,8 +185,8 @@ Partial Module bas出力
         Dim sng長さX As Single
 
         adoCon.ConnectionString = gstr接続文字列
-        OleDbDataAdapter_Renamed = New System.Data.OleDb.OleDbDataAdapter("SELECT * FROM TM_ロール WHERE 図形番号 = " & lng図形番号 & ";", adoCon)
-        OleDbDataAdapter_Renamed.Fill(rsRoll, "TM_ロール")
+        da_Roll = New System.Data.OleDb.OleDbDataAdapter("SELECT * FROM TM_ロール WHERE 図形番号 = " & lng図形番号 & ";", adoCon)
+        da_Roll.Fill(rsRoll, "TM_ロール")
         dv_Roll.Table = rsRoll.Tables("TM_ロール")
         ' When no row matches, a message box is shown and False is returned without setting
         ' strエラー.
@@ -234,23 +234,23 @@ Partial Module bas出力
 
         ' A corner whose size is zero is treated as having no treatment, whatever the stored code
         ' says.
-        If sng左開先角の大きさ = 0! Then byt左開先角処理 = 0
+        If sng左開先角の大きさ = 0! Then byt左開先角処理 = gcon角処理_無し
         If sng中央左角の大きさ = 0! Then byt中央左角テーパ処理 = 0
-        If sng右開先角の大きさ = 0! Then byt右開先角処理 = 0
+        If sng右開先角の大きさ = 0! Then byt右開先角処理 = gcon角処理_無し
         If sng中央右角の大きさ = 0! Then byt中央右角テーパ処理 = 0
-        If sng左外角の大きさ = 0! Then byt左外角処理 = 0
-        If sng左内角の大きさ = 0! Then byt左内角処理 = 0
-        If sng右外角の大きさ = 0! Then byt右外角処理 = 0
-        If sng右内角の大きさ = 0! Then byt右内角処理 = 0
+        If sng左外角の大きさ = 0! Then byt左外角処理 = gcon角処理_無し
+        If sng左内角の大きさ = 0! Then byt左内角処理 = gcon角処理_無し
+        If sng右外角の大きさ = 0! Then byt右外角処理 = gcon角処理_無し
+        If sng右内角の大きさ = 0! Then byt右内角処理 = gcon角処理_無し
 
         ' Left-half output has no right side, so every right-side feature is cleared before the
         ' checks.
         If bln左半分出力 = True Then
             bln右開先 = False
-            byt右開先角処理 = 0
+            byt右開先角処理 = gcon角処理_無し
             byt中央右角テーパ処理 = 0
-            byt右外角処理 = 0
-            byt右内角処理 = 0
+            byt右外角処理 = gcon角処理_無し
+            byt右内角処理 = gcon角処理_無し
             lng右軸番号 = 0
         End If
 
@@ -260,12 +260,12 @@ Partial Module bas出力
             sng内径 = 0!
             bln左開先 = False
             bln右開先 = False
-            byt左開先角処理 = 0
+            byt左開先角処理 = gcon角処理_無し
             byt中央左角テーパ処理 = 0
-            byt右開先角処理 = 0
+            byt右開先角処理 = gcon角処理_無し
             byt中央右角テーパ処理 = 0
-            byt左内角処理 = 0
-            byt右内角処理 = 0
+            byt左内角処理 = gcon角処理_無し
+            byt右内角処理 = gcon角処理_無し
         End If
 
         ロール穴判定 = False

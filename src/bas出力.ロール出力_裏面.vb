@@ -60,7 +60,7 @@ Partial Module bas出力
         Dim byt最大スロットNo As Byte
         Dim byt中央左角処理 As Byte
         Dim byt中央右角処理 As Byte
-        Dim bytCAD座標計算タイプ_ As Byte
+        Dim byt作図種類 As Byte
         Dim byt総数 As Byte
         Dim byt左開先奥角処理 As Byte
         Dim byt左二段目開先手前角処理 As Byte
@@ -141,7 +141,7 @@ Partial Module bas出力
         Dim sng寸法X As Single
         Dim sng拡大PCD As Single
         Dim sng拡大穴径 As Single
-        Dim sng現象水平角度 As Single
+        Dim sng現象限水平角度 As Single
         Dim sng基準水平角度 As Single
         Dim sng丸棒数値1 As Single
         Dim sng丸棒数値2 As Single
@@ -231,7 +231,7 @@ Partial Module bas出力
 
         dvw = drv履歴.Item(0)
         bln反転して出力 = dvw.Item("基準点1")
-        bytCAD座標計算タイプ_ = dvw.Item("作図種類")
+        byt作図種類 = dvw.Item("作図種類")
         bln片側出力 = dvw.Item("左半分出力")
         bln断面図 = dvw.Item("本体内部")
         blnシャフト = dvw.Item("軸形状")
@@ -602,11 +602,11 @@ Partial Module bas出力
         If bln寸法使用 = True Then
             ' byt文字列数 records which style was sent last: 0 for the dimension style and 1 for the
             ' leader style. The style is resent only when the next output needs the other one.
-            bln成功 = 文字スタイル設定(LthWnd, 4)
+            bln成功 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
             If bln成功 = False Then Return False
             bln成功 = 設定出力_寸法サブ(LthWnd)
             If bln成功 = False Then Return False
-            bln成功 = 設定出力_寸法(LthWnd, stu寸法, 0)
+            bln成功 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
             If bln成功 = False Then Return False
             byt文字列数 = 0
         End If
@@ -739,7 +739,7 @@ Partial Module bas出力
                     .bytネジ方向表記 = dvw.Item("ネジ方向表記")
                     ' A centre hole (type 7) is forced to PCD 0 with a single hole, so it is
                     ' placed at the roll centre.
-                    If .byt種類 = 7 Then
+                    If .byt種類 = gcon穴_センター穴 Then
                         .sngPCD = 0
                         .byt穴数 = 1
                     End If
@@ -758,23 +758,23 @@ Partial Module bas出力
                 bln基準出力済 = True
                 blnフランジ2面幅 = False
                 Select Case stuネジ穴(byt穴出力カウンタ2).byt種類
-                    Case 0, 1
+                    Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴
                         '貫通及び皿以外
                         sng丸棒数値1 = stuネジ穴(byt穴出力カウンタ2).sng数値1
                         sng丸棒数値2 = stuネジ穴(byt穴出力カウンタ2).sng数値2
                         sng2面幅寸法 = sng丸棒数値1
-                        If stuネジ穴(byt穴出力カウンタ2).bln向き = False And stuネジ穴(byt穴出力カウンタ2).byt種類 = 0 Then
+                        If stuネジ穴(byt穴出力カウンタ2).bln向き = False And stuネジ穴(byt穴出力カウンタ2).byt種類 = gcon穴_ネジ穴 Then
                             bln向き = False
                         End If
-                    Case 2, 3
+                    Case gcon穴_下穴, gcon穴_貫通穴
                         '深さ寸法以外
                         sng丸棒数値1 = stuネジ穴(byt穴出力カウンタ2).sng数値1
                         sng2面幅寸法 = stuネジ穴(byt穴出力カウンタ2).sng数値1
                         bln基準出力済 = False
-                        If stuネジ穴(byt穴出力カウンタ2).bln向き = False And stuネジ穴(byt穴出力カウンタ2).byt種類 = 2 Then
+                        If stuネジ穴(byt穴出力カウンタ2).bln向き = False And stuネジ穴(byt穴出力カウンタ2).byt種類 = gcon穴_下穴 Then
                             bln向き = False
                         End If
-                    Case 4
+                    Case gcon穴_沈め穴
                         If stuネジ穴(byt穴出力カウンタ2).bln向き = True Then
                             sng丸棒数値1 = stuネジ穴(byt穴出力カウンタ2).sng数値1
                             sng丸棒数値2 = stuネジ穴(byt穴出力カウンタ2).sng数値3
@@ -783,7 +783,7 @@ Partial Module bas出力
                             bln基準出力済 = False
                         End If
                         sng2面幅寸法 = sng丸棒数値1
-                    Case 5
+                    Case gcon穴_皿ビス沈め穴
                         If stuネジ穴(byt穴出力カウンタ2).bln向き = True Then
                             sng丸棒数値1 = stuネジ穴(byt穴出力カウンタ2).sng数値2
                             sng丸棒数値2 = stuネジ穴(byt穴出力カウンタ2).sng数値3
@@ -792,7 +792,7 @@ Partial Module bas出力
                             bln基準出力済 = False
                         End If
                         sng2面幅寸法 = sng丸棒数値1
-                    Case 6
+                    Case gcon穴_テーパプラグ
                         If stuネジ穴(byt穴出力カウンタ2).bln向き = True Then
                             sng丸棒数値1 = stuネジ穴(byt穴出力カウンタ2).sng数値1
                             sng丸棒数値2 = stuネジ穴(byt穴出力カウンタ2).sng数値2
@@ -801,7 +801,7 @@ Partial Module bas出力
                             bln基準出力済 = False
                         End If
                         sng2面幅寸法 = sng丸棒数値1
-                    Case 7
+                    Case gcon穴_センター穴
                         sng丸棒数値1 = stuネジ穴(byt穴出力カウンタ2).sng数値1
                         sng丸棒数値2 = stuネジ穴(byt穴出力カウンタ2).sng数値2
                         sng2面幅寸法 = sng丸棒数値1
@@ -867,11 +867,11 @@ Partial Module bas出力
                             sng基準水平角度 = 360 - sng基準水平角度 + 180
                         End If
 
-                        ' The hole centre lies on the pitch circle. 3.141593 serves as π.
+                        ' The hole centre lies on the pitch circle.
                         sng穴数半径 = stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5
 
-                        sng穴中心X = sng座標X + sng穴数半径 * Math.Cos(sng基準水平角度 * (3.141593 / 180))
-                        sng穴中心Y = sng座標Y + sng穴数半径 * Math.Sin(sng基準水平角度 * (3.141593 / 180))
+                        sng穴中心X = sng座標X + sng穴数半径 * Math.Cos(sng基準水平角度 * (gconPi / 180))
+                        sng穴中心Y = sng座標Y + sng穴数半径 * Math.Sin(sng基準水平角度 * (gconPi / 180))
 
                         '穴出力
                         平面穴出力(LthWnd, sng座標X, sng座標Y, sng最大径 * 0.5, sng最小径 * 0.5, sng穴中心X, sng穴中心Y, sng丸棒数値1 * 0.5, stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5)
@@ -886,7 +886,7 @@ Partial Module bas出力
                         End If
 
                         'キリ径がある場合
-                        If stuネジ穴(byt穴出力カウンタ2).byt種類 = 6 And stuネジ穴(byt穴出力カウンタ2).bln向き = True Then
+                        If stuネジ穴(byt穴出力カウンタ2).byt種類 = gcon穴_テーパプラグ And stuネジ穴(byt穴出力カウンタ2).bln向き = True Then
                             平面穴出力(LthWnd, sng座標X, sng座標Y, sng最大径 * 0.5, sng最小径 * 0.5, sng穴中心X, sng穴中心Y, stuネジ穴(byt穴出力カウンタ2).sng数値4 * 0.5, stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5)
                         End If
                         '中心線の出力
@@ -899,8 +899,8 @@ Partial Module bas出力
                         sng穴数半径 = stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5 - sng2面幅寸法 * 0.5 - sng寸法余分長さ
 
                         If sng穴数半径 > sng最大径 * 0.5 Or sng穴数半径 < sng最小径 * 0.5 Then
-                            sng穴数開始X = sng座標X + sng穴数半径 * Math.Cos(sng基準水平角度 * (3.141593 / 180))
-                            sng穴数開始Y = sng座標Y + sng穴数半径 * Math.Sin(sng基準水平角度 * (3.141593 / 180))
+                            sng穴数開始X = sng座標X + sng穴数半径 * Math.Cos(sng基準水平角度 * (gconPi / 180))
+                            sng穴数開始Y = sng座標Y + sng穴数半径 * Math.Sin(sng基準水平角度 * (gconPi / 180))
 
                             sng穴数終了半径 = stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5 + sng2面幅寸法 * 0.5 + sng寸法余分長さ
 
@@ -914,8 +914,8 @@ Partial Module bas出力
                             End If
 
 
-                            sng穴数終了X = sng座標X + sng穴数終了半径 * Math.Cos(sng基準水平角度 * (3.141593 / 180))
-                            sng穴数終了Y = sng座標Y + sng穴数終了半径 * Math.Sin(sng基準水平角度 * (3.141593 / 180))
+                            sng穴数終了X = sng座標X + sng穴数終了半径 * Math.Cos(sng基準水平角度 * (gconPi / 180))
+                            sng穴数終了Y = sng座標Y + sng穴数終了半径 * Math.Sin(sng基準水平角度 * (gconPi / 180))
                             If bln基準線使用 And stuネジ穴(byt穴出力カウンタ2).sngPCD > 0 Then
 
                                 ' Lines at exactly 0, 90, 180 or 270 degrees are skipped. They lie
@@ -924,7 +924,7 @@ Partial Module bas出力
                                     Case 0, 90, 180, 270
                                     Case Else
                                         '任意の角度
-                                        基準線出力(LthWnd, 0, sng穴数開始X, sng穴数開始Y, sng穴数終了X, sng穴数終了Y, 0, 0)
+                                        基準線出力(LthWnd, gcon基準線_直線, sng穴数開始X, sng穴数開始Y, sng穴数終了X, sng穴数終了Y, 0, 0)
                                 End Select
                             End If
                         End If
@@ -933,8 +933,8 @@ Partial Module bas出力
                             sng穴数半径 = stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5 + sng2面幅寸法 * 0.5 + sng寸法余分長さ
 
                             If sng穴数半径 > sng最大径 * 0.5 Or sng穴数半径 < sng最小径 * 0.5 Then
-                                sng穴数終了X = sng座標X + sng穴数半径 * Math.Cos(sng基準水平角度 * (3.141593 / 180))
-                                sng穴数終了Y = sng座標Y + sng穴数半径 * Math.Sin(sng基準水平角度 * (3.141593 / 180))
+                                sng穴数終了X = sng座標X + sng穴数半径 * Math.Cos(sng基準水平角度 * (gconPi / 180))
+                                sng穴数終了Y = sng座標Y + sng穴数半径 * Math.Sin(sng基準水平角度 * (gconPi / 180))
 
                                 sng穴数終了半径 = stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5 - sng2面幅寸法 * 0.5 - sng寸法余分長さ
 
@@ -944,8 +944,8 @@ Partial Module bas出力
                                     sng穴数終了半径 = sng最大径 * 0.5
                                 End If
 
-                                sng穴数開始X = sng座標X + sng穴数終了半径 * Math.Cos(sng基準水平角度 * (3.141593 / 180))
-                                sng穴数開始Y = sng座標Y + sng穴数終了半径 * Math.Sin(sng基準水平角度 * (3.141593 / 180))
+                                sng穴数開始X = sng座標X + sng穴数終了半径 * Math.Cos(sng基準水平角度 * (gconPi / 180))
+                                sng穴数開始Y = sng座標Y + sng穴数終了半径 * Math.Sin(sng基準水平角度 * (gconPi / 180))
 
 
                                 If bln基準線使用 And stuネジ穴(byt穴出力カウンタ2).sngPCD > 0 Then
@@ -954,7 +954,7 @@ Partial Module bas出力
                                         Case 0, 90, 180, 270
                                         Case Else
                                             '任意の角度
-                                            基準線出力(LthWnd, 0, sng穴数開始X, sng穴数開始Y, sng穴数終了X, sng穴数終了Y, 0, 0)
+                                            基準線出力(LthWnd, gcon基準線_直線, sng穴数開始X, sng穴数開始Y, sng穴数終了X, sng穴数終了Y, 0, 0)
                                     End Select
                                 End If
                             End If
@@ -964,7 +964,7 @@ Partial Module bas出力
                         ' The PCD centre circle is drawn only once for each distinct PCD, and only
                         ' when the PCD is larger than the range already drawn.
                         If sng符号付PCD <> stuネジ穴(byt穴出力カウンタ2).sngPCD Then
-                            基準線出力(LthWnd, 1, sng座標X, sng座標Y, sng座標X, sng座標Y + (stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5), 0, 0)
+                            基準線出力(LthWnd, gcon基準線_円, sng座標X, sng座標Y, sng座標X, sng座標Y + (stuネジ穴(byt穴出力カウンタ2).sngPCD * 0.5), 0, 0)
                             sng符号付PCD = stuネジ穴(byt穴出力カウンタ2).sngPCD
                         End If
 
@@ -998,7 +998,7 @@ Partial Module bas出力
             '寸法出力
             If bln寸法使用 Then
                 '文字高さの取得
-                sng文字高さ = 文字高さ計算(2, stu寸法.sng文字サイズ, "Cボ沈")
+                sng文字高さ = 文字高さ計算(gconスタイル_引出線, stu寸法.sng文字サイズ, "Cボ沈")
                 ' PCD dimensions start to the right of the roll's largest diameter and move
                 ' further right for each new PCD.
                 sng寸法X = sng座標X + stuロールチェック.sng最大径 * 0.5 + sng寸法開始横余分 + sng拡大PCD
@@ -1035,9 +1035,9 @@ Partial Module bas出力
 
                     If bln寸法出力 And sng軸径(lngカウンタ) > 0 Then
                         If byt文字列数 <> 0 Then
-                            bln成功 = 文字スタイル設定(LthWnd, 4)
+                            bln成功 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
                             If bln成功 = False Then fomダミー.Close() : Return False
-                            bln成功 = 設定出力_寸法(LthWnd, stu寸法, 0)
+                            bln成功 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
                             If bln成功 = False Then fomダミー.Close() : Return False
                             byt文字列数 = 0
                         End If
@@ -1054,9 +1054,9 @@ Partial Module bas出力
                     ' 穴寸法
                     '-----------------------
                     If byt文字列数 <> 1 Then
-                        bln成功 = 文字スタイル設定(LthWnd, 2)
+                        bln成功 = 文字スタイル設定(LthWnd, gconスタイル_引出線)
                         If bln成功 = False Then fomダミー.Close() : Return False
-                        bln成功 = 設定出力_寸法(LthWnd, stu引出線, 1)
+                        bln成功 = 設定出力_寸法(LthWnd, stu引出線, 設定出力寸法_引出線)
                         If bln成功 = False Then fomダミー.Close() : Return False
                         byt文字列数 = 1
                     End If
@@ -1094,7 +1094,7 @@ Partial Module bas出力
                     Do Until byt現象限 > 4
 
                         If bln象限表示済み(byt現象限) = False Then
-                            bln寸法出力 = 象限指定角度取得(stuネジ穴(byt最大スロットNo).byt穴数, stuネジ穴(byt最大スロットNo).sng開始角度, byt現象限, sng現象水平角度)
+                            bln寸法出力 = 象限指定角度取得(stuネジ穴(byt最大スロットNo).byt穴数, stuネジ穴(byt最大スロットNo).sng開始角度, byt現象限, sng現象限水平角度)
                             If bln寸法出力 = True Then
                                 bln象限表示済み(byt現象限) = True
                                 Exit Do
@@ -1116,7 +1116,7 @@ Partial Module bas出力
                     ' The text goes in the first unused quadrant, or in quadrant 4 when all four
                     ' are used.
                     If bln寸法出力 = False Then
-                        sng現象水平角度 = stuネジ穴(byt最大スロットNo).sng開始角度
+                        sng現象限水平角度 = stuネジ穴(byt最大スロットNo).sng開始角度
                         If bln象限表示済み(1) = False Then
                             byt現象限 = 1
                         ElseIf bln象限表示済み(2) = False Then
@@ -1139,24 +1139,24 @@ Partial Module bas出力
                     strタップビス = ""
 
                     Select Case stuネジ穴(byt最大スロットNo).byt種類
-                        Case 0, 1, 4, 5
+                        Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴, gcon穴_沈め穴, gcon穴_皿ビス沈め穴
                             strネジ径 = gstuネジサイズ(stuネジ穴(byt最大スロットNo).byt基準サイズ).sngネジ径
                             strPCD = strPCD & "M" & strネジ径
                             Select Case stuネジ穴(byt最大スロットNo).byt種類
-                                Case 0, 1
+                                Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴
                                     strPCD = strPCD & "タップ"
-                                    If stuネジ穴(byt最大スロットNo).bytピッチ表記 = 1 Then
+                                    If stuネジ穴(byt最大スロットNo).bytピッチ表記 = gconピッチ表記_並目ネジ Then
                                         strPCD = strPCD & "×P" & ピッチ出力(stuネジ穴(byt最大スロットNo).byt基準サイズ, True, stuネジ穴(byt最大スロットNo).bytピッチ選択)
-                                    ElseIf stuネジ穴(byt最大スロットNo).bytピッチ表記 = 2 Then
+                                    ElseIf stuネジ穴(byt最大スロットNo).bytピッチ表記 = gconピッチ表記_細目ネジ Then
                                         strPCD = strPCD & "×P" & ピッチ出力(stuネジ穴(byt最大スロットNo).byt基準サイズ, False, stuネジ穴(byt最大スロットNo).bytピッチ選択)
                                     End If
 
-                                    If stuネジ穴(byt最大スロットNo).bytネジ方向表記 = 1 Then
+                                    If stuネジ穴(byt最大スロットNo).bytネジ方向表記 = gconネジ切り表記_右ネジ Then
                                         strPCD = strPCD & " 右ネジ"
-                                    ElseIf stuネジ穴(byt最大スロットNo).bytネジ方向表記 = 2 Then
+                                    ElseIf stuネジ穴(byt最大スロットNo).bytネジ方向表記 = gconネジ切り表記_左ネジ Then
                                         strPCD = strPCD & " 左ネジ"
                                     End If
-                                    If stuネジ穴(byt最大スロットNo).byt種類 = 0 Then   'タップ部分
+                                    If stuネジ穴(byt最大スロットNo).byt種類 = gcon穴_ネジ穴 Then   'タップ部分
                                         strタップビス = "深さ" & VB.Format(stuネジ穴(byt最大スロットNo).sng数値3, "") & "mm"
                                     Else
                                         strタップビス = "貫通"
@@ -1166,12 +1166,12 @@ Partial Module bas出力
                                     ' of 55.
                                     sng穴数半径 = stuネジ穴(byt最大スロットNo).sngPCD * 0.5 + stuネジ穴(byt最大スロットNo).sng数値1 * 0.5
 
-                                Case 4
+                                Case gcon穴_沈め穴
                                     strPCD = strPCD & " CSボルト沈め穴"
                                     strタップビス = "沈め深さ" & VB.Format(stuネジ穴(byt最大スロットNo).sng数値2, "") & "mm"
                                     sng穴数半径 = stuネジ穴(byt最大スロットNo).sngPCD * 0.5 + stuネジ穴(byt最大スロットNo).sng数値1 * 0.5
 
-                                Case 5
+                                Case gcon穴_皿ビス沈め穴
                                     strPCD = strPCD & " 皿ビス沈め穴"
                                     If stuネジ穴(byt最大スロットNo).sng数値1 > 0 Then
                                         strタップビス = "沈め深さ" & VB.Format(stuネジ穴(byt最大スロットNo).sng数値1, "") & "mm"
@@ -1179,11 +1179,11 @@ Partial Module bas出力
                                     sng穴数半径 = stuネジ穴(byt最大スロットNo).sngPCD * 0.5 + stuネジ穴(byt最大スロットNo).sng数値2 * 0.5
 
                             End Select
-                        Case 2, 3
+                        Case gcon穴_下穴, gcon穴_貫通穴
                             '先に穴径、特殊穴の順
                             strPCD = strPCD & "φ" & VB.Format(stuネジ穴(byt最大スロットNo).sng数値1, "") & "キリ穴"
 
-                            If stuネジ穴(byt最大スロットNo).byt種類 = 2 Then   '深さ寸法
+                            If stuネジ穴(byt最大スロットNo).byt種類 = gcon穴_下穴 Then   '深さ寸法
                                 strタップビス = "深さ" & VB.Format(stuネジ穴(byt最大スロットNo).sng数値2, "") & "mm"
                             Else
                                 strタップビス = "貫通"
@@ -1191,15 +1191,15 @@ Partial Module bas出力
                             sng穴数半径 = stuネジ穴(byt最大スロットNo).sngPCD * 0.5 + stuネジ穴(byt最大スロットNo).sng数値1 * 0.5
 
 
-                        Case 6
+                        Case gcon穴_テーパプラグ
                             Select Case stuネジ穴(byt最大スロットNo).bytネジ方向表記
-                                Case 0
+                                Case gconネジ切り表記_無し
                                     strピッチ出力 = ""
                                     strピッチ分離前 = ""
-                                Case 1
+                                Case gconネジ切り表記_右ネジ
                                     strピッチ出力 = " 右ネジ"
                                     strピッチ分離前 = " 右"
-                                Case 2
+                                Case gconネジ切り表記_左ネジ
                                     strピッチ出力 = " 左ネジ"
                                     strピッチ分離前 = " 左"
                             End Select
@@ -1226,17 +1226,17 @@ Partial Module bas出力
                                 ' The widths of the stacked label are measured in two parts: the
                                 ' main text at the leader text size, and the stacked part at that
                                 ' size times the scale.
-                                sng上テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, If(stuネジ穴(byt最大スロットNo).byt穴数 > 1, VB.Format(stuネジ穴(byt最大スロットNo).byt穴数, "") & "-", "") & "Rc" & strテーパパイプ & strピッチ出力)
-                                sng上テーパ穴数 = sng上テーパ穴数 + 文字幅計算(2, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, strテープ幅上 & strテープ幅下)
-                                sng下テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, "(PT" & strテーパパイプ & strピッチ分離前 & ")")
-                                sng下テーパ穴数 = sng下テーパ穴数 + 文字幅計算(2, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, strテープ幅上 & strテープ幅下)
+                                sng上テーパ穴数 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, If(stuネジ穴(byt最大スロットNo).byt穴数 > 1, VB.Format(stuネジ穴(byt最大スロットNo).byt穴数, "") & "-", "") & "Rc" & strテーパパイプ & strピッチ出力)
+                                sng上テーパ穴数 = sng上テーパ穴数 + 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, strテープ幅上 & strテープ幅下)
+                                sng下テーパ穴数 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, "(PT" & strテーパパイプ & strピッチ分離前 & ")")
+                                sng下テーパ穴数 = sng下テーパ穴数 + 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, strテープ幅上 & strテープ幅下)
                             Else
-                                sng上テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, strPCD)
-                                sng下テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, strタップビス)
+                                sng上テーパ穴数 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strPCD)
+                                sng下テーパ穴数 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strタップビス)
                             End If
                             sng穴数半径 = stuネジ穴(byt最大スロットNo).sngPCD * 0.5 + stuネジ穴(byt最大スロットNo).sng数値1 * 0.5
 
-                        Case 7
+                        Case gcon穴_センター穴
                             Select Case stuネジ穴(byt最大スロットNo).byt形状
                                 Case 0
                                     strPCD = strPCD & "60°センター穴加工"
@@ -1256,8 +1256,8 @@ Partial Module bas出力
 
                     End Select
 
-                    sng引出線始点X = sng座標X + sng穴数半径 * Math.Cos(sng現象水平角度 * (3.141593 / 180))
-                    sng引出線始点Y = sng座標Y + sng穴数半径 * Math.Sin(sng現象水平角度 * (3.141593 / 180))
+                    sng引出線始点X = sng座標X + sng穴数半径 * Math.Cos(sng現象限水平角度 * (gconPi / 180))
+                    sng引出線始点Y = sng座標Y + sng穴数半径 * Math.Sin(sng現象限水平角度 * (gconPi / 180))
                     ' Callouts in quadrants 1 and 2 go above the roll's largest diameter; those in
                     ' quadrants 3 and 4 go below it.
                     Select Case byt現象限
@@ -1274,10 +1274,10 @@ Partial Module bas出力
                             sng文字始点X = sng引出線始点X + sng寸法開始横余分
                             If strタップビス <> "" Then
 
-                                If stuネジ穴(byt最大スロットNo).byt種類 <> 6 Then
+                                If stuネジ穴(byt最大スロットNo).byt種類 <> gcon穴_テーパプラグ Then
 
-                                    sng上テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, strPCD)
-                                    sng下テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, strタップビス)
+                                    sng上テーパ穴数 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strPCD)
+                                    sng下テーパ穴数 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strタップビス)
                                 End If
                                 If sng上テーパ穴数 < sng下テーパ穴数 Then
                                     strBAK2 = ""
@@ -1291,7 +1291,7 @@ Partial Module bas出力
                                         strBAK = strBAK2 & "_"
                                         strBAK2 = strBAK2 & " "
 
-                                        sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, strBAK)
+                                        sng文字幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strBAK)
                                         If sng上テーパ穴数 + sng文字幅 >= sng下テーパ穴数 Then
                                             Exit Do
                                         End If
@@ -1309,9 +1309,9 @@ Partial Module bas出力
                             If strタップビス <> "" Then
 
 
-                                If stuネジ穴(byt最大スロットNo).byt種類 <> 6 Then
-                                    sng上テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, strPCD)
-                                    sng下テーパ穴数 = 文字幅計算(2, stu引出線.sng文字サイズ, strタップビス)
+                                If stuネジ穴(byt最大スロットNo).byt種類 <> gcon穴_テーパプラグ Then
+                                    sng上テーパ穴数 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strPCD)
+                                    sng下テーパ穴数 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strタップビス)
                                 End If
                                 ' On the left-hand quadrants, whichever line is narrower gets the
                                 ' padding. On the right-hand quadrants, only the upper line is
@@ -1323,7 +1323,7 @@ Partial Module bas出力
                                         strBAK = strBAK2 & "_"
                                         strBAK2 = strBAK2 & " "
 
-                                        sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, strBAK)
+                                        sng文字幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strBAK)
                                         If sng上テーパ穴数 + sng文字幅 >= sng下テーパ穴数 Then
                                             Exit Do
                                         End If
@@ -1339,7 +1339,7 @@ Partial Module bas出力
                                         strBAK = strBAK2 & "_"
                                         strBAK2 = strBAK2 & " "
 
-                                        sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, strBAK)
+                                        sng文字幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, strBAK)
                                         If sng下テーパ穴数 + sng文字幅 >= sng上テーパ穴数 Then
                                             Exit Do
                                         End If
@@ -1405,9 +1405,9 @@ Partial Module bas出力
         If bln基準線使用 Then
 
 
-            基準線出力(LthWnd, 0, sng座標X, sng座標Y + (stuロールチェック.sng裏面図最大径 * 0.5 + sng寸法余分長さ), sng座標X, sng座標Y - (stuロールチェック.sng裏面図最大径 * 0.5 + sng寸法余分長さ), 0, 0)
+            基準線出力(LthWnd, gcon基準線_直線, sng座標X, sng座標Y + (stuロールチェック.sng裏面図最大径 * 0.5 + sng寸法余分長さ), sng座標X, sng座標Y - (stuロールチェック.sng裏面図最大径 * 0.5 + sng寸法余分長さ), 0, 0)
 
-            基準線出力(LthWnd, 0, sng座標X + (stuロールチェック.sng裏面図最大径 * 0.5 + sng寸法余分長さ), sng座標Y, sng座標X - (stuロールチェック.sng裏面図最大径 * 0.5 + sng寸法余分長さ), sng座標Y, 0, 0)
+            基準線出力(LthWnd, gcon基準線_直線, sng座標X + (stuロールチェック.sng裏面図最大径 * 0.5 + sng寸法余分長さ), sng座標Y, sng座標X - (stuロールチェック.sng裏面図最大径 * 0.5 + sng寸法余分長さ), sng座標Y, 0, 0)
 
         End If
 

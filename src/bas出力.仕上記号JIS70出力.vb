@@ -67,29 +67,29 @@ Partial Module bas出力
 		byt記号数 = stu仕上.byt記号数 + 1
 		' Half-width of each triangle is size·0.3333/tan30°, about size·tan30°, so every triangle
 		' has a 60° apex. Size 3 gives about 1.732, a far edge 3.464 wide.
-		sng高さ記号 = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(3.141593 / 180 * 30)
+		sng高さ記号 = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(gconPi / 180 * 30)
 		sng短辺長さ = sng高さ記号 * byt記号数
 
 		'長辺
 		sng文字列長さ = sng短辺長さ
-		If stu仕上.byt表記 <> 0 Then
+		If stu仕上.byt表記 <> gcon仕上表記_無し Then
 
 			' The form stays open only while text widths are measured.
 			obj = New frmダミー
 			obj.Show()
 
 			Select Case stu仕上.byt表記
-				Case 1
+				Case gcon仕上表記_波線
 					st = "～"
-				Case 3
+				Case gcon仕上表記_バフ
 					st = "バフ"
-				Case 4
+				Case gcon仕上表記_S
 					st = CStr(stu仕上.sng粗さ) & "S"
 				Case Else
 					st = "G"
 			End Select
 
-			sng半分表記長さ = bas共通処理.文字幅計算(5, stu仕上.sng文字サイズ, st)
+			sng半分表記長さ = bas共通処理.文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, st)
 
 			'短辺
 			If sng短辺長さ < sng半分表記長さ * 0.5 Then
@@ -101,7 +101,7 @@ Partial Module bas出力
 			' value 5 writes that text, at the symbol end point.
 			If stu仕上.byt表記 >= 5 Then
 				st = CStr(stu仕上.sng粗さ) & "S"
-				sng全長さ = bas共通処理.文字幅計算(5, stu仕上.sng文字サイズ, st)
+				sng全長さ = bas共通処理.文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, st)
 				sng文字列長さ = sng高さ記号 * byt記号数 + stu仕上.sng文字オフセット + sng全長さ
 			End If
 
@@ -129,17 +129,17 @@ Partial Module bas出力
 
 			' Positions other than 0 to 3 leave this coordinate at its default of 0.
 			Select Case byt基準位置
-				Case 0
+				Case gcon仕上基準位置_三角先端
 					sng水平_基準_X = sng出力基準X
-				Case 1
+				Case gcon仕上基準位置_中央
 					If sng文字列長さ >= sng短辺長さ Then
 						sng水平_基準_X = sng出力基準X - sng左傾き * (sng文字列長さ - sng終点基準_X * 0.5)
 					Else
 						sng水平_基準_X = sng出力基準X + sng左傾き * (sng短辺長さ - sng終点基準_X * 0.5)
 					End If
-				Case 2
+				Case gcon仕上基準位置_左
 					sng水平_基準_X = sng出力基準X + sng左傾き * sng短辺長さ
-				Case 3
+				Case gcon仕上基準位置_右
 					sng水平_基準_X = sng出力基準X - sng左傾き * sng文字列長さ
 			End Select
 
@@ -161,17 +161,17 @@ Partial Module bas出力
 			sng記号出力終X = sng出力基準X + sng下傾き * stu仕上.sng記号サイズ
 
 			Select Case byt基準位置
-				Case 0
+				Case gcon仕上基準位置_三角先端
 					sng水平_基準_Y = sng出力基準Y
-				Case 1
+				Case gcon仕上基準位置_中央
 					If sng文字列長さ >= sng短辺長さ Then
 						sng水平_基準_Y = sng出力基準Y - sng上傾き * (sng文字列長さ - sng終点基準_X * 0.5)
 					Else
 						sng水平_基準_Y = sng出力基準Y + sng上傾き * (sng短辺長さ - sng終点基準_X * 0.5)
 					End If
-				Case 2
+				Case gcon仕上基準位置_左
 					sng水平_基準_Y = sng出力基準Y + sng上傾き * sng短辺長さ
-				Case 3
+				Case gcon仕上基準位置_右
 					sng水平_基準_Y = sng出力基準Y - sng上傾き * sng文字列長さ
 			End Select
 
@@ -180,7 +180,7 @@ Partial Module bas出力
 
 		Else
 
-			sng直線傾き_仮垂直 = Math.Tan(3.141593 / 180 * sng角度)
+			sng直線傾き_仮垂直 = Math.Tan(gconPi / 180 * sng角度)
 			' Perpendicular slope, used for offsets across the baseline.
 			sng直線傾き_本垂直 = -1 / sng直線傾き_仮垂直
 
@@ -201,12 +201,12 @@ Partial Module bas出力
 			End If
 
 			Select Case byt基準位置
-				Case 0
+				Case gcon仕上基準位置_三角先端
 					'基準点＝中心点
 					sng水平_基準_X = sng出力基準X
 					sng水平_基準_Y = sng出力基準Y
 
-				Case 1
+				Case gcon仕上基準位置_中央
 					If sng文字列長さ >= sng短辺長さ Then
 						' Moving a distance L along slope m uses dx = ±L/√(m²+1) and dy = m·dx.
 						' The root loses direction, so the sign factor picks the side. At 45°, m =
@@ -219,13 +219,13 @@ Partial Module bas出力
 					sng水平_基準_X = sng出力基準X + sng線分_dX
 					sng水平_基準_Y = sng出力基準Y + sng線分_dY
 
-				Case 2
+				Case gcon仕上基準位置_左
 					sng線分_dX = sng左傾き * Math.Sqrt((sng短辺長さ ^ 2) / (sng直線傾き_仮垂直 ^ 2 + 1))
 					sng線分_dY = sng直線傾き_仮垂直 * sng線分_dX
 					sng水平_基準_X = sng出力基準X + sng線分_dX
 					sng水平_基準_Y = sng出力基準Y + sng線分_dY
 
-				Case 3
+				Case gcon仕上基準位置_右
 					sng線分_dX = -1 * sng左傾き * Math.Sqrt((sng文字列長さ ^ 2) / (sng直線傾き_仮垂直 ^ 2 + 1))
 					sng線分_dY = sng直線傾き_仮垂直 * sng線分_dX
 					sng水平_基準_X = sng出力基準X + sng線分_dX
@@ -263,27 +263,27 @@ Partial Module bas出力
 		End If
 
 		'メッセージ送信
-		If stu仕上.byt表記 <> 0 Then
+		If stu仕上.byt表記 <> gcon仕上表記_無し Then
 			Select Case stu仕上.byt表記
-				Case 1
+				Case gcon仕上表記_波線
 					st = "～"
 					' The ～ label is drawn alone, because zero here means the loop draws no
 					' triangles.
 					byt記号数 = 0
-				Case 3
+				Case gcon仕上表記_バフ
 					st = "バフ"
-				Case 4
+				Case gcon仕上表記_S
 					st = CStr(stu仕上.sng粗さ) & "S"
 				Case Else
 					st = "G"
 			End Select
 			'文字記入
 
-			If stu仕上.byt表記 = 1 Then
+			If stu仕上.byt表記 = gcon仕上表記_波線 Then
 				Select Case byt基準位置 '基準位置
-					Case 0, 1
+					Case gcon仕上基準位置_三角先端, gcon仕上基準位置_中央
 						st基準 = "BC"
-					Case 2
+					Case gcon仕上基準位置_左
 						st基準 = "BL"
 					Case Else
 						st基準 = "BR"
@@ -305,7 +305,7 @@ Partial Module bas出力
 			basCAD処理.MSG送信(LthWnd, s)
 
 			Select Case stu仕上.byt表記
-				Case 5
+				Case gcon仕上表記_GとS
 					'文字記入
 					s = "-MTEXT" & vbCr & sng記号出力終X.ToString("0.####") & "," & sng記号出力終Y.ToString("0.####") & vbCr _
 					& "J" & vbCr & "ML" & vbCr & "R" & vbCr & sng角度.ToString("0.####") & vbCr & "H" & vbCr & stu仕上.sng文字サイズ.ToString("0.####") & vbCr _

@@ -23,8 +23,8 @@ Partial Module bas出力
         Dim dbl後傾き As Double
         Dim dbl中心傾き As Double
         Dim dbl角度 As Double
-        Dim bytDirection1 As Integer
-        Dim bytDirection2 As Integer
+        Dim intDirection1 As Integer
+        Dim intDirection2 As Integer
         Dim lngCenterPoint As Integer
         Dim sng円弧中心相対X As Single
         Dim sng円弧中心相対Y As Single
@@ -49,24 +49,24 @@ Partial Module bas出力
 
         sng縦線相対Y = 0
 
-        If stu角処理用.byt角処理 = 1 Or stu角処理用.byt角処理 = 3 Then
+        If stu角処理用.byt角処理 = gcon角処理_C面 Or stu角処理用.byt角処理 = gcon角処理_逆R面 Then
 
             ' Within 0.00001 a segment counts as horizontal or vertical, which keeps the slope
             ' divisions below away from near-zero differences. The horizontal-next test runs
             ' first, so a zero-length next segment takes that branch.
             If System.Math.Abs(stu角処理用.sng現Y - stu角処理用.sng後Y) <= 0.00001 Then
                 If stu角処理用.sng現Y > stu角処理用.sng前Y Then
-                    bytDirection1 = -1
+                    intDirection1 = -1
                 Else
-                    bytDirection1 = 1
+                    intDirection1 = 1
                 End If
                 sng後相対X = stu角処理用.sng大きさ
                 ' 0.7071 ≈ cos 45°, so the label sits size away on the diagonal. Size 10 gives
                 ' (7.071, ±7.071).
                 sng寸法相対X = stu角処理用.sng大きさ * 0.7071
-                sng寸法相対Y = bytDirection1 * stu角処理用.sng大きさ * 0.7071
+                sng寸法相対Y = intDirection1 * stu角処理用.sng大きさ * 0.7071
                 If System.Math.Abs(stu角処理用.sng現X - stu角処理用.sng前X) <= 0.00001 Then
-                    sng前相対Y = bytDirection1 * stu角処理用.sng大きさ
+                    sng前相対Y = intDirection1 * stu角処理用.sng大きさ
                 Else
                     dbl前傾き = (stu角処理用.sng現Y - stu角処理用.sng前Y) / (stu角処理用.sng現X - stu角処理用.sng前X)
                     ' This is the cut point on the previous segment, size back from the corner. X
@@ -77,18 +77,18 @@ Partial Module bas出力
                 End If
             ElseIf System.Math.Abs(stu角処理用.sng現X - stu角処理用.sng後X) <= 0.00001 Then
                 If stu角処理用.sng現Y > stu角処理用.sng後Y Then
-                    bytDirection2 = -1
+                    intDirection2 = -1
                 Else
-                    bytDirection2 = 1
+                    intDirection2 = 1
                 End If
                 If stu角処理用.sng現Y > stu角処理用.sng前Y Then
-                    bytDirection1 = -1
+                    intDirection1 = -1
                 Else
-                    bytDirection1 = 1
+                    intDirection1 = 1
                 End If
-                sng後相対Y = bytDirection2 * stu角処理用.sng大きさ
+                sng後相対Y = intDirection2 * stu角処理用.sng大きさ
                 sng寸法相対X = -1 * stu角処理用.sng大きさ * 0.7071
-                sng寸法相対Y = bytDirection2 * stu角処理用.sng大きさ * 0.7071
+                sng寸法相対Y = intDirection2 * stu角処理用.sng大きさ * 0.7071
                 If System.Math.Abs(stu角処理用.sng現Y - stu角処理用.sng前Y) <= 0.00001 Then
                     sng前相対X = -1 * stu角処理用.sng大きさ
                 Else
@@ -103,7 +103,7 @@ Partial Module bas出力
                             ' Bisection happens only when the previous slope is steeper than 0.7;
                             ' otherwise the 45° position set above stands.
                             dbl角度 = 270 - (270 - dbl角度) * 0.5
-                            sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
+                            sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (gconPi / 180))
                             sng寸法相対Y = -System.Math.Sqrt(System.Math.Pow(stu角処理用.sng大きさ, 2) - System.Math.Pow(sng寸法相対X, 2))
                         End If
                     Else
@@ -111,7 +111,7 @@ Partial Module bas出力
                             dbl角度 = 度数算出(stu角処理用.sng前Y - stu角処理用.sng現Y, stu角処理用.sng前X - stu角処理用.sng現X, 0, 0)
                             ' This takes the midpoint between dbl角度 and 90, e.g. 150 → 120.
                             dbl角度 = (dbl角度 - 90) * 0.5 + 90
-                            sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
+                            sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (gconPi / 180))
                             sng寸法相対Y = System.Math.Sqrt(System.Math.Pow(stu角処理用.sng大きさ, 2) - System.Math.Pow(sng寸法相対X, 2))
                         End If
                     End If
@@ -123,18 +123,18 @@ Partial Module bas出力
                 sng後相対X = System.Math.Sqrt(System.Math.Abs(stu角処理用.sng大きさ ^ 2 / (dbl後傾き ^ 2 + 1)))
                 sng後相対Y = dbl後傾き * sng後相対X
                 If stu角処理用.sng現Y > stu角処理用.sng後Y Then
-                    bytDirection2 = -1
+                    intDirection2 = -1
                 Else
-                    bytDirection2 = 1
+                    intDirection2 = 1
                 End If
                 If stu角処理用.sng現Y > stu角処理用.sng前Y Then
-                    bytDirection1 = -1
+                    intDirection1 = -1
                 Else
-                    bytDirection1 = 1
+                    intDirection1 = 1
                 End If
                 If System.Math.Abs(stu角処理用.sng現X - stu角処理用.sng前X) <= 0.00001 Then
-                    sng前相対Y = bytDirection1 * stu角処理用.sng大きさ
-                    sng寸法相対Y = bytDirection1 * stu角処理用.sng大きさ * 0.7071
+                    sng前相対Y = intDirection1 * stu角処理用.sng大きさ
+                    sng寸法相対Y = intDirection1 * stu角処理用.sng大きさ * 0.7071
                     sng寸法相対X = stu角処理用.sng大きさ * 0.7071
                     If stu角処理用.sng現Y > stu角処理用.sng前Y Then
                         If dbl後傾き < -0.7 Then
@@ -142,20 +142,20 @@ Partial Module bas出力
                             ' This takes the midpoint between dbl角度 and 270. It applies only when
                             ' the next slope is steeper than −0.7 downward.
                             dbl角度 = (dbl角度 - 270) * 0.5 + 270
-                            sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
+                            sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (gconPi / 180))
                             sng寸法相対Y = -System.Math.Sqrt(System.Math.Pow(stu角処理用.sng大きさ, 2) - System.Math.Pow(sng寸法相対X, 2))
                         End If
                     Else
                         If dbl後傾き > 0.7 Then
                             dbl角度 = 度数算出(stu角処理用.sng後Y - stu角処理用.sng現Y, stu角処理用.sng後X - stu角処理用.sng現X, 0, 0)
                             dbl角度 = 90 - (90 - dbl角度) * 0.5
-                            sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
+                            sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (gconPi / 180))
                             sng寸法相対Y = System.Math.Sqrt(System.Math.Pow(stu角処理用.sng大きさ, 2) - System.Math.Pow(sng寸法相対X, 2))
                         End If
                     End If
                 ElseIf System.Math.Abs(stu角処理用.sng現Y - stu角処理用.sng前Y) <= 0.00001 Then
                     sng前相対X = -1 * stu角処理用.sng大きさ
-                    sng寸法相対Y = bytDirection2 * stu角処理用.sng大きさ * 0.7071
+                    sng寸法相対Y = intDirection2 * stu角処理用.sng大きさ * 0.7071
                     sng寸法相対X = -1 * stu角処理用.sng大きさ * 0.7071
                 Else
                     dbl前傾き = (stu角処理用.sng現Y - stu角処理用.sng前Y) / (stu角処理用.sng現X - stu角処理用.sng前X)
@@ -180,7 +180,7 @@ Partial Module bas出力
                             If dbl後傾き < -0.7 Then
                                 dbl角度 = 度数算出(stu角処理用.sng後Y - stu角処理用.sng現Y, stu角処理用.sng後X - stu角処理用.sng現X, 0, 0)
                                 dbl角度 = (dbl角度 - 270) * 0.5 + 270
-                                sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
+                                sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (gconPi / 180))
                                 sng寸法相対Y = -System.Math.Sqrt(System.Math.Pow(stu角処理用.sng大きさ, 2) - System.Math.Pow(sng寸法相対X, 2))
                             Else
                                 sng寸法相対Y = -stu角処理用.sng大きさ * 0.7071
@@ -190,7 +190,7 @@ Partial Module bas出力
                             If dbl後傾き > 0.7 Then
                                 dbl角度 = 度数算出(stu角処理用.sng後Y - stu角処理用.sng現Y, stu角処理用.sng後X - stu角処理用.sng現X, 0, 0)
                                 dbl角度 = 90 - (90 - dbl角度) * 0.5
-                                sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
+                                sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (gconPi / 180))
                                 sng寸法相対Y = System.Math.Sqrt(System.Math.Pow(stu角処理用.sng大きさ, 2) - System.Math.Pow(sng寸法相対X, 2))
                             Else
                                 sng寸法相対Y = stu角処理用.sng大きさ * 0.7071
@@ -202,7 +202,7 @@ Partial Module bas出力
                             If dbl前傾き > 0.7 Then
                                 dbl角度 = 度数算出(stu角処理用.sng後Y - stu角処理用.sng現Y, stu角処理用.sng後X - stu角処理用.sng現X, 0, 0)
                                 dbl角度 = 270 - (270 - dbl角度) * 0.5
-                                sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
+                                sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (gconPi / 180))
                                 sng寸法相対Y = -System.Math.Sqrt(System.Math.Pow(stu角処理用.sng大きさ, 2) - System.Math.Pow(sng寸法相対X, 2))
                             Else
                                 sng寸法相対Y = -stu角処理用.sng大きさ * 0.7071
@@ -212,7 +212,7 @@ Partial Module bas出力
                             If dbl前傾き < -0.7 Then
                                 dbl角度 = 度数算出(stu角処理用.sng後Y - stu角処理用.sng現Y, stu角処理用.sng後X - stu角処理用.sng現X, 0, 0)
                                 dbl角度 = (dbl角度 - 90) * 0.5 + 90
-                                sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (3.141593 / 180))
+                                sng寸法相対X = stu角処理用.sng大きさ * System.Math.Cos(dbl角度 * (gconPi / 180))
                                 sng寸法相対Y = System.Math.Sqrt(System.Math.Pow(stu角処理用.sng大きさ, 2) - System.Math.Pow(sng寸法相対X, 2))
                             Else
                                 sng寸法相対Y = stu角処理用.sng大きさ * 0.7071
@@ -224,22 +224,22 @@ Partial Module bas出力
             End If
             ' Mode 1 discards the label positions worked out above and uses the midpoint of the
             ' two cut points. For example, (−10, 0) and (0, 10) give (−5, 5).
-            If stu角処理用.byt角処理 = 1 Then
+            If stu角処理用.byt角処理 = gcon角処理_C面 Then
                 sng寸法相対X = sng前相対X + (sng後相対X - sng前相対X) * 0.5
                 sng寸法相対Y = sng前相対Y + (sng後相対Y - sng前相対Y) * 0.5
             End If
 
-        ElseIf stu角処理用.byt角処理 = 2 Then
+        ElseIf stu角処理用.byt角処理 = gcon角処理_R面 Then
 
             If System.Math.Abs(stu角処理用.sng現Y - stu角処理用.sng後Y) <= 0.00001 Then
                 If stu角処理用.sng現Y > stu角処理用.sng前Y Then
-                    bytDirection1 = -1
+                    intDirection1 = -1
                 Else
-                    bytDirection1 = 1
+                    intDirection1 = 1
                 End If
                 If System.Math.Abs(stu角処理用.sng現X - stu角処理用.sng前X) <= 0.00001 Then
                     sng後相対X = stu角処理用.sng大きさ
-                    sng前相対Y = bytDirection1 * stu角処理用.sng大きさ
+                    sng前相対Y = intDirection1 * stu角処理用.sng大きさ
                     sng円弧中心相対X = sng後相対X
                     sng円弧中心相対Y = sng前相対Y
                 Else
@@ -253,9 +253,9 @@ Partial Module bas出力
                     ' by that vector. Example with previous slope 1 and size 10: the perpendicular
                     ' slope is −1, 仮X ≈ 7.071, 仮Y ≈ −7.071, and the intercept is ≈ −14.142.
                     dbl前切片 = dbl仮Y - dbl前傾き * dbl仮X
-                    sng円弧中心相対Y = bytDirection1 * stu角処理用.sng大きさ
+                    sng円弧中心相対Y = intDirection1 * stu角処理用.sng大きさ
                     ' The centre sits on the offset line at height ±size, so it is also size away
-                    ' from the horizontal next segment. Continuing the example with bytDirection1
+                    ' from the horizontal next segment. Continuing the example with intDirection1
                     ' = −1: the centre is (4.142, −10) and the cuts are (−2.929, −2.929) and
                     ' (4.142, 0). Both cuts are 4.142 from the corner.
                     sng円弧中心相対X = (sng円弧中心相対Y - dbl前切片) / dbl前傾き
@@ -271,18 +271,18 @@ Partial Module bas出力
                 End If
             ElseIf System.Math.Abs(stu角処理用.sng現X - stu角処理用.sng後X) <= 0.00001 Then
                 If stu角処理用.sng現Y > stu角処理用.sng後Y Then
-                    bytDirection2 = -1
+                    intDirection2 = -1
                 Else
-                    bytDirection2 = 1
+                    intDirection2 = 1
                 End If
                 If stu角処理用.sng現Y > stu角処理用.sng前Y Then
-                    bytDirection1 = -1
+                    intDirection1 = -1
                 Else
-                    bytDirection1 = 1
+                    intDirection1 = 1
                 End If
                 If System.Math.Abs(stu角処理用.sng現Y - stu角処理用.sng前Y) <= 0.00001 Then
                     sng前相対X = -1 * stu角処理用.sng大きさ
-                    sng後相対Y = bytDirection2 * stu角処理用.sng大きさ
+                    sng後相対Y = intDirection2 * stu角処理用.sng大きさ
                     sng円弧中心相対X = sng前相対X
                     sng円弧中心相対Y = sng後相対Y
                 Else
@@ -290,7 +290,7 @@ Partial Module bas出力
                     dbl前相対傾き = -1 / dbl前傾き
                     ' When both segments rise, or both fall, toward and away from the corner, the
                     ' perpendicular offset takes positive X.
-                    If bytDirection1 = bytDirection2 Then
+                    If intDirection1 = intDirection2 Then
                         lngCenterPoint = 1
                     Else
                         lngCenterPoint = -1
@@ -310,20 +310,20 @@ Partial Module bas出力
                 dbl後傾き = (stu角処理用.sng後Y - stu角処理用.sng現Y) / (stu角処理用.sng後X - stu角処理用.sng現X)
                 dbl後相対傾き = -1 / dbl後傾き
                 If stu角処理用.sng現Y > stu角処理用.sng後Y Then
-                    bytDirection2 = -1
+                    intDirection2 = -1
                 Else
-                    bytDirection2 = 1
+                    intDirection2 = 1
                 End If
                 If stu角処理用.sng現Y > stu角処理用.sng前Y Then
-                    bytDirection1 = -1
+                    intDirection1 = -1
                 Else
-                    bytDirection1 = 1
+                    intDirection1 = 1
                 End If
                 If System.Math.Abs(stu角処理用.sng現Y - stu角処理用.sng前Y) <= 0.00001 Then
                     dbl仮X = -1 * System.Math.Sqrt(System.Math.Abs(stu角処理用.sng大きさ ^ 2 / (dbl後相対傾き ^ 2 + 1)))
                     dbl仮Y = dbl後相対傾き * dbl仮X
                     dbl後切片 = dbl仮Y - dbl後傾き * dbl仮X
-                    sng円弧中心相対Y = bytDirection2 * stu角処理用.sng大きさ
+                    sng円弧中心相対Y = intDirection2 * stu角処理用.sng大きさ
                     ' This mirrors the case above: the previous segment is horizontal, so the
                     ' centre is placed at height ±size on the next segment's offset line.
                     sng円弧中心相対X = (sng円弧中心相対Y - dbl後切片) / dbl後傾き
@@ -334,7 +334,7 @@ Partial Module bas出力
                         sng縦線相対Y = System.Math.Sqrt(System.Math.Abs(stu角処理用.sng大きさ ^ 2 - sng円弧中心相対X ^ 2)) + sng円弧中心相対Y
                     End If
                 ElseIf System.Math.Abs(stu角処理用.sng現X - stu角処理用.sng前X) <= 0.00001 Then
-                    If bytDirection1 = bytDirection2 Then
+                    If intDirection1 = intDirection2 Then
                         lngCenterPoint = -1
                     Else
                         lngCenterPoint = 1
@@ -352,7 +352,7 @@ Partial Module bas出力
                 Else
                     dbl前傾き = (stu角処理用.sng現Y - stu角処理用.sng前Y) / (stu角処理用.sng現X - stu角処理用.sng前X)
                     dbl前相対傾き = -1 / dbl前傾き
-                    If bytDirection1 = bytDirection2 Then
+                    If intDirection1 = intDirection2 Then
                         lngCenterPoint = 1
                     Else
                         lngCenterPoint = -1
@@ -445,7 +445,7 @@ Partial Module bas出力
         End If
 
         ' Mode 1 always reports arc direction 0, whichever branch set it above.
-        If stu角処理用.byt角処理 = 1 Then
+        If stu角処理用.byt角処理 = gcon角処理_C面 Then
             byt円弧向き = 0
         End If
 

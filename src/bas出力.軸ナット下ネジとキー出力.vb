@@ -19,7 +19,7 @@ Partial Module bas出力
 		Dim dstNet As New DataSet
 		Dim intCnt As Integer
 		Dim intDir As Integer
-		Dim intIdex1 As Integer
+		Dim intIndex1 As Integer
 		Dim intMax As Integer
 		Dim drv軸径寸法 As DataRowView
 		Dim drv基本パーツ寸法 As DataRowView
@@ -39,7 +39,7 @@ Partial Module bas出力
 		Dim dtv軸径 As DataView '軸径table
 		Dim dtv子 As DataView
 		Dim intMul As Integer
-		Dim strComand As String
+		Dim strCommand As String
 		Dim curStr As String
 		'軸の方向に応じて正負の方向を選択 
 		' bln軸の向き true:通常, False:逆
@@ -76,18 +76,18 @@ Partial Module bas出力
 			drv基本パーツ寸法 = dtv子.Item(intCnt)
 			
 			'参照されているキーの軸径番号からその位置を計算する。
-			intIdex1 = 0
+			intIndex1 = 0
 			sng寸法13 = sng基準X
 			' Walks the 軸径 rows in 番号 order and adds up their lengths until it reaches the row
 			' named by 軸径番号. That row must exist for this figure, or the index runs past the view.
 			' Example: base X 100, intMul -1, lengths 30 and 40, target is the second row, so 寸法13
 			' = 70.
-			Do Until dtv軸径.Item(intIdex1).Item("番号") = drv基本パーツ寸法.Item("軸径番号")
-				sng寸法13 = sng寸法13 + intMul * (dtv軸径.Item(intIdex1).Item("長さ"))
+			Do Until dtv軸径.Item(intIndex1).Item("番号") = drv基本パーツ寸法.Item("軸径番号")
+				sng寸法13 = sng寸法13 + intMul * (dtv軸径.Item(intIndex1).Item("長さ"))
 				
-				intIdex1 = intIdex1 + 1
+				intIndex1 = intIndex1 + 1
 			Loop 
-			drv軸径寸法 = dtv軸径.Item(intIdex1)
+			drv軸径寸法 = dtv軸径.Item(intIndex1)
 			
 			'この時点で統一ポイントまできているのないの更新にあわせて、位置を補正する。
 			
@@ -299,17 +299,17 @@ Partial Module bas出力
 			drv基本パーツ寸法 = dtv子.Item(intCnt)
 			
 			'参照されているキーの軸径番号からその位置を計算する。
-			intIdex1 = 0
+			intIndex1 = 0
 			sng寸法13 = sng基準X
 			
-			Do Until dtv軸径.Item(intIdex1).Item("番号") = drv基本パーツ寸法.Item("軸径番号")
+			Do Until dtv軸径.Item(intIndex1).Item("番号") = drv基本パーツ寸法.Item("軸径番号")
 				
-				sng寸法13 = sng寸法13 + intMul * (dtv軸径.Item(intIdex1).Item("長さ"))
+				sng寸法13 = sng寸法13 + intMul * (dtv軸径.Item(intIndex1).Item("長さ"))
 				
 				
-				intIdex1 = intIdex1 + 1
+				intIndex1 = intIndex1 + 1
 			Loop 
-			drv軸径寸法 = dtv軸径.Item(intIdex1)
+			drv軸径寸法 = dtv軸径.Item(intIndex1)
 			
 			'この時点で統一ポイントまできているのないの更新にあわせて、位置を補正する。
 			
@@ -415,13 +415,13 @@ Partial Module bas出力
 		
 		For intCnt = 0 To intMax
 			drv基本パーツ寸法 = dtv子.Item(intCnt)
-			intIdex1 = 0
+			intIndex1 = 0
 			sng寸法13 = sng基準X
-			Do Until dtv軸径.Item(intIdex1).Item("番号") = drv基本パーツ寸法.Item("軸径番号")
-				sng寸法13 = (sng寸法13 + intMul * ((dtv軸径.Item(intIdex1).Item("長さ"))))
-				intIdex1 = (intIdex1 + 1)
+			Do Until dtv軸径.Item(intIndex1).Item("番号") = drv基本パーツ寸法.Item("軸径番号")
+				sng寸法13 = (sng寸法13 + intMul * ((dtv軸径.Item(intIndex1).Item("長さ"))))
+				intIndex1 = (intIndex1 + 1)
 			Loop
-			drv軸径寸法 = dtv軸径.Item(intIdex1)
+			drv軸径寸法 = dtv軸径.Item(intIndex1)
 			If (drv基本パーツ寸法.Item("基準方向") = True) Then
 				intDir = intMul
 			Else
@@ -441,24 +441,24 @@ Partial Module bas出力
 			' Rounds to 3 decimals, for example 6.7082 becomes 6.708.
 			sng寸法11 = Math.Round(sng寸法11 * 1000) * 0.001
 			sng寸法4 = (sng基準Y + sng寸法11)
-			strComand = ("_LINE" & vbCr & sng寸法13.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & vbCr)
-			Call MSG送信(LthWnd, strComand)
+			strCommand = ("_LINE" & vbCr & sng寸法13.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & vbCr)
+			Call MSG送信(LthWnd, strCommand)
 			sng寸法4 = (sng基準Y - sng寸法11)
-			strComand = ("_LINE" & vbCr & sng寸法13.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & vbCr)
-			Call MSG送信(LthWnd, strComand)
+			strCommand = ("_LINE" & vbCr & sng寸法13.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & vbCr)
+			Call MSG送信(LthWnd, strCommand)
 			sng寸法4 = (sng基準Y + sng寸法11)
 			sng寸法8 = (sng基準Y - sng寸法11)
-			strComand = ("_LINE" & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法8.ToString("0.####") & vbCr & vbCr)
-			Call MSG送信(LthWnd, strComand)
+			strCommand = ("_LINE" & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法8.ToString("0.####") & vbCr & vbCr)
+			Call MSG送信(LthWnd, strCommand)
 			sng寸法4 = (sng基準Y + sng寸法11)
 			sng寸法8 = (sng基準Y - sng寸法11)
 			' This line and the next draw the two diagonals, which make an X across the flat.
-			strComand = ("_LINE" & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法13.ToString("0.####") & "," & sng寸法8.ToString("0.####") & vbCr & vbCr)
-			Call MSG送信(LthWnd, strComand)
+			strCommand = ("_LINE" & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法13.ToString("0.####") & "," & sng寸法8.ToString("0.####") & vbCr & vbCr)
+			Call MSG送信(LthWnd, strCommand)
 			sng寸法4 = (sng基準Y + sng寸法11)
 			sng寸法8 = (sng基準Y - sng寸法11)
-			strComand = ("_LINE" & vbCr & sng寸法13.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法8.ToString("0.####") & vbCr & vbCr)
-			Call MSG送信(LthWnd, strComand)
+			strCommand = ("_LINE" & vbCr & sng寸法13.ToString("0.####") & "," & sng寸法4.ToString("0.####") & vbCr & sng寸法3.ToString("0.####") & "," & sng寸法8.ToString("0.####") & vbCr & vbCr)
+			Call MSG送信(LthWnd, strCommand)
 		Next
 	End Sub
 End Module

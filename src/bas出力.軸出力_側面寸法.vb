@@ -50,7 +50,7 @@ Partial Module bas出力
 		Dim byt中繰り先角 As Byte
 		Dim byt中繰り奥角 As Byte
 		Dim byt記号ケース As Byte
-		Dim byt寸法タイプ As Byte
+		Dim byt作図種類 As Byte
 		Dim byt穴数 As Byte
 		Dim byt先端穴先角 As Byte
 		Dim byt先端穴奥角 As Byte
@@ -225,7 +225,7 @@ Partial Module bas出力
 
 		dr行 = dv軸(0)
 		bln左軸 = dr行("軸の向き")
-		byt寸法タイプ = dr行("作図種類")
+		byt作図種類 = dr行("作図種類")
 		bln基準線使用 = dr行("基準線使用")
 		sng余分長さ = dr行("余分長さ")
 		bln長さ寸法 = dr行("寸法使用")
@@ -432,13 +432,13 @@ Partial Module bas出力
 				stu面取り寸法.sng矢印サイズ = gstu一括寸法(dr行("一括寸法") - 1).sng面取り寸法_矢印サイズ
 			End If
 
-			Select Case byt寸法タイプ
-				Case 0, 3, 5, 6
+			Select Case byt作図種類
+				Case gcon作図種類_正面図, gcon作図種類_正面図と側面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
 					bln軸幅寸法 = True
 			End Select
 
-			Select Case byt寸法タイプ
-				Case 2, 4, 5, 6
+			Select Case byt作図種類
+				Case gcon作図種類_裏面図, gcon作図種類_側面図と裏面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
 					bln面取り文字大 = True
 			End Select
 		End If
@@ -467,18 +467,18 @@ Partial Module bas出力
 			End If
 		End If
 
-		If sng先端穴先角 = 0 Then byt先端穴先角 = 0
-		If sng先端穴奥角 = 0 Then byt先端穴奥角 = 0
-		If sng中繰り先角 = 0 Then byt中繰り先角 = 0
-		If sng中繰り奥角 = 0 Then byt中繰り奥角 = 0
+		If sng先端穴先角 = 0 Then byt先端穴先角 = gcon角処理_無し
+		If sng先端穴奥角 = 0 Then byt先端穴奥角 = gcon角処理_無し
+		If sng中繰り先角 = 0 Then byt中繰り先角 = gcon角処理_無し
+		If sng中繰り奥角 = 0 Then byt中繰り奥角 = gcon角処理_無し
 
 		bln残り寸法あり = False
 
-		If bln先端穴径 AndAlso stu先端穴長さ寸法用.byt公差 = 2 AndAlso stu先端穴長さ寸法用.sng上数値 + stu先端穴長さ寸法用.sng下数値 <> 0 Then
+		If bln先端穴径 AndAlso stu先端穴長さ寸法用.byt公差 = gcon上下公差_上下 AndAlso stu先端穴長さ寸法用.sng上数値 + stu先端穴長さ寸法用.sng下数値 <> 0 Then
 			bln残り寸法あり = True
 		End If
 
-		If bln中繰り径 AndAlso stu中繰り長さ寸法用.byt公差 = 2 AndAlso stu中繰り長さ寸法用.sng上数値 + stu中繰り長さ寸法用.sng下数値 <> 0 Then
+		If bln中繰り径 AndAlso stu中繰り長さ寸法用.byt公差 = gcon上下公差_上下 AndAlso stu中繰り長さ寸法用.sng上数値 + stu中繰り長さ寸法用.sng下数値 <> 0 Then
 			bln残り寸法あり = True
 		End If
 
@@ -641,7 +641,7 @@ Partial Module bas出力
 		If gblnキャンセル Then Return False
 
 		With stu一体寸法
-			.byt公差 = 0
+			.byt公差 = gcon上下公差_無し
 			.str前文字 = ""
 			.str後文字 = ""
 			.str中文字 = ""
@@ -652,7 +652,7 @@ Partial Module bas出力
 		End With
 
 		With stu面取り寸法用
-			.byt公差 = 0
+			.byt公差 = gcon上下公差_無し
 			.str前文字 = ""
 			.str後文字 = ""
 			.str中文字 = ""
@@ -662,24 +662,24 @@ Partial Module bas出力
 			.sng置き換え = 0
 		End With
 
-		bln処理継続 = 文字スタイル設定(LthWnd, 4)
+		bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 		If bln処理継続 = False Then Return False
 
 		bln処理継続 = 設定出力_寸法サブ(LthWnd)
 		If bln処理継続 = False Then Return False
 
-		bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
+		bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
 		If bln処理継続 = False Then Return False
 
-		byt文字スタイル = 4
-		byt引出線設定 = 0
+		byt文字スタイル = gconスタイル_寸法
+		byt引出線設定 = 設定出力寸法_寸法
 
 		preView = New frmダミー
 		preView.Show()
 
 		sng引出線位置 = stu寸法.sng文字サイズ + stu寸法.sng文字オフセット
 		sng引出線終了点 = (stu寸法.sng文字サイズ * 2 + 3.3) * stu寸法.sng文字サイズ尺度 + stu寸法.sng文字オフセット
-		sng文字縦幅 = 文字高さ計算(2, stu引出線.sng文字サイズ, "Cボ沈")
+		sng文字縦幅 = 文字高さ計算(gconスタイル_引出線, stu引出線.sng文字サイズ, "Cボ沈")
 		sng面取寸法位置 = stu面取り寸法.sng文字サイズ + stu面取り寸法.sng文字オフセット
 		sng面取寸法終了点 = stu面取り寸法.sng矢印サイズ + stu面取り寸法.sng文字オフセット
 		sng引出線折点位置 = stu面取り寸法.sng文字オフセット * 0.7071
@@ -768,9 +768,9 @@ Partial Module bas出力
 		stu旧長さ寸法軸径.sng先端側径 = 0
 		stu旧長さ寸法軸径.sng根元側径 = 0
 		stu旧長さ寸法軸径.sng長さ = 0
-		stu旧長さ寸法軸径.byt先端角処理 = 0
+		stu旧長さ寸法軸径.byt先端角処理 = gcon角処理_無し
 		stu旧長さ寸法軸径.sng先端角の大きさ = 0
-		stu旧長さ寸法軸径.byt根元角処理 = 0
+		stu旧長さ寸法軸径.byt根元角処理 = gcon角処理_無し
 		stu旧長さ寸法軸径.sng根元角の大きさ = 0
 		stu旧長さ寸法軸径.bln先端引出し向き = False
 		stu旧長さ寸法軸径.bln根元引出し向き = True
@@ -792,13 +792,13 @@ Partial Module bas出力
 		stu旧長さ寸法軸径.str径_下記述 = ""
 		stu旧長さ寸法軸径.str径寸法_前文字 = ""
 		stu旧長さ寸法軸径.str径寸法_後文字 = ""
-		stu旧長さ寸法軸径.byt径寸法_公差 = 0
+		stu旧長さ寸法軸径.byt径寸法_公差 = gcon上下公差_無し
 		stu旧長さ寸法軸径.sng径寸法_上数値 = 0
 		stu旧長さ寸法軸径.sng径寸法_下数値 = 0
 		stu旧長さ寸法軸径.str径寸法_中文字 = ""
 		stu旧長さ寸法軸径.str長さ寸法_前文字 = ""
 		stu旧長さ寸法軸径.str長さ寸法_後文字 = ""
-		stu旧長さ寸法軸径.byt長さ寸法_公差 = 0
+		stu旧長さ寸法軸径.byt長さ寸法_公差 = gcon上下公差_無し
 		stu旧長さ寸法軸径.sng長さ寸法_上数値 = 0
 		stu旧長さ寸法軸径.sng長さ寸法_下数値 = 0
 		stu旧長さ寸法軸径.str長さ寸法_中文字 = ""
@@ -845,8 +845,8 @@ Partial Module bas出力
 			.sng長さ寸法_下数値 = dr行("長さ寸法_下数値")
 			.str長さ寸法_中文字 = IIf(IsDBNull(dr行("長さ寸法_中文字")), "", dr行("長さ寸法_中文字"))
 
-			If .sng先端角の大きさ = 0 Then .byt先端角処理 = 0
-			If .sng根元角の大きさ = 0 Then .byt根元角処理 = 0
+			If .sng先端角の大きさ = 0 Then .byt先端角処理 = gcon角処理_無し
+			If .sng根元角の大きさ = 0 Then .byt根元角処理 = gcon角処理_無し
 		End With
 
 		If dv軸径.Count = 1 Then
@@ -854,9 +854,9 @@ Partial Module bas出力
 			stu根元側軸径.sng先端側径 = 0
 			stu根元側軸径.sng根元側径 = 0
 			stu根元側軸径.sng長さ = 0
-			stu根元側軸径.byt先端角処理 = 0
+			stu根元側軸径.byt先端角処理 = gcon角処理_無し
 			stu根元側軸径.sng先端角の大きさ = 0
-			stu根元側軸径.byt根元角処理 = 0
+			stu根元側軸径.byt根元角処理 = gcon角処理_無し
 			stu根元側軸径.sng根元角の大きさ = 0
 			stu根元側軸径.bln先端引出し向き = False
 			stu根元側軸径.bln根元引出し向き = True
@@ -878,13 +878,13 @@ Partial Module bas出力
 			stu根元側軸径.str径_下記述 = ""
 			stu根元側軸径.str径寸法_前文字 = ""
 			stu根元側軸径.str径寸法_後文字 = ""
-			stu根元側軸径.byt径寸法_公差 = 0
+			stu根元側軸径.byt径寸法_公差 = gcon上下公差_無し
 			stu根元側軸径.sng径寸法_上数値 = 0
 			stu根元側軸径.sng径寸法_下数値 = 0
 			stu根元側軸径.str径寸法_中文字 = ""
 			stu根元側軸径.str長さ寸法_前文字 = ""
 			stu根元側軸径.str長さ寸法_後文字 = ""
-			stu根元側軸径.byt長さ寸法_公差 = 0
+			stu根元側軸径.byt長さ寸法_公差 = gcon上下公差_無し
 			stu根元側軸径.sng長さ寸法_上数値 = 0
 			stu根元側軸径.sng長さ寸法_下数値 = 0
 			stu根元側軸径.str長さ寸法_中文字 = ""
@@ -931,8 +931,8 @@ Partial Module bas出力
 				.sng長さ寸法_下数値 = dr行("長さ寸法_下数値")
 				.str長さ寸法_中文字 = IIf(IsDBNull(dr行("長さ寸法_中文字")), "", dr行("長さ寸法_中文字"))
 
-				If .sng先端角の大きさ = 0 Then .byt先端角処理 = 0
-				If .sng根元角の大きさ = 0 Then .byt根元角処理 = 0
+				If .sng先端角の大きさ = 0 Then .byt先端角処理 = gcon角処理_無し
+				If .sng根元角の大きさ = 0 Then .byt根元角処理 = gcon角処理_無し
 			End With
 		End If
 
@@ -947,7 +947,7 @@ Partial Module bas出力
 
 		Do
 
-			If stu長さ寸法軸径.byt長さ寸法_公差 = 2 Then
+			If stu長さ寸法軸径.byt長さ寸法_公差 = gcon上下公差_上下 Then
 				bln長さ寸法公差有り = True
 			End If
 
@@ -965,7 +965,7 @@ Partial Module bas出力
 				If stu軸チェック.bln短縮表示 Then
 					sng軸端面横 = sng軸端面横 - ii * sng短縮幅 * 0.5
 				End If
-				stu長さ寸法軸径.byt根元角処理 = 0
+				stu長さ寸法軸径.byt根元角処理 = gcon角処理_無し
 				bln一軸端面使用 = True
 			End If
 
@@ -976,22 +976,22 @@ Partial Module bas出力
 
 			If Not stu軸チェック.bln付属出力 Or Not stu軸チェック.bln径寸法無し(stu長さ寸法軸径.lng番号) Then
 
-				If byt文字スタイル <> 4 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 4)
+				If byt文字スタイル <> gconスタイル_寸法 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 4
+					byt文字スタイル = gconスタイル_寸法
 				End If
 
-				If byt引出線設定 <> 0 Then
-					bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
+				If byt引出線設定 <> 設定出力寸法_寸法 Then
+					bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt引出線設定 = 0
+					byt引出線設定 = 設定出力寸法_寸法
 				End If
 
 				stu軸径用上向き.str前文字 = stu長さ寸法軸径.str径寸法_前文字
@@ -1014,7 +1014,7 @@ Partial Module bas出力
 				str送信文字列 = String.Concat(str文字列)
 				MSG送信(LthWnd, str送信文字列)
 
-				If stu長さ寸法軸径.byt径寸法_公差 = 2 Then
+				If stu長さ寸法軸径.byt径寸法_公差 = gcon上下公差_上下 Then
 					sng文字幅 = sng引出線終了点
 				Else
 					sng文字幅 = sng引出線位置
@@ -1026,7 +1026,7 @@ Partial Module bas出力
 				If stu長さ寸法軸径.lng番号 = 1 Then
 					sng寸法縦 = -sng開始位置 - sng文字幅 * 0.5
 					If bln先端穴径 Then
-						If stu先端穴径寸法用.byt公差 = 2 Then
+						If stu先端穴径寸法用.byt公差 = gcon上下公差_上下 Then
 							sng寸法縦 = sng寸法縦 - sng間隔 - sng引出線終了点
 						Else
 							sng寸法縦 = sng寸法縦 - sng間隔 - sng引出線位置
@@ -1042,7 +1042,7 @@ Partial Module bas出力
 							sng寸法縦 = stu長さ寸法軸径.sng長さ + sng距離 + sng文字幅 * 0.5
 						End If
 						If bln中繰り径 Then
-							If stu中繰り径寸法用.byt公差 = 2 Then
+							If stu中繰り径寸法用.byt公差 = gcon上下公差_上下 Then
 								sng寸法縦 = sng寸法縦 + sng間隔 + sng引出線終了点
 							Else
 								sng寸法縦 = sng寸法縦 + sng間隔 + sng引出線位置
@@ -1054,7 +1054,7 @@ Partial Module bas出力
 
 				ElseIf stu長さ寸法軸径.sng先端側径 = stu長さ寸法軸径.sng根元側径 Then
 					If stu長さ寸法軸径.sng長さ >= sng文字幅 + stu寸法.sng文字オフセット Then
-						If stu長さ寸法軸径.byt径寸法_公差 = 2 Then
+						If stu長さ寸法軸径.byt径寸法_公差 = gcon上下公差_上下 Then
 							sng文字幅 = sng引出線終了点
 						Else
 							sng文字幅 = sng引出線位置
@@ -1085,7 +1085,7 @@ Partial Module bas出力
 					If Not bln軸径寸法重なり And stu軸チェック.sng寸法回避開始幅 > 0 Then
 						'軸の寸法重なり
 						If sng現在の距離 + sng寸法縦 > stu軸チェック.sng寸法回避開始幅 And sng現在の距離 + sng寸法縦 < stu軸チェック.sng寸法回避終了幅 Then
-							If stu長さ寸法軸径.byt径寸法_公差 = 2 Then
+							If stu長さ寸法軸径.byt径寸法_公差 = gcon上下公差_上下 Then
 								sng文字幅 = sng引出線終了点
 							Else
 								sng文字幅 = sng引出線位置
@@ -1140,7 +1140,7 @@ Partial Module bas出力
 						stu軸径用上向き.str前文字 = stu長さ寸法軸径.str径寸法_前文字
 						stu軸径用上向き.str中文字 = ""
 						stu軸径用上向き.str後文字 = stu長さ寸法軸径.str径寸法_後文字
-						stu軸径用上向き.byt公差 = 0
+						stu軸径用上向き.byt公差 = gcon上下公差_無し
 						stu軸径用上向き.sng上数値 = 0
 						stu軸径用上向き.sng下数値 = 0
 						stu軸径用上向き.bln数値置き換え使用 = False
@@ -1179,22 +1179,22 @@ Partial Module bas出力
 
 			If Not stu軸チェック.bln付属出力 Or Not stu軸チェック.bln幅寸法無し(stu長さ寸法軸径.lng番号) Then
 
-				If byt文字スタイル <> 4 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 4)
+				If byt文字スタイル <> gconスタイル_寸法 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 4
+					byt文字スタイル = gconスタイル_寸法
 				End If
 
-				If byt引出線設定 <> 0 Then
-					bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
+				If byt引出線設定 <> 設定出力寸法_寸法 Then
+					bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt引出線設定 = 0
+					byt引出線設定 = 設定出力寸法_寸法
 				End If
 
 				stu軸径用上向き.str前文字 = stu長さ寸法軸径.str長さ寸法_前文字
@@ -1475,39 +1475,39 @@ Partial Module bas出力
 
 			If stu長さ寸法軸径.bln径_仕上使用 Then
 
-				If byt文字スタイル <> 5 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 5)
+				If byt文字スタイル <> gconスタイル_仕上記号 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_仕上記号)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 5
+					byt文字スタイル = gconスタイル_仕上記号
 				End If
 
-				byt記号ケース = 1
+				byt記号ケース = gcon仕上基準位置_中央
 
 				If stu軸チェック.blnシャフト And sng現在の距離 < stu軸チェック.sng全長 * 0.5 And sng現在の距離 + stu長さ寸法軸径.sng長さ > stu軸チェック.sng全長 * 0.5 And stu軸チェック.bln短縮表示 Then
 					sng引出線の縦位置 = sng基点X + ii * stu軸チェック.sngシャフト中央径寸法位置
-					If stu長さ寸法軸径.byt径寸法_公差 = 2 Then
+					If stu長さ寸法軸径.byt径寸法_公差 = gcon上下公差_上下 Then
 						sng引出線の縦位置 = sng引出線の縦位置 - sng引出線終了点 * 0.5
 					Else
 						sng引出線の縦位置 = sng引出線の縦位置 - sng引出線位置 * 0.5
 					End If
 				ElseIf stu軸チェック.bln付属出力 And stu軸チェック.blnバルーン使用 And stu長さ寸法軸径.lng番号 = 1 Then
 					Select Case gstuオプション.byt図面内仕上記号
-						Case 2
-							sng記号花幅 = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(30 * 3.141593 / 180)
-						Case 1
-							sng記号花幅 = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(30 * 3.141593 / 180)
+						Case gcon図面内仕上記号_JIS70
+							sng記号花幅 = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(30 * gconPi / 180)
+						Case gcon図面内仕上記号_JIS94
+							sng記号花幅 = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(30 * gconPi / 180)
 						Case Else
-							sng記号花幅 = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(30 * 3.141593 / 180)
+							sng記号花幅 = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(30 * gconPi / 180)
 					End Select
 					If bln左軸 Then
 						sng作業値 = stu長さ寸法軸径.sng長さ * 0.5 - sng記号花幅
 					Else
 						sng作業値 = stu長さ寸法軸径.sng長さ * 0.5 + sng記号花幅
 					End If
-					byt記号ケース = 2
+					byt記号ケース = gcon仕上基準位置_左
 					sng引出線の縦位置 = sng前一軸端面 + ii * sng作業値
 				Else
 					sng引出線の縦位置 = sng前一軸端面 + ii * stu長さ寸法軸径.sng長さ * 0.5
@@ -1520,7 +1520,7 @@ Partial Module bas出力
 					dbl角度 = (stu長さ寸法軸径.sng根元側径 - stu長さ寸法軸径.sng先端側径) / stu長さ寸法軸径.sng長さ
 					sng作業値 = Math.Abs(sng引出線の縦位置 - sng前一軸端面)
 					sngゴム中 = sng基点Y + stu長さ寸法軸径.sng先端側径 + sng作業値 * dbl角度
-					sng角度でX = 角度算出(stu長さ寸法軸径.sng根元側径, stu長さ寸法軸径.sng長さ, stu長さ寸法軸径.sng先端側径, 0) * (180 / 3.141593)
+					sng角度でX = 角度算出(stu長さ寸法軸径.sng根元側径, stu長さ寸法軸径.sng長さ, stu長さ寸法軸径.sng先端側径, 0) * (180 / gconPi)
 					If stu長さ寸法軸径.sng先端側径 > stu長さ寸法軸径.sng根元側径 Then
 						sng角度でX = sng角度でX - 360
 					End If
@@ -1540,9 +1540,9 @@ Partial Module bas出力
 				stu仕上.str下記述 = stu長さ寸法軸径.str径_下記述
 
 				Select Case gstuオプション.byt図面内仕上記号
-					Case 2
+					Case gcon図面内仕上記号_JIS70
 						仕上記号JIS70出力(LthWnd, sng引出線の縦位置, sngゴム中, byt記号ケース, stu仕上, sng角度でX)
-					Case 1
+					Case gcon図面内仕上記号_JIS94
 						仕上記号JIS94出力(LthWnd, sng引出線の縦位置, sngゴム中, byt記号ケース, stu仕上, sng角度でX)
 					Case Else
 						仕上記号JIS01出力(LthWnd, sng引出線の縦位置, sngゴム中, byt記号ケース, stu仕上, False, sng角度でX)
@@ -1552,27 +1552,27 @@ Partial Module bas出力
 
 			If stu長さ寸法軸径.byt先端角処理 > 0 Or stu長さ寸法軸径.byt根元角処理 > 0 Then
 
-				If byt文字スタイル <> 3 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 3)
+				If byt文字スタイル <> gconスタイル_面取り寸法 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_面取り寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 3
+					byt文字スタイル = gconスタイル_面取り寸法
 				End If
 
-				If byt引出線設定 <> 2 Then
-					bln処理継続 = 設定出力_寸法(LthWnd, stu面取り寸法, 2)
+				If byt引出線設定 <> 設定出力寸法_面取り Then
+					bln処理継続 = 設定出力_寸法(LthWnd, stu面取り寸法, 設定出力寸法_面取り)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt引出線設定 = 2
+					byt引出線設定 = 設定出力寸法_面取り
 				End If
 			End If
 
 			If stu長さ寸法軸径.byt先端角処理 > 0 Then
-				If stu長さ寸法軸径.byt先端角処理 = 1 Then
+				If stu長さ寸法軸径.byt先端角処理 = gcon角処理_C面 Then
 					str面取り = "C"
 				Else
 					str面取り = "R"
@@ -1580,7 +1580,7 @@ Partial Module bas出力
 
 				str面取り = str面取り & Format(stu長さ寸法軸径.sng先端角の大きさ, "")
 
-				sng面取り文字幅 = 文字幅計算(3, stu面取り寸法.sng文字サイズ, str面取り)
+				sng面取り文字幅 = 文字幅計算(gconスタイル_面取り寸法, stu面取り寸法.sng文字サイズ, str面取り)
 
 				sng引出線位相 = (sng面取寸法位置 + stu面取り寸法.sng文字オフセット) * 0.7071
 				sng引出線折点位相 = sng面取寸法終了点 * 0.7071
@@ -1665,7 +1665,7 @@ Partial Module bas出力
 			End If
 
 			If stu長さ寸法軸径.byt根元角処理 > 0 Then
-				If stu長さ寸法軸径.byt根元角処理 = 1 Then
+				If stu長さ寸法軸径.byt根元角処理 = gcon角処理_C面 Then
 					str面取り = "C"
 				Else
 					str面取り = "R"
@@ -1673,7 +1673,7 @@ Partial Module bas出力
 
 				str面取り = str面取り & Format(stu長さ寸法軸径.sng根元角の大きさ, "")
 
-				sng面取り文字幅 = 文字幅計算(3, stu面取り寸法.sng文字サイズ, str面取り)
+				sng面取り文字幅 = 文字幅計算(gconスタイル_面取り寸法, stu面取り寸法.sng文字サイズ, str面取り)
 
 				sng引出線位相 = (sng面取寸法位置 + stu面取り寸法.sng文字オフセット) * 0.7071
 				sng引出線折点位相 = sng面取寸法終了点 * 0.7071
@@ -1849,9 +1849,9 @@ Partial Module bas出力
 				stu根元側軸径.sng先端側径 = 0
 				stu根元側軸径.sng根元側径 = 0
 				stu根元側軸径.sng長さ = 0
-				stu根元側軸径.byt先端角処理 = 0
+				stu根元側軸径.byt先端角処理 = gcon角処理_無し
 				stu根元側軸径.sng先端角の大きさ = 0
-				stu根元側軸径.byt根元角処理 = 0
+				stu根元側軸径.byt根元角処理 = gcon角処理_無し
 				stu根元側軸径.sng根元角の大きさ = 0
 				stu根元側軸径.bln先端引出し向き = False
 				stu根元側軸径.bln根元引出し向き = True
@@ -1874,13 +1874,13 @@ Partial Module bas出力
 				stu根元側軸径.str径寸法_前文字 = ""
 				stu根元側軸径.str径寸法_中文字 = ""
 				stu根元側軸径.str径寸法_後文字 = ""
-				stu根元側軸径.byt径寸法_公差 = 0
+				stu根元側軸径.byt径寸法_公差 = gcon上下公差_無し
 				stu根元側軸径.sng径寸法_上数値 = 0
 				stu根元側軸径.sng径寸法_下数値 = 0
 				stu根元側軸径.str長さ寸法_前文字 = ""
 				stu根元側軸径.str長さ寸法_中文字 = ""
 				stu根元側軸径.str長さ寸法_後文字 = ""
-				stu根元側軸径.byt長さ寸法_公差 = 0
+				stu根元側軸径.byt長さ寸法_公差 = gcon上下公差_無し
 				stu根元側軸径.sng長さ寸法_上数値 = 0
 				stu根元側軸径.sng長さ寸法_下数値 = 0
 			Else
@@ -1925,8 +1925,8 @@ Partial Module bas出力
 					.sng長さ寸法_上数値 = dr行("長さ寸法_上数値")
 					.sng長さ寸法_下数値 = dr行("長さ寸法_下数値")
 
-					If .sng先端角の大きさ = 0 Then .byt先端角処理 = 0
-					If .sng根元角の大きさ = 0 Then .byt根元角処理 = 0
+					If .sng先端角の大きさ = 0 Then .byt先端角処理 = gcon角処理_無し
+					If .sng根元角の大きさ = 0 Then .byt根元角処理 = gcon角処理_無し
 				End With
 			End If
 
@@ -1941,22 +1941,22 @@ Partial Module bas出力
 
 		Loop
 
-		If byt文字スタイル <> 4 Then
-			bln処理継続 = 文字スタイル設定(LthWnd, 4)
+		If byt文字スタイル <> gconスタイル_寸法 Then
+			bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 			If bln処理継続 = False Then
 				preView.Close()
 				Return False
 			End If
-			byt文字スタイル = 4
+			byt文字スタイル = gconスタイル_寸法
 		End If
 
-		If byt引出線設定 <> 0 Then
-			bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
+		If byt引出線設定 <> 設定出力寸法_寸法 Then
+			bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
 			If bln処理継続 = False Then
 				preView.Close()
 				Return False
 			End If
-			byt引出線設定 = 0
+			byt引出線設定 = 設定出力寸法_寸法
 		End If
 
 		str送信文字列 = "_DIMPOST" & vbCr & "<>" & vbCr
@@ -2202,7 +2202,7 @@ Partial Module bas出力
 			stu長さ寸法軸径.sng根元側径 = dv軸径(0)("根元側径")
 			stu長さ寸法軸径.sng長さ = dv軸径(0)("長さ")
 
-			If stu先端穴径寸法用.byt公差 = 2 Then
+			If stu先端穴径寸法用.byt公差 = gcon上下公差_上下 Then
 				sng文字幅 = sng引出線終了点
 			Else
 				sng文字幅 = sng引出線位置
@@ -2282,27 +2282,27 @@ Partial Module bas出力
 
 			If byt先端穴先角 > 0 Or byt先端穴奥角 > 0 Then
 
-				If byt文字スタイル <> 3 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 3)
+				If byt文字スタイル <> gconスタイル_面取り寸法 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_面取り寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 3
+					byt文字スタイル = gconスタイル_面取り寸法
 				End If
 
-				If byt引出線設定 <> 2 Then
-					bln処理継続 = 設定出力_寸法(LthWnd, stu面取り寸法, 2)
+				If byt引出線設定 <> 設定出力寸法_面取り Then
+					bln処理継続 = 設定出力_寸法(LthWnd, stu面取り寸法, 設定出力寸法_面取り)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt引出線設定 = 2
+					byt引出線設定 = 設定出力寸法_面取り
 				End If
 			End If
 
 			If byt先端穴先角 > 0 Then
-				If byt先端穴先角 = 1 Then
+				If byt先端穴先角 = gcon角処理_C面 Then
 					str面取り = "C"
 					sng間隔l = sng先端穴先角 * 0.5
 				Else
@@ -2312,7 +2312,7 @@ Partial Module bas出力
 
 				str面取り = str面取り & Format(sng先端穴先角, "")
 
-				sng面取り文字幅 = 文字幅計算(3, stu面取り寸法.sng文字サイズ, str面取り)
+				sng面取り文字幅 = 文字幅計算(gconスタイル_面取り寸法, stu面取り寸法.sng文字サイズ, str面取り)
 
 				sng引出線位相 = (sng面取寸法位置 + stu面取り寸法.sng文字オフセット) * 0.7071
 				sng引出線折点位相 = sng面取寸法終了点 * 0.7071
@@ -2385,7 +2385,7 @@ Partial Module bas出力
 					bln一直線 = False
 				End If
 
-				If byt先端穴奥角 = 1 Then
+				If byt先端穴奥角 = gcon角処理_C面 Then
 					str面取り = "C"
 					sng間隔l = sng先端穴奥角 * 0.5
 				Else
@@ -2395,7 +2395,7 @@ Partial Module bas出力
 
 				str面取り = str面取り & Format(sng先端穴奥角, "")
 
-				sng面取り文字幅 = 文字幅計算(3, stu面取り寸法.sng文字サイズ, str面取り)
+				sng面取り文字幅 = 文字幅計算(gconスタイル_面取り寸法, stu面取り寸法.sng文字サイズ, str面取り)
 
 				sng引出線位相 = (sng面取寸法位置 + stu面取り寸法.sng文字オフセット) * 0.7071
 				sng引出線折点位相 = sng面取寸法終了点 * 0.7071
@@ -2468,13 +2468,13 @@ Partial Module bas出力
 
 			If stu先端穴径.bln使用 Then
 
-				If byt文字スタイル <> 5 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 5)
+				If byt文字スタイル <> gconスタイル_仕上記号 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_仕上記号)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 5
+					byt文字スタイル = gconスタイル_仕上記号
 				End If
 
 				sng引出線の縦位置 = sng先端穴長さ
@@ -2486,34 +2486,34 @@ Partial Module bas出力
 				sng軸縦左下 = sng基点Y - sng先端穴径 * 0.5
 
 				Select Case gstuオプション.byt図面内仕上記号
-					Case 2
-						仕上記号JIS70出力(LthWnd, sng前一軸端面, sng軸縦左下, 1, stu先端穴径, 0)
-					Case 1
-						仕上記号JIS94出力(LthWnd, sng前一軸端面, sng軸縦左下, 1, stu先端穴径, 0)
+					Case gcon図面内仕上記号_JIS70
+						仕上記号JIS70出力(LthWnd, sng前一軸端面, sng軸縦左下, gcon仕上基準位置_中央, stu先端穴径, 0)
+					Case gcon図面内仕上記号_JIS94
+						仕上記号JIS94出力(LthWnd, sng前一軸端面, sng軸縦左下, gcon仕上基準位置_中央, stu先端穴径, 0)
 					Case Else
-						仕上記号JIS01出力(LthWnd, sng前一軸端面, sng軸縦左下, 1, stu先端穴径, False, 0)
+						仕上記号JIS01出力(LthWnd, sng前一軸端面, sng軸縦左下, gcon仕上基準位置_中央, stu先端穴径, False, 0)
 				End Select
 			End If
 		End If
 
 		If bln中繰り径 Then
 
-			If byt文字スタイル <> 4 Then
-				bln処理継続 = 文字スタイル設定(LthWnd, 4)
+			If byt文字スタイル <> gconスタイル_寸法 Then
+				bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 				If bln処理継続 = False Then
 					preView.Close()
 					Return False
 				End If
-				byt文字スタイル = 4
+				byt文字スタイル = gconスタイル_寸法
 			End If
 
-			If byt引出線設定 <> 0 Then
-				bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
+			If byt引出線設定 <> 設定出力寸法_寸法 Then
+				bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
 				If bln処理継続 = False Then
 					preView.Close()
 					Return False
 				End If
-				byt引出線設定 = 0
+				byt引出線設定 = 設定出力寸法_寸法
 			End If
 
 			sng前一軸端面 = sng基点X + ii * stu軸チェック.sng全長
@@ -2560,7 +2560,7 @@ Partial Module bas出力
 			stu長さ寸法軸径.sng根元側径 = dv軸径(dv軸径.Count - 1)("根元側径")
 			stu長さ寸法軸径.sng長さ = dv軸径(dv軸径.Count - 1)("長さ")
 
-			If stu中繰り径寸法用.byt公差 = 2 Then
+			If stu中繰り径寸法用.byt公差 = gcon上下公差_上下 Then
 				sng文字幅 = sng引出線終了点
 			Else
 				sng文字幅 = sng引出線位置
@@ -2668,27 +2668,27 @@ Partial Module bas出力
 
 			If byt中繰り先角 > 0 Or byt中繰り奥角 > 0 Then
 
-				If byt文字スタイル <> 3 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 3)
+				If byt文字スタイル <> gconスタイル_面取り寸法 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_面取り寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 3
+					byt文字スタイル = gconスタイル_面取り寸法
 				End If
 
-				If byt引出線設定 <> 2 Then
-					bln処理継続 = 設定出力_寸法(LthWnd, stu面取り寸法, 2)
+				If byt引出線設定 <> 設定出力寸法_面取り Then
+					bln処理継続 = 設定出力_寸法(LthWnd, stu面取り寸法, 設定出力寸法_面取り)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt引出線設定 = 2
+					byt引出線設定 = 設定出力寸法_面取り
 				End If
 			End If
 
 			If byt中繰り先角 > 0 Then
-				If byt中繰り先角 = 1 Then
+				If byt中繰り先角 = gcon角処理_C面 Then
 					str面取り = "C"
 					sng間隔l = sng中繰り先角 * 0.5
 				Else
@@ -2698,7 +2698,7 @@ Partial Module bas出力
 
 				str面取り = str面取り & Format(sng中繰り先角, "")
 
-				sng面取り文字幅 = 文字幅計算(3, stu面取り寸法.sng文字サイズ, str面取り)
+				sng面取り文字幅 = 文字幅計算(gconスタイル_面取り寸法, stu面取り寸法.sng文字サイズ, str面取り)
 
 				sng引出線位相 = (sng面取寸法位置 + stu面取り寸法.sng文字オフセット) * 0.7071
 				sng引出線折点位相 = sng面取寸法終了点 * 0.7071
@@ -2771,7 +2771,7 @@ Partial Module bas出力
 					bln一直線 = False
 				End If
 
-				If byt中繰り奥角 = 1 Then
+				If byt中繰り奥角 = gcon角処理_C面 Then
 					str面取り = "C"
 					sng間隔l = sng中繰り奥角 * 0.5
 				Else
@@ -2781,7 +2781,7 @@ Partial Module bas出力
 
 				str面取り = str面取り & Format(sng中繰り奥角, "")
 
-				sng面取り文字幅 = 文字幅計算(3, stu面取り寸法.sng文字サイズ, str面取り)
+				sng面取り文字幅 = 文字幅計算(gconスタイル_面取り寸法, stu面取り寸法.sng文字サイズ, str面取り)
 
 				sng引出線位相 = (sng面取寸法位置 + stu面取り寸法.sng文字オフセット) * 0.7071
 				sng引出線折点位相 = sng面取寸法終了点 * 0.7071
@@ -2854,13 +2854,13 @@ Partial Module bas出力
 
 			If stu中繰り径.bln使用 Then
 
-				If byt文字スタイル <> 5 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 5)
+				If byt文字スタイル <> gconスタイル_仕上記号 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_仕上記号)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 5
+					byt文字スタイル = gconスタイル_仕上記号
 				End If
 
 				sng引出線の縦位置 = sng中繰り長さ
@@ -2872,34 +2872,34 @@ Partial Module bas出力
 				sng軸縦左下 = sng基点Y - sng中繰り径 * 0.5
 
 				Select Case gstuオプション.byt図面内仕上記号
-					Case 2
-						仕上記号JIS70出力(LthWnd, sng前一軸端面, sng軸縦左下, 1, stu中繰り径, 0)
-					Case 1
-						仕上記号JIS94出力(LthWnd, sng前一軸端面, sng軸縦左下, 1, stu中繰り径, 0)
+					Case gcon図面内仕上記号_JIS70
+						仕上記号JIS70出力(LthWnd, sng前一軸端面, sng軸縦左下, gcon仕上基準位置_中央, stu中繰り径, 0)
+					Case gcon図面内仕上記号_JIS94
+						仕上記号JIS94出力(LthWnd, sng前一軸端面, sng軸縦左下, gcon仕上基準位置_中央, stu中繰り径, 0)
 					Case Else
-						仕上記号JIS01出力(LthWnd, sng前一軸端面, sng軸縦左下, 1, stu中繰り径, False, 0)
+						仕上記号JIS01出力(LthWnd, sng前一軸端面, sng軸縦左下, gcon仕上基準位置_中央, stu中繰り径, False, 0)
 				End Select
 			End If
 		End If
 
 		If dv軸スナップ.Count > 0 Then
 
-			If byt文字スタイル <> 4 Then
-				bln処理継続 = 文字スタイル設定(LthWnd, 4)
+			If byt文字スタイル <> gconスタイル_寸法 Then
+				bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 				If bln処理継続 = False Then
 					preView.Close()
 					Return False
 				End If
-				byt文字スタイル = 4
+				byt文字スタイル = gconスタイル_寸法
 			End If
 
-			If byt引出線設定 <> 0 Then
-				bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
+			If byt引出線設定 <> 設定出力寸法_寸法 Then
+				bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
 				If bln処理継続 = False Then
 					preView.Close()
 					Return False
 				End If
-				byt引出線設定 = 0
+				byt引出線設定 = 設定出力寸法_寸法
 			End If
 
 			For lngカウント = 0 To dv軸スナップ.Count - 1
@@ -2962,7 +2962,7 @@ Partial Module bas出力
 				stuスナップ寸法.str前文字 = "φ"
 				stuスナップ寸法.str中文字 = ""
 				stuスナップ寸法.str後文字 = ""
-				stuスナップ寸法.byt公差 = 2
+				stuスナップ寸法.byt公差 = gcon上下公差_上下
 				stuスナップ寸法.sng上数値 = sng溝径上公差
 				stuスナップ寸法.sng下数値 = sng溝径下公差
 
@@ -3013,7 +3013,7 @@ Partial Module bas出力
 				End If
 
 				stuスナップ寸法.str前文字 = ""
-				stuスナップ寸法.byt公差 = 2
+				stuスナップ寸法.byt公差 = gcon上下公差_上下
 				stuスナップ寸法.sng上数値 = sng溝幅上公差
 				stuスナップ寸法.sng下数値 = sng溝幅下公差
 
@@ -3130,22 +3130,22 @@ Partial Module bas出力
 
 		If dv軸穴.Count > 0 Then
 
-			If byt文字スタイル <> 2 Then
-				bln処理継続 = 文字スタイル設定(LthWnd, 2)
+			If byt文字スタイル <> gconスタイル_引出線 Then
+				bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_引出線)
 				If bln処理継続 = False Then
 					preView.Close()
 					Return False
 				End If
-				byt文字スタイル = 2
+				byt文字スタイル = gconスタイル_引出線
 			End If
 
-			If byt引出線設定 <> 1 Then
-				bln処理継続 = 設定出力_寸法(LthWnd, stu引出線, 1)
+			If byt引出線設定 <> 設定出力寸法_引出線 Then
+				bln処理継続 = 設定出力_寸法(LthWnd, stu引出線, 設定出力寸法_引出線)
 				If bln処理継続 = False Then
 					preView.Close()
 					Return False
 				End If
-				byt引出線設定 = 1
+				byt引出線設定 = 設定出力寸法_引出線
 			End If
 
 			byt穴数 = 0
@@ -3193,7 +3193,7 @@ Partial Module bas出力
 						Do Until sng上文字幅 + sng空白幅 >= sng下文字幅
 							str計測文字 = str空白 & "_"
 							str空白 = str空白 & " "
-							sng空白幅 = 文字幅計算(2, stu引出線.sng文字サイズ, str計測文字)
+							sng空白幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, str計測文字)
 						Loop
 						If str空白 <> "" Then
 							str上文字 = str上文字 & str空白.Substring(0, str空白.Length - 1) & "\~"
@@ -3202,7 +3202,7 @@ Partial Module bas出力
 						Do Until sng下文字幅 + sng空白幅 >= sng上文字幅
 							str計測文字 = str空白 & "_"
 							str空白 = str空白 & " "
-							sng空白幅 = 文字幅計算(2, stu引出線.sng文字サイズ, str計測文字)
+							sng空白幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, str計測文字)
 						Loop
 						If str空白 <> "" Then
 							str下文字 = str下文字 & str空白.Substring(0, str空白.Length - 1) & "\~"
@@ -3348,22 +3348,22 @@ Partial Module bas出力
 
 			If byt穴数 > 0 Then
 
-				If byt文字スタイル <> 4 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 4)
+				If byt文字スタイル <> gconスタイル_寸法 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 4
+					byt文字スタイル = gconスタイル_寸法
 				End If
 
-				If byt引出線設定 <> 0 Then
-					bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
+				If byt引出線設定 <> 設定出力寸法_寸法 Then
+					bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt引出線設定 = 0
+					byt引出線設定 = 設定出力寸法_寸法
 				End If
 
 				str送信文字列 = "_DIMPOST" & vbCr & "PCD<>" & vbCr
@@ -3405,7 +3405,7 @@ Partial Module bas出力
 
 						sng文字幅横 = sng開始位置 + sng引出線位置 * 0.5
 						If stu軸穴(byt検索).lng軸径番号 = 1 And bln先端穴径 Then
-							If stu先端穴径寸法用.byt公差 = 2 Then
+							If stu先端穴径寸法用.byt公差 = gcon上下公差_上下 Then
 								sng文字幅横 = sng文字幅横 + sng間隔 + sng引出線終了点
 							Else
 								sng文字幅横 = sng文字幅横 + sng間隔 + sng引出線位置
@@ -3452,22 +3452,22 @@ Partial Module bas出力
 				Loop
 			End If
 
-			If byt文字スタイル <> 2 Then
-				bln処理継続 = 文字スタイル設定(LthWnd, 2)
+			If byt文字スタイル <> gconスタイル_引出線 Then
+				bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_引出線)
 				If bln処理継続 = False Then
 					preView.Close()
 					Return False
 				End If
-				byt文字スタイル = 2
+				byt文字スタイル = gconスタイル_引出線
 			End If
 
-			If byt引出線設定 <> 1 Then
-				bln処理継続 = 設定出力_寸法(LthWnd, stu引出線, 1)
+			If byt引出線設定 <> 設定出力寸法_引出線 Then
+				bln処理継続 = 設定出力_寸法(LthWnd, stu引出線, 設定出力寸法_引出線)
 				If bln処理継続 = False Then
 					preView.Close()
 					Return False
 				End If
-				byt引出線設定 = 1
+				byt引出線設定 = 設定出力寸法_引出線
 			End If
 
 			byt穴数 = 0
@@ -3516,7 +3516,7 @@ Partial Module bas出力
 					Do Until sng上文字幅 + sng空白幅 >= sng下文字幅
 						str計測文字 = str空白 & "_"
 						str空白 = str空白 & " "
-						sng空白幅 = 文字幅計算(2, stu引出線.sng文字サイズ, str計測文字)
+						sng空白幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, str計測文字)
 					Loop
 					If str空白 <> "" Then
 						str上文字 = str上文字 & str空白.Substring(0, str空白.Length - 1) & "\~"
@@ -3656,22 +3656,22 @@ Partial Module bas出力
 
 			If byt穴数 > 0 Then
 
-				If byt文字スタイル <> 4 Then
-					bln処理継続 = 文字スタイル設定(LthWnd, 4)
+				If byt文字スタイル <> gconスタイル_寸法 Then
+					bln処理継続 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt文字スタイル = 4
+					byt文字スタイル = gconスタイル_寸法
 				End If
 
-				If byt引出線設定 <> 0 Then
-					bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 0)
+				If byt引出線設定 <> 設定出力寸法_寸法 Then
+					bln処理継続 = 設定出力_寸法(LthWnd, stu寸法, 設定出力寸法_寸法)
 					If bln処理継続 = False Then
 						preView.Close()
 						Return False
 					End If
-					byt引出線設定 = 0
+					byt引出線設定 = 設定出力寸法_寸法
 				End If
 
 				str送信文字列 = "_DIMPOST" & vbCr & "PCD<>" & vbCr
@@ -3718,7 +3718,7 @@ Partial Module bas出力
 						End If
 
 						If stu軸穴(byt検索).lng軸径番号 = lngRow And bln中繰り径 Then
-							If stu中繰り径寸法用.byt公差 = 2 Then
+							If stu中繰り径寸法用.byt公差 = gcon上下公差_上下 Then
 								sng文字幅横 = sng文字幅横 + sng間隔 + sng引出線終了点
 							Else
 								sng文字幅横 = sng文字幅横 + sng間隔 + sng引出線位置

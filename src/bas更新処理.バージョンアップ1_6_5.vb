@@ -29,8 +29,8 @@ Partial Module bas更新処理
         Dim lngZuNo As Long
         Dim lngTooshi As Long
         Dim bytBangou As Byte
-        Dim intGam As Integer
-        Dim intGam2 As Integer
+        Dim intRow As Integer
+        Dim intCol As Integer
         Dim intCount As Integer
         Dim strSQL As String
         Dim cb As New System.Data.OleDb.OleDbCommandBuilder
@@ -87,18 +87,18 @@ Partial Module bas更新処理
                     ' 通し番号 is handed out as 1, 2, 3 and so on, in the order the rows are read. It
                     ' becomes the primary key of the copy table.
                     lngTooshi = 1
-                    For intGam = 0 To dv2.Count - 1
+                    For intRow = 0 To dv2.Count - 1
                         If dv.Count = lngTooshi - 1 Then
                             dr = dv.AddNew
                             dr.Item("通し番号") = lngTooshi
-                            dr.Item("図形番号") = dv2.Item(intGam).Item("図形番号")
+                            dr.Item("図形番号") = dv2.Item(intRow).Item("図形番号")
                             ' Every copied D-cut row gets 番号 = 1.
                             dr.Item("番号") = 1
-                            dr.Item("軸径番号") = dv2.Item(intGam).Item("軸径番号")
-                            dr.Item("基準方向") = dv2.Item(intGam).Item("基準方向")
-                            dr.Item("底幅") = dv2.Item(intGam).Item("底幅")
-                            dr.Item("長さ") = dv2.Item(intGam).Item("長さ")
-                            dr.Item("片側のみ") = dv2.Item(intGam).Item("片側のみ")
+                            dr.Item("軸径番号") = dv2.Item(intRow).Item("軸径番号")
+                            dr.Item("基準方向") = dv2.Item(intRow).Item("基準方向")
+                            dr.Item("底幅") = dv2.Item(intRow).Item("底幅")
+                            dr.Item("長さ") = dv2.Item(intRow).Item("長さ")
+                            dr.Item("片側のみ") = dv2.Item(intRow).Item("片側のみ")
                             dr.EndEdit()
                             lngTooshi = lngTooshi + 1
                             ' The single command builder is pointed at the adapter that is about
@@ -107,7 +107,7 @@ Partial Module bas更新処理
                             cb.DataAdapter = da2
                             da2.Update(ds2, "TM_軸Dカット2")
                         End If
-                    Next intGam
+                    Next intRow
                 End If
 
                 'Dカットテーブルを一旦、削除
@@ -146,18 +146,18 @@ Partial Module bas更新処理
                 da2.Fill(ds2, "TM_軸Dカット")
                 dv.Table = ds2.Tables("TM_軸Dカット")
                 If dv2.Count > 0 Then
-                    For intGam = 0 To dv2.Count - 1
+                    For intRow = 0 To dv2.Count - 1
                         dr = dv.AddNew
                         ' Values are copied by column position, not by name. This relies on
                         ' TM_軸Dカット2 and the recreated TM_軸Dカット having the same columns in the same
                         ' order, as the two CREATE TABLE statements above define them. Changing
                         ' one column list without the other puts values into the wrong fields.
-                        For intGam2 = 0 To dv2.Table.Columns.Count - 1
-                            dr.Item(intGam2) = dv2.Item(intGam).Item(intGam2)
-                        Next intGam2
+                        For intCol = 0 To dv2.Table.Columns.Count - 1
+                            dr.Item(intCol) = dv2.Item(intRow).Item(intCol)
+                        Next intCol
                         cb.DataAdapter = da2
                         da2.Update(ds2, "TM_軸Dカット")
-                    Next intGam
+                    Next intRow
                 End If
 
                 '複製テーブルを削除
@@ -177,10 +177,10 @@ Partial Module bas更新処理
                 lngZuNo = 0
                 bytBangou = 1
                 intCount = 0
-                For intGam = 0 To dv.Count - 1
-                    If lngZuNo <> dv.Item(intGam).Item("図形番号") Then
+                For intRow = 0 To dv.Count - 1
+                    If lngZuNo <> dv.Item(intRow).Item("図形番号") Then
                         '図形番号が違う場合
-                        lngZuNo = dv.Item(intGam).Item("図形番号")
+                        lngZuNo = dv.Item(intRow).Item("図形番号")
                         bytBangou = 1
                     Else
                         ' bytBangou is a Byte. A single 図形番号 with more than 255 rows raises an
@@ -192,9 +192,9 @@ Partial Module bas更新処理
                     ' become (5,1), (5,2) and (7,1), so only the second and third rows are changed
                     ' and counted. This closes the gaps left where the earlier DELETE removed rows
                     ' with 使用 = 0.
-                    If bytBangou <> dv.Item(intGam).Item("番号") Then
+                    If bytBangou <> dv.Item(intRow).Item("番号") Then
                         '番号更新が必要な場合
-                        dr = dv.Item(intGam)
+                        dr = dv.Item(intRow)
                         dr.Item("番号") = bytBangou
                         dr.EndEdit()
                         intCount = intCount + 1
@@ -212,7 +212,7 @@ Partial Module bas更新処理
                             intCount = 0
                         End If
                     End If
-                Next intGam
+                Next intRow
                 ' Writes the rows left over after the last full batch. When no row needed a new
                 ' number, intCount is 0 and nothing is sent to the database.
                 If intCount > 0 Then
@@ -228,17 +228,17 @@ Partial Module bas更新処理
                 lngZuNo = 0
                 bytBangou = 1
                 intCount = 0
-                For intGam = 0 To dv.Count - 1
-                    If lngZuNo <> dv.Item(intGam).Item("図形番号") Then
+                For intRow = 0 To dv.Count - 1
+                    If lngZuNo <> dv.Item(intRow).Item("図形番号") Then
                         '図形番号が違う場合
-                        lngZuNo = dv.Item(intGam).Item("図形番号")
+                        lngZuNo = dv.Item(intRow).Item("図形番号")
                         bytBangou = 1
                     Else
                         bytBangou = bytBangou + 1
                     End If
-                    If bytBangou <> dv.Item(intGam).Item("番号") Then
+                    If bytBangou <> dv.Item(intRow).Item("番号") Then
                         '番号更新が必要な場合
-                        dr = dv.Item(intGam)
+                        dr = dv.Item(intRow)
                         dr.Item("番号") = bytBangou
                         dr.EndEdit()
                         intCount = intCount + 1
@@ -249,7 +249,7 @@ Partial Module bas更新処理
                             intCount = 0
                         End If
                     End If
-                Next intGam
+                Next intRow
                 If intCount > 0 Then
                     cb.DataAdapter = da2
                     da2.Update(ds2, "TM_軸キー")
@@ -286,11 +286,11 @@ Partial Module bas更新処理
                 da2.Fill(ds2, "TM_フランジスナップ")
                 dv.Table = ds2.Tables("TM_フランジスナップ")
                 If dv2.Count > 0 Then
-                    For intGam = 0 To dv2.Count - 1
+                    For intRow = 0 To dv2.Count - 1
                         ' The filter looks for snap rows that already exist for this 図形番号. A
                         ' figure that already has one is skipped, so running this again does not
                         ' create duplicates.
-                        dv.RowFilter = "図形番号 = " & dv2.Item(intGam).Item("図形番号")
+                        dv.RowFilter = "図形番号 = " & dv2.Item(intRow).Item("図形番号")
                         If dv.Count = 0 Then
                             ' The returned value becomes 通し番号, which is the primary key. It
                             ' therefore has to be a value the table does not contain yet, or the
@@ -298,22 +298,22 @@ Partial Module bas更新処理
                             lngTooshi = 番号検索("TM_フランジスナップ", "通し番号")
                             dr = dv.AddNew
                             dr.Item("通し番号") = lngTooshi
-                            dr.Item("図形番号") = dv2.Item(intGam).Item("図形番号")
+                            dr.Item("図形番号") = dv2.Item(intRow).Item("図形番号")
                             ' Each flange gets a single snap row, so 番号 is always 1 here.
                             dr.Item("番号") = 1
-                            dr.Item("基準位置") = dv2.Item(intGam).Item("スナップ基準位置")
-                            dr.Item("基準方向") = dv2.Item(intGam).Item("スナップ基準方向")
-                            dr.Item("距離") = dv2.Item(intGam).Item("スナップ距離")
-                            dr.Item("距離_公差") = dv2.Item(intGam).Item("スナップ距離_公差")
-                            dr.Item("距離_上数値") = dv2.Item(intGam).Item("スナップ距離_上数値")
-                            dr.Item("距離_下数値") = dv2.Item(intGam).Item("スナップ距離_下数値")
-                            dr.Item("スナップリング使用") = dv2.Item(intGam).Item("スナップリング使用")
-                            dr.Item("ベアリング使用") = dv2.Item(intGam).Item("ベアリング使用")
+                            dr.Item("基準位置") = dv2.Item(intRow).Item("スナップ基準位置")
+                            dr.Item("基準方向") = dv2.Item(intRow).Item("スナップ基準方向")
+                            dr.Item("距離") = dv2.Item(intRow).Item("スナップ距離")
+                            dr.Item("距離_公差") = dv2.Item(intRow).Item("スナップ距離_公差")
+                            dr.Item("距離_上数値") = dv2.Item(intRow).Item("スナップ距離_上数値")
+                            dr.Item("距離_下数値") = dv2.Item(intRow).Item("スナップ距離_下数値")
+                            dr.Item("スナップリング使用") = dv2.Item(intRow).Item("スナップリング使用")
+                            dr.Item("ベアリング使用") = dv2.Item(intRow).Item("ベアリング使用")
                             dr.EndEdit()
                             cb.DataAdapter = da2
                             da2.Update(ds2, "TM_フランジスナップ")
                         End If
-                    Next intGam
+                    Next intRow
                 End If
                 'フランジのスナップ関連フィールドを削除
                 cm = New System.Data.OleDb.OleDbCommand("ALTER TABLE [TM_フランジ] DROP COLUMN [スナップ使用];", cn)
@@ -612,9 +612,9 @@ Partial Module bas更新処理
                 da2.Fill(ds2, "TM_ロール寸法")
                 dv.Table = ds2.Tables("TM_ロール寸法")
                 If dv2.Count > 0 Then
-                    For intGam = 0 To dv2.Count - 1
+                    For intRow = 0 To dv2.Count - 1
                         dr2 = dv.AddNew
-                        dr = dv2.Item(intGam)
+                        dr = dv2.Item(intRow)
                         ' Values are copied by column name. The source column and the target
                         ' column share the same name on every copied line.
                         dr2.Item("図形番号") = dr.Item("図形番号")
@@ -837,7 +837,7 @@ Partial Module bas更新処理
                         ' Each new row is saved as soon as it is complete. A failure part way
                         ' through the loop leaves the rows written so far in TM_ロール寸法.
                         da2.Update(ds2, "TM_ロール寸法")
-                    Next intGam
+                    Next intRow
                 End If
 
                 'フィールド削除
@@ -1014,10 +1014,10 @@ Partial Module bas更新処理
                 da2.Fill(ds2, "TM_ロールスナップ")
                 dv.Table = ds2.Tables("TM_ロールスナップ")
                 If dv2.Count > 0 Then
-                    For intGam = 0 To dv2.Count - 1
+                    For intRow = 0 To dv2.Count - 1
                         ' A roll that already has snap rows is skipped completely. This keeps a
                         ' rerun from adding a second copy.
-                        dv.RowFilter = "図形番号 = " & dv2.Item(intGam).Item("図形番号")
+                        dv.RowFilter = "図形番号 = " & dv2.Item(intRow).Item("図形番号")
                         If dv.Count = 0 Then
                             ' Numbering starts at 1 for each roll. Example: with both sides
                             ' marked, the left row gets 番号 1 and the right row gets 2. With only
@@ -1025,50 +1025,50 @@ Partial Module bas更新処理
                             bytBangou = 1
                             ' The BIT column is read as a Boolean, which is why it can be compared
                             ' with True.
-                            If dv2.Item(intGam).Item("左開先スナップ使用") = True Then
+                            If dv2.Item(intRow).Item("左開先スナップ使用") = True Then
                                 lngTooshi = 番号検索("TM_ロールスナップ", "通し番号")
                                 dr = dv.AddNew
                                 dr.Item("通し番号") = lngTooshi
-                                dr.Item("図形番号") = dv2.Item(intGam).Item("図形番号")
+                                dr.Item("図形番号") = dv2.Item(intRow).Item("図形番号")
                                 dr.Item("番号") = bytBangou
                                 ' The left-side row always stores 基準位置 = 1, and the right-side row
                                 ' always stores 3.
-                                dr.Item("基準位置") = CByte(1)
-                                dr.Item("基準方向") = dv2.Item(intGam).Item("左開先スナップ基準方向")
-                                dr.Item("距離") = dv2.Item(intGam).Item("左開先スナップ距離")
-                                dr.Item("距離_公差") = dv2.Item(intGam).Item("左開先スナップ距離_公差")
-                                dr.Item("距離_上数値") = dv2.Item(intGam).Item("左開先スナップ距離_上数値")
-                                dr.Item("距離_下数値") = dv2.Item(intGam).Item("左開先スナップ距離_下数値")
-                                dr.Item("スナップリング使用") = dv2.Item(intGam).Item("左開先スナップリング使用")
-                                dr.Item("ベアリング使用") = dv2.Item(intGam).Item("左開先ベアリング使用")
+                                dr.Item("基準位置") = gconスナップパイプ_左開先
+                                dr.Item("基準方向") = dv2.Item(intRow).Item("左開先スナップ基準方向")
+                                dr.Item("距離") = dv2.Item(intRow).Item("左開先スナップ距離")
+                                dr.Item("距離_公差") = dv2.Item(intRow).Item("左開先スナップ距離_公差")
+                                dr.Item("距離_上数値") = dv2.Item(intRow).Item("左開先スナップ距離_上数値")
+                                dr.Item("距離_下数値") = dv2.Item(intRow).Item("左開先スナップ距離_下数値")
+                                dr.Item("スナップリング使用") = dv2.Item(intRow).Item("左開先スナップリング使用")
+                                dr.Item("ベアリング使用") = dv2.Item(intRow).Item("左開先ベアリング使用")
                                 dr.EndEdit()
                                 bytBangou = bytBangou + 1
                                 cb.DataAdapter = da2
                                 da2.Update(ds2, "TM_ロールスナップ")
                             End If
-                            If dv2.Item(intGam).Item("右開先スナップ使用") = True Then
+                            If dv2.Item(intRow).Item("右開先スナップ使用") = True Then
                                 ' 番号検索 is called again after the left row has been saved, so the
                                 ' two rows of one roll each get their own 通し番号.
                                 lngTooshi = 番号検索("TM_ロールスナップ", "通し番号")
                                 dr = dv.AddNew
                                 dr.Item("通し番号") = lngTooshi
-                                dr.Item("図形番号") = dv2.Item(intGam).Item("図形番号")
+                                dr.Item("図形番号") = dv2.Item(intRow).Item("図形番号")
                                 dr.Item("番号") = bytBangou
-                                dr.Item("基準位置") = CByte(3)
-                                dr.Item("基準方向") = dv2.Item(intGam).Item("右開先スナップ基準方向")
-                                dr.Item("距離") = dv2.Item(intGam).Item("右開先スナップ距離")
-                                dr.Item("距離_公差") = dv2.Item(intGam).Item("右開先スナップ距離_公差")
-                                dr.Item("距離_上数値") = dv2.Item(intGam).Item("右開先スナップ距離_上数値")
-                                dr.Item("距離_下数値") = dv2.Item(intGam).Item("右開先スナップ距離_下数値")
-                                dr.Item("スナップリング使用") = dv2.Item(intGam).Item("右開先スナップリング使用")
-                                dr.Item("ベアリング使用") = dv2.Item(intGam).Item("右開先ベアリング使用")
+                                dr.Item("基準位置") = gconスナップパイプ_右開先
+                                dr.Item("基準方向") = dv2.Item(intRow).Item("右開先スナップ基準方向")
+                                dr.Item("距離") = dv2.Item(intRow).Item("右開先スナップ距離")
+                                dr.Item("距離_公差") = dv2.Item(intRow).Item("右開先スナップ距離_公差")
+                                dr.Item("距離_上数値") = dv2.Item(intRow).Item("右開先スナップ距離_上数値")
+                                dr.Item("距離_下数値") = dv2.Item(intRow).Item("右開先スナップ距離_下数値")
+                                dr.Item("スナップリング使用") = dv2.Item(intRow).Item("右開先スナップリング使用")
+                                dr.Item("ベアリング使用") = dv2.Item(intRow).Item("右開先ベアリング使用")
                                 dr.EndEdit()
                                 bytBangou = bytBangou + 1
                                 cb.DataAdapter = da2
                                 da2.Update(ds2, "TM_ロールスナップ")
                             End If
                         End If
-                    Next intGam
+                    Next intRow
                 End If
                 'ロールのスナップ関連フィールドの削除
                 cm = New System.Data.OleDb.OleDbCommand("ALTER TABLE [TM_ロール] DROP COLUMN [左開先スナップ使用];", cn)
@@ -1211,7 +1211,7 @@ Partial Module bas更新処理
                 ' Only the first row with 作図番号 = 0 gets 幅公差 = 2. Any further rows with that value
                 ' keep their old value. When there is no such row, nothing is written.
                 dr = dv.Item(0)
-                dr.Item("幅公差") = CByte(2)
+                dr.Item("幅公差") = gconキー幅公差_新JIS
                 dr.EndEdit()
                 cb.DataAdapter = da2
                 da2.Update(ds2, "TM_キー")

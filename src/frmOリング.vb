@@ -132,7 +132,7 @@ Public Class frmOリング
 
         ' There are three series, matching the three entries of mbytOリング and the 呼び_P, 呼び_G and
         ' 呼び_S columns.
-        For bytカウンタ = CByte(0) To CByte(2)
+        For bytカウンタ = gconOリング_P To gconOリング_S
             Me.cbo型種類.Items.Add(gstrOリング名(bytカウンタ))
         Next
 
@@ -371,7 +371,7 @@ Public Class frmOリング
 
             If sender Is Me.cbo型種類 Or sender Is Me.cbo呼び Or sender Is Me.cboハメ状態 Then
 
-                Dim sng未寸法 As Single
+                Dim sng寸法 As Single
 
                 ' Oリング種類変更 has already refilled cbo呼び, so the index stored here belongs to the
                 ' series now selected. Each series keeps its own last choice in mbytOリング.
@@ -382,33 +382,33 @@ Public Class frmOリング
                 If Me.cboハメ状態.SelectedIndex = mconハメ状態_外径 Or Me.cboハメ状態.SelectedIndex = mconハメ状態_内外径 Then
                     ' For 外径 and 内外径 fits the outer diameter is the table value 内径+径差. Otherwise
                     ' it is 内径 + 2×線径, e.g. 10 + 2×2 = 14.
-                    sng未寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径 + gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng径差
+                    sng寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径 + gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng径差
                 Else
-                    sng未寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径 + (gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径 * 2)
+                    sng寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径 + (gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径 * 2)
                 End If
 
-                Me.lbl外径_h.Text = sng未寸法.ToString("0.####")
+                Me.lbl外径_h.Text = sng寸法.ToString("0.####")
 
                 '内径
                 If Me.cboハメ状態.SelectedIndex = mconハメ状態_内径 Or Me.cboハメ状態.SelectedIndex = mconハメ状態_内外径 Then
-                    sng未寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径
+                    sng寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径
                 Else
                     ' When fitted on the outer side, inner = outer − 2×線径, e.g. 13.6 − 2×1.9 =
                     ' 9.8.
-                    sng未寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径 + gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng径差 - (gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径 * 2)
+                    sng寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径 + gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng径差 - (gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径 * 2)
                 End If
 
-                Me.lbl内径_h.Text = sng未寸法.ToString("0.####")
+                Me.lbl内径_h.Text = sng寸法.ToString("0.####")
 
                 'Oリング幅　内外径なら寸法簡略図幅１.１
                 If Me.cboハメ状態.SelectedIndex = mconハメ状態_内外径 Then
                     ' 1.1×線径, e.g. 2 gives 2.2, matching the 0.55×線径 cap radius used in btn作図.
-                    sng未寸法 = CType((gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径 * 1.1), Single)
+                    sng寸法 = CType((gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径 * 1.1), Single)
                 Else
-                    sng未寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径
+                    sng寸法 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径
                 End If
 
-                Me.lbl幅_h.Text = sng未寸法.ToString("0.####")
+                Me.lbl幅_h.Text = sng寸法.ToString("0.####")
 
                 'Oリング　線径
                 Me.lbl線径_h.Text = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径.ToString("0.####")
@@ -633,25 +633,25 @@ Public Class frmOリング
         Dim sng幅中 As Single
         Dim sng径 As Single
         Dim sng傾 As Single
-        Dim sng未傾 As Single
+        Dim sng外径値 As Single
         Dim sng内径値 As Single
 
         '計画で初期化
-        sng未傾 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径 + gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng径差
+        sng外径値 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径 + gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng径差
         sng内径値 = gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng内径
         sng径 = CType((gstuOリング(Me.cbo型種類.SelectedIndex, Me.cbo呼び.SelectedIndex).sng線径 * 0.5), Single)
         ' Only one diameter comes from the table. The other is placed 2×線径 (four radii) away so
         ' that the section stays round. For 内外径 both table values are kept.
         Select Case Me.cboハメ状態.SelectedIndex
             Case Is = mconハメ状態_内径
-                sng未傾 = sng内径値 + (sng径 * 4)
+                sng外径値 = sng内径値 + (sng径 * 4)
             Case Is = mconハメ状態_外径
-                sng内径値 = sng未傾 - (sng径 * 4)
+                sng内径値 = sng外径値 - (sng径 * 4)
         End Select
         ' This is the diameter through the section centres, the mean of the outer and inner
         ' diameters. Example: 内径 10 and 線径 2, fitted on the inner side, give radius 1, outer 14
         ' and a result of 12.
-        sngＹ中央 = CType(((sng未傾 - sng内径値) * 0.5) + sng内径値, Single)
+        sngＹ中央 = CType(((sng外径値 - sng内径値) * 0.5) + sng内径値, Single)
 
         If Me.cboハメ状態.SelectedIndex = mconハメ状態_内外径 Then
             sng径 = CType((sng径 - ((sngＹ中央 - sng内径値) * 0.5)) * 0.5 + sng径, Single)
@@ -689,8 +689,8 @@ Public Class frmOリング
         sngＹ下線 = CType(gsng基準点1Y - (sngＹ中央 * 0.5), Single)
 
         If Me.cboハメ状態.SelectedIndex = mconハメ状態_内外径 Then
-            sngＹ上外径 = CType(gsng基準点1Y + (sng未傾 * 0.5), Single)
-            sngＹ下外径 = CType(gsng基準点1Y - (sng未傾 * 0.5), Single)
+            sngＹ上外径 = CType(gsng基準点1Y + (sng外径値 * 0.5), Single)
+            sngＹ下外径 = CType(gsng基準点1Y - (sng外径値 * 0.5), Single)
             sngＹ上内径 = CType(gsng基準点1Y + (sng内径値 * 0.5), Single)
             sngＹ下内径 = CType(gsng基準点1Y - (sng内径値 * 0.5), Single)
             sngＸ大 = sngＸ線 + sng傾
@@ -770,7 +770,7 @@ Public Class frmOリング
         ' meanwhile, and it is enabled again afterwards.
         Me.Enabled = False
 
-        Call 基準点指定(CType(Me, Form), CType(作図.namBP1, Byte))
+        Call 基準点指定(Me, 作図.namBP1)
 
         Me.Enabled = True
 

@@ -436,7 +436,7 @@ Public Class frmクラウン
         'ｸﾗｳﾝ
         Dim dbl傾き As Double
         Dim dbl傾き出 As Double
-        Dim dbl_入 As Double
+        Dim dbl入 As Double
         Dim dbl出 As Double
         Dim dbl傾き出_直角入 As Double
         Dim dbl傾き出_直角出 As Double
@@ -525,20 +525,20 @@ Public Class frmクラウン
         ' 225 and 9 are 15² and 3²: the arrowhead base lies 15 px along the leader and 3 px to
         ' each side. The base goes toward smaller Y because 折点Y 160 is above the start in both
         ' directions.
-        dbl_入 = Math.Sqrt(Math.Abs(225 / (dbl傾き ^ 2 + 1)))
-        dbl出 = dbl傾き * dbl_入
+        dbl入 = Math.Sqrt(Math.Abs(225 / (dbl傾き ^ 2 + 1)))
+        dbl出 = dbl傾き * dbl入
 
         dbl傾き出 = -1 / dbl傾き
         dbl傾き出_直角入 = Math.Sqrt(Math.Abs(9 / (dbl傾き出 ^ 2 + 1)))
         dbl傾き出_直角出 = dbl傾き出 * dbl傾き出_直角入
 
-        sngR矢印1X = CSng(sngR起点X + dbl_入 + dbl傾き出_直角入)
+        sngR矢印1X = CSng(sngR起点X + dbl入 + dbl傾き出_直角入)
         sngR矢印1Y = CSng(sngR起点Y - dbl出 - dbl傾き出_直角出)
 
         dbl傾き出_直角入 = -1 * Math.Sqrt(Math.Abs(9 / (dbl傾き出 ^ 2 + 1)))
         dbl傾き出_直角出 = dbl傾き出 * dbl傾き出_直角入
 
-        sngR矢印2X = CSng(sngR起点X + dbl_入 + dbl傾き出_直角入)
+        sngR矢印2X = CSng(sngR起点X + dbl入 + dbl傾き出_直角入)
         sngR矢印2Y = CSng(sngR起点Y - dbl出 - dbl傾き出_直角出)
 
         '円描写

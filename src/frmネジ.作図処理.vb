@@ -418,9 +418,9 @@ Partial Public Class frmネジ
                     ' back.
                     sngHoleCenterAngle = 360 * bytI / bytHoleCount + msng開始角度
                     If sngHoleCenterAngle >= 360 Then sngHoleCenterAngle = sngHoleCenterAngle - 360
-                    ' 3.141593 / 180 converts degrees to radians.
-                    sngPointX = gsng基準点1X + msngPCD * 0.5 * System.Math.Cos(sngHoleCenterAngle * (3.141593 / 180))
-                    sngPointY = gsng基準点1Y + msngPCD * 0.5 * System.Math.Sin(sngHoleCenterAngle * (3.141593 / 180))
+                    ' gconPi / 180 converts degrees to radians.
+                    sngPointX = gsng基準点1X + msngPCD * 0.5 * System.Math.Cos(sngHoleCenterAngle * (gconPi / 180))
+                    sngPointY = gsng基準点1Y + msngPCD * 0.5 * System.Math.Sin(sngHoleCenterAngle * (gconPi / 180))
                 End If
 
                 If cbo図形種類.SelectedIndex = 1 Then
@@ -526,17 +526,17 @@ Partial Public Class frmネジ
                     End If
 
                     If bln垂直ブリッジ Then
-                        Call 基準線出力(lngMCommandHead, 0, sngPointX - LC_Kijyunsen - msng余分長さ, sngPointY, sngPointX + LC_Kijyunsen + msng余分長さ, sngPointY, 0, 0)
-                        Call 基準線出力(lngMCommandHead, 0, sngPointX, sngPointY - LC_Kijyunsen - msng余分長さ, sngPointX, sngPointY + LC_Kijyunsen + msng余分長さ, 0, 0)
+                        Call 基準線出力(lngMCommandHead, gcon基準線_直線, sngPointX - LC_Kijyunsen - msng余分長さ, sngPointY, sngPointX + LC_Kijyunsen + msng余分長さ, sngPointY, 0, 0)
+                        Call 基準線出力(lngMCommandHead, gcon基準線_直線, sngPointX, sngPointY - LC_Kijyunsen - msng余分長さ, sngPointX, sngPointY + LC_Kijyunsen + msng余分長さ, 0, 0)
                     Else
                         '穴の中心を通る放射方向の基準線
                         sngDistance = msngPCD * 0.5 - LC_Kijyunsen - msng余分長さ
-                        sngCenter1X = gsng基準点1X + sngDistance * System.Math.Cos(sngHoleCenterAngle * (3.141593 / 180))
-                        sngCenter1Y = gsng基準点1Y + sngDistance * System.Math.Sin(sngHoleCenterAngle * (3.141593 / 180))
+                        sngCenter1X = gsng基準点1X + sngDistance * System.Math.Cos(sngHoleCenterAngle * (gconPi / 180))
+                        sngCenter1Y = gsng基準点1Y + sngDistance * System.Math.Sin(sngHoleCenterAngle * (gconPi / 180))
                         sngDistance = msngPCD * 0.5 + LC_Kijyunsen + msng余分長さ
-                        sngCenter2X = gsng基準点1X + sngDistance * System.Math.Cos(sngHoleCenterAngle * (3.141593 / 180))
-                        sngCenter2Y = gsng基準点1Y + sngDistance * System.Math.Sin(sngHoleCenterAngle * (3.141593 / 180))
-                        Call 基準線出力(lngMCommandHead, 0, sngCenter1X, sngCenter1Y, sngCenter2X, sngCenter2Y, 0, 0)
+                        sngCenter2X = gsng基準点1X + sngDistance * System.Math.Cos(sngHoleCenterAngle * (gconPi / 180))
+                        sngCenter2Y = gsng基準点1Y + sngDistance * System.Math.Sin(sngHoleCenterAngle * (gconPi / 180))
+                        Call 基準線出力(lngMCommandHead, gcon基準線_直線, sngCenter1X, sngCenter1Y, sngCenter2X, sngCenter2Y, 0, 0)
                     End If
                 End If
                 bytI += 1
@@ -544,7 +544,7 @@ Partial Public Class frmネジ
             If bln垂直ブリッジ = False And chk基準線使用.Checked Then
                 ' Sent once after the loop, from the pitch-circle centre to PCD/2 above it, with
                 ' first argument 1.
-                Call 基準線出力(lngMCommandHead, 1, gsng基準点1X, gsng基準点1Y, gsng基準点1X, gsng基準点1Y + msngPCD * 0.5, 0, 0)
+                Call 基準線出力(lngMCommandHead, gcon基準線_円, gsng基準点1X, gsng基準点1Y, gsng基準点1X, gsng基準点1Y + msngPCD * 0.5, 0, 0)
             End If
         Else
             ' The second base point is taken from the form only when two points are selected and
@@ -1339,14 +1339,14 @@ Partial Public Class frmネジ
                     sngCenterLine2Y = gsng基準点1Y + lngPosition * msngPCD * 0.5 + dblAngleT3
                 End If
 
-                Call 基準線出力(lngMCommandHead, 0, sngCenter1X, sngCenterLine1Y, sngCenter2X, sngCenterLine2Y, 0, 0)
+                Call 基準線出力(lngMCommandHead, gcon基準線_直線, sngCenter1X, sngCenterLine1Y, sngCenter2X, sngCenterLine2Y, 0, 0)
                 ' With both outputs on, a second copy of the centre line goes at −PCD/2.
                 If bln垂直ブリッジ = False And bln両図形同時出力 Then
                     '芯をずらしているから
                     sngCenterLine1Y = gsng基準点1Y - msngPCD * 0.5 + DblDist2
                     sngCenterLine2Y = gsng基準点1Y - msngPCD * 0.5 + dblAngleT3
 
-                    Call 基準線出力(lngMCommandHead, 0, sngCenter1X, sngCenterLine1Y, sngCenter2X, sngCenterLine2Y, 0, 0)
+                    Call 基準線出力(lngMCommandHead, gcon基準線_直線, sngCenter1X, sngCenterLine1Y, sngCenter2X, sngCenterLine2Y, 0, 0)
                 End If
             End If
         End If

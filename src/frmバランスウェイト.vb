@@ -1087,7 +1087,7 @@ Public Class frmバランスウェイト
                 Exit Sub
             End If
 
-            dbl文字幅 = 文字幅計算(1, msng文字サイズ, "B.W")
+            dbl文字幅 = 文字幅計算(gconスタイル_文字, msng文字サイズ, "B.W")
 
             ' With the weld on the left (+1), the part extends in +X from the reference point.
             ' With the weld on the right (-1), it extends in -X.
@@ -1147,7 +1147,7 @@ Public Class frmバランスウェイト
 
             '書き込み
             gstu現在スタイルデータ.bln出力済み = False
-            bln = 文字スタイル設定(lngポインタ, 1)
+            bln = 文字スタイル設定(lngポインタ, gconスタイル_文字)
             If Not bln Then Exit Sub
 
             ' MTEXT with ML/MR justification anchored at 縦上 from the welded end, so "B.W" always
@@ -1467,7 +1467,7 @@ Public Class frmバランスウェイト
                     dblP1 = abyPoint(byt配列)
                     dblP2d = dblT - int向き * (msng余分長さ - 1)
                     dblP = dblT + int向き * (msng皿ビス長さ + msng余分長さ + 1)
-                    基準線出力(lngポインタ, 0, dblP1, dblP2d, dblP1, dblP, 0#, 0#)
+                    基準線出力(lngポインタ, gcon基準線_直線, dblP1, dblP2d, dblP1, dblP, 0#, 0#)
                 End If
 
             Next

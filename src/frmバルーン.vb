@@ -40,38 +40,38 @@ Public Class frmバルーン
     '戻値：処理なし
     '-----------------------------------------------------------------------
     Private Sub 状態変更()
-        Dim blnFlug As Boolean
+        Dim blnFlag As Boolean
 
         ' Index 0 is "指定無し". The individual size and shape settings can only be edited when no
         ' preset is chosen.
         If cbo一括寸法.SelectedIndex = 0 Then
-            blnFlug = True
+            blnFlag = True
         Else
-            blnFlug = False
+            blnFlag = False
         End If
-        lbl文字サイズ.Enabled = blnFlug
-        txt文字サイズ.Enabled = blnFlug
-        lblバルーン形状.Enabled = blnFlug
-        cboバルーン形状.Enabled = blnFlug
-        lblバルーン半径.Enabled = blnFlug
-        txtバルーン半径.Enabled = blnFlug
-        lbl矢印種類.Enabled = blnFlug
-        cbo矢印種類.Enabled = blnFlug
-        lbl矢印サイズ.Enabled = blnFlug
-        txt矢印サイズ.Enabled = blnFlug
+        lbl文字サイズ.Enabled = blnFlag
+        txt文字サイズ.Enabled = blnFlag
+        lblバルーン形状.Enabled = blnFlag
+        cboバルーン形状.Enabled = blnFlag
+        lblバルーン半径.Enabled = blnFlag
+        txtバルーン半径.Enabled = blnFlag
+        lbl矢印種類.Enabled = blnFlag
+        cbo矢印種類.Enabled = blnFlag
+        lbl矢印サイズ.Enabled = blnFlag
+        txt矢印サイズ.Enabled = blnFlag
 
         ' Index 0 means one reference point, where the end point is point 1 plus the offsets. With
         ' two points the offsets are unused and the 基準点2 button is shown instead.
         If cbo使用点数.SelectedIndex = 0 Then
-            blnFlug = True
+            blnFlag = True
         Else
-            blnFlug = False
+            blnFlag = False
         End If
-        lbl横距離.Enabled = blnFlug
-        txt横距離.Enabled = blnFlug
-        lbl縦距離.Enabled = blnFlug
-        txt縦距離.Enabled = blnFlug
-        btn基準点2.Visible = CBool(IIf(blnFlug, False, True))
+        lbl横距離.Enabled = blnFlag
+        txt横距離.Enabled = blnFlag
+        lbl縦距離.Enabled = blnFlag
+        txt縦距離.Enabled = blnFlag
+        btn基準点2.Visible = CBool(IIf(blnFlag, False, True))
     End Sub
 
     '-----------------------------------------------------------------------
@@ -324,7 +324,7 @@ Public Class frmバルーン
     '引数：txtボックスのenter
     '戻値：なし
     '-----------------------------------------------------------------------
-    Private Sub txt完成数_Enter(sender As Object, e As System.EventArgs) Handles txt文字サイズ.Enter, txt縦距離.Enter, txt内容.Enter, txtバルーン半径.Enter, txt矢印サイズ.Enter, txt横距離.Enter
+    Private Sub テキスト_Enter(sender As Object, e As System.EventArgs) Handles txt文字サイズ.Enter, txt縦距離.Enter, txt内容.Enter, txtバルーン半径.Enter, txt矢印サイズ.Enter, txt横距離.Enter
         Dim txt As System.Windows.Forms.TextBox
         txt = CType(sender, System.Windows.Forms.TextBox)
         txt.SelectAll()
@@ -546,33 +546,33 @@ Public Class frmバルーン
         Dim x40文字 As Single = 228
         Dim y40文字 As Single = 98
 
-        Dim x1425 As Single, y1175 As Single
-        Dim x1950 As Single, y1875 As Single
+        Dim x基準点 As Single, y基準点 As Single
+        Dim x引出線始点 As Single, y引出線始点 As Single
 
 
         ' Reference point 1 sits at pixel (345, 220). Most other coordinates below are offsets
         ' from it.
-        x1425 = 345
-        y1175 = 220
-        x1950 = 266.21!
-        y1875 = 141.21!
+        x基準点 = 345
+        y基準点 = 220
+        x引出線始点 = 266.21!
+        y引出線始点 = 141.21!
 
-        Dim x1350 As Single = x1425 - 15
-        Dim y1000 As Single = CSng(y1175 - 22.5)
-        Dim x1500 As Single = CSng(x1425 - 22.5)
-        Dim y1350 As Single = y1175 - 15
+        Dim x矢羽1 As Single = x基準点 - 15
+        Dim y矢羽1 As Single = CSng(y基準点 - 22.5)
+        Dim x矢羽2 As Single = CSng(x基準点 - 22.5)
+        Dim y矢羽2 As Single = y基準点 - 15
 
-        Dim x1 As Single = x1425 - 15
-        Dim x2 As Single = x1425 + 15
-        Dim y1 As Single = y1175 - 15
-        Dim y2 As Single = y1175 + 15
+        Dim x1 As Single = x基準点 - 15
+        Dim x2 As Single = x基準点 + 15
+        Dim y1 As Single = y基準点 - 15
+        Dim y2 As Single = y基準点 + 15
 
         Dim xA As Single = 73
         Dim xB As Single = 100
         Dim yA As Single = y1 - 7
         Dim yB As Single = xA - 7
 
-        Dim xC As Single = x1425 + 85
+        Dim xC As Single = x基準点 + 85
         Dim yC As Single = 260
         Dim xD As Single = x2 + 7
         Dim yD As Single = xC + 7
@@ -590,14 +590,14 @@ Public Class frmバルーン
 
         '矢印種類
         Dim x矢印1 As Single = cbo矢印種類.Left + cbo矢印種類.Width
-        Dim x矢印2 As Single = x1425 - 28
+        Dim x矢印2 As Single = x基準点 - 28
         Dim y矢印 As Single = cbo矢印種類.Top + 9
 
         '基準点1
         Dim x基準点1a As Single = btn基準点1.Left
         Dim y基準点1a As Single = btn基準点1.Top
-        Dim x基準点1b As Single = x1425 + 7
-        Dim y基準点1b As Single = y1175 + 7
+        Dim x基準点1b As Single = x基準点 + 7
+        Dim y基準点1b As Single = y基準点 + 7
 
         '基準点2
         Dim x基準点2a As Single = btn基準点2.Left
@@ -615,9 +615,9 @@ Public Class frmバルーン
 
         Graphic.DrawArc(hPen, x中文字1, y中文字1, 60, 60, 0, 360)
 
-        Graphic.DrawLine(hPen, x1950, y1875, x1425, y1175)
-        Graphic.DrawLine(hPen, x1425, y1175, x1350, y1000)
-        Graphic.DrawLine(hPen, x1425, y1175, x1500, y1350)
+        Graphic.DrawLine(hPen, x引出線始点, y引出線始点, x基準点, y基準点)
+        Graphic.DrawLine(hPen, x基準点, y基準点, x矢羽1, y矢羽1)
+        Graphic.DrawLine(hPen, x基準点, y基準点, x矢羽2, y矢羽2)
 
         '内容
         Graphic.DrawLine(hPen, x内容1, y内容, x内容2, y内容)
@@ -639,16 +639,16 @@ Public Class frmバルーン
             hPen.Color = System.Drawing.Color.Gray
         End If
 
-        Graphic.DrawLine(hPen, 245, xA, x1425, xA)
+        Graphic.DrawLine(hPen, 245, xA, x基準点, xA)
         Graphic.DrawLine(hPen, 245, xB, 245, yB)
-        Graphic.DrawLine(hPen, x1425, yA, x1425, yB)
-        Graphic.DrawLine(hPen, xC, 120, xC, y1175)
+        Graphic.DrawLine(hPen, x基準点, yA, x基準点, yB)
+        Graphic.DrawLine(hPen, xC, 120, xC, y基準点)
         Graphic.DrawLine(hPen, yC, 120, yD, 120)
-        Graphic.DrawLine(hPen, xD, y1175, yD, y1175)
+        Graphic.DrawLine(hPen, xD, y基準点, yD, y基準点)
 
         ' Red dashed cross, 30 pixels wide, marking reference point 1.
-        Graphic.DrawLine(sPen, x1, y1175, x2, y1175)
-        Graphic.DrawLine(sPen, x1425, y1, x1425, y2)
+        Graphic.DrawLine(sPen, x1, y基準点, x2, y基準点)
+        Graphic.DrawLine(sPen, x基準点, y1, x基準点, y2)
 
         hPen.Dispose()
         sPen.Dispose()
@@ -723,7 +723,7 @@ Public Class frmバルーン
 
         '注釈設定
         gstu現在スタイルデータ.bln出力済み = False
-        blnFlag = 文字スタイル設定(lngHandle1, 0)
+        blnFlag = 文字スタイル設定(lngHandle1, gconスタイル_バルーン)
         If blnFlag = False Then
             Exit Sub
         End If

@@ -7,7 +7,7 @@ Partial Public Class frmフランジ
         ' Indexes 0 to 2 are the single-view entries added in frmLoad, so the distance between
         ' views applies only from index 3 on. Reordering that list changes this test.
         Select Case cbo作図種類.SelectedIndex
-            Case 0, 1, 2
+            Case gcon作図種類_正面図, gcon作図種類_側面図, gcon作図種類_裏面図
                 blnFlag = False
             Case Else
                 blnFlag = True
@@ -84,46 +84,46 @@ Partial Public Class frmフランジ
 		bytCount = 0
 
         ' A corner counts only when it has a finish type and a size above zero.
-        If mbyt左外角処理 <> 0 And msng左外角の大きさ > 0 Then
+        If mbyt左外角処理 <> gcon角処理_無し And msng左外角の大きさ > 0 Then
             bytCount += 1
         End If
-        If mbyt左内角処理 <> 0 And msng左内角の大きさ > 0 Then
+        If mbyt左内角処理 <> gcon角処理_無し And msng左内角の大きさ > 0 Then
             bytCount += 1
         End If
         ' The inner corner of step 1 exists with either the two-step bore or the counterbore.
         If (chk2段内径使用.Checked = True Or chk中繰り使用.Checked = True) Then
-            If mbyt1段目奥角処理 <> 0 And msng1段目奥角の大きさ > 0 Then
+            If mbyt1段目奥角処理 <> gcon角処理_無し And msng1段目奥角の大きさ > 0 Then
                 bytCount += 1
             End If
         End If
         If chk2段内径使用.Checked = True Then
-            If mbyt2段目左角処理 <> 0 And msng2段目左角の大きさ > 0 Then
+            If mbyt2段目左角処理 <> gcon角処理_無し And msng2段目左角の大きさ > 0 Then
                 bytCount += 1
             End If
         End If
         If chk中繰り使用.Checked = True Then
-            If mbyt中繰り奥角処理 <> 0 And msng中繰り奥角の大きさ > 0 Then
+            If mbyt中繰り奥角処理 <> gcon角処理_無し And msng中繰り奥角の大きさ > 0 Then
                 bytCount += 1
             End If
         End If
         ' The right corner of step 2 is counted only when both options are on.
         If chk2段内径使用.Checked = True And chk中繰り使用.Checked = True Then
-            If mbyt2段目右角処理 <> 0 And msng2段目右角の大きさ > 0 Then
+            If mbyt2段目右角処理 <> gcon角処理_無し And msng2段目右角の大きさ > 0 Then
                 bytCount += 1
             End If
         End If
-        If mbyt右外角処理 <> 0 And msng右外角の大きさ > 0 Then
+        If mbyt右外角処理 <> gcon角処理_無し And msng右外角の大きさ > 0 Then
             bytCount += 1
         End If
-        If mbyt右内角処理 <> 0 And msng右内角の大きさ > 0 Then
+        If mbyt右内角処理 <> gcon角処理_無し And msng右内角の大きさ > 0 Then
             bytCount += 1
         End If
         ' Flange corners count only while the flange is in use, even if values are still stored.
         If chk鍔使用.Checked = True Then
-            If mbyt鍔右外角処理 <> 0 And msng鍔右外角の大きさ > 0 Then
+            If mbyt鍔右外角処理 <> gcon角処理_無し And msng鍔右外角の大きさ > 0 Then
                 bytCount += 1
             End If
-            If mbyt鍔右内角処理 <> 0 And msng鍔右内角の大きさ > 0 Then
+            If mbyt鍔右内角処理 <> gcon角処理_無し And msng鍔右内角の大きさ > 0 Then
                 bytCount += 1
             End If
         End If

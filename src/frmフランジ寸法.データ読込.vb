@@ -13,9 +13,9 @@ Partial Public Class frmフランジ寸法
     '   返り値        : なし
     ' *******************************************************************************
     Private Sub データ読込()
-        ' flg鍔 is reused as the on/off flag for each optional feature in turn: collar, second
+        ' blnFlag is the on/off flag for each optional feature in turn: collar, second
         ' bore, counterbore, then first-step length.
-        Dim flg鍔 As Boolean
+        Dim blnFlag As Boolean
         Dim objFlangeDim As New DataView
         Dim rowFlangeDim As DataRowView
         Try
@@ -45,77 +45,77 @@ Partial Public Class frmフランジ寸法
             ' 鍔を使用するか調べる
             '------------------------------------------------
             If rowFlangeDim.Item("鍔使用") = True Then
-                flg鍔 = True
+                blnFlag = True
             Else
-                flg鍔 = False
+                blnFlag = False
             End If
 
             ' Each optional feature switches its label, text box and button together, for both the
             ' dimension row and the finish row.
-            lbl寸法_鍔径.Enabled = flg鍔
-            txt寸法_鍔径.Enabled = flg鍔
-            btn寸法_鍔径.Enabled = flg鍔
-            lbl寸法_鍔長さ.Enabled = flg鍔
-            txt寸法_鍔長さ.Enabled = flg鍔
-            btn寸法_鍔長さ.Enabled = flg鍔
-            lbl寸法_ハメ込み長さ.Enabled = flg鍔
-            txt寸法_ハメ込み長さ.Enabled = flg鍔
-            btn寸法_ハメ込み長さ.Enabled = flg鍔
-            lbl仕上_鍔径.Enabled = flg鍔
-            txt仕上_鍔径.Enabled = flg鍔
-            btn仕上_鍔径.Enabled = flg鍔
+            lbl寸法_鍔径.Enabled = blnFlag
+            txt寸法_鍔径.Enabled = blnFlag
+            btn寸法_鍔径.Enabled = blnFlag
+            lbl寸法_鍔長さ.Enabled = blnFlag
+            txt寸法_鍔長さ.Enabled = blnFlag
+            btn寸法_鍔長さ.Enabled = blnFlag
+            lbl寸法_ハメ込み長さ.Enabled = blnFlag
+            txt寸法_ハメ込み長さ.Enabled = blnFlag
+            btn寸法_ハメ込み長さ.Enabled = blnFlag
+            lbl仕上_鍔径.Enabled = blnFlag
+            txt仕上_鍔径.Enabled = blnFlag
+            btn仕上_鍔径.Enabled = blnFlag
 
             '二段目内径の使用欄によって使用不可
             '------------------------------------------------
             ' ２段目内径を使用するか調べる
             '------------------------------------------------
             If rowFlangeDim.Item("二段内径使用") = True Then
-                flg鍔 = True
+                blnFlag = True
             Else
-                flg鍔 = False
+                blnFlag = False
             End If
 
-            lbl寸法_二段目内径.Enabled = flg鍔
-            txt寸法_二段目内径.Enabled = flg鍔
-            btn寸法_二段目内径.Enabled = flg鍔
-            lbl寸法_二段目長さ.Enabled = flg鍔
-            txt寸法_二段目長さ.Enabled = flg鍔
-            btn寸法_二段目長さ.Enabled = flg鍔
-            lbl仕上_二段目内径.Enabled = flg鍔
-            txt仕上_二段目内径.Enabled = flg鍔
-            btn仕上_二段目内径.Enabled = flg鍔
+            lbl寸法_二段目内径.Enabled = blnFlag
+            txt寸法_二段目内径.Enabled = blnFlag
+            btn寸法_二段目内径.Enabled = blnFlag
+            lbl寸法_二段目長さ.Enabled = blnFlag
+            txt寸法_二段目長さ.Enabled = blnFlag
+            btn寸法_二段目長さ.Enabled = blnFlag
+            lbl仕上_二段目内径.Enabled = blnFlag
+            txt仕上_二段目内径.Enabled = blnFlag
+            btn仕上_二段目内径.Enabled = blnFlag
 
             '------------------------------------------------
             ' 中繰りを使用するか調べる
             '------------------------------------------------
             If rowFlangeDim.Item("中繰り使用") = True Then
-                flg鍔 = True
+                blnFlag = True
             Else
-                flg鍔 = False
+                blnFlag = False
             End If
 
-            lbl寸法_中繰り径.Enabled = flg鍔
-            txt寸法_中繰り径.Enabled = flg鍔
-            btn寸法_中繰り径.Enabled = flg鍔
-            lbl寸法_中繰り長さ.Enabled = flg鍔
-            txt寸法_中繰り長さ.Enabled = flg鍔
-            btn寸法_中繰り長さ.Enabled = flg鍔
-            lbl仕上_中繰り径.Enabled = flg鍔
-            txt仕上_中繰り径.Enabled = flg鍔
-            btn仕上_中繰り径.Enabled = flg鍔
+            lbl寸法_中繰り径.Enabled = blnFlag
+            txt寸法_中繰り径.Enabled = blnFlag
+            btn寸法_中繰り径.Enabled = blnFlag
+            lbl寸法_中繰り長さ.Enabled = blnFlag
+            txt寸法_中繰り長さ.Enabled = blnFlag
+            btn寸法_中繰り長さ.Enabled = blnFlag
+            lbl仕上_中繰り径.Enabled = blnFlag
+            txt仕上_中繰り径.Enabled = blnFlag
+            btn仕上_中繰り径.Enabled = blnFlag
 
             '------------------------------------------------
             ' 二段内径または中繰り使用するか調べる
             '------------------------------------------------
             If rowFlangeDim.Item("二段内径使用") = True Or rowFlangeDim.Item("中繰り使用") = True Then
-                flg鍔 = True
+                blnFlag = True
             Else
-                flg鍔 = False
+                blnFlag = False
             End If
 
-            lbl寸法_一段目長さ.Enabled = flg鍔
-            txt寸法_一段目長さ.Enabled = flg鍔
-            btn寸法_一段目長さ.Enabled = flg鍔
+            lbl寸法_一段目長さ.Enabled = blnFlag
+            txt寸法_一段目長さ.Enabled = blnFlag
+            btn寸法_一段目長さ.Enabled = blnFlag
 
             '------------------------------------------------
             ' 外径寸法の読込
@@ -131,7 +131,7 @@ Partial Public Class frmフランジ寸法
             mstu外径寸法.bln公差入力 = rowFlangeDim.Item("外径寸法_公差入力")
             ' The classification is fixed by kind: outer diameters (外径, 鍔径) use 0, bore diameters
             ' (内径, 二段目内径, 中繰り径) use 1, and lengths use 2.
-            mstu外径寸法.byt規格_分類 = 0
+            mstu外径寸法.byt規格_分類 = gcon規格_分類_軸
             mstu外径寸法.byt規格_頭 = rowFlangeDim.Item("外径寸法_規格_頭")
             mstu外径寸法.byt規格_数値 = rowFlangeDim.Item("外径寸法_規格_数値")
             mstu外径寸法.byt公差 = rowFlangeDim.Item("外径寸法_公差")
@@ -147,7 +147,7 @@ Partial Public Class frmフランジ寸法
             mstu内径寸法.str中文字 = IIf(IsDBNull(rowFlangeDim.Item("内径寸法_中文字")) = True, "", rowFlangeDim.Item("内径寸法_中文字"))
             mstu内径寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("内径寸法_後文字")) = True, "", rowFlangeDim.Item("内径寸法_後文字"))
             mstu内径寸法.bln公差入力 = rowFlangeDim.Item("内径寸法_公差入力")
-            mstu内径寸法.byt規格_分類 = 1
+            mstu内径寸法.byt規格_分類 = gcon規格_分類_穴
             mstu内径寸法.byt規格_頭 = rowFlangeDim.Item("内径寸法_規格_頭")
             mstu内径寸法.byt規格_数値 = rowFlangeDim.Item("内径寸法_規格_数値")
             mstu内径寸法.byt公差 = rowFlangeDim.Item("内径寸法_公差")
@@ -165,7 +165,7 @@ Partial Public Class frmフランジ寸法
             ' Lengths always have tolerance input off and never read 規格_頭 or 規格_数値, so those
             ' fields keep whatever they held before.
             mstu全長寸法.bln公差入力 = False
-            mstu全長寸法.byt規格_分類 = 2
+            mstu全長寸法.byt規格_分類 = gcon規格_分類_無し
             mstu全長寸法.byt公差 = rowFlangeDim.Item("全長寸法_公差")
             mstu全長寸法.sng上数値 = rowFlangeDim.Item("全長寸法_上数値")
             mstu全長寸法.sng下数値 = rowFlangeDim.Item("全長寸法_下数値")
@@ -181,7 +181,7 @@ Partial Public Class frmフランジ寸法
             mstu鍔径寸法.str中文字 = IIf(IsDBNull(rowFlangeDim.Item("鍔径寸法_中文字")) = True, "", rowFlangeDim.Item("鍔径寸法_中文字"))
             mstu鍔径寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("鍔径寸法_後文字")) = True, "", rowFlangeDim.Item("鍔径寸法_後文字"))
             mstu鍔径寸法.bln公差入力 = rowFlangeDim.Item("鍔径寸法_公差入力")
-            mstu鍔径寸法.byt規格_分類 = 0
+            mstu鍔径寸法.byt規格_分類 = gcon規格_分類_軸
             mstu鍔径寸法.byt規格_頭 = rowFlangeDim.Item("鍔径寸法_規格_頭")
             mstu鍔径寸法.byt規格_数値 = rowFlangeDim.Item("鍔径寸法_規格_数値")
             mstu鍔径寸法.byt公差 = rowFlangeDim.Item("鍔径寸法_公差")
@@ -197,7 +197,7 @@ Partial Public Class frmフランジ寸法
             mstu鍔長さ寸法.str中文字 = IIf(IsDBNull(rowFlangeDim.Item("鍔長さ寸法_中文字")) = True, "", rowFlangeDim.Item("鍔長さ寸法_中文字"))
             mstu鍔長さ寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("鍔長さ寸法_後文字")) = True, "", rowFlangeDim.Item("鍔長さ寸法_後文字"))
             mstu鍔長さ寸法.bln公差入力 = False
-            mstu鍔長さ寸法.byt規格_分類 = 2
+            mstu鍔長さ寸法.byt規格_分類 = gcon規格_分類_無し
             mstu鍔長さ寸法.byt公差 = rowFlangeDim.Item("鍔長さ寸法_公差")
             mstu鍔長さ寸法.sng上数値 = rowFlangeDim.Item("鍔長さ寸法_上数値")
             mstu鍔長さ寸法.sng下数値 = rowFlangeDim.Item("鍔長さ寸法_下数値")
@@ -213,7 +213,7 @@ Partial Public Class frmフランジ寸法
             mstuハメ込み長さ寸法.str中文字 = IIf(IsDBNull(rowFlangeDim.Item("ハメ込み長さ寸法_中文字")) = True, "", rowFlangeDim.Item("ハメ込み長さ寸法_中文字"))
             mstuハメ込み長さ寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("ハメ込み長さ寸法_後文字")) = True, "", rowFlangeDim.Item("ハメ込み長さ寸法_後文字"))
             mstuハメ込み長さ寸法.bln公差入力 = False
-            mstuハメ込み長さ寸法.byt規格_分類 = 2
+            mstuハメ込み長さ寸法.byt規格_分類 = gcon規格_分類_無し
             mstuハメ込み長さ寸法.byt公差 = rowFlangeDim.Item("ハメ込み長さ寸法_公差")
             mstuハメ込み長さ寸法.sng上数値 = rowFlangeDim.Item("ハメ込み長さ寸法_上数値")
             mstuハメ込み長さ寸法.sng下数値 = rowFlangeDim.Item("ハメ込み長さ寸法_下数値")
@@ -234,7 +234,7 @@ Partial Public Class frmフランジ寸法
             mstu一段目長さ寸法.str中文字 = IIf(IsDBNull(rowFlangeDim.Item("一段目長さ寸法_中文字")) = True, "", rowFlangeDim.Item("一段目長さ寸法_中文字"))
             mstu一段目長さ寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("一段目長さ寸法_後文字")) = True, "", rowFlangeDim.Item("一段目長さ寸法_後文字"))
             mstu一段目長さ寸法.bln公差入力 = False
-            mstu一段目長さ寸法.byt規格_分類 = 2
+            mstu一段目長さ寸法.byt規格_分類 = gcon規格_分類_無し
             mstu一段目長さ寸法.byt公差 = rowFlangeDim.Item("一段目長さ寸法_公差")
             mstu一段目長さ寸法.sng上数値 = rowFlangeDim.Item("一段目長さ寸法_上数値")
             mstu一段目長さ寸法.sng下数値 = rowFlangeDim.Item("一段目長さ寸法_下数値")
@@ -248,7 +248,7 @@ Partial Public Class frmフランジ寸法
             mstu二段目内径寸法.str中文字 = IIf(IsDBNull(rowFlangeDim.Item("二段目内径寸法_中文字")) = True, "", rowFlangeDim.Item("二段目内径寸法_中文字"))
             mstu二段目内径寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("二段目内径寸法_後文字")) = True, "", rowFlangeDim.Item("二段目内径寸法_後文字"))
             mstu二段目内径寸法.bln公差入力 = rowFlangeDim.Item("二段目内径寸法_公差入力")
-            mstu二段目内径寸法.byt規格_分類 = 1
+            mstu二段目内径寸法.byt規格_分類 = gcon規格_分類_穴
             mstu二段目内径寸法.byt規格_頭 = rowFlangeDim.Item("二段目内径寸法_規格_頭")
             mstu二段目内径寸法.byt規格_数値 = rowFlangeDim.Item("二段目内径寸法_規格_数値")
             mstu二段目内径寸法.byt公差 = rowFlangeDim.Item("二段目内径寸法_公差")
@@ -270,7 +270,7 @@ Partial Public Class frmフランジ寸法
             mstu二段目長さ寸法.str中文字 = IIf(IsDBNull(rowFlangeDim.Item("二段目長さ寸法_中文字")) = True, "", rowFlangeDim.Item("二段目長さ寸法_中文字"))
             mstu二段目長さ寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("二段目長さ寸法_後文字")) = True, "", rowFlangeDim.Item("二段目長さ寸法_後文字"))
             mstu二段目長さ寸法.bln公差入力 = False
-            mstu二段目長さ寸法.byt規格_分類 = 2
+            mstu二段目長さ寸法.byt規格_分類 = gcon規格_分類_無し
             mstu二段目長さ寸法.byt公差 = rowFlangeDim.Item("二段目長さ寸法_公差")
             mstu二段目長さ寸法.sng上数値 = rowFlangeDim.Item("二段目長さ寸法_上数値")
             mstu二段目長さ寸法.sng下数値 = rowFlangeDim.Item("二段目長さ寸法_下数値")
@@ -283,7 +283,7 @@ Partial Public Class frmフランジ寸法
             mstu中繰り径寸法.str前文字 = IIf(IsDBNull(rowFlangeDim.Item("中繰り径寸法_前文字")) = True, "", rowFlangeDim.Item("中繰り径寸法_前文字"))
             mstu中繰り径寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("中繰り径寸法_後文字")) = True, "", rowFlangeDim.Item("中繰り径寸法_後文字"))
             mstu中繰り径寸法.bln公差入力 = rowFlangeDim.Item("中繰り径寸法_公差入力")
-            mstu中繰り径寸法.byt規格_分類 = 1
+            mstu中繰り径寸法.byt規格_分類 = gcon規格_分類_穴
             mstu中繰り径寸法.byt規格_頭 = rowFlangeDim.Item("中繰り径寸法_規格_頭")
             mstu中繰り径寸法.byt規格_数値 = rowFlangeDim.Item("中繰り径寸法_規格_数値")
             mstu中繰り径寸法.byt公差 = rowFlangeDim.Item("中繰り径寸法_公差")
@@ -301,7 +301,7 @@ Partial Public Class frmフランジ寸法
             mstu中繰り長さ寸法.str前文字 = IIf(IsDBNull(rowFlangeDim.Item("中繰り長さ寸法_前文字")) = True, "", rowFlangeDim.Item("中繰り長さ寸法_前文字"))
             mstu中繰り長さ寸法.str後文字 = IIf(IsDBNull(rowFlangeDim.Item("中繰り長さ寸法_後文字")) = True, "", rowFlangeDim.Item("中繰り長さ寸法_後文字"))
             mstu中繰り長さ寸法.bln公差入力 = False
-            mstu中繰り長さ寸法.byt規格_分類 = 2
+            mstu中繰り長さ寸法.byt規格_分類 = gcon規格_分類_無し
             mstu中繰り長さ寸法.byt公差 = rowFlangeDim.Item("中繰り長さ寸法_公差")
             mstu中繰り長さ寸法.sng上数値 = rowFlangeDim.Item("中繰り長さ寸法_上数値")
             mstu中繰り長さ寸法.sng下数値 = rowFlangeDim.Item("中繰り長さ寸法_下数値")

@@ -93,7 +93,7 @@ Public Class frmボックス寸法
             mstu径寸法.str中文字 = IIf(IsDBNull(drv("径寸法_中文字")), "", drv("径寸法_中文字"))
             mstu径寸法.str後文字 = IIf(IsDBNull(drv("径寸法_後文字")), "", drv("径寸法_後文字"))
             mstu径寸法.bln公差入力 = drv("径寸法_公差入力")
-            mstu径寸法.byt規格_分類 = 0
+            mstu径寸法.byt規格_分類 = gcon規格_分類_軸
             mstu径寸法.byt規格_頭 = drv("径寸法_規格_頭")
             mstu径寸法.byt規格_数値 = drv("径寸法_規格_数値")
             mstu径寸法.byt公差 = drv("径寸法_公差")
@@ -108,7 +108,7 @@ Public Class frmボックス寸法
             mstu長さ寸法.str後文字 = IIf(IsDBNull(drv("長さ寸法_後文字")), "", drv("長さ寸法_後文字"))
             '長さは、公差入力不可
             mstu長さ寸法.bln公差入力 = False
-            mstu長さ寸法.byt規格_分類 = 2
+            mstu長さ寸法.byt規格_分類 = gcon規格_分類_無し
             mstu長さ寸法.byt公差 = drv("長さ寸法_公差")
             mstu長さ寸法.sng上数値 = drv("長さ寸法_上数値")
             mstu長さ寸法.sng下数値 = drv("長さ寸法_下数値")
@@ -233,7 +233,7 @@ Public Class frmボックス寸法
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles txt寸法_長さ.Enter, txt寸法_径.Enter
         Dim txt As TextBox
 

@@ -14,7 +14,7 @@ Public Class frmメインメニュー
         byt選択 = gstuオプション.byt写真
         ' 24 means a user-chosen file. An empty path, a missing file or an unreadable image all
         ' leave the box blank rather than falling back to a built-in picture.
-        If byt選択 = 24 Then
+        If byt選択 = gcon写真_ファイル指定 Then
             If gstuオプション.strパス = "" Then
                 pic写真.Image = Nothing
             Else
@@ -33,7 +33,7 @@ Public Class frmメインメニュー
                 End If
             End If
         Else
-            If byt選択 = 0 Then
+            If byt選択 = gcon写真_ランダム Then
                 Randomize()
                 ' Rnd returns a value in [0, 1), so this yields 1 to 23 and never 0 or 24. For
                 ' example, Rnd = 0.99 gives 23.77 + 1 truncated to 23, which falls to Case Else.
@@ -138,68 +138,68 @@ Public Class frmメインメニュー
             Dim frmAddObj As New frm図面作成
             frmAddObj.Show()
         ElseIf sender Is btn部品 Then
-            Dim FromAddObj As New frm部品
-            FromAddObj.Show()
+            Dim frmAddObj As New frm部品
+            frmAddObj.Show()
         ElseIf sender Is btn軸関連 Then
-            Dim FromAddObj As New frm軸関連
-            FromAddObj.Show()
+            Dim frmAddObj As New frm軸関連
+            frmAddObj.Show()
         ElseIf sender Is btn寸法関連 Then
-            Dim FromAddObj As New frm寸法関連
-            FromAddObj.Show()
+            Dim frmAddObj As New frm寸法関連
+            frmAddObj.Show()
         ElseIf sender Is btn仕上記号 Then
-            Dim FromAddObj As New frm仕上記号
-            FromAddObj.Show()
+            Dim frmAddObj As New frm仕上記号
+            frmAddObj.Show()
         ElseIf sender Is btnボックス Then
-            Dim FromAddObj As New frmボックス
-            FromAddObj.Show()
+            Dim frmAddObj As New frmボックス
+            frmAddObj.Show()
         ElseIf sender Is btn表面図柄 Then
-            Dim FromAddObj As New frm表面図柄
-            FromAddObj.Show()
+            Dim frmAddObj As New frm表面図柄
+            frmAddObj.Show()
         ElseIf sender Is btn流水路 Then
-            Dim FromAddObj As New frm流水路
-            FromAddObj.Show()
+            Dim frmAddObj As New frm流水路
+            frmAddObj.Show()
         ElseIf sender Is btnスパイラルフィン Then
-            Dim FromAddObj As New frmスパイラルフィン
-            FromAddObj.Show()
+            Dim frmAddObj As New frmスパイラルフィン
+            frmAddObj.Show()
         ElseIf sender Is btnネジ穴 Then
-            Dim FromAddObj As New frmネジ穴
-            FromAddObj.Show()
+            Dim frmAddObj As New frmネジ穴
+            frmAddObj.Show()
         ElseIf sender Is btn角処理 Then
-            Dim FromAddObj As New frm角処理
-            FromAddObj.Show()
+            Dim frmAddObj As New frm角処理
+            frmAddObj.Show()
         ElseIf sender Is btnハッチング Then
-            Dim FromAddObj As New frmハッチング
-            FromAddObj.Show()
+            Dim frmAddObj As New frmハッチング
+            frmAddObj.Show()
         ElseIf sender Is btn溶接 Then
-            Dim FromAddObj As New frm溶接
-            FromAddObj.Show()
+            Dim frmAddObj As New frm溶接
+            frmAddObj.Show()
         ElseIf sender Is btnバランスウェイト Then
-            Dim FromAddObj As New frmバランスウェイト
-            FromAddObj.Show()
+            Dim frmAddObj As New frmバランスウェイト
+            frmAddObj.Show()
         ElseIf sender Is btn特殊線 Then
-            Dim FromAddObj As New frm特殊線
-            FromAddObj.Show()
+            Dim frmAddObj As New frm特殊線
+            frmAddObj.Show()
         ElseIf sender Is btn垂線 Then
-            Dim FromAddObj As New frm垂線
-            FromAddObj.Show()
+            Dim frmAddObj As New frm垂線
+            frmAddObj.Show()
         ElseIf sender Is btn文字 Then
-            Dim FromAddObj As New frm文字
-            FromAddObj.Show()
+            Dim frmAddObj As New frm文字
+            frmAddObj.Show()
         ElseIf sender Is btn情報 Then
-            Dim FromAddObj As New frm情報
-            FromAddObj.Show()
+            Dim frmAddObj As New frm情報
+            frmAddObj.Show()
         ElseIf sender Is btnオプション Then
-            Dim FromAddObj As New frmオプション
-            FromAddObj.Show()
+            Dim frmAddObj As New frmオプション
+            frmAddObj.Show()
         ElseIf sender Is btn変換出力 Then
-            Dim FromAddObj As New frm変換出力
-            FromAddObj.Show()
+            Dim frmAddObj As New frm変換出力
+            frmAddObj.Show()
         ElseIf sender Is btn連続印刷 Then
-            Dim FromAddObj As New frm連続印刷
-            FromAddObj.Show()
+            Dim frmAddObj As New frm連続印刷
+            frmAddObj.Show()
         Else
-            Dim FromAddObj As New frmレジストキー入力
-            FromAddObj.Show()
+            Dim frmAddObj As New frmレジストキー入力
+            frmAddObj.Show()
         End If
         ' The next screen is shown before this menu closes (enabled again: Mono closes no disabled form).
         Me.Enabled = True
@@ -229,9 +229,9 @@ Public Class frmメインメニュー
     End Sub
 
     Private Sub btnバージョン_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnバージョン.Click
-        Dim FromAddObj As New frmバージョン
-        FromAddObj.ShowDialog()
-        FromAddObj.Dispose()
+        Dim frmAddObj As New frmバージョン
+        frmAddObj.ShowDialog()
+        frmAddObj.Dispose()
     End Sub
 
     Private Sub btnバックアップ読込_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnバックアップ読込.Click

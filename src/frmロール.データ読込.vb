@@ -13,7 +13,7 @@ Partial Public Class frmロール
         Dim cmd As OleDb.OleDbCommand
         Dim dv1 As DataView = New DataView
         Dim dr As DataRowView
-        Dim strDataSouse As String
+        Dim strDataSource As String
 
         ' The flag is raised before any control is touched and cleared only at the end. Every
         ' Checked, SelectedIndex and Text assignment below therefore runs with it set.
@@ -21,15 +21,15 @@ Partial Public Class frmロール
         Try
 
         If bln初期化 Then
-            strDataSouse = "SELECT * FROM TM_ロール WHERE 図形番号 = 0"
+            strDataSource = "SELECT * FROM TM_ロール WHERE 図形番号 = 0"
         Else
             ' The drawing number is joined into the SQL text as a number. The same number selects
             ' the TM_ロール寸法 row below.
-            strDataSouse = "SELECT * FROM TM_ロール WHERE 図形番号 = " & gstu選択データ.lng図形番号
+            strDataSource = "SELECT * FROM TM_ロール WHERE 図形番号 = " & gstu選択データ.lng図形番号
         End If
         ' Fill opens and closes the connection itself when it is closed. Both reads therefore
         ' leave Connection in the state it was found.
-        das = New OleDb.OleDbDataAdapter(strDataSouse, Connection)
+        das = New OleDb.OleDbDataAdapter(strDataSource, Connection)
         ' The two tables are filled into the same DataSet under different names, so the second
         ' Fill does not replace this one.
         das.Fill(dst, "TM_ロール")
@@ -230,11 +230,11 @@ Partial Public Class frmロール
 
         'TM_ロール寸法読み込み
         If bln初期化 Then
-            strDataSouse = "SELECT * FROM TM_ロール寸法 WHERE 図形番号 = 0"
+            strDataSource = "SELECT * FROM TM_ロール寸法 WHERE 図形番号 = 0"
         Else
-            strDataSouse = "SELECT * FROM TM_ロール寸法 WHERE 図形番号 = " & gstu選択データ.lng図形番号
+            strDataSource = "SELECT * FROM TM_ロール寸法 WHERE 図形番号 = " & gstu選択データ.lng図形番号
         End If
-        das = New OleDb.OleDbDataAdapter(strDataSouse, Connection)
+        das = New OleDb.OleDbDataAdapter(strDataSource, Connection)
         das.Fill(dst, "TM_ロール寸法")
         ' The view now points at the TM_ロール寸法 table, and dr is replaced below. Every read from
         ' here to the end comes from that row, including the finish symbol and text style

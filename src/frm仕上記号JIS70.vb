@@ -11,7 +11,7 @@ Public Class frm仕上記号JIS70
     ''' This is the triangle half-width, about 17.32 px. With the 30 px height set by mcon三角高さ, each
     ''' preview triangle is equilateral: 34.64 wide and 34.64 * 0.866 = 30 high.
     ''' </summary>
-    Private msng横半幅 As Single = 10 / Math.Tan(30 * 3.141593 / 180)
+    Private msng横半幅 As Single = 10 / Math.Tan(30 * gconPi / 180)
 
 
     Private Connection As New OleDb.OleDbConnection
@@ -73,25 +73,25 @@ Public Class frm仕上記号JIS70
         If cbo使用点数.SelectedIndex = 1 And rdo二点指定方法_2.Checked Then
             int横位置 = 150
         Else
-            If cbo表記.SelectedIndex = 1 Then
+            If cbo表記.SelectedIndex = gcon仕上表記_波線 Then
                 Select Case cbo基準点1.SelectedIndex
-                    Case 0, 1
+                    Case gcon仕上基準位置_三角先端, gcon仕上基準位置_中央
                         int横位置 = 232
-                    Case 2
+                    Case gcon仕上基準位置_左
                         int横位置 = 220
                     Case Else
                         int横位置 = 247
                 End Select
             Else
                 Select Case cbo基準点1.SelectedIndex
-                    Case 0
+                    Case gcon仕上基準位置_三角先端
                         int横位置 = 232
-                    Case 1
+                    Case gcon仕上基準位置_中央
                         int横位置 = 270
-                    Case 2
+                    Case gcon仕上基準位置_左
                         int横位置 = CInt(mcon基準位置X - (cbo記号数.SelectedIndex + 2) * msng横半幅)
                     Case Else
-                        If cbo表記.SelectedIndex = 5 Then
+                        If cbo表記.SelectedIndex = gcon仕上表記_GとS Then
                             ' For GとS the button shifts further right, past the 0.1S text drawn
                             ' right of the triangles.
                             int横位置 = CInt(mcon基準位置X + (cbo記号数.SelectedIndex + 2) * msng横半幅 + 28)
@@ -107,7 +107,7 @@ Public Class frm仕上記号JIS70
         btn基準点1.Left = int横位置 - btn基準点1.Width - 21
 
         '記号数 表記
-        If cbo表記.SelectedIndex <> 1 Then
+        If cbo表記.SelectedIndex <> gcon仕上表記_波線 Then
             bln = True
         Else
             bln = False
@@ -116,7 +116,7 @@ Public Class frm仕上記号JIS70
         cbo記号数.Enabled = bln
 
         '粗さ
-        If cbo表記.SelectedIndex = 4 Or cbo表記.SelectedIndex = 5 Then
+        If cbo表記.SelectedIndex = gcon仕上表記_S Or cbo表記.SelectedIndex = gcon仕上表記_GとS Then
             bln = True
         Else
             bln = False
@@ -335,7 +335,7 @@ Public Class frm仕上記号JIS70
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles txt記号サイズ.Enter, txt粗さ.Enter, txt文字オフセット.Enter, _
             txt文字サイズ.Enter, txt角度.Enter
         'この処理はテキストがフォーカスを受けた時に入っているデータを全選択する
@@ -589,7 +589,7 @@ Public Class frm仕上記号JIS70
 
         int記号数 = cbo記号数.SelectedIndex + 1
 
-        If cbo表記.SelectedIndex <> 1 Then
+        If cbo表記.SelectedIndex <> gcon仕上表記_波線 Then
 
             ' This is the first apex, and each further apex is 2 half-widths to the right. With
             ' two symbols the apexes are at 215.36 and 250, and the top corners span 198.04 to
@@ -616,14 +616,14 @@ Public Class frm仕上記号JIS70
             sng記号右上X = mcon基準位置X + (int記号数 - 1) * msng横半幅
         End If
 
-        If cbo表記.SelectedIndex <> 0 Then
+        If cbo表記.SelectedIndex <> gcon仕上表記_無し Then
 
             Select Case cbo表記.SelectedIndex
-                Case 1
+                Case gcon仕上表記_波線
                     str記号 = "～"
-                Case 2, 5
+                Case gcon仕上表記_G, gcon仕上表記_GとS
                     str記号 = "G"
-                Case 3
+                Case gcon仕上表記_バフ
                     str記号 = "バフ"
                 Case Else
                     str記号 = "0.1S"
@@ -631,7 +631,7 @@ Public Class frm仕上記号JIS70
 
             sizText = CGraphics.MeasureString(str記号, font記号)
 
-            If cbo表記.SelectedIndex = 1 Then
+            If cbo表記.SelectedIndex = gcon仕上表記_波線 Then
                 sng記号座標Y = 243 - sizText.Height
             Else
                 sng記号座標Y = sng記号位置Y - 7 - sizText.Height
@@ -645,7 +645,7 @@ Public Class frm仕上記号JIS70
 
         ' For GとS, G goes above the triangles and 0.1S goes to their right, centred on the top
         ' edge at Y 220.
-        If cbo表記.SelectedIndex = 5 Then
+        If cbo表記.SelectedIndex = gcon仕上表記_GとS Then
             sizText = CGraphics.MeasureString("0.1S", font記号)
 
             sng記号座標Y = sng記号位置Y - sizText.Height * 0.5
@@ -657,7 +657,7 @@ Public Class frm仕上記号JIS70
         '基準線
         CGraphics.DrawLine(CPen_Black, mcon下線左X, mcon基準位置Y, mcon下線右X, mcon基準位置Y)
 
-        If cbo表記.SelectedIndex <> 1 Then
+        If cbo表記.SelectedIndex <> gcon仕上表記_波線 Then
 
             '記号数の指示線
             sng引出座標X = cbo記号数.Left + cbo記号数.Width
@@ -675,8 +675,8 @@ Public Class frm仕上記号JIS70
             CGraphics.DrawLine(CPen_Black, sng引出座標X, sng引出座標Y, sng引出位置X, sng引出位置Y)
 
         End If
-        If cbo表記.SelectedIndex = 4 Or cbo表記.SelectedIndex = 5 Then
-            If cbo表記.SelectedIndex = 4 Then
+        If cbo表記.SelectedIndex = gcon仕上表記_S Or cbo表記.SelectedIndex = gcon仕上表記_GとS Then
+            If cbo表記.SelectedIndex = gcon仕上表記_S Then
                 sng引出座標X = lbl粗さ.Left
                 sng引出座標Y = lbl粗さ.Top + lbl粗さ.Height
 
@@ -794,7 +794,7 @@ Public Class frm仕上記号JIS70
                 '二点間が記号中心の場合は中心にする
                 sng基準点X = (gsng基準点2X - gsng基準点1X) * 0.5 + gsng基準点1X
                 sng基準点Y = (gsng基準点2Y - gsng基準点1Y) * 0.5 + gsng基準点1Y
-                int基準位置 = 1
+                int基準位置 = gcon仕上基準位置_中央
             End If
         End If
 
@@ -824,7 +824,7 @@ Public Class frm仕上記号JIS70
         pt2ポイント情報.bln記号で出力 = True
 
         gstu現在スタイルデータ.bln出力済み = False
-        bln = 文字スタイル設定(int命令構築, 5)
+        bln = 文字スタイル設定(int命令構築, gconスタイル_仕上記号)
         If bln = False Then
             Exit Sub
         End If

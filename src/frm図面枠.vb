@@ -158,7 +158,7 @@ Public Class frm図面枠
         btn下移動.Enabled = blnEnabled
         ' The parts list is capped at 30 rows. 枠部品 stays on below 30, insert and copy also need a
         ' current row, and new-row entry in the grid is switched off at 30.
-        If chk部品使用.Checked = True And tdbg部品.RowCount < 30 Then
+        If chk部品使用.Checked = True And tdbg部品.RowCount < gcon図面枠部品最大値 Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -171,7 +171,7 @@ Public Class frm図面枠
         End If
         btn挿入.Enabled = blnEnabled
         btnコピー.Enabled = blnEnabled
-        If tdbg部品.RowCount >= 30 Then
+        If tdbg部品.RowCount >= gcon図面枠部品最大値 Then
             tdbg部品.AllowAddNew = False
         Else
             tdbg部品.AllowAddNew = True
@@ -580,7 +580,7 @@ Public Class frm図面枠
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As EventArgs) _
     Handles txt製品名1.Enter, txt製品名2.Enter, _
             txt図面番号.Enter, _
             txt検図者.Enter, txt作図者.Enter, txt設計者.Enter, _
@@ -1203,8 +1203,8 @@ Public Class frm図面枠
         int番号 = 絞込み番号検索("TM_図面枠部品", "番号", "図形番号", gstu選択データ.lng図形番号)
 
         'データの数が最大数に達している時。
-        If lng通し番号 > 9999L Then
-            Result = MsgBox("部品が" & CStr(9999L) & "件を超えています" & vbCrLf & _
+        If lng通し番号 > gcon通し図面枠部品最大値 Then
+            Result = MsgBox("部品が" & CStr(gcon通し図面枠部品最大値) & "件を超えています" & vbCrLf & _
                              "不用な部品を削除して下さい", _
                              MsgBoxStyle.Exclamation, "コピー")
             Exit Sub

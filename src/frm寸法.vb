@@ -195,14 +195,14 @@ Public Class frm寸法
         lbl公差.Visible = bln公差
         cbo公差.Visible = bln公差
         ' 公差数値項目設定
-        If cbo寸法種類.SelectedIndex = mcon寸法種類_長さ And rdo公差入力_1.Checked = True And Not (cbo規格_頭.SelectedIndex = 0) Then
+        If cbo寸法種類.SelectedIndex = mcon寸法種類_長さ And rdo公差入力_1.Checked = True And Not (cbo規格_頭.SelectedIndex = gcon規格_頭_無し) Then
             bln一括指定しない = True
         Else
             bln一括指定しない = False
         End If
         cbo規格_数値.Enabled = bln一括指定しない
         If cbo寸法種類.SelectedIndex = mcon寸法種類_長さ And rdo公差入力_1.Checked = True Then
-            If cbo規格_頭.SelectedIndex <> 0 Then
+            If cbo規格_頭.SelectedIndex <> gcon規格_頭_無し Then
                 bln一括指定しない = True
             Else
                 bln一括指定しない = False
@@ -212,14 +212,14 @@ Public Class frm寸法
             bln規格 = True
             bln公差 = False
         Else
-            If cbo公差.SelectedIndex <> 0 Then
+            If cbo公差.SelectedIndex <> gcon上下公差_無し Then
                 bln一括指定しない = True
             Else
                 bln一括指定しない = False
             End If
             txt上数値.Enabled = bln一括指定しない
             ' Only 上下 (index 2) uses a lower value. 一つ (index 1) uses the upper value alone.
-            If cbo公差.SelectedIndex = 2 Then
+            If cbo公差.SelectedIndex = gcon上下公差_上下 Then
                 bln一括指定しない = True
             Else
                 bln一括指定しない = False
@@ -234,13 +234,13 @@ Public Class frm寸法
         txt下数値.Visible = bln公差
         ' 中文字項目設定
         If cbo寸法種類.SelectedIndex = mcon寸法種類_長さ And rdo公差入力_1.Checked = True Then
-            If cbo規格_頭.SelectedIndex <> 0 Then
+            If cbo規格_頭.SelectedIndex <> gcon規格_頭_無し Then
                 bln一括指定しない = True
             Else
                 bln一括指定しない = False
             End If
         Else
-            If cbo公差.SelectedIndex <> 0 Then
+            If cbo公差.SelectedIndex <> gcon上下公差_無し Then
                 bln一括指定しない = True
             Else
                 bln一括指定しない = False
@@ -251,12 +251,12 @@ Public Class frm寸法
         lbl中文字.Enabled = bln一括指定しない
         txt中文字.Enabled = bln一括指定しない
         If cbo寸法種類.SelectedIndex = mcon寸法種類_長さ And rdo公差入力_1.Checked = True Then
-            If cbo規格_頭.SelectedIndex <> 0 Then
+            If cbo規格_頭.SelectedIndex <> gcon規格_頭_無し Then
                 bln一括指定しない = True
             Else
                 bln一括指定しない = False
             End If
-        ElseIf cbo公差.SelectedIndex = 2 Then
+        ElseIf cbo公差.SelectedIndex = gcon上下公差_上下 Then
             bln一括指定しない = True
         Else
             bln一括指定しない = False
@@ -283,18 +283,18 @@ Public Class frm寸法
         寸法公差その１.str後文字 = ""
         寸法公差その１.bln数値置き換え使用 = False
         寸法公差その１.sng置き換え = 0
-        寸法公差その１.byt公差 = 0
+        寸法公差その１.byt公差 = gcon上下公差_無し
         寸法公差その１.sng上数値 = 0
         寸法公差その１.sng下数値 = 0
         規格公差(mlng規格_分類, mlng規格_頭, mlng規格_数値, sng置き換え, 寸法公差その１)
 
         ' 表示用公差数値作成
-        If 寸法公差その１.byt公差 = 0 Then ' 公差なし
+        If 寸法公差その１.byt公差 = gcon上下公差_無し Then ' 公差なし
             lbl上数値_h.Text = "無し"
             lbl下数値_h.Text = "無し"
         Else
             ' 上数値
-            If 寸法公差その１.byt公差 = 1 Then ' 一つ
+            If 寸法公差その１.byt公差 = gcon上下公差_一つ Then ' 一つ
                 lbl上数値_h.Text = "±" & CStr(Math.Abs(寸法公差その１.sng上数値))
             ElseIf 寸法公差その１.sng上数値 > 0 Then ' 上下の+
                 lbl上数値_h.Text = "+" & CStr(寸法公差その１.sng上数値)
@@ -302,7 +302,7 @@ Public Class frm寸法
                 lbl上数値_h.Text = CStr(寸法公差その１.sng上数値)
             End If
             ' 下数値
-            If 寸法公差その１.byt公差 = 1 Then ' 一つ
+            If 寸法公差その１.byt公差 = gcon上下公差_一つ Then ' 一つ
                 lbl下数値_h.Text = "無し"
             ElseIf 寸法公差その１.sng下数値 > 0 Then ' 上下の+
                 lbl下数値_h.Text = "+" & CStr(寸法公差その１.sng下数値)
@@ -322,7 +322,7 @@ Public Class frm寸法
         cbo規格_頭.Items.Add("無し")
         With cbo規格_頭.Items
             Select Case cbo規格_分類.SelectedIndex
-                Case 0 ' 軸
+                Case gcon規格_分類_軸 ' 軸
                     .Add("a")
                     .Add("b")
                     .Add("c")
@@ -351,7 +351,7 @@ Public Class frm寸法
                     .Add("za")
                     .Add("zb")
                     .Add("zc")
-                Case 1 ' 穴
+                Case gcon規格_分類_穴 ' 穴
                     .Add("A")
                     .Add("B")
                     .Add("C")
@@ -414,7 +414,7 @@ Public Class frm寸法
 
         ' The text is the fit letter and the grade as shown, for example "h" and "7" give "h7". 無し
         ' gives an empty text.
-        If cbo規格_頭.SelectedIndex = 0 Then
+        If cbo規格_頭.SelectedIndex = gcon規格_頭_無し Then
             str文字 = ""
         Else
             str文字 = cbo規格_頭.Text & cbo規格_数値.Text
@@ -700,7 +700,7 @@ Public Class frm寸法
         End Select
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt起点オフセット.Enter, txt延長線長さ.Enter, txt上数値.Enter, txt下数値.Enter, txt寸法線延長長さ.Enter, txt文字オフセット.Enter, txt置き換え.Enter, txt矢印サイズ.Enter, txt中文字.Enter, txt文字サイズ.Enter, txt文字サイズ尺度.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt起点オフセット.Enter, txt延長線長さ.Enter, txt上数値.Enter, txt下数値.Enter, txt寸法線延長長さ.Enter, txt文字オフセット.Enter, txt置き換え.Enter, txt矢印サイズ.Enter, txt中文字.Enter, txt文字サイズ.Enter, txt文字サイズ尺度.Enter
         With CType(sender, TextBox)
             .SelectAll()
         End With
@@ -1062,10 +1062,10 @@ Public Class frm寸法
             If rdo公差入力_1.Checked = True Then
                 ' Events are active here, so this selection runs 変更 for cbo規格_頭 first, which
                 ' stores 0 in mlng規格_頭 before the tolerance is recomputed.
-                cbo規格_頭.SelectedIndex = 0
+                cbo規格_頭.SelectedIndex = gcon規格_頭_無し
                 規格公差変更()
             Else
-                cbo公差.SelectedIndex = 0
+                cbo公差.SelectedIndex = gcon上下公差_無し
             End If
         End If
         状態変更()
@@ -1185,7 +1185,7 @@ Public Class frm寸法
         gra寸法画.DrawLine(pen寸法画, sng補助線出力X, sng補助線出力Y, sng補助線先X, sng補助線先Y)
 
         ' 長さ以外は基準点1・2を灰色表示
-        If cbo寸法種類.SelectedIndex <> 0 Then
+        If cbo寸法種類.SelectedIndex <> mcon寸法種類_長さ Then
             pen寸法画.Color = Color.Gray
         End If
         gra寸法画.DrawLine(pen寸法画, sng基準点1ボタンX, sng基準点1ボタンY, sng基準点1先X, sng基準点1先Y)
@@ -1259,11 +1259,11 @@ Public Class frm寸法
         gstu現在スタイルデータ.bln出力済み = False
         '↓で最初の設定出力後にtrueにしているが 現在変更できないので
         ' 基本値が入っている限り設定出力をせねばスタイル関連を取得できない
-        bln戻値 = 文字スタイル設定(lngCADhandle, 4)
+        bln戻値 = 文字スタイル設定(lngCADhandle, gconスタイル_寸法)
         If bln戻値 = False Then
             Exit Sub
         End If
-        bln戻値 = 設定出力_寸法(lngCADhandle, 寸法その１, 0)
+        bln戻値 = 設定出力_寸法(lngCADhandle, 寸法その１, 設定出力寸法_寸法)
         If bln戻値 = False Then
             Exit Sub
         End If
@@ -1329,18 +1329,18 @@ Public Class frm寸法
         MSG送信(lngCADhandle, str命令)
 
         ' 基準点
-        If cbo寸法種類.SelectedIndex = 0 Then
+        If cbo寸法種類.SelectedIndex = mcon寸法種類_長さ Then
             ' Oblique uses an aligned dimension with no orientation. Vertical and horizontal force
             ' V or H on a linear dimension.
-            If cbo寸法平面.SelectedIndex = 2 Then
+            If cbo寸法平面.SelectedIndex = mcon寸法平面_斜め Then
                 str命令 = "_DIMALIGNED" & vbCr
             Else
                 str命令 = "_DIMLINEAR" & vbCr
             End If
             str命令 = str命令 & gsng基準点1X.ToString("0.####") & "," & gsng基準点1Y.ToString("0.####") & vbCr & gsng基準点2X.ToString("0.####") & "," & gsng基準点2Y.ToString("0.####") & vbCr
-            If cbo寸法平面.SelectedIndex = 0 Then
+            If cbo寸法平面.SelectedIndex = mcon寸法平面_垂直 Then
                 str命令 &= "V" & vbCr
-            ElseIf cbo寸法平面.SelectedIndex = 1 Then
+            ElseIf cbo寸法平面.SelectedIndex = mcon寸法平面_水平 Then
                 str命令 &= "H" & vbCr
             End If
             ' "T" replaces the dimension text with the middle text built by 寸法出力作成.
@@ -1422,7 +1422,7 @@ Public Class frm寸法
             寸法その１.sng延長線長さ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_延長線長さ
         End If
         gstu現在スタイルデータ.bln出力済み = False
-        bln戻値 = 設定出力_寸法(lngCADhandle, 寸法その１, 0)
+        bln戻値 = 設定出力_寸法(lngCADhandle, 寸法その１, 設定出力寸法_寸法)
         If bln戻値 = False Then
             Exit Sub
         End If

@@ -53,7 +53,7 @@ Public Class frm寸法前後文字
         btn径寸法前文字上移動.Enabled = bln有効
         btn径寸法前文字下移動.Enabled = bln有効
 
-        If tdbg径寸法前文字.RowCount >= 30 Then
+        If tdbg径寸法前文字.RowCount >= gcon寸法前後文字最大値 Then
             bln有効 = False
         Else
             bln有効 = True
@@ -69,7 +69,7 @@ Public Class frm寸法前後文字
         btn径寸法後文字上移動.Enabled = bln有効
         btn径寸法後文字下移動.Enabled = bln有効
 
-        If tdbg径寸法後文字.RowCount >= 30 Then
+        If tdbg径寸法後文字.RowCount >= gcon寸法前後文字最大値 Then
             bln有効 = False
         Else
             bln有効 = True
@@ -85,7 +85,7 @@ Public Class frm寸法前後文字
         btn長さ寸法前文字上移動.Enabled = bln有効
         btn長さ寸法前文字下移動.Enabled = bln有効
 
-        If tdbg長さ寸法前文字.RowCount >= 30 Then
+        If tdbg長さ寸法前文字.RowCount >= gcon寸法前後文字最大値 Then
             bln有効 = False
         Else
             bln有効 = True
@@ -101,7 +101,7 @@ Public Class frm寸法前後文字
         btn長さ寸法後文字上移動.Enabled = bln有効
         btn長さ寸法後文字下移動.Enabled = bln有効
 
-        If tdbg長さ寸法後文字.RowCount >= 30 Then
+        If tdbg長さ寸法後文字.RowCount >= gcon寸法前後文字最大値 Then
             bln有効 = False
         Else
             bln有効 = True

@@ -353,7 +353,7 @@ Public Class frm文字
         End If
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt回転角度.Enter, txt幅.Enter, txt高さ.Enter, txt文字サイズ.Enter, txt上下文字サイズ尺度.Enter, txt傾斜角度.Enter, txt文字間隔尺度.Enter, txt幅尺度.Enter, txt文字_左.Enter, txt文字_左_上付き.Enter, txt文字_左_下付き.Enter, txt文字_中.Enter, txt文字_右_上付き.Enter, txt文字_右_下付き.Enter, txt文字_右.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt回転角度.Enter, txt幅.Enter, txt高さ.Enter, txt文字サイズ.Enter, txt上下文字サイズ尺度.Enter, txt傾斜角度.Enter, txt文字間隔尺度.Enter, txt幅尺度.Enter, txt文字_左.Enter, txt文字_左_上付き.Enter, txt文字_左_下付き.Enter, txt文字_中.Enter, txt文字_右_上付き.Enter, txt文字_右_下付き.Enter, txt文字_右.Enter
         Dim txtBox As TextBox
         txtBox = CType(sender, TextBox)
         txtBox.SelectAll()
@@ -671,7 +671,7 @@ Public Class frm文字
         Dim str記号 As String
         Dim dbl1 As Double, dbl2 As Double, dbl3 As Double, dbl4 As Double
         Dim dbl傾き As Double, dbl直行 As Double
-        Dim byt1 As Byte
+        Dim byt基準点1 As Byte
         Dim sng1 As Single, sng2 As Single, sng回転 As Single, sng幅再 As Single, sng高さ再 As Single, sng文字幅 As Single
         Dim strL1 As String, strL2 As String, strL3 As String
         Dim strM1 As String
@@ -694,7 +694,7 @@ Public Class frm文字
         End If
 
         '基準点①
-        byt1 = cbo基準点1.SelectedIndex
+        byt基準点1 = cbo基準点1.SelectedIndex
         '基準点②が角度と距離の時は距離
         sng幅再 = msng幅
         '基準点②が角度と距離の時は角度
@@ -718,7 +718,7 @@ Public Class frm文字
             sng回転 = 度数算出(gsng基準点2Y, gsng基準点2X, gsng基準点1Y, gsng基準点1X)
             ' With two points the hidden cbo基準点1 is ignored and point 1 is treated as bottom-left
             ' (6), unless the diagonal branch below picks another corner.
-            byt1 = 6
+            byt基準点1 = 6
 
             ' Without a region only the angle from the two points is used. Angle-only mode keeps
             ' the entered width and height, and angle-and-distance replaces the width with the
@@ -744,19 +744,19 @@ Public Class frm文字
                         '基準点①が左の時
                         If gsng基準点1Y < gsng基準点2Y Then
                             '基準点①が下の時
-                            byt1 = 6
+                            byt基準点1 = 6
                         Else
                             '基準点①が上の時
-                            byt1 = 0
+                            byt基準点1 = 0
                         End If
                     Else
                         '基準点①が右の時
                         If gsng基準点1Y < gsng基準点2Y Then
                             '基準点①が下の時
-                            byt1 = 8
+                            byt基準点1 = 8
                         Else
                             '基準点①が上の時
-                            byt1 = 2
+                            byt基準点1 = 2
                         End If
                     End If
                 ElseIf cbo基準点2.SelectedIndex = 2 Then
@@ -803,7 +803,7 @@ Public Class frm文字
                 ' 90.001 lands here.
                 Case Else
                     '傾き
-                    dbl傾き = Math.Tan(2 * 3.141593 / 360 * sng回転)
+                    dbl傾き = Math.Tan(2 * gconPi / 360 * sng回転)
                     '直行傾き
                     dbl直行 = -1 / dbl傾き
                     ' i gives the sign of cos θ, because the square root below yields only a
@@ -832,13 +832,13 @@ Public Class frm文字
                     dbl3 = l * Math.Sqrt((sng高さ再 ^ 2) / (dbl直行 ^ 2 + 1))
                     dbl4 = dbl直行 * dbl3
             End Select
-            ' Moves the point from the reference corner byt1 to the justification point. Both
+            ' Moves the point from the reference corner byt基準点1 to the justification point. Both
             ' lists use index = row * 3 + column, with rows top, middle, bottom and columns left,
             ' center, right. This block shifts by columns along (dbl1, dbl2). The next block
             ' shifts by rows along (dbl3, dbl4), where the top row is one height vector above the
-            ' bottom. Example: byt1 6 with 合わせ位置 4 adds half of each vector and reaches the box
+            ' bottom. Example: byt基準点1 6 with 合わせ位置 4 adds half of each vector and reaches the box
             ' centre.
-            Select Case byt1
+            Select Case byt基準点1
                 Case 0, 3, 6
                     Select Case cbo合わせ位置.SelectedIndex
                         Case 0, 3, 6
@@ -871,7 +871,7 @@ Public Class frm文字
                     End Select
             End Select
 
-            Select Case byt1
+            Select Case byt基準点1
                 Case 0, 1, 2
                     Select Case cbo合わせ位置.SelectedIndex
                         Case 0, 1, 2
@@ -912,7 +912,7 @@ Public Class frm文字
         End If
 
         gstu現在スタイルデータ.bln出力済み = False
-        bln戻り値 = 文字スタイル設定(lng命令, 1)
+        bln戻り値 = 文字スタイル設定(lng命令, gconスタイル_文字)
 
         If bln戻り値 = False Then
             Exit Sub
@@ -1054,12 +1054,12 @@ Public Class frm文字
         str = str & strR1 & vbCr & vbCr
         MSG送信(lng命令, str)
 
-        ' The box is drawn from the reference point and byt1, not from the justified insertion
+        ' The box is drawn from the reference point and byt基準点1, not from the justified insertion
         ' point, so it stays in place whatever 合わせ位置 is. Each case walks back to the bottom-left
         ' corner, so 6 needs no offset.
         If chk文字領域指定.Checked = True And chkボックス使用.Checked = True Then
             'ボックスを書く
-            Select Case byt1
+            Select Case byt基準点1
                 Case 0
                     sng1 = gsng基準点1X - dbl3
                     sng2 = gsng基準点1Y - dbl4
@@ -1089,7 +1089,7 @@ Public Class frm文字
                     sng2 = gsng基準点1Y - dbl2
             End Select
             ' Corners go in this order: bottom-left, + baseline, + both, + height, back to start,
-            ' and the empty input ends LINE. Example at rotation 0, width 10, height 5, byt1 0 at
+            ' and the empty input ends LINE. Example at rotation 0, width 10, height 5, byt基準点1 0 at
             ' (0, 5): (0,0) (10,0) (10,5) (0,5) (0,0).
             str = "_LINE" & vbCr & sng1.ToString("0.####") & "," & sng2.ToString("0.####") & vbCr & _
                   (sng1 + dbl1).ToString("0.####") & "," & (sng2 + dbl2).ToString("0.####") & vbCr & _

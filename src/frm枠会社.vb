@@ -39,7 +39,7 @@ Public Class frm枠会社
             btn入力.Enabled = True
             btn削除.Enabled = True
         End If
-        If tdbg枠会社.RowCount >= 999 Then
+        If tdbg枠会社.RowCount >= gcon会社最大値 Then
             btn新規.Enabled = False
         Else
             btn新規.Enabled = True
@@ -439,11 +439,11 @@ Public Class frm枠会社
         '読みのワイルドカード設定
         If str読み絞込み <> "" Then
             strSQL = strSQL & " AND 読み LIKE '"
-            If byt読み検索方向 = 1 Or byt読み検索方向 = 2 Then
+            If byt読み検索方向 = gcon検索方向_全体 Or byt読み検索方向 = gcon検索方向_末尾から Then
                 strSQL = strSQL & "%"
             End If
             strSQL = strSQL & Replace(str読み絞込み, "'", "''")
-            If byt読み検索方向 = 0 Or byt読み検索方向 = 1 Then
+            If byt読み検索方向 = gcon検索方向_先頭から Or byt読み検索方向 = gcon検索方向_全体 Then
                 strSQL = strSQL & "%"
             End If
             strSQL = strSQL & "'"
@@ -451,11 +451,11 @@ Public Class frm枠会社
         '社名のワイルドカード設定
         If str社名絞込み <> "" Then
             strSQL = strSQL & " AND 社名 LIKE '"
-            If byt社名検索方向 = 1 Or byt社名検索方向 = 2 Then
+            If byt社名検索方向 = gcon検索方向_全体 Or byt社名検索方向 = gcon検索方向_末尾から Then
                 strSQL = strSQL & "%"
             End If
             strSQL = strSQL & Replace(str社名絞込み, "'", "''")
-            If byt社名検索方向 = 0 Or byt社名検索方向 = 1 Then
+            If byt社名検索方向 = gcon検索方向_先頭から Or byt社名検索方向 = gcon検索方向_全体 Then
                 strSQL = strSQL & "%"
             End If
             strSQL = strSQL & "'"

@@ -330,13 +330,13 @@ Public Class frm枠氏名
         'データの設定
         Select Case gstu選択データ.byt枠氏名検索種類
 
-            Case 0
+            Case gcon枠氏名検索_検図者
 
                 rowComment("検図者") = tdbg枠氏名(tdbg枠氏名.Bookmark, mconCol_氏名1)
                 rowComment("二段検図者使用") = tdbg枠氏名(tdbg枠氏名.Bookmark, mconCol_二段氏名使用)
                 rowComment("検図者2") = tdbg枠氏名(tdbg枠氏名.Bookmark, mconCol_氏名2)
 
-            Case 1
+            Case gcon枠氏名検索_作図者
 
                 rowComment("作図者") = tdbg枠氏名(tdbg枠氏名.Bookmark, mconCol_氏名1)
                 rowComment("二段作図者使用") = tdbg枠氏名(tdbg枠氏名.Bookmark, mconCol_二段氏名使用)

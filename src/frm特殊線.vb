@@ -220,7 +220,7 @@ Public Class frm特殊線
     '------------------------------------------
     'テキストボックスにフォーカス（左クリックで）
     '------------------------------------------
-    Private Sub txt完成数_Enter( _
+    Private Sub テキスト_Enter( _
         ByVal sender As System.Object, _
         ByVal e As System.EventArgs) Handles txt幅.Enter, txt余分長さ.Enter, txt直径.Enter
 
@@ -384,7 +384,7 @@ Public Class frm特殊線
         ByVal sender As System.Object, _
         ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
 
-        Dim 描画笛 As Graphics
+        Dim gra As Graphics
 
         Dim ペン As New Pen(Color.Black, 1)
         Dim ペン1 As New Pen(Color.Red, 1)
@@ -420,7 +420,7 @@ Public Class frm特殊線
         ' btn基準点1.
         Dim kijyun1_y As Single = 143
 
-        描画笛 = Me.CreateGraphics()
+        gra = Me.CreateGraphics()
 
         Dim top_point As New Point(CInt(right), CInt(left_line)) '右上
         Dim top_point2 As New Point(CInt(end_center), CInt(mid_line))  '中上
@@ -449,48 +449,48 @@ Public Class frm特殊線
 
         ペン3.DashPattern = 間隔1
 
-        If cbo線種類.SelectedIndex = 0 Then
+        If cbo線種類.SelectedIndex = mcon線種類_短縮線 Then
             '短縮線
-            描画笛.DrawLine(ペン, bottom, top, end_center, top)
-            描画笛.DrawLine(ペン, teige, top, right, top)
-            描画笛.DrawLine(ペン, bottom, kijyun, end_center, kijyun)
-            描画笛.DrawLine(ペン, teige, kijyun, right, kijyun)
-            描画笛.DrawLine(ペン3, end_center, left_line, end_center, right_line)
-            描画笛.DrawLine(ペン3, right, left_line, right, right_line)
+            gra.DrawLine(ペン, bottom, top, end_center, top)
+            gra.DrawLine(ペン, teige, top, right, top)
+            gra.DrawLine(ペン, bottom, kijyun, end_center, kijyun)
+            gra.DrawLine(ペン, teige, kijyun, right, kijyun)
+            gra.DrawLine(ペン3, end_center, left_line, end_center, right_line)
+            gra.DrawLine(ペン3, right, left_line, right, right_line)
         Else
-            描画笛.DrawLine(ペン, bottom, top, teige, top)
-            描画笛.DrawLine(ペン, bottom, kijyun, teige, kijyun)
-            If cbo線種類.SelectedIndex = 1 Then
+            gra.DrawLine(ペン, bottom, top, teige, top)
+            gra.DrawLine(ペン, bottom, kijyun, teige, kijyun)
+            If cbo線種類.SelectedIndex = mcon線種類_断面線 Then
                 '断面線
-                描画笛.DrawLine(ペン, right, left_line, end_center, mid_line)
-                描画笛.DrawLine(ペン, right, left_line2, end_center, mid_line)
-                描画笛.DrawLine(ペン, right, left_line2, end_center, right_line)
+                gra.DrawLine(ペン, right, left_line, end_center, mid_line)
+                gra.DrawLine(ペン, right, left_line2, end_center, mid_line)
+                gra.DrawLine(ペン, right, left_line2, end_center, right_line)
             Else
                 '断面曲線
-                描画笛.DrawCurve(ペン, sectionpoint, 0.7F)
+                gra.DrawCurve(ペン, sectionpoint, 0.7F)
             End If
         End If
 
         '寸法線
-        描画笛.DrawLine(ペン, renngou_top, left_line, dim_left2, left_line)
-        描画笛.DrawLine(ペン, renngou_bottom, top, dim_left2, top)
-        描画笛.DrawLine(ペン, renngou_bottom, kijyun, dim_left2, kijyun)
-        描画笛.DrawLine(ペン, dim_left, left_line, dim_left, kijyun)
-        描画笛.DrawLine(ペン, end_center, renngou_top2, end_center, renngou_top3)
-        描画笛.DrawLine(ペン, right, renngou_top2, right, renngou_top3)
-        描画笛.DrawLine(ペン, end_center, dim_left3, right, dim_left3)
+        gra.DrawLine(ペン, renngou_top, left_line, dim_left2, left_line)
+        gra.DrawLine(ペン, renngou_bottom, top, dim_left2, top)
+        gra.DrawLine(ペン, renngou_bottom, kijyun, dim_left2, kijyun)
+        gra.DrawLine(ペン, dim_left, left_line, dim_left, kijyun)
+        gra.DrawLine(ペン, end_center, renngou_top2, end_center, renngou_top3)
+        gra.DrawLine(ペン, right, renngou_top2, right, renngou_top3)
+        gra.DrawLine(ペン, end_center, dim_left3, right, dim_left3)
         '基準点
-        描画笛.DrawLine(ペン, kijyun1_x, kijyun1_y, _
+        gra.DrawLine(ペン, kijyun1_x, kijyun1_y, _
             btn基準点1.Left + btn基準点1.Width, btn基準点1.Top)
 
 
         '目地間隔
-        描画笛.DrawLine(ペン1, bottom, 136, teige, 136)
+        gra.DrawLine(ペン1, bottom, 136, teige, 136)
 
         ペン1.Dispose()
         ペン3.Dispose()
         ペン.Dispose()
-        描画笛.Dispose()
+        gra.Dispose()
 
     End Sub
 
@@ -527,10 +527,10 @@ Public Class frm特殊線
         Dim strコマンド1 As String
         Dim strコマンド2 As String
         Dim lngAcad1 As Long
-        Dim mng半径 As Single
-        Dim mng高さ As Single
-        Dim mng幅 As Single
-        Dim msng三等分の一 As Single
+        Dim sng半径 As Single
+        Dim sng高さ As Single
+        Dim sng幅 As Single
+        Dim sng三等分の一 As Single
 
         'データ書込み
         データ書込()
@@ -539,12 +539,12 @@ Public Class frm特殊線
         bas共通処理.基準点書込()
 
         '計算処理
-        mng半径 = CSng(msng直径 * 0.5 + msng余分長さ)
+        sng半径 = CSng(msng直径 * 0.5 + msng余分長さ)
 
         ' Example: 直径 100 and 余分長さ 5 give 半径 55 and a third of 18.333. 幅 10 gives a half-width of
         ' 5. The section line then runs (X+5,Y+55) → (X-5,Y+18.33) → (X+5,Y-18.33) → (X-5,Y-55).
-        msng三等分の一 = CSng(mng半径 / 3)
-        mng幅 = CSng(msng幅 * 0.5)
+        sng三等分の一 = CSng(sng半径 / 3)
+        sng幅 = CSng(msng幅 * 0.5)
 
         ' The settings and reference point are already saved before this check, so they are kept
         ' even when 0 is returned and nothing is drawn.
@@ -559,24 +559,24 @@ Public Class frm特殊線
 
                 '短縮線
                 Call 短縮線出力(lngAcad1, 0, _
-                    gsng基準点1X - mng幅, gsng基準点1Y + mng半径, _
-                    gsng基準点1X - mng幅, gsng基準点1Y - mng半径)
+                    gsng基準点1X - sng幅, gsng基準点1Y + sng半径, _
+                    gsng基準点1X - sng幅, gsng基準点1Y - sng半径)
                 ' The shortened line is two vertical lines at X ± half width, each 2 × 半径 long.
                 Call 短縮線出力(lngAcad1, 0, _
-                    gsng基準点1X + mng幅, gsng基準点1Y + mng半径, _
-                    gsng基準点1X + mng幅, gsng基準点1Y - mng半径)
+                    gsng基準点1X + sng幅, gsng基準点1Y + sng半径, _
+                    gsng基準点1X + sng幅, gsng基準点1Y - sng半径)
 
             Case mcon線種類_断面線
 
                 strコマンド1 = strコマンド2 & _
-                (gsng基準点1X + mng幅) & "," & _
-                (gsng基準点1Y + mng半径) & vbCr & _
-                (gsng基準点1X - mng幅) & "," & _
-                (gsng基準点1Y + msng三等分の一) & vbCr & _
-                (gsng基準点1X + mng幅) & "," & _
-                (gsng基準点1Y - msng三等分の一) & vbCr & _
-                (gsng基準点1X - mng幅) & "," & _
-                (gsng基準点1Y - mng半径) & vbCr & vbCr
+                (gsng基準点1X + sng幅) & "," & _
+                (gsng基準点1Y + sng半径) & vbCr & _
+                (gsng基準点1X - sng幅) & "," & _
+                (gsng基準点1Y + sng三等分の一) & vbCr & _
+                (gsng基準点1X + sng幅) & "," & _
+                (gsng基準点1Y - sng三等分の一) & vbCr & _
+                (gsng基準点1X - sng幅) & "," & _
+                (gsng基準点1Y - sng半径) & vbCr & vbCr
                 MSG送信(CInt(lngAcad1), strコマンド1)
 
             Case mcon線種類_断面曲線
@@ -584,14 +584,14 @@ Public Class frm特殊線
                 ' The spline command ends with four returns and the line command with two. Keep
                 ' these counts matched to what each command expects.
                 strコマンド1 = "_spline" & vbCr & _
-                (gsng基準点1X + mng幅) & "," & _
-                (gsng基準点1Y + mng半径) & vbCr & _
-                (gsng基準点1X - mng幅) & "," & _
-                (gsng基準点1Y + msng三等分の一) & vbCr & _
-                (gsng基準点1X + mng幅) & "," & _
-                (gsng基準点1Y - msng三等分の一) & vbCr & _
-                (gsng基準点1X - mng幅) & "," & _
-                (gsng基準点1Y - mng半径) & vbCr & vbCr & vbCr & vbCr
+                (gsng基準点1X + sng幅) & "," & _
+                (gsng基準点1Y + sng半径) & vbCr & _
+                (gsng基準点1X - sng幅) & "," & _
+                (gsng基準点1Y + sng三等分の一) & vbCr & _
+                (gsng基準点1X + sng幅) & "," & _
+                (gsng基準点1Y - sng三等分の一) & vbCr & _
+                (gsng基準点1X - sng幅) & "," & _
+                (gsng基準点1Y - sng半径) & vbCr & vbCr & vbCr & vbCr
                 MSG送信(CInt(lngAcad1), strコマンド1)
 
         End Select
@@ -604,14 +604,11 @@ Public Class frm特殊線
         ByVal sender As System.Object, _
         ByVal e As System.EventArgs) Handles btn基準点1.Click
 
-        Dim frmTemp As Form
-
         'フォームを使用不能に
         Me.Enabled = False
 
         '基準点を指定（初期値設定）
-        frmTemp = Me
-        基準点指定(frmTemp, 1)
+        基準点指定(Me, 1)
 
         'フォームを使用可能に
         Me.Enabled = True

@@ -508,7 +508,7 @@ Public Class frm精度表
             e.Handled = True '呼び出し元のコントロールで文字キー入力を全て無視する
         End If
     End Sub
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt文字サイズ.Enter, txt文字オフセット.Enter, txt縮尺.Enter, txt真円度.Enter, txt円筒度.Enter, txt静止時.Enter, txt回転時1.Enter, txt静バランス.Enter, txt動バランス1.Enter, txt保証真円度.Enter, txt保証円筒度.Enter, txt保証静止時.Enter, txt回転時2.Enter, txt動バランス2.Enter
+    Private Sub テキスト_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt文字サイズ.Enter, txt文字オフセット.Enter, txt縮尺.Enter, txt真円度.Enter, txt円筒度.Enter, txt静止時.Enter, txt回転時1.Enter, txt静バランス.Enter, txt動バランス1.Enter, txt保証真円度.Enter, txt保証円筒度.Enter, txt保証静止時.Enter, txt回転時2.Enter, txt動バランス2.Enter
         Dim Txt As TextBox
 
         Txt = sender
@@ -561,7 +561,7 @@ Public Class frm精度表
                     Case "txt文字オフセット"
                         ' The text offset is clamped to 0.001 through 9999.999.
                         If IsNumeric(txt.Text) Then
-                            If CDbl(txt.Text) > 9999.999F Then '2007/5/2
+                            If CDbl(txt.Text) > 9999.999F Then
                                 msng文字オフセット = 9999.999
                             ElseIf CDbl(txt.Text) < 0.001F Then
                                 msng文字オフセット = 0.001
@@ -662,7 +662,7 @@ Public Class frm精度表
                         End Select
 
                         If IsNumeric(txt.Text) Then
-                            If CDbl(txt.Text) > 9999.999F Then '2007/5/2
+                            If CDbl(txt.Text) > 9999.999F Then
                                 sng = 9999.999
                             ElseIf CDbl(txt.Text) < 0.001F Then
                                 sng = 0.001
@@ -861,8 +861,8 @@ Public Class frm精度表
     ''' </summary>
     Private Sub btn作図_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn作図.Click
         Dim blnFLG As Boolean
-        Dim strチェック仮 As 精度表チェック用
-        strチェック仮 = Nothing
+        Dim stu精度表チェック As 精度表チェック用
+        stu精度表チェック = Nothing
 
         Dim lng処理番号 As Long
         Dim myfrm処理中 As frm処理中
@@ -877,12 +877,12 @@ Public Class frm精度表
 
         データ書込()
         基準点書込()
-        strチェック仮.strエラー場所 = "精度表"
-        strチェック仮.bln付属出力 = False
+        stu精度表チェック.strエラー場所 = "精度表"
+        stu精度表チェック.bln付属出力 = False
 
 
         ' The check is given only the figure number, so the row has to be written first.
-        blnFLG = 精度表チェック(gstu選択データ.lng図形番号, strチェック仮)
+        blnFLG = 精度表チェック(gstu選択データ.lng図形番号, stu精度表チェック)
         If blnFLG = False Or gblnキャンセル = True Then
             If gblnキャンセル = False Then myfrm処理中.Close()
             Me.Enabled = True
@@ -899,7 +899,7 @@ Public Class frm精度表
         With gstu現在スタイルデータ
             .bln出力済み = False
 
-            blnFLG = 精度表出力(lng処理番号, gsng基準点1X, gsng基準点1Y, gstu選択データ.lng図形番号, strチェック仮)
+            blnFLG = 精度表出力(lng処理番号, gsng基準点1X, gsng基準点1Y, gstu選択データ.lng図形番号, stu精度表チェック)
 
         End With
 

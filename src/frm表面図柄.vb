@@ -97,7 +97,7 @@ Partial Public Class frm表面図柄
         txt開先角の大きさ.Visible = blnBV
 
         ' The chamfer size is enabled only for grooves with a C or R chamfer.
-        If cbo図柄.SelectedIndex = 1 And cbo開先角.SelectedIndex <> 0 Then
+        If cbo図柄.SelectedIndex = 1 And cbo開先角.SelectedIndex <> gcon角処理_無し Then
             lbl開先角の大きさ.Enabled = True
             txt開先角の大きさ.Enabled = True
         Else
@@ -123,7 +123,7 @@ Partial Public Class frm表面図柄
         If (cbo図柄.SelectedIndex = 0 Or cbo図柄.SelectedIndex = 1) _
         And (cbo形状.SelectedIndex = 0 _
         Or cbo形状.SelectedIndex = 1) _
-        And cbo底角.SelectedIndex <> 0 Then
+        And cbo底角.SelectedIndex <> gcon角処理_無し Then
             lbl底角の大きさ.Enabled = True
             txt底角の大きさ.Enabled = True
         Else

@@ -75,7 +75,7 @@ Partial Public Class frm表面図柄
                 bln上げ = rdo図柄上下反転_1.Checked
             End If
             If rdo優先事項_1.Checked Then
-                dblRa = msng径 * 3.141593 / msngリード
+                dblRa = msng径 * gconPi / msngリード
             Else
                 dblRa = msng径 / (msngリード * 0.5)
             End If
@@ -152,7 +152,7 @@ Partial Public Class frm表面図柄
                 stu出力.int向き = 1
             End If
             ' The strand that passes R·sin(開始角度) above the axis at the middle of the length.
-            dbl開始X = dbl中央X + stu出力.int向き * dbl半径 * Math.Sin(msng開始角度 * (3.141593 / 180)) / dblRa
+            dbl開始X = dbl中央X + stu出力.int向き * dbl半径 * Math.Sin(msng開始角度 * (gconPi / 180)) / dblRa
             ' Strands whose drawing can reach the part: half a run (dblP / 2) and a groove width
             ' either side of it; for 反転 also the turns near the middle.
             If byt種類 = 1 Then
@@ -189,7 +189,7 @@ Partial Public Class frm表面図柄
                 mstr送信 = "_LINE" & vbCr & dbl右端X.ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr & dbl右端X.ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr & vbCr
                 MSG送信(ml, mstr送信)
                 If chk基準線使用.Checked = True Then
-                    基準線出力(ml, 0, (dbl左端X - msng余分長さ), gsng基準点1Y, (dbl右端X + msng余分長さ), gsng基準点1Y, 0, 0)
+                    基準線出力(ml, gcon基準線_直線, (dbl左端X - msng余分長さ), gsng基準点1Y, (dbl右端X + msng余分長さ), gsng基準点1Y, 0, 0)
                 End If
             End If
 
@@ -484,7 +484,7 @@ Partial Public Class frm表面図柄
         ' Nothing is left of a line shorter than the four decimals sent.
         If Math.Abs(dblX2 - dblX1) < 0.00005 And Math.Abs(dblY2 - dblY1) < 0.00005 Then Exit Sub
         If bln基準線 Then
-            基準線出力(stu.ml, 0, dblX1, dblY1, dblX2, dblY2, 0, 0)
+            基準線出力(stu.ml, gcon基準線_直線, dblX1, dblY1, dblX2, dblY2, 0, 0)
         Else
             mstr送信 = "_LINE" & vbCr & dblX1.ToString("0.####") & "," & dblY1.ToString("0.####") & vbCr & dblX2.ToString("0.####") & "," & dblY2.ToString("0.####") & vbCr & vbCr
             MSG送信(stu.ml, mstr送信)
@@ -580,7 +580,7 @@ Partial Public Class frm表面図柄
         End If
         If Math.Abs(dbl終X - dbl始X) < 0.00005 And Math.Abs(dbl終Y - dbl始Y) < 0.00005 Then Exit Sub
         If bln基準線 Then
-            基準線出力(stu.ml, 2, dbl始X, dbl始Y, dbl終X, dbl終Y, dbl中心X, dbl中心Y)
+            基準線出力(stu.ml, gcon基準線_円弧, dbl始X, dbl始Y, dbl終X, dbl終Y, dbl中心X, dbl中心Y)
         Else
             mstr送信 = "_ARC" & vbCr & "C" & vbCr & dbl中心X.ToString("0.####") & "," & dbl中心Y.ToString("0.####") & vbCr & dbl始X.ToString("0.####") & "," & dbl始Y.ToString("0.####") & vbCr & dbl終X.ToString("0.####") & "," & dbl終Y.ToString("0.####") & vbCr
             MSG送信(stu.ml, mstr送信)

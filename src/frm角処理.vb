@@ -336,7 +336,7 @@ Public Class frm角処理
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt角の大きさ.Enter, txt直径.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt角の大きさ.Enter, txt直径.Enter
 
         Dim ctl As TextBox = DirectCast(sender, TextBox)
 
@@ -730,7 +730,7 @@ Public Class frm角処理
         Dim dbl差X As Double
         Dim dbl差Y As Double
         Dim lng処理中 As Byte
-        Dim pm傾き_I As Byte
+        Dim byt引出象限 As Byte
         Dim lng作図中 As Long
         Dim blnチェック As Boolean
         Dim bln結果 As Boolean
@@ -769,18 +769,18 @@ Public Class frm角処理
             lng処理中 = CByte(Me.cbo図形方向.SelectedIndex)
             Select Case Me.cbo図形方向.SelectedIndex
                 Case 0
-                    pm傾き_I = 2
+                    byt引出象限 = 2
                 Case 1
-                    pm傾き_I = 3
+                    byt引出象限 = 3
                 Case 2
-                    pm傾き_I = 0
+                    byt引出象限 = 0
                 Case Else
-                    pm傾き_I = 1
+                    byt引出象限 = 1
             End Select
-            ' In 直角 mode, 山角 keeps the chosen direction as 処理中 with pm傾き_I opposite, for example
+            ' In 直角 mode, 山角 keeps the chosen direction as 処理中 with byt引出象限 opposite, for example
             ' 右上 gives 0 and 2. 谷角 uses the opposite quadrant for both, so the two are equal.
             If Me.rdo形状_1.Checked = False Then
-                lng処理中 = pm傾き_I
+                lng処理中 = byt引出象限
             End If
             '角点設定
             '角開始(X,Y), 角完了(X,Y)
@@ -1192,16 +1192,16 @@ N_CIRCLE:
             If Me.rdo形状_1.Checked Then
                 Select Case lng処理中
                     Case 0
-                        pm傾き_I = 2
+                        byt引出象限 = 2
                     Case 1
-                        pm傾き_I = 3
+                        byt引出象限 = 3
                     Case 2
-                        pm傾き_I = 0
+                        byt引出象限 = 0
                     Case Else
-                        pm傾き_I = 1
+                        byt引出象限 = 1
                 End Select
             Else
-                pm傾き_I = lng処理中
+                byt引出象限 = lng処理中
             End If
         End If
 
@@ -1313,11 +1313,11 @@ N_CIRCLE:
             End If
 
             gstu現在スタイルデータ.bln出力済み = False
-            bln結果 = 文字スタイル設定(lng作図中, 3)
+            bln結果 = 文字スタイル設定(lng作図中, gconスタイル_面取り寸法)
             If Not bln結果 Then
                 Exit Sub
             End If
-            bln結果 = 設定出力_寸法(lng作図中, stu面取り寸法, 2)
+            bln結果 = 設定出力_寸法(lng作図中, stu面取り寸法, 設定出力寸法_面取り)
             If Not bln結果 Then
                 Exit Sub
             End If
@@ -1337,14 +1337,14 @@ N_CIRCLE:
                 str文字列 = "R" & CStr(msng角の大きさ)
             End If
             ' This is the same style number 3 that was passed to 文字スタイル設定.
-            sng文字列幅 = 文字幅計算(3, stu面取り寸法.sng文字サイズ, str文字列)
+            sng文字列幅 = 文字幅計算(gconスタイル_面取り寸法, stu面取り寸法.sng文字サイズ, str文字列)
             '文字間隔 + X方向 + 文字オフセット
             sng文字間隔X = CSng((sng文字間隔 + stu面取り寸法.sng文字オフセット) * 0.7071)
             '矢印間隔 + X方向
             sng矢印間隔X = CSng(sng矢印間隔 * 0.7071)
             '基準線平行の場合、基準線回避なし
             '文字位置が平行か矢印と被る場合、文字位置を矢印にシフト
-            If (lng処理中 = pm傾き_I) Or (Me.chk寸法線回避.Checked = False) Then
+            If (lng処理中 = byt引出象限) Or (Me.chk寸法線回避.Checked = False) Then
                 If sng文字間隔X > sng矢印間隔X Then
                     sng文字列幅X = sng文字間隔X
                 Else
@@ -1361,13 +1361,13 @@ N_CIRCLE:
             sng寸法線Y = Gsng基準点1Y + sng角移動Y
 
             '引出線終点(X,Y)計算
-            Select Case pm傾き_I
+            Select Case byt引出象限
                 Case 0, 3
                     sng引出X = sng寸法線X + sng文字列幅X
                 Case Else
                     sng引出X = sng寸法線X - sng文字列幅X
             End Select
-            Select Case pm傾き_I
+            Select Case byt引出象限
                 Case 0, 1
                     sng引出Y = sng寸法線Y + sng文字列幅X
                 Case Else
@@ -1375,7 +1375,7 @@ N_CIRCLE:
             End Select
 
             '文字位置(X,Y)計算
-            Select Case pm傾き_I
+            Select Case byt引出象限
                 ' The text is rotated 45° for quadrants 0 and 2 and −45° for 1 and 3. It sits
                 ' offset·0.7071 from the leader end.
                 Case 0, 2
@@ -1393,7 +1393,7 @@ N_CIRCLE:
             MSG送信(CInt(lng作図中), str命令)
 
             '文字項目
-            Select Case pm傾き_I
+            Select Case byt引出象限
                 Case 0, 3
                     str命令 = "BR"
                 Case Else

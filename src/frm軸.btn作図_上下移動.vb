@@ -43,11 +43,11 @@ Partial Public Class frm軸
         ' byt図面内仕上記号 picks the dialog: 2 uses the JIS70 form, 1 the JIS94 form, and any other
         ' value the JIS01 form.
         Select Case gstuオプション.byt図面内仕上記号
-            Case 2
+            Case gcon図面内仕上記号_JIS70
                 Dim frm新 As New frm仕上記号JIS70ミニ
                 frm新.ShowDialog()
                 frm新.Dispose()
-            Case 1
+            Case gcon図面内仕上記号_JIS94
                 Dim frm新 As New frm仕上記号JIS94ミニ
                 frm新.ShowDialog()
                 frm新.Dispose()

@@ -251,7 +251,7 @@ Partial Public Class frm軸
     ''' Keyboard entry into a numeric field selects its whole text, so typing replaces the old
     ''' value.
     ''' </summary>
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) _
                                                                     Handles txt比重.Enter, txt図間距離.Enter, _
                                                                     txt先端穴径.Enter, txt先端穴長さ.Enter, _
                                                                     txt先端穴先角の大きさ.Enter, txt先端穴奥角の大きさ.Enter, _

@@ -21,7 +21,7 @@ Partial Public Class frm軸
         Select Case cbo作図種類.SelectedIndex
             ' These three drawing types disable the gap between drawings. All other indexes,
             ' including -1, enable it.
-            Case frm軸.enum作図種類.ねじ溝, frm軸.enum作図種類.再ねじ切り, frm軸.enum作図種類.ねじ軸用抜き溝
+            Case gcon作図種類_正面図, gcon作図種類_側面図, gcon作図種類_裏面図
 
                 bln = False
 
@@ -175,7 +175,7 @@ Partial Public Class frm軸
 
         ' The grid is capped at 30 rows. At 30 or more rows, new rows cannot be added from the
         ' grid.
-        If tdbg軸径.RowCount >= 30 Then
+        If tdbg軸径.RowCount >= gcon軸径最大値 Then
             tdbg軸径.AllowAddNew = False
         Else
             tdbg軸径.AllowAddNew = True

@@ -224,7 +224,7 @@ Public Class frm軸Dカット入力
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt長さ.Enter, txt底幅.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt長さ.Enter, txt底幅.Enter
         Dim tbx As TextBox
         tbx = CType(sender, TextBox)
         tbx.SelectAll()

@@ -31,18 +31,18 @@ Public Class frm軸ナット下ネジ
     '   備考    :使用するタイミングはグリッド読込後
     '************************************************************
     Private Sub 状態変更()
-        Dim vfree行数 As Boolean
+        Dim bln行有り As Boolean
 
         ' 行数がゼロならば行数なしにする
         If Me.tdbgナット下ネジ.RowCount = 0 Then
-            vfree行数 = False
+            bln行有り = False
         Else
-            vfree行数 = True
+            bln行有り = True
         End If
         ' データがあれば入力を有効にする
-        Me.btn入力.Enabled = vfree行数
+        Me.btn入力.Enabled = bln行有り
         ' データがあれば削除を有効にする
-        Me.btn削除.Enabled = vfree行数
+        Me.btn削除.Enabled = bln行有り
 
         ' 行数がmcon行数の時は入力ができない
         If Me.tdbgナット下ネジ.RowCount >= mcon行数 Then
@@ -309,8 +309,8 @@ Public Class frm軸ナット下ネジ
 
         ' 通し番号 is shared by all figures in the table, so this cap is independent of the per-figure
         ' limit above.
-        If lng追加通し番号 > 9999 Then
-            Result = MsgBox("通しの図形が" & 9999 & "件を超えています" & vbCrLf & "不用な図形を削除して下さい", MsgBoxStyle.Exclamation, "コピー")
+        If lng追加通し番号 > gcon付属通し番号最大値 Then
+            Result = MsgBox("通しの図形が" & gcon付属通し番号最大値 & "件を超えています" & vbCrLf & "不用な図形を削除して下さい", MsgBoxStyle.Exclamation, "コピー")
             Exit Sub
         End If
 
@@ -360,8 +360,8 @@ Public Class frm軸ナット下ネジ
         データ書込()
 
         If sender Is Me.btn新規 Then
-            Dim i16 As Integer
-            Dim i32 As Long
+            Dim int番号 As Integer
+            Dim lng通し番号 As Long
             Dim ds2 As DataSet
             Dim ad2 As OleDbDataAdapter
             Dim vie2 As DataView
@@ -387,14 +387,14 @@ Public Class frm軸ナット下ネジ
             sngキー長さ = sng延長長さ + sngキー幅 * 0.5 + 1
             sng幅延長長さ = sngキー幅 * 0.5 + 1
 
-            i32 = 番号検索("TM_軸ナット下ネジ", "通し番号")
-            i16 = 絞込み番号検索("TM_軸ナット下ネジ", "番号", "図形番号", gstu選択データ.lng図形番号)
+            lng通し番号 = 番号検索("TM_軸ナット下ネジ", "通し番号")
+            int番号 = 絞込み番号検索("TM_軸ナット下ネジ", "番号", "図形番号", gstu選択データ.lng図形番号)
 
             dr = Me.vieナット下ネジ.AddNew()
 
-            dr("通し番号") = i32
+            dr("通し番号") = lng通し番号
             dr("図形番号") = gstu選択データ.lng図形番号
-            dr("番号") = i16
+            dr("番号") = int番号
             dr("軸径番号") = 1
             dr("ピッチ") = sngピッチ
             dr("基準方向") = True
@@ -411,7 +411,7 @@ Public Class frm軸ナット下ネジ
             adaナット下ネジ.Update(setクララ, "TM_軸ナット下ネジ")
 
             ' The new key is stored so the input form opens on the row just added.
-            gstu選択データ.lng図形サブ通し番号 = i32
+            gstu選択データ.lng図形サブ通し番号 = lng通し番号
 
             'ナット下ネジ入力フォームを開く
             frm = New frm軸ナット下ネジ入力

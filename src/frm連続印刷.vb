@@ -509,7 +509,7 @@ Public Class frm連続印刷
         MSG送信(lng番号, Chr(27))
 
         '応答待ち
-        bln異常 = 指定待ち(CByte(5), str指定, bln応答)
+        bln異常 = 指定待ち(gcon指定待ち_確認_コマンド, str指定, bln応答)
 
         If bln異常 = False Then
             If bln応答 Then
@@ -577,7 +577,7 @@ Public Class frm連続印刷
         MSG送信(lng番号, Chr(27))
 
         '応答待ち
-        bln異常 = 指定待ち(CByte(5), str指定, bln応答)
+        bln異常 = 指定待ち(gcon指定待ち_確認_コマンド, str指定, bln応答)
 
         If bln異常 = False Then
             If bln応答 Then

@@ -83,7 +83,7 @@ Public Class frm面取り寸法
             Dim frmDummy As New frmダミー
             ' The dummy form is open only for the 文字幅計算 call and is closed right after.
             frmDummy.Show()
-            sng文字幅 = 文字幅計算(3, sng文字サイズ, strBuf)       'frmダミー専用
+            sng文字幅 = 文字幅計算(gconスタイル_面取り寸法, sng文字サイズ, strBuf)       'frmダミー専用
             frmDummy.Close()
 
             Dim sngX As Single
@@ -216,8 +216,8 @@ Public Class frm面取り寸法
     ''' </summary>
     Private Sub frm面取り寸法_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim lnl一括寸法 As Integer
-        Dim lnl矢印 As Byte
+        Dim int一括寸法 As Integer
+        Dim byt矢印 As Byte
         Dim objHelp As New HelpProvider
         objHelp.HelpNamespace = Application.StartupPath & "\kurara.chm"
         objHelp.SetHelpNavigator(Me, HelpNavigator.TopicId)
@@ -226,8 +226,8 @@ Public Class frm面取り寸法
         '***** コンボボックス設定 *****
         cbo一括寸法.Items.Add("指定無し")
         ' Index 0 stays "指定無し", so each preset sits at its array index plus one.
-        For lnl一括寸法 = 0 To gbyt一括寸法数 - 1
-            cbo一括寸法.Items.Add(gstu一括寸法(lnl一括寸法).str名称)
+        For int一括寸法 = 0 To gbyt一括寸法数 - 1
+            cbo一括寸法.Items.Add(gstu一括寸法(int一括寸法).str名称)
         Next
 
         With cbo使用点数.Items
@@ -242,8 +242,8 @@ Public Class frm面取り寸法
             .Add("右下")
         End With
 
-        For lnl矢印 = 0 To 19
-            cbo矢印種類.Items.Add(gstr矢印名(lnl矢印))
+        For byt矢印 = 0 To 19
+            cbo矢印種類.Items.Add(gstr矢印名(byt矢印))
         Next
 
         Connection.ConnectionString = gstr接続文字列
@@ -396,7 +396,7 @@ Public Class frm面取り寸法
     ''' <summary>
     ''' Selects all text whenever a box gains focus by keyboard or code.
     ''' </summary>
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt横距離.Enter, txt縦距離.Enter, txt文字サイズ.Enter, txt文字オフセット.Enter, txt内容.Enter, txt矢印サイズ.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt横距離.Enter, txt縦距離.Enter, txt文字サイズ.Enter, txt文字オフセット.Enter, txt内容.Enter, txt矢印サイズ.Enter
         Dim objTextBox As TextBox
         objTextBox = CType(sender, TextBox)
         objTextBox.SelectAll()
@@ -801,10 +801,10 @@ Public Class frm面取り寸法
             Else
                 dbl傾き = (sng位置Y1 - gsng基準点1Y) / (sng位置X1 - gsng基準点1X)
                 dbl垂直傾き = -1 / dbl傾き
-                ' 180/3.141593 turns a radian value into degrees. When the end point lies right of
+                ' 180 / gconPi turns a radian value into degrees. When the end point lies right of
                 ' reference point 1, the angle is turned by 180 degrees and the text is justified
                 ' bottom right instead of bottom left.
-                sng角度 = 角度算出(gsng基準点1Y, gsng基準点1X, sng位置Y1, sng位置X1) * (180 / 3.141593)
+                sng角度 = 角度算出(gsng基準点1Y, gsng基準点1X, sng位置Y1, sng位置X1) * (180 / gconPi)
                 If sng位置X1 > gsng基準点1X Then
                     sng角度 = sng角度 - 180
                     bln右上 = True
@@ -835,10 +835,10 @@ Public Class frm面取り寸法
             .byt矢印種類 = byt矢印種類
             .sng矢印サイズ = sng矢印サイズ
         End With
-        bln戻り値 = 文字スタイル設定(lng命令ID, 3)
+        bln戻り値 = 文字スタイル設定(lng命令ID, gconスタイル_面取り寸法)
         If Not bln戻り値 Then Exit Sub
 
-        bln戻り値 = 設定出力_寸法(lng命令ID, stru寸法, 2)
+        bln戻り値 = 設定出力_寸法(lng命令ID, stru寸法, 設定出力寸法_面取り)
         If Not bln戻り値 Then Exit Sub
 
         'set leader
@@ -869,19 +869,16 @@ Public Class frm面取り寸法
     Private Sub btn基準点_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn基準点1.Click, btn基準点2.Click
 
         Dim bytNo As Byte
-        Dim Ifrm As System.Windows.Forms.Form
         ' The form stays disabled while 基準点指定 runs, so no other button can fire during point
         ' picking.
         Me.Enabled = False
 
         If sender Is btn基準点1 Then
-            Ifrm = Me
             bytNo = 1
-            基準点指定(Ifrm, bytNo)
+            基準点指定(Me, bytNo)
         Else
-            Ifrm = Me
             bytNo = 2
-            基準点指定(Ifrm, bytNo)
+            基準点指定(Me, bytNo)
         End If
 
         Me.Enabled = True
