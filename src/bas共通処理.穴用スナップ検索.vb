@@ -314,15 +314,15 @@ Partial Module bas共通処理
         Dim RAD As Double
         ' 単位:radian
 
-        If Math.Abs(dblRX - dblR中心X) <= 0.00001 Then
+        If Math.Abs(dblRX - dblR中心X) <= gcon計算誤差許容範囲 Then
             ' When X matches within 0.00001, the Atan division is skipped. Equal points fall to
             ' the Else and return π.
             If dblRZ > dblR中心Z Then
                 RAD = 0
             Else
-                RAD = 3.141593
+                RAD = gconPi
             End If
-        ElseIf Math.Abs(dblRZ - dblR中心Z) <= 0.00001 Then
+        ElseIf Math.Abs(dblRZ - dblR中心Z) <= gcon計算誤差許容範囲 Then
             ' Same-Z points are caught here so the division below never has a denominator within
             ' 0.00001 of zero.
             If dblRX > dblR中心X Then
@@ -338,7 +338,7 @@ Partial Module bas共通処理
             ' to the Atan result: for dx = 1, dz = -1 that gives -π/4 + π = 3π/4.
             If dblRX > dblR中心X And dblRZ < dblR中心Z Or _
                dblRX < dblR中心X And dblRZ < dblR中心Z Then
-                RAD = 3.141593 + RAD
+                RAD = gconPi + RAD
             ElseIf dblRX < dblR中心X And dblRZ > dblR中心Z Then
                 ' With X below and Z above the centre, Atan is negative and 2π is added: for dx =
                 ' -1, dz = 1 that gives 7π/4.
@@ -676,13 +676,13 @@ Partial Module bas共通処理
             For j = 0 To gbytベアリング数(i)
                 If bln外径基準 Then
                     ' Both the diameter and the length must match within 0.00001.
-                    If Math.Abs(gstuベアリング(i, j).sng外径 - sng基準径) <= 0.00001 And
-                       Math.Abs(gstuベアリング(i, j).sng長さ - sng基準長さ) <= 0.00001 Then
+                    If Math.Abs(gstuベアリング(i, j).sng外径 - sng基準径) <= gcon計算誤差許容範囲 And
+                       Math.Abs(gstuベアリング(i, j).sng長さ - sng基準長さ) <= gcon計算誤差許容範囲 Then
                         bln見つかった = True
                     End If
                 Else
-                    If Math.Abs(gstuベアリング(i, j).sng内径 - sng基準径) <= 0.00001 And
-                       Math.Abs(gstuベアリング(i, j).sng長さ - sng基準長さ) <= 0.00001 Then
+                    If Math.Abs(gstuベアリング(i, j).sng内径 - sng基準径) <= gcon計算誤差許容範囲 And
+                       Math.Abs(gstuベアリング(i, j).sng長さ - sng基準長さ) <= gcon計算誤差許容範囲 Then
                         bln見つかった = True
                     End If
                 End If

@@ -25,7 +25,7 @@ Partial Module bas出力
 
         ' A centre hole is always written as a single hole on PCD 0, so no "n-" prefix is produced
         ' for it.
-        If stuネジ穴出力.byt種類 = 7 Then   'センター穴は穴数１，PCD0
+        If stuネジ穴出力.byt種類 = gcon穴_センター穴 Then   'センター穴は穴数１，PCD0
             stuネジ穴出力.sngPCD = 0
             stuネジ穴出力.byt穴数 = 1
         End If
@@ -45,7 +45,7 @@ Partial Module bas出力
         Select Case stuネジ穴出力.byt種類
 
             'タップ穴                                   
-            Case 0, 1, 4, 5   '座	'セミローレットタップ 'CSボルト沈め穴
+            Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴, gcon穴_沈め穴, gcon穴_皿ビス沈め穴   '座	'セミローレットタップ 'CSボルト沈め穴
 
                 '（ネジ径）
                 strネジ径 = gstuネジサイズ(stuネジ穴出力.byt基準サイズ).sngネジ径
@@ -55,71 +55,71 @@ Partial Module bas出力
 
                 Select Case stuネジ穴出力.byt種類
 
-                    Case 0, 1   '座	'セミローレットタップ
+                    Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴   '座	'セミローレットタップ
                         str文字 = str文字 & "タップ"
                         'ピッチ
-                        If stuネジ穴出力.bytピッチ表記 = 1 Then        '表記=してある場合
+                        If stuネジ穴出力.bytピッチ表記 = gconピッチ表記_並目ネジ Then        '表記=してある場合
                             str文字 = str文字 & "×P" & ピッチ出力(stuネジ穴出力.byt基準サイズ, True, stuネジ穴出力.bytピッチ選択)
 
-                        ElseIf stuネジ穴出力.bytピッチ表記 = 2 Then     '表記=ピッチ表記(R)の場合
+                        ElseIf stuネジ穴出力.bytピッチ表記 = gconピッチ表記_細目ネジ Then     '表記=ピッチ表記(R)の場合
                             str文字 = str文字 & "×P" & ピッチ出力(stuネジ穴出力.byt基準サイズ, False, stuネジ穴出力.bytピッチ選択)
 
                         End If
                         'ネジ方向
-                        If stuネジ穴出力.bytネジ方向表記 = 1 Then      '表記が右ねじの場合
+                        If stuネジ穴出力.bytネジ方向表記 = gconネジ切り表記_右ネジ Then      '表記が右ねじの場合
                             str文字 = str文字 & " 右ネジ"
-                        ElseIf stuネジ穴出力.bytネジ方向表記 = 2 Then    '表記が左ねじの場合
+                        ElseIf stuネジ穴出力.bytネジ方向表記 = gconネジ切り表記_左ネジ Then    '表記が左ねじの場合
                             str文字 = str文字 & " 左ネジ"
                         End If
 
                         ' Kind 0 puts the depth from sng数値3 on the second line, and kind 1 is
                         ' marked as through. ToString("0.####") keeps up to four decimals and
                         ' drops trailing zeros, so 12.50 gives "12.5".
-                        If stuネジ穴出力.byt種類 = 0 Then
+                        If stuネジ穴出力.byt種類 = gcon穴_ネジ穴 Then
                             '座）深さ
                             str付加文字2 = "深さ" & stuネジ穴出力.sng数値3.ToString("0.####") & "mm"
                         Else
-                            '（１）深さ   2009追加
+                            '（１）深さ
                             str付加文字2 = "貫通"
                         End If
 
-                    Case 4  'CS
+                    Case gcon穴_沈め穴  'CS
                         str文字 = str文字 & " CSボルト沈め穴"
                         '座）沈め深さ
                         str付加文字2 = "沈め深さ" & stuネジ穴出力.sng数値2.ToString("0.####") & "mm"
 
-                    Case 5  'セミロー
+                    Case gcon穴_皿ビス沈め穴  'セミロー
                         '（１）皿ビス沈め穴
                         str文字 = str文字 & " 皿ビス沈め穴"
                         '座）沈め深さ
-                        If stuネジ穴出力.sng数値1 > 0 Then     '1004
+                        If stuネジ穴出力.sng数値1 > 0 Then
                             str付加文字2 = "沈め深さ" & stuネジ穴出力.sng数値1.ToString("0.####") & "mm"
                         End If
 
                 End Select
 
                 'キリ穴                                 
-            Case 2, 3   '座	'CSボルト沈め穴
+            Case gcon穴_下穴, gcon穴_貫通穴   '座	'CSボルト沈め穴
 
                 ' Drilled holes take their diameter from sng数値1 and their depth from sng数値2,
                 ' unlike tapped holes, which take their depth from sng数値3.
                 str文字 = str文字 & "φ" & stuネジ穴出力.sng数値1.ToString("0.####") & "キリ穴"
 
-                If stuネジ穴出力.byt種類 = 2 Then      '座）深さ
+                If stuネジ穴出力.byt種類 = gcon穴_下穴 Then      '座）深さ
                     str付加文字2 = "深さ" & stuネジ穴出力.sng数値2.ToString("0.####") & "mm"
-                Else    '（１）貫通   2009追加
+                Else    '（１）貫通
                     str付加文字2 = "貫通"
                 End If
                 'テーパ－ねじ                                  
-            Case 6
+            Case gcon穴_テーパプラグ
 
                 Select Case stuネジ穴出力.bytネジ方向表記
 
-                    Case 0
+                    Case gconネジ切り表記_無し
                         str付加文字1 = ""
-                    Case 1
+                    Case gconネジ切り表記_右ネジ
                         str付加文字1 = " 右ネジ"
-                    Case 2
+                    Case gconネジ切り表記_左ネジ
                         str付加文字1 = " 左ネジ"
                 End Select
 
@@ -148,26 +148,26 @@ Partial Module bas出力
                 If blnシタ使用 Then
                     ' The stacked text is measured in two parts. The prefix is measured at full
                     ' text size, and the upper and lower parts at sng文字サイズ × sng文字サイズ尺度.
-                    sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, If(stuネジ穴出力.byt穴数 > 1, Format(stuネジ穴出力.byt穴数, "") & "-", "") & "Rc" & str文字1 & str付加文字1)
-                    sng文字幅 = sng文字幅 + 文字幅計算(2, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, str文字2 & str文字3)
+                    sng文字幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, If(stuネジ穴出力.byt穴数 > 1, Format(stuネジ穴出力.byt穴数, "") & "-", "") & "Rc" & str文字1 & str付加文字1)
+                    sng文字幅 = sng文字幅 + 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ * stu引出線.sng文字サイズ尺度, str文字2 & str文字3)
                 Else
-                    sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, str文字)
+                    sng文字幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, str文字)
                 End If
                 'センター穴                             
-            Case 7
+            Case gcon穴_センター穴
 
                 Select Case stuネジ穴出力.byt形状  'C型B型を追加
-                    Case 0
+                    Case gconセンター穴型_A60
                         str文字 = str文字 & "60°センター穴加工"
-                    Case 1
+                    Case gconセンター穴型_A70
                         str文字 = str文字 & "70°センター穴加工"
-                    Case 2
+                    Case gconセンター穴型_A75
                         str文字 = str文字 & "75°センター穴加工"
-                    Case 3
+                    Case gconセンター穴型_A90
                         str文字 = str文字 & "90°センター穴加工"
-                    Case 4
+                    Case gconセンター穴型_B
                         str文字 = str文字 & "B型センター穴加工"
-                    Case 5
+                    Case gconセンター穴型_C
                         str文字 = str文字 & "C型センター穴加工"
                 End Select
 
@@ -175,9 +175,9 @@ Partial Module bas出力
 
         ' The taper thread width was already set above, and measuring str文字 again would overwrite
         ' it. Kind 6 has no second line, so its lower width stays 0.
-        If Not stuネジ穴出力.byt種類 = 6 Then   'ﾃｰﾊﾟ以外
-            sng文字幅 = 文字幅計算(2, stu引出線.sng文字サイズ, str文字)
-            sng文字幅2 = 文字幅計算(2, stu引出線.sng文字サイズ, str付加文字2)
+        If Not stuネジ穴出力.byt種類 = gcon穴_テーパプラグ Then   'ﾃｰﾊﾟ以外
+            sng文字幅 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, str文字)
+            sng文字幅2 = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, str付加文字2)
         End If
 
         strバック文字 = str文字                 '文字
@@ -282,23 +282,23 @@ Partial Module bas出力
         sng大きさ中繰 = drw("中繰り奥角の大きさ")
 
         'データ補正(処理入力時に大きさ0の場合処理入力時の未入力としているため)
-        If sng大きさ左外 = 0 Then byt左外 = 0
-        If sng大きさ左内 = 0 Then byt左内 = 0
-        If sng大きさ右外 = 0 Then byt右外 = 0
-        If sng大きさ右内 = 0 Then byt右内 = 0
-        If sng内径 = 0 Then byt左内 = 0
+        If sng大きさ左外 = 0 Then byt左外 = gcon角処理_無し
+        If sng大きさ左内 = 0 Then byt左内 = gcon角処理_無し
+        If sng大きさ右外 = 0 Then byt右外 = gcon角処理_無し
+        If sng大きさ右内 = 0 Then byt右内 = gcon角処理_無し
+        If sng内径 = 0 Then byt左内 = gcon角処理_無し
         ' The right inner corner belongs to whichever diameter forms the right-hand inner edge:
         ' the counterbore if used, else the second step, else the bore.
         If bln中繰 Then
-            If sng中繰 = 0 Then byt右内 = 0
+            If sng中繰 = 0 Then byt右内 = gcon角処理_無し
         Else
             If bln二段 Then
-                If sng二段目 = 0 Then byt右内 = 0
+                If sng二段目 = 0 Then byt右内 = gcon角処理_無し
             Else
-                If sng内径 = 0 Then byt右内 = 0
+                If sng内径 = 0 Then byt右内 = gcon角処理_無し
             End If
         End If
-        If sng大きさ中繰 = 0 Or Not bln中繰 Then byt中繰 = 0
+        If sng大きさ中繰 = 0 Or Not bln中繰 Then byt中繰 = gcon角処理_無し
 
         フランジ穴判定 = False
 

@@ -16,7 +16,7 @@ Partial Module bas出力
         Dim dbCn As New OleDb.OleDbConnection
         Dim Adapter As OleDb.OleDbDataAdapter
         Dim blnRet As Boolean
-        Dim bln鍔付き As Boolean, bln文字出力 As Boolean
+        Dim bln鍔付き As Boolean, blnハッチング As Boolean
         Dim bln軸 As Boolean
         Dim bln形状軸 As Boolean
         Dim byt作図種類 As Byte
@@ -33,11 +33,11 @@ Partial Module bas出力
         Dim strネジ付加1 As String, strネジ付加2 As String, strネジ径 As String
         Dim str左右 As String, str左右2 As String, str前 As String, str上段 As String, str下段 As String
         Dim strスペース As String, str文字 As String
-        Dim sngネジ位置 As Single, sngネジ付加文字幅 As Single, sngネジ深さ文字幅 As Single, sng引用サイズX As Single
+        Dim sngネジ位置 As Single, sngネジ付加文字幅 As Single, sngネジ深さ文字幅 As Single, sngスペース幅 As Single
         Dim sng基準点正面基準点X As Single
         Dim sng基準点正面基準点Y As Single
         Dim strレイヤー入力 As String
-        Dim inttemp As Integer
+        Dim int向き As Integer
         Dim lng左フランジ番号 As Long, lng右フランジ番号 As Long, lng左軸番号 As Long, lng右軸番号 As Long
 
         Dim lngネジ穴番号() As Long, sngPCD() As Single, blnPCD() As Boolean
@@ -49,7 +49,7 @@ Partial Module bas出力
         Dim stuハッチングロール As ロールハッチング
         Dim dvロール As New DataView, dvロール穴 As New DataView
         Dim Drカレント As DataRowView
-        Dim bytfoot As Byte
+        Dim bytゴム巻位置 As Byte
         Dim sng最大バルーン径 As Single
 
         Dim cbd As New OleDb.OleDbCommandBuilder
@@ -79,7 +79,7 @@ Partial Module bas出力
         Dim sngL外角の大きさ As Single, sngL内角の大きさ As Single, sngR外角の大きさ As Single, sngR内角の大きさ As Single
         Dim sngG左角の大きさ As Single, sngG右角の大きさ As Single
         Dim sng寸法文字高さ As Single, sngバルーン直径 As Single
-        Dim sng左右 As Single
+        Dim sngハッチ内径 As Single
 
         ' Five slots, matching stru軸用(4). bytネジカウント indexes stru軸用, so at most five hole rows fit
         ' per figure. blnPCD uses indexes 1 to 4 as quadrants, and index 0 is not read.
@@ -147,7 +147,7 @@ Partial Module bas出力
         sngゴム巻外径 = Drカレント.Item("ゴム巻径")
         sngゴム下巻径 = Drカレント.Item("ゴム下巻径")
         sngゴム巻長さ = Drカレント.Item("ゴム巻長さ")
-        bln文字出力 = Drカレント.Item("ハッチング")
+        blnハッチング = Drカレント.Item("ハッチング")
         bln左開先 = Drカレント.Item("左開先使用")
         sng左開先外径 = Drカレント.Item("左開先径")
         sng左開先長さ = Drカレント.Item("左開先長さ")
@@ -253,25 +253,25 @@ Partial Module bas出力
             ' The front view centre lies to the left of the base point when 基準点1 is set, otherwise
             ' to the right. Example: base X 100 with width 300 gives 100 − 300 = −200, or 100 +
             ' 300 = 400.
-            inttemp = -1
+            int向き = -1
         Else
-            inttemp = 1
+            int向き = 1
         End If
 
-        ' bytfoot is 1 when the rubber covers exactly the roll length. It is 2 when the rubber is
+        ' bytゴム巻位置 is 1 when the rubber covers exactly the roll length. It is 2 when the rubber is
         ' longer and equals the flanged face length, otherwise 0. It is passed on as ゴム巻位置.
-        If bytゴム巻 <> 0 Then
+        If bytゴム巻 <> gconゴム巻_無し Then
             If sngゴム巻長さ = sng長さ Then
-                bytfoot = 1
+                bytゴム巻位置 = 1
             Else
                 If sngゴム巻長さ > sng長さ And sngゴム巻長さ = stuロールチェック.sng鍔付き面長 Then
-                    bytfoot = 2
+                    bytゴム巻位置 = 2
                 Else
-                    bytfoot = 0
+                    bytゴム巻位置 = 0
                 End If
             End If
         Else
-            bytfoot = 0
+            bytゴム巻位置 = 0
         End If
 
 
@@ -296,7 +296,7 @@ Partial Module bas出力
 
         End If
 
-        sng基準点正面基準点X = sng基準X + inttemp * stuロールチェック.sng正面基準までの幅
+        sng基準点正面基準点X = sng基準X + int向き * stuロールチェック.sng正面基準までの幅
         sng基準点正面基準点Y = sng基準Y
 
         sng軸範囲内最大径 = 0
@@ -334,7 +334,7 @@ Partial Module bas出力
                 stru軸チェック.sng上小計寸法位置 = stuロールチェック.sng左軸上小計寸法位置
                 stru軸チェック.sng下小計寸法位置 = stuロールチェック.sng左軸下小計寸法位置
                 stru軸チェック.sng下項目寸法位置 = stuロールチェック.sng左軸下項目寸法位置
-                stru軸チェック.bytゴム巻位置 = bytfoot
+                stru軸チェック.bytゴム巻位置 = bytゴム巻位置
                 stru軸チェック.sngゴム巻径 = sngゴム巻外径
 
                 stru軸チェック.blnシャフト = bln軸
@@ -440,7 +440,7 @@ Partial Module bas出力
                 stru鍔チェック.sng内径寸法位置 = stuロールチェック.sng左フランジ内径寸法位置
                 stru鍔チェック.sng2段目内径寸法位置 = stuロールチェック.sng左フランジ2段目内径寸法位置
                 stru鍔チェック.sng中繰り径寸法位置 = stuロールチェック.sng左フランジ中繰り径寸法位置
-                stru鍔チェック.bytゴム巻位置 = bytfoot
+                stru鍔チェック.bytゴム巻位置 = bytゴム巻位置
                 stru鍔チェック.sngゴム巻径 = sngゴム巻外径
 
                 blnRet = フランジ出力_正面(LthWnd, sng基準点正面基準点X, sng基準点正面基準点Y, lng左フランジ番号, stru鍔チェック)
@@ -485,7 +485,7 @@ Partial Module bas出力
         ' byt文字 records which style was last sent: 0 for dimension, 1 for leader. The loop below
         ' switches only when the other style is needed.
         If bln文字使用 = True Then
-            blnRet = 文字スタイル設定(LthWnd, 4)
+            blnRet = 文字スタイル設定(LthWnd, gconスタイル_寸法)
             If blnRet = False Then
                 Return False
             End If
@@ -493,7 +493,7 @@ Partial Module bas出力
             If blnRet = False Then
                 Return False
             End If
-            blnRet = 設定出力_寸法(LthWnd, stru寸法用, 0)
+            blnRet = 設定出力_寸法(LthWnd, stru寸法用, 設定出力寸法_寸法)
             If blnRet = False Then
                 Return False
             End If
@@ -543,26 +543,26 @@ Partial Module bas出力
         End If
 
         ' bytゴム巻 = 2 adds an underlayer circle inside the rubber outer circle.
-        If bytゴム巻 <> 0 And (sng軸範囲内最大径 = 0 Or sngゴム巻外径 > sng軸範囲内最大径 Or sngゴム巻外径 < sng軸範囲内最小径) Then
+        If bytゴム巻 <> gconゴム巻_無し And (sng軸範囲内最大径 = 0 Or sngゴム巻外径 > sng軸範囲内最大径 Or sngゴム巻外径 < sng軸範囲内最小径) Then
             strcom = "_CIRCLE" & vbCr & sng基準点正面基準点X.ToString("0.####") _
                             & "," & sng基準点正面基準点Y.ToString("0.####") & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & (sng基準点正面基準点Y + sngゴム巻外径 * 0.5).ToString("0.####") & vbCr
             MSG送信(LthWnd, strcom)
 
-            If bytゴム巻 = 2 Then
+            If bytゴム巻 = gconゴム巻_二重 Then
                 strcom = "_CIRCLE" & vbCr & sng基準点正面基準点X.ToString("0.####") _
                                 & "," & sng基準点正面基準点Y.ToString("0.####") & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & (sng基準点正面基準点Y + sngゴム下巻径 * 0.5).ToString("0.####") & vbCr
                 MSG送信(LthWnd, strcom)
             End If
 
-            ' The hatch is an annulus between the rubber outer circle and sng左右, which is the
+            ' The hatch is an annulus between the rubber outer circle and sngハッチ内径, which is the
             ' underlayer when there are two layers, else the roll outer diameter. Each boundary is
             ' a 359.9-degree polyline arc closed with CL, since one arc segment cannot sweep a
             ' full 360. Two nested loops leave the centre unhatched.
-            If bln文字出力 = True Then
-                If bytゴム巻 = 2 Then
-                    sng左右 = sngゴム下巻径
+            If blnハッチング = True Then
+                If bytゴム巻 = gconゴム巻_二重 Then
+                    sngハッチ内径 = sngゴム下巻径
                 Else
-                    sng左右 = sng軸範囲外径
+                    sngハッチ内径 = sng軸範囲外径
                 End If
                 ' The later command form takes the pattern through the P option and draws the
                 ' boundary with W. The older _HATCH takes the pattern directly and needs one fewer
@@ -572,7 +572,7 @@ Partial Module bas出力
                                                 & vbCr & stuハッチングロール.sng尺度.ToString("0.####") & vbCr & stuハッチングロール.sng角度.ToString("0.####") _
                                                 & vbCr & "W" & vbCr & "N" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & (sng基準点正面基準点Y + sngゴム巻外径 * 0.5).ToString("0.####") _
                                                 & vbCr & "A" & vbCr & "CE" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & sng基準点正面基準点Y.ToString("0.####") _
-                                                & vbCr & "A" & vbCr & "359.9" & vbCr & "CL" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & (sng基準点正面基準点Y + sng左右 * 0.5).ToString("0.####") _
+                                                & vbCr & "A" & vbCr & "359.9" & vbCr & "CL" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & (sng基準点正面基準点Y + sngハッチ内径 * 0.5).ToString("0.####") _
                                                 & vbCr & "A" & vbCr & "CE" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & sng基準点正面基準点Y.ToString("0.####") _
                                                 & vbCr & "A" & vbCr & "359.9" & vbCr & "CL" & vbCr & vbCr & vbCr
                 Else
@@ -580,7 +580,7 @@ Partial Module bas出力
                                                 & vbCr & stuハッチングロール.sng尺度.ToString("0.####") & vbCr & stuハッチングロール.sng角度.ToString("0.####") _
                                                 & vbCr & vbCr & "N" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & (sng基準点正面基準点Y + sngゴム巻外径 * 0.5).ToString("0.####") _
                                                 & vbCr & "A" & vbCr & "CE" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & sng基準点正面基準点Y.ToString("0.####") _
-                                                & vbCr & "A" & vbCr & "359.9" & vbCr & "CL" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & (sng基準点正面基準点Y + sng左右 * 0.5).ToString("0.####") _
+                                                & vbCr & "A" & vbCr & "359.9" & vbCr & "CL" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & (sng基準点正面基準点Y + sngハッチ内径 * 0.5).ToString("0.####") _
                                                 & vbCr & "A" & vbCr & "CE" & vbCr & sng基準点正面基準点X.ToString("0.####") & "," & sng基準点正面基準点Y.ToString("0.####") _
                                                 & vbCr & "A" & vbCr & "359.9" & vbCr & "CL" & vbCr & vbCr
                 End If
@@ -588,7 +588,7 @@ Partial Module bas出力
 
                 ' The underlayer gets its own pattern between the underlayer circle and the roll
                 ' outer diameter.
-                If bytゴム巻 = 2 Then
+                If bytゴム巻 = gconゴム巻_二重 Then
                     If gbln2007以降 = True Then
                         strcom = "-HATCH" & vbCr & "P" & vbCr & gstrハッチング出力(stuハッチングロール.byt下巻パターン) _
                                                     & vbCr & stuハッチングロール.sng下巻尺度.ToString("0.####") & vbCr & stuハッチングロール.sng下巻角度.ToString("0.####") _
@@ -658,7 +658,7 @@ Partial Module bas出力
 
                     ' Kind 7 is a single hole at the centre, so PCD and count are forced to 0 and
                     ' 1.
-                    If .byt種類 = 7 Then
+                    If .byt種類 = gcon穴_センター穴 Then
                         .sngPCD = 0
                         .byt穴数 = 1
                     End If
@@ -670,16 +670,16 @@ Partial Module bas出力
 
         If bytネジカウント > 0 Then
             Dim bytバルーンカウント As Byte, bytj As Byte, bytk As Byte
-            Dim bln実存在中 As Boolean
+            Dim bln象限取得 As Boolean
             Dim bln裏出力 As Boolean
             Dim bln表出力 As Boolean
-            Dim sngスピン角度base As Single
+            Dim sng引出角度 As Single
             Dim bln面取有 As Boolean
-            Dim bytスピンカウント As Byte
+            Dim byt象限 As Byte
             Dim bln軸範囲外 As Boolean
             Dim bln幅一致 As Boolean
             Dim sng文字径1 As Single, sng文字径2 As Single, sngネジ外径 As Single, sng面取り As Single
-            Dim sng右下 As Single, sng円座標 As Single, sng右座標 As Single, sng左座標 As Single
+            Dim sng穴角度 As Single, sng円座標 As Single, sng右座標 As Single, sng左座標 As Single
             Dim sng左上X As Single, sng左上Y As Single, sng左下X As Single, sng左下Y As Single
             Dim sng右下X As Single, sng右下Y As Single, sng右上X As Single, sng右上Y As Single
             Dim sng引出間隔 As Single, sng文字配置の開始X As Single
@@ -697,23 +697,23 @@ Partial Module bas出力
                 ' bln裏出力 stays True. Kinds 0 and 2 with 向き True, and kind 7 with 向き True, are not
                 ' drawn on this face.
                 Select Case stru軸用(bytk).byt種類
-                    Case 0, 1
+                    Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴
                         sng文字径1 = stru軸用(bytk).sng数値1
                         sng文字径2 = stru軸用(bytk).sng数値2
                         sngネジ外径 = sng文字径1
-                        If stru軸用(bytk).bln向き = True And stru軸用(bytk).byt種類 = 0 Then
+                        If stru軸用(bytk).bln向き = True And stru軸用(bytk).byt種類 = gcon穴_ネジ穴 Then
                             bln表出力 = False
                         End If
 
-                    Case 2, 3
+                    Case gcon穴_下穴, gcon穴_貫通穴
                         sng文字径1 = stru軸用(bytk).sng数値1
                         sngネジ外径 = stru軸用(bytk).sng数値1
                         bln裏出力 = False
-                        If stru軸用(bytk).bln向き = True And stru軸用(bytk).byt種類 = 2 Then
+                        If stru軸用(bytk).bln向き = True And stru軸用(bytk).byt種類 = gcon穴_下穴 Then
                             bln表出力 = False
                         End If
 
-                    Case 4
+                    Case gcon穴_沈め穴
                         If stru軸用(bytk).bln向き = False Then
                             sng文字径1 = stru軸用(bytk).sng数値1
                             sng文字径2 = stru軸用(bytk).sng数値3
@@ -723,7 +723,7 @@ Partial Module bas出力
                         End If
                         sngネジ外径 = sng文字径1
 
-                    Case 5
+                    Case gcon穴_皿ビス沈め穴
                         If stru軸用(bytk).bln向き = False Then
                             sng文字径1 = stru軸用(bytk).sng数値2
                             sng文字径2 = stru軸用(bytk).sng数値3
@@ -732,7 +732,7 @@ Partial Module bas出力
                             bln裏出力 = False
                         End If
                         sngネジ外径 = sng文字径1
-                    Case 6
+                    Case gcon穴_テーパプラグ
                         If stru軸用(bytk).bln向き = False Then
                             sng文字径1 = stru軸用(bytk).sng数値1
                             sng文字径2 = stru軸用(bytk).sng数値2
@@ -741,13 +741,13 @@ Partial Module bas出力
                             bln裏出力 = False
                         End If
                         sngネジ外径 = sng文字径1
-                    Case 7
+                    Case gcon穴_センター穴
                         sng文字径1 = stru軸用(bytk).sng数値1
                         sng文字径2 = stru軸用(bytk).sng数値2
                         sngネジ外径 = sng文字径1
                         ' 形状 4 adds a third circle whose diameter is chosen by 基準サイズ 0 to 10. The
                         ' value is a diameter and is halved when drawn.
-                        If stru軸用(bytk).byt形状 = 4 Then
+                        If stru軸用(bytk).byt形状 = gconセンター穴型_B Then
                             Select Case stru軸用(bytk).byt基準サイズ
                                 Case 0
                                     sng面取り = 2.12
@@ -792,16 +792,16 @@ Partial Module bas出力
                         ' Example: 4 holes starting at 45 give 45, 135, 225, 315; a start of 350
                         ' with j = 1 gives 440 → 80. Only one wrap is applied, so a start angle of
                         ' 360 or more stays above 360.
-                        sng右下 = 360 * bytj / stru軸用(bytk).byt穴数
-                        sng右下 = sng右下 + stru軸用(bytk).sng開始角度
-                        If sng右下 >= 360 Then
-                            sng右下 = sng右下 - 360
+                        sng穴角度 = 360 * bytj / stru軸用(bytk).byt穴数
+                        sng穴角度 = sng穴角度 + stru軸用(bytk).sng開始角度
+                        If sng穴角度 >= 360 Then
+                            sng穴角度 = sng穴角度 - 360
                         End If
                         sng円座標 = stru軸用(bytk).sngPCD * 0.5
 
                         ' Converts the degree angle to radians for Math.Cos and Math.Sin.
-                        sng左上X = sng基準点正面基準点X + sng円座標 * Math.Cos(sng右下 * 0.017453294444444444)
-                        sng左上Y = sng基準点正面基準点Y + sng円座標 * Math.Sin(sng右下 * 0.017453294444444444)
+                        sng左上X = sng基準点正面基準点X + sng円座標 * Math.Cos(sng穴角度 * gconラジアンへ変換)
+                        sng左上Y = sng基準点正面基準点Y + sng円座標 * Math.Sin(sng穴角度 * gconラジアンへ変換)
 
                         平面穴出力(LthWnd, sng基準点正面基準点X, sng基準点正面基準点Y, sng軸範囲内最大径 * 0.5, sng軸範囲内最小径 * 0.5, sng左上X, sng左上Y, sng文字径1 * 0.5, stru軸用(bytk).sngPCD * 0.5)
                         If bln裏出力 = True Then
@@ -811,7 +811,7 @@ Partial Module bas出力
                             平面穴出力(LthWnd, sng基準点正面基準点X, sng基準点正面基準点Y, sng軸範囲内最大径 * 0.5, sng軸範囲内最小径 * 0.5, sng左上X, sng左上Y, sng面取り * 0.5, stru軸用(bytk).sngPCD * 0.5)
                         End If
                         ' Kind 6 facing front draws a further circle from 数値4.
-                        If stru軸用(bytk).byt種類 = 6 And stru軸用(bytk).bln向き = False Then
+                        If stru軸用(bytk).byt種類 = gcon穴_テーパプラグ And stru軸用(bytk).bln向き = False Then
                             平面穴出力(LthWnd, sng基準点正面基準点X, sng基準点正面基準点Y, sng軸範囲内最大径 * 0.5, sng軸範囲内最小径 * 0.5, sng左上X, sng左上Y, stru軸用(bytk).sng数値4 * 0.5, stru軸用(bytk).sngPCD * 0.5)
                         End If
 
@@ -822,8 +822,8 @@ Partial Module bas出力
                         ' handles an inner end lying outside the drawn range.
                         sng円座標 = stru軸用(bytk).sngPCD * 0.5 - sngネジ外径 * 0.5 - sng付属基準線余分長さ
                         If sng円座標 > sng軸範囲内最大径 * 0.5 Or sng円座標 < sng軸範囲内最小径 * 0.5 Then
-                            sng左下X = sng基準点正面基準点X + sng円座標 * Math.Cos(sng右下 * 0.017453294444444444)
-                            sng左下Y = sng基準点正面基準点Y + sng円座標 * Math.Sin(sng右下 * 0.017453294444444444)
+                            sng左下X = sng基準点正面基準点X + sng円座標 * Math.Cos(sng穴角度 * gconラジアンへ変換)
+                            sng左下Y = sng基準点正面基準点Y + sng円座標 * Math.Sin(sng穴角度 * gconラジアンへ変換)
 
                             sng右座標 = stru軸用(bytk).sngPCD * 0.5 + sngネジ外径 * 0.5 + sng付属基準線余分長さ
                             ' When the line starts inside the minimum radius and crosses it, the
@@ -835,21 +835,21 @@ Partial Module bas出力
                                 bln軸範囲外 = True
                             End If
 
-                            sng右下X = sng基準点正面基準点X + sng右座標 * Math.Cos(sng右下 * 0.017453294444444444)
-                            sng右下Y = sng基準点正面基準点Y + sng右座標 * Math.Sin(sng右下 * 0.017453294444444444)
+                            sng右下X = sng基準点正面基準点X + sng右座標 * Math.Cos(sng穴角度 * gconラジアンへ変換)
+                            sng右下Y = sng基準点正面基準点Y + sng右座標 * Math.Sin(sng穴角度 * gconラジアンへ変換)
 
                             If bln基準線使用 = True Then
                                 If stru軸用(bytk).sngPCD > 0 Then
                                     ' Holes lying exactly at 0, 90, 180 or 270 degrees get no
                                     ' radial line, because the main cross centre lines drawn at
                                     ' the end already pass through them.
-                                    Select Case sng右下
+                                    Select Case sng穴角度
                                         Case 0
                                         Case 90
                                         Case 180
                                         Case 270
                                         Case Else
-                                            基準線出力(LthWnd, 0, sng左下X, sng左下Y, sng右下X, sng右下Y, 0, 0)
+                                            基準線出力(LthWnd, gcon基準線_直線, sng左下X, sng左下Y, sng右下X, sng右下Y, 0, 0)
                                     End Select
                                 End If
                             End If
@@ -858,8 +858,8 @@ Partial Module bas出力
                         If bln軸範囲外 = False Then
                             sng右座標 = stru軸用(bytk).sngPCD * 0.5 + sngネジ外径 * 0.5 + sng付属基準線余分長さ
                             If sng右座標 > sng軸範囲内最大径 * 0.5 Or sng右座標 < sng軸範囲内最小径 * 0.5 Then
-                                sng右下X = sng基準点正面基準点X + sng右座標 * Math.Cos(sng右下 * 0.017453294444444444)
-                                sng右下Y = sng基準点正面基準点Y + sng右座標 * Math.Sin(sng右下 * 0.017453294444444444)
+                                sng右下X = sng基準点正面基準点X + sng右座標 * Math.Cos(sng穴角度 * gconラジアンへ変換)
+                                sng右下Y = sng基準点正面基準点Y + sng右座標 * Math.Sin(sng穴角度 * gconラジアンへ変換)
 
                                 sng左座標 = stru軸用(bytk).sngPCD * 0.5 - sngネジ外径 * 0.5 - sng付属基準線余分長さ
                                 ' When the line leaves the maximum radius from inside it, the
@@ -868,18 +868,18 @@ Partial Module bas出力
                                 If sng右座標 > sng軸範囲内最大径 * 0.5 And sng左座標 < sng軸範囲内最大径 * 0.5 Then
                                     sng左座標 = sng軸範囲内最大径 * 0.5
                                 End If
-                                sng左下X = sng基準点正面基準点X + sng左座標 * Math.Cos(sng右下 * 0.017453294444444444)
-                                sng左下Y = sng基準点正面基準点Y + sng左座標 * Math.Sin(sng右下 * 0.017453294444444444)
+                                sng左下X = sng基準点正面基準点X + sng左座標 * Math.Cos(sng穴角度 * gconラジアンへ変換)
+                                sng左下Y = sng基準点正面基準点Y + sng左座標 * Math.Sin(sng穴角度 * gconラジアンへ変換)
 
                                 If bln基準線使用 = True Then
                                     If stru軸用(bytk).sngPCD > 0 Then
-                                        Select Case sng右下
+                                        Select Case sng穴角度
                                             Case 0
                                             Case 90
                                             Case 180
                                             Case 270
                                             Case Else
-                                                基準線出力(LthWnd, 0, sng左下X, sng左下Y, sng右下X, sng右下Y, 0, 0)
+                                                基準線出力(LthWnd, gcon基準線_直線, sng左下X, sng左下Y, sng右下X, sng右下Y, 0, 0)
                                         End Select
                                     End If
                                 End If
@@ -893,7 +893,7 @@ Partial Module bas出力
                         ' last PCD drawn, and rows are sorted by PCD, so equal PCDs come next to
                         ' each other and the circle is sent once.
                         If (stru軸用(bytk).sngPCD > sng軸範囲内最大径 Or stru軸用(bytk).sngPCD < sng軸範囲内最小径) And sng最大バルーン径 <> stru軸用(bytk).sngPCD Then
-                            基準線出力(LthWnd, 1, sng基準点正面基準点X, sng基準点正面基準点Y, sng基準点正面基準点X, sng基準点正面基準点Y + stru軸用(bytk).sngPCD * 0.5, 0, 0)
+                            基準線出力(LthWnd, gcon基準線_円, sng基準点正面基準点X, sng基準点正面基準点Y, sng基準点正面基準点X, sng基準点正面基準点Y + stru軸用(bytk).sngPCD * 0.5, 0, 0)
 
                             sng最大バルーン径 = stru軸用(bytk).sngPCD
                         End If
@@ -923,7 +923,7 @@ Partial Module bas出力
 
             If bln文字使用 = True Then
 
-                sng引出間隔 = 文字高さ計算(2, stru寸法用.sng文字サイズ, "Cボ沈")
+                sng引出間隔 = 文字高さ計算(gconスタイル_引出線, stru寸法用.sng文字サイズ, "Cボ沈")
 
                 If gstuオプション.bln寸法線レイヤー使用 Then
                     strcom = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr
@@ -959,13 +959,13 @@ Partial Module bas出力
 
                     If bln表出力 = True And sngPCD(bytj) > 0 Then
                         If byt文字 <> 0 Then
-                            blnRet = 文字スタイル設定(LthWnd, 4)
+                            blnRet = 文字スタイル設定(LthWnd, gconスタイル_寸法)
                             If blnRet = False Then
                                 frm.Close()
                                 Return False
                             End If
 
-                            blnRet = 設定出力_寸法(LthWnd, stru寸法用, 0)
+                            blnRet = 設定出力_寸法(LthWnd, stru寸法用, 設定出力寸法_寸法)
                             If blnRet = False Then
                                 frm.Close()
                                 Return False
@@ -982,12 +982,12 @@ Partial Module bas出力
                     End If
 
                     If byt文字 <> 1 Then
-                        blnRet = 文字スタイル設定(LthWnd, 2)
+                        blnRet = 文字スタイル設定(LthWnd, gconスタイル_引出線)
                         If blnRet = False Then
                             frm.Close()
                             Return False
                         End If
-                        blnRet = 設定出力_寸法(LthWnd, stru引出用, 1)
+                        blnRet = 設定出力_寸法(LthWnd, stru引出用, 設定出力寸法_引出線)
                         If blnRet = False Then
                             frm.Close()
                             Return False
@@ -995,8 +995,8 @@ Partial Module bas出力
                         byt文字 = 1
                     End If
 
-                    bytスピンカウント = 1
-                    bln実存在中 = False
+                    byt象限 = 1
+                    bln象限取得 = False
 
                     For bytk = 0 To bytネジカウント - 1
                         If stru軸用(bytk).int番号 = lngネジ穴番号(bytj) Then
@@ -1013,41 +1013,41 @@ Partial Module bas出力
                     ' Quadrants are tried in the order 1, 2, 4, 3; the Select maps 1→2→4→3→5, and
                     ' 5 ends the loop. When 象限指定角度取得 returns True, that quadrant is claimed in
                     ' blnPCD, so the next hole number gets its leader elsewhere.
-                    Do While bytスピンカウント <= 4
+                    Do While byt象限 <= 4
 
-                        If blnPCD(bytスピンカウント) = False Then
-                            bln実存在中 = 象限指定角度取得(stru軸用(bytk).byt穴数, stru軸用(bytk).sng開始角度, bytスピンカウント, sngスピン角度base)
-                            If bln実存在中 = True Then
-                                blnPCD(bytスピンカウント) = True
+                        If blnPCD(byt象限) = False Then
+                            bln象限取得 = 象限指定角度取得(stru軸用(bytk).byt穴数, stru軸用(bytk).sng開始角度, byt象限, sng引出角度)
+                            If bln象限取得 = True Then
+                                blnPCD(byt象限) = True
                                 Exit Do
                             End If
                         End If
 
-                        Select Case bytスピンカウント
+                        Select Case byt象限
                             Case 1
-                                bytスピンカウント = 2
+                                byt象限 = 2
                             Case 2
-                                bytスピンカウント = 4
+                                byt象限 = 4
                             Case 3
-                                bytスピンカウント = 5
+                                byt象限 = 5
                             Case 4
-                                bytスピンカウント = 3
+                                byt象限 = 3
                         End Select
                     Loop
 
                     ' No unclaimed quadrant held a hole of this row. The leader then points at the
                     ' start angle and goes to the first free quadrant in the same 1, 2, 4, 3
                     ' order, or to 3 when all four are taken.
-                    If bln実存在中 = False Then
-                        sngスピン角度base = stru軸用(bytk).sng開始角度
+                    If bln象限取得 = False Then
+                        sng引出角度 = stru軸用(bytk).sng開始角度
                         If blnPCD(1) = False Then
-                            bytスピンカウント = 1
+                            byt象限 = 1
                         ElseIf blnPCD(2) = False Then
-                            bytスピンカウント = 2
+                            byt象限 = 2
                         ElseIf blnPCD(4) = False Then
-                            bytスピンカウント = 4
+                            byt象限 = 4
                         Else
-                            bytスピンカウント = 3
+                            byt象限 = 3
                         End If
                     End If
 
@@ -1062,26 +1062,26 @@ Partial Module bas出力
                     strネジ付加2 = ""
 
                     Select Case stru軸用(bytk).byt種類
-                        Case 1, 0, 4, 5
+                        Case gcon穴_貫通ネジ穴, gcon穴_ネジ穴, gcon穴_沈め穴, gcon穴_皿ビス沈め穴
                             strネジ径 = CStr(gstuネジサイズ(stru軸用(bytk).byt基準サイズ).sngネジ径)
                             strネジ付加1 = strネジ付加1 & "M" & strネジ径
 
                             Select Case stru軸用(bytk).byt種類
-                                Case 0, 1
+                                Case gcon穴_ネジ穴, gcon穴_貫通ネジ穴
                                     strネジ付加1 = strネジ付加1 & "タップ"
-                                    If stru軸用(bytk).bytピッチ表記 = 1 Then
+                                    If stru軸用(bytk).bytピッチ表記 = gconピッチ表記_並目ネジ Then
                                         strネジ付加1 = strネジ付加1 & "×P" & ピッチ出力(stru軸用(bytk).byt基準サイズ, True, stru軸用(bytk).bytピッチ選択)
-                                    ElseIf stru軸用(bytk).bytピッチ表記 = 2 Then
+                                    ElseIf stru軸用(bytk).bytピッチ表記 = gconピッチ表記_細目ネジ Then
                                         strネジ付加1 = strネジ付加1 & "×P" & ピッチ出力(stru軸用(bytk).byt基準サイズ, False, stru軸用(bytk).bytピッチ選択)
                                     End If
 
-                                    If stru軸用(bytk).bytネジ方向表記 = 1 Then
+                                    If stru軸用(bytk).bytネジ方向表記 = gconネジ切り表記_右ネジ Then
                                         strネジ付加1 = strネジ付加1 & " 右ネジ"
-                                    ElseIf stru軸用(bytk).bytネジ方向表記 = 2 Then
+                                    ElseIf stru軸用(bytk).bytネジ方向表記 = gconネジ切り表記_左ネジ Then
                                         strネジ付加1 = strネジ付加1 & " 左ネジ"
                                     End If
 
-                                    If stru軸用(bytk).byt種類 = 0 Then
+                                    If stru軸用(bytk).byt種類 = gcon穴_ネジ穴 Then
                                         strネジ付加2 = "深さ" & Format(stru軸用(bytk).sng数値3, "") & "mm"
                                     Else
                                         strネジ付加2 = "貫通"
@@ -1090,12 +1090,12 @@ Partial Module bas出力
                                     ' PCD 100 and 数値1 10 give 55.
                                     sngネジ位置 = stru軸用(bytk).sngPCD * 0.5 + stru軸用(bytk).sng数値1 * 0.5
 
-                                Case 4
+                                Case gcon穴_沈め穴
                                     strネジ付加1 = strネジ付加1 & " CSボルト沈め穴"
                                     strネジ付加2 = "沈め深さ" & Format(stru軸用(bytk).sng数値2, "") & "mm"
                                     sngネジ位置 = stru軸用(bytk).sngPCD * 0.5 + stru軸用(bytk).sng数値1 * 0.5
 
-                                Case 5
+                                Case gcon穴_皿ビス沈め穴
                                     strネジ付加1 = strネジ付加1 & " 皿ビス沈め穴"
                                     If stru軸用(bytk).sng数値1 > 0 Then
                                         strネジ付加2 = "沈め深さ" & Format(stru軸用(bytk).sng数値1, "") & "mm"
@@ -1103,21 +1103,21 @@ Partial Module bas出力
                                     sngネジ位置 = stru軸用(bytk).sngPCD * 0.5 + stru軸用(bytk).sng数値2 * 0.5
                             End Select
 
-                        Case 2, 3
+                        Case gcon穴_下穴, gcon穴_貫通穴
                             strネジ付加1 = strネジ付加1 & "φ" & Format(stru軸用(bytk).sng数値1, "") & "キリ穴"
-                            If stru軸用(bytk).byt種類 = 2 Then
+                            If stru軸用(bytk).byt種類 = gcon穴_下穴 Then
                                 strネジ付加2 = "深さ" & Format(stru軸用(bytk).sng数値2, "") & "mm"
                             Else
                                 strネジ付加2 = "貫通"
                             End If
                             sngネジ位置 = stru軸用(bytk).sngPCD * 0.5 + stru軸用(bytk).sng数値1 * 0.5
 
-                        Case 6
+                        Case gcon穴_テーパプラグ
                             Select Case stru軸用(bytk).bytネジ方向表記
-                                Case 0
+                                Case gconネジ切り表記_無し
                                     str左右 = ""
                                     str左右2 = ""
-                                Case 1
+                                Case gconネジ切り表記_右ネジ
                                     str左右 = " 右ネジ"
                                     str左右2 = " 右"
                                 Case Else
@@ -1146,44 +1146,44 @@ Partial Module bas出力
                             strネジ付加2 = "(PT" & strネジ径 & str左右2 & ")"
 
                             If bln幅一致 = False Then
-                                sngネジ付加文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, If(stru軸用(bytk).byt穴数 > 1, Format(stru軸用(bytk).byt穴数, "") & "-", "") & "Rc" & str前 & str左右)
-                                sngネジ付加文字幅 = sngネジ付加文字幅 + 文字幅計算(2, stru引出用.sng文字サイズ * stru引出用.sng文字サイズ尺度, str上段 & str下段)
+                                sngネジ付加文字幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, If(stru軸用(bytk).byt穴数 > 1, Format(stru軸用(bytk).byt穴数, "") & "-", "") & "Rc" & str前 & str左右)
+                                sngネジ付加文字幅 = sngネジ付加文字幅 + 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ * stru引出用.sng文字サイズ尺度, str上段 & str下段)
 
-                                sngネジ深さ文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, "(PT" & str前 & str左右2 & ")")
-                                sngネジ深さ文字幅 = sngネジ深さ文字幅 + 文字幅計算(2, stru引出用.sng文字サイズ * stru引出用.sng文字サイズ尺度, str上段 & str下段)
+                                sngネジ深さ文字幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, "(PT" & str前 & str左右2 & ")")
+                                sngネジ深さ文字幅 = sngネジ深さ文字幅 + 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ * stru引出用.sng文字サイズ尺度, str上段 & str下段)
                             Else
-                                sngネジ付加文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, strネジ付加1)
-                                sngネジ深さ文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, strネジ付加2)
+                                sngネジ付加文字幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, strネジ付加1)
+                                sngネジ深さ文字幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, strネジ付加2)
                             End If
 
                             sngネジ位置 = stru軸用(bytk).sngPCD * 0.5 + stru軸用(bytk).sng数値1 * 0.5
 
-                        Case 7
+                        Case gcon穴_センター穴
                             Select Case stru軸用(bytk).byt形状
-                                Case 0
+                                Case gconセンター穴型_A60
                                     strネジ付加1 = strネジ付加1 & "60°センター穴加工"
-                                Case 1
+                                Case gconセンター穴型_A70
                                     strネジ付加1 = strネジ付加1 & "70°センター穴加工"
-                                Case 2
+                                Case gconセンター穴型_A75
                                     strネジ付加1 = strネジ付加1 & "75°センター穴加工"
-                                Case 3
+                                Case gconセンター穴型_A90
                                     strネジ付加1 = strネジ付加1 & "90°センター穴加工"
-                                Case 4
+                                Case gconセンター穴型_B
                                     strネジ付加1 = strネジ付加1 & "B型センター穴加工"
-                                Case 5
+                                Case gconセンター穴型_C
                                     strネジ付加1 = strネジ付加1 & "C型センター穴加工"
                             End Select
                             ' A centre hole leader starts at its own radius from the roll centre.
                             sngネジ位置 = stru軸用(bytk).sng数値1 * 0.5
                     End Select
 
-                    sng左上X = sng基準点正面基準点X + sngネジ位置 * Math.Cos(sngスピン角度base * 0.017453294444444444)
-                    sng左上Y = sng基準点正面基準点Y + sngネジ位置 * Math.Sin(sngスピン角度base * 0.017453294444444444)
+                    sng左上X = sng基準点正面基準点X + sngネジ位置 * Math.Cos(sng引出角度 * gconラジアンへ変換)
+                    sng左上Y = sng基準点正面基準点Y + sngネジ位置 * Math.Sin(sng引出角度 * gconラジアンへ変換)
 
                     ' Quadrants 1 and 2 put the text above the roll's maximum radius, 3 and 4
                     ' below it. The upper side adds two text offsets so the text clears the
                     ' leader.
-                    Select Case bytスピンカウント
+                    Select Case byt象限
                         Case 1, 2
                             sng右上Y = sng基準点正面基準点Y + stuロールチェック.sng最大径 * 0.5 + sng寸法開始縦余分 * 0.5 + sng引出間隔 + stru引出用.sng文字オフセット * 2
                         Case Else
@@ -1192,13 +1192,13 @@ Partial Module bas出力
 
                     ' Quadrants 1 and 4 run the leader to the right with left-justified text; 2
                     ' and 3 run it left with right-justified text.
-                    Select Case bytスピンカウント
+                    Select Case byt象限
                         Case 1, 4
                             sng右上X = sng左上X + sng寸法開始横余分
                             If strネジ付加2 <> "" Then
-                                If stru軸用(bytk).byt種類 <> 6 Then
-                                    sngネジ付加文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, strネジ付加1)
-                                    sngネジ深さ文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, strネジ付加2)
+                                If stru軸用(bytk).byt種類 <> gcon穴_テーパプラグ Then
+                                    sngネジ付加文字幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, strネジ付加1)
+                                    sngネジ深さ文字幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, strネジ付加2)
                                 End If
 
                                 ' Pads the first line so it is at least as wide as the second. The
@@ -1207,12 +1207,12 @@ Partial Module bas出力
                                 ' space, so the padding stays at the end of the text.
                                 If sngネジ付加文字幅 < sngネジ深さ文字幅 Then
                                     strスペース = ""
-                                    sng引用サイズX = 0
-                                    Do While sngネジ付加文字幅 + sng引用サイズX < sngネジ深さ文字幅
+                                    sngスペース幅 = 0
+                                    Do While sngネジ付加文字幅 + sngスペース幅 < sngネジ深さ文字幅
 
                                         str文字 = strスペース & "_"
                                         strスペース = strスペース & " "
-                                        sng引用サイズX = 文字幅計算(2, stru引出用.sng文字サイズ, str文字)
+                                        sngスペース幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, str文字)
                                     Loop
                                     If strスペース <> "" Then
                                         strネジ付加1 = strネジ付加1 & strスペース.Substring(0, strスペース.Length - 1) & "\~"
@@ -1222,30 +1222,30 @@ Partial Module bas出力
                         Case Else
                             sng右上X = sng左上X - sng寸法開始横余分
                             If strネジ付加2 <> "" Then
-                                If stru軸用(bytk).byt種類 <> 6 Then
-                                    sngネジ付加文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, strネジ付加1)
-                                    sngネジ深さ文字幅 = 文字幅計算(2, stru引出用.sng文字サイズ, strネジ付加2)
+                                If stru軸用(bytk).byt種類 <> gcon穴_テーパプラグ Then
+                                    sngネジ付加文字幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, strネジ付加1)
+                                    sngネジ深さ文字幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, strネジ付加2)
                                 End If
                                 strスペース = ""
-                                sng引用サイズX = 0
+                                sngスペース幅 = 0
                                 ' On the left-hand side both lines are right-justified, so
                                 ' whichever line is narrower is padded. The right-hand side pads
                                 ' only the first line.
                                 If sngネジ付加文字幅 < sngネジ深さ文字幅 Then
-                                    Do While sngネジ付加文字幅 + sng引用サイズX < sngネジ深さ文字幅
+                                    Do While sngネジ付加文字幅 + sngスペース幅 < sngネジ深さ文字幅
                                         str文字 = strスペース & "_"
                                         strスペース = strスペース & " "
-                                        sng引用サイズX = 文字幅計算(2, stru引出用.sng文字サイズ, str文字)
+                                        sngスペース幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, str文字)
                                     Loop
                                     If strスペース <> "" Then
                                         strネジ付加1 = strネジ付加1 & strスペース.Substring(0, strスペース.Length - 1) & "\~"
                                     End If
 
                                 ElseIf sngネジ付加文字幅 > sngネジ深さ文字幅 Then
-                                    Do While sngネジ深さ文字幅 + sng引用サイズX < sngネジ付加文字幅
+                                    Do While sngネジ深さ文字幅 + sngスペース幅 < sngネジ付加文字幅
                                         str文字 = strスペース & "_"
                                         strスペース = strスペース & " "
-                                        sng引用サイズX = 文字幅計算(2, stru引出用.sng文字サイズ, str文字)
+                                        sngスペース幅 = 文字幅計算(gconスタイル_引出線, stru引出用.sng文字サイズ, str文字)
                                     Loop
                                     If strスペース <> "" Then
                                         strネジ付加2 = strネジ付加2 & strスペース.Substring(0, strスペース.Length - 1) & "\~"
@@ -1261,7 +1261,7 @@ Partial Module bas出力
                     ' end. "\A1;" sets its alignment within the line.
                     sng右上Y = sng右上Y - stru引出用.sng文字オフセット
 
-                    Select Case bytスピンカウント
+                    Select Case byt象限
                         Case 1, 4
                             strcom = "TL"
                             sng右上X = sng右上X + stru引出用.sng文字オフセット
@@ -1304,9 +1304,9 @@ Partial Module bas出力
         ' The main cross centre lines span the front view's maximum diameter plus the extra length
         ' on each end.
         If bln基準線使用 = True Then
-            基準線出力(LthWnd, 0, sng基準点正面基準点X, sng基準点正面基準点Y + (stuロールチェック.sng正面図最大径 * 0.5 + sng付属基準線余分長さ), _
+            基準線出力(LthWnd, gcon基準線_直線, sng基準点正面基準点X, sng基準点正面基準点Y + (stuロールチェック.sng正面図最大径 * 0.5 + sng付属基準線余分長さ), _
                        sng基準点正面基準点X, sng基準点正面基準点Y - (stuロールチェック.sng正面図最大径 * 0.5 + sng付属基準線余分長さ), 0, 0)
-            基準線出力(LthWnd, 0, sng基準点正面基準点X + (stuロールチェック.sng正面図最大径 * 0.5 + sng付属基準線余分長さ), sng基準点正面基準点Y, _
+            基準線出力(LthWnd, gcon基準線_直線, sng基準点正面基準点X + (stuロールチェック.sng正面図最大径 * 0.5 + sng付属基準線余分長さ), sng基準点正面基準点Y, _
                        sng基準点正面基準点X - (stuロールチェック.sng正面図最大径 * 0.5 + sng付属基準線余分長さ), sng基準点正面基準点Y, 0, 0)
         End If
 

@@ -24,7 +24,7 @@ Partial Module bas出力
 		
 		' The legs rise 記号サイズ for each 縦線取付け位置 sideways, a slope of 3 × tan 30° = √3, so they
 		' stand at 60 degrees. 記号サイズ 6 gives about 3.464.
-		sng縦線取付け位置 = stu仕上.sng記号サイズ / 3 / Math.Tan(30 / 180 * 3.141593)
+		sng縦線取付け位置 = stu仕上.sng記号サイズ / 3 / Math.Tan(30 / 180 * gconPi)
 		strLabel = ""
 		
 		frmDummy = New frmダミー
@@ -39,30 +39,30 @@ Partial Module bas出力
 			Else
 				strLabel = gstr仕上加工言葉出力(stu仕上.byt表記)
 			End If
-			sng加工方法幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strLabel)
+			sng加工方法幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strLabel)
 		End If
 		If stu仕上.byt筋目方向 Then
 			Select Case stu仕上.byt筋目方向
-				Case 1
+				Case gcon筋目方向_平行
 					strLabel = "="
-				Case 2
+				Case gcon筋目方向_直角
 					strLabel = "⊥"
-				Case 3
+				Case gcon筋目方向_交差
 					strLabel = "X"
-				Case 4
+				Case gcon筋目方向_多方向
 					strLabel = "M"
-				Case 5
+				Case gcon筋目方向_同心円状
 					strLabel = "C"
-				Case 6
+				Case gcon筋目方向_放射状
 					strLabel = "R"
-				Case 7
+				Case gcon筋目方向_粒子状
 					strLabel = "P"
 			End Select
-			sng筋目方向幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strLabel)
+			sng筋目方向幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strLabel)
 		End If
 		If stu仕上.bln削り代出力 Then
 			
-			sng記号幅 = 文字幅計算(5, stu仕上.sng文字サイズ, stu仕上.sng粗さ)
+			sng記号幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, stu仕上.sng粗さ)
 			sng右幅1 = sng縦線取付け位置 + sng記号幅
 		Else
 			sng右幅1 = sng縦線取付け位置
@@ -70,26 +70,26 @@ Partial Module bas出力
 		
 		blnパラメータあり上 = True
 		Select Case stu仕上.byt上パラメータ
-			Case 0
+			Case gconパラメータ_無し
 				blnパラメータあり上 = False
-			Case 4
+			Case gconパラメータ_記述
 				If stu仕上.str上記述 = "" Then
 					blnパラメータあり上 = False
 				Else
 					strLabel = stu仕上.str上記述
 				End If
-			Case 1
+			Case gconパラメータ_Ra
 				strLabel = "Ra " & stu仕上.sng上数値
-			Case 2
+			Case gconパラメータ_Rz
 				strLabel = "Rz " & stu仕上.sng上数値
-			Case 3
+			Case gconパラメータ_Rzjis
 				strLabel = "Rzjis " & stu仕上.sng上数値
 		End Select
 		
 		If blnパラメータあり上 Then
-			sng上パラメータ幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strLabel)
+			sng上パラメータ幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strLabel)
 			Select Case stu仕上.byt上パラメータ
-				Case 1, 2, 3
+				Case gconパラメータ_Ra, gconパラメータ_Rz, gconパラメータ_Rzjis
 					sng上パラメータ幅 = sng上パラメータ幅 + stu仕上.sng文字サイズ * 0.25 '上下に0.25文字ずつあけておく
 			End Select
 		End If
@@ -101,25 +101,25 @@ Partial Module bas出力
 		If stu仕上.byt上パラメータ Then
 			blnパラメータあり下 = True
 			Select Case stu仕上.byt下パラメータ
-				Case 0
+				Case gconパラメータ_無し
 					blnパラメータあり下 = False
-				Case 4
+				Case gconパラメータ_記述
 					If stu仕上.str下記述 = "" Then
 						blnパラメータあり下 = False
 					Else
 						strLabel = stu仕上.str下記述
 					End If
-				Case 1
+				Case gconパラメータ_Ra
 					strLabel = "Ra " & stu仕上.sng下数値
-				Case 2
+				Case gconパラメータ_Rz
 					strLabel = "Rz " & stu仕上.sng下数値
-				Case 3
+				Case gconパラメータ_Rzjis
 					strLabel = "Rzjis " & stu仕上.sng下数値
 			End Select
 			If blnパラメータあり下 Then
-				sng下パラメータ幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strLabel)
+				sng下パラメータ幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strLabel)
 				Select Case stu仕上.byt下パラメータ
-					Case 1, 2, 3
+					Case gconパラメータ_Ra, gconパラメータ_Rz, gconパラメータ_Rzjis
 						sng下パラメータ幅 = sng下パラメータ幅 + stu仕上.sng文字サイズ * 0.25 '上下に0.25文字ずつあけておく
 				End Select
 			End If
@@ -127,10 +127,10 @@ Partial Module bas出力
 		
 		frmDummy.Close()
 		' With nothing to write, only the long leg counts: 2 × 縦線取付け位置, about 6.928 for 記号サイズ 6.
-		If stu仕上.byt筋目方向 = 0 And stu仕上.byt表記 = 0 And blnパラメータあり上 = False And blnパラメータあり下 = False Then
+		If stu仕上.byt筋目方向 = gcon筋目方向_無し And stu仕上.byt表記 = gcon加工方法_無し And blnパラメータあり上 = False And blnパラメータあり下 = False Then
 			sng右幅2 = sng縦線取付け位置 * 2
 		Else
-			If stu仕上.byt表記 = 0 Then
+			If stu仕上.byt表記 = gcon加工方法_無し Then
 				' Without machining text, one 文字サイズ of line is kept anyway.
 				sng右幅2 = sng縦線取付け位置 * 2 + stu仕上.sng文字サイズ
 			Else
@@ -233,7 +233,7 @@ Partial Module bas出力
 		Dim sng符号補正3 As Integer
 		Dim sng符号補正4 As Integer
 		
-		sng縦線取付け位置 = stu仕上.sng記号サイズ / 3 / Math.Tan(30 / 180 * 3.141593)
+		sng縦線取付け位置 = stu仕上.sng記号サイズ / 3 / Math.Tan(30 / 180 * gconPi)
 		sng円半径 = stu仕上.sng記号サイズ / 3
 		
 		strMark = ""
@@ -246,26 +246,26 @@ Partial Module bas出力
 			strMark = gstr仕上加工言葉出力(stu仕上.byt表記)
 		End If
 		Select Case stu仕上.byt筋目方向
-			Case 1
+			Case gcon筋目方向_平行
 				strLabel = "="
-			Case 2
+			Case gcon筋目方向_直角
 				strLabel = "⊥"
-			Case 3
+			Case gcon筋目方向_交差
 				strLabel = "X"
-			Case 4
+			Case gcon筋目方向_多方向
 				strLabel = "M"
-			Case 5
+			Case gcon筋目方向_同心円状
 				strLabel = "C"
-			Case 6
+			Case gcon筋目方向_放射状
 				strLabel = "R"
-			Case 7
+			Case gcon筋目方向_粒子状
 				strLabel = "P"
 		End Select
 		bln上下有り = False
 		Select Case stu仕上.byt上パラメータ
-			Case 1, 2, 3
+			Case gconパラメータ_Ra, gconパラメータ_Rz, gconパラメータ_Rzjis
 				Select Case stu仕上.byt下パラメータ
-					Case 1, 2, 3
+					Case gconパラメータ_Ra, gconパラメータ_Rz, gconパラメータ_Rzjis
 						bln上下有り = True
 				End Select
 		End Select
@@ -293,14 +293,14 @@ Partial Module bas出力
 		frmDummy.Show()
 		
 		If stu仕上.byt表記 Then
-			sng加工方法幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strMark)
+			sng加工方法幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strMark)
 		End If
 		If stu仕上.byt筋目方向 Then
-			sng筋目方向幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strLabel)
+			sng筋目方向幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strLabel)
 		End If
 		If stu仕上.bln削り代出力 Then
 			
-			sng削り代幅 = 文字幅計算(5, stu仕上.sng文字サイズ, stu仕上.sng粗さ)
+			sng削り代幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, stu仕上.sng粗さ)
 			sng左幅 = sng縦線取付け位置 + sng削り代幅
 		Else
 			sng左幅 = sng縦線取付け位置
@@ -308,15 +308,15 @@ Partial Module bas出力
 		
 		blnパラメータあり上 = True
 		Select Case stu仕上.byt上パラメータ
-			Case 0
+			Case gconパラメータ_無し
 				blnパラメータあり上 = False
-			Case 1
+			Case gconパラメータ_Ra
 				strParam = "Ra " & str上変換
-			Case 2
+			Case gconパラメータ_Rz
 				strParam = "Rz " & str上変換
-			Case 3
+			Case gconパラメータ_Rzjis
 				strParam = "Rzjis " & str上変換
-			Case 4
+			Case gconパラメータ_記述
 				If stu仕上.str上記述 = "" Then
 					blnパラメータあり上 = False
 				Else
@@ -325,9 +325,9 @@ Partial Module bas出力
 		End Select
 		
 		If blnパラメータあり上 Then
-			sng上パラメータ幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strParam)
+			sng上パラメータ幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strParam)
 			Select Case stu仕上.byt上パラメータ
-				Case 1, 2, 3
+				Case gconパラメータ_Ra, gconパラメータ_Rz, gconパラメータ_Rzjis
 					sng上パラメータ幅 = sng上パラメータ幅 + stu仕上.sng文字サイズ * 0.25 '上下に0.25文字ずつあけておく
 			End Select
 		End If
@@ -336,15 +336,15 @@ Partial Module bas出力
 		If stu仕上.byt上パラメータ Then
 			blnパラメータあり下 = True
 			Select Case stu仕上.byt下パラメータ
-				Case 0
+				Case gconパラメータ_無し
 					blnパラメータあり下 = False
-				Case 1
+				Case gconパラメータ_Ra
 					strParam = "Ra " & str下変換
-				Case 2
+				Case gconパラメータ_Rz
 					strParam = "Rz " & str下変換
-				Case 3
+				Case gconパラメータ_Rzjis
 					strParam = "Rzjis " & str下変換
-				Case 4
+				Case gconパラメータ_記述
 					If stu仕上.str下記述 = "" Then
 						blnパラメータあり下 = False
 					Else
@@ -352,9 +352,9 @@ Partial Module bas出力
 					End If
 			End Select
 			If blnパラメータあり下 Then
-				sng下パラメータ幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strParam)
+				sng下パラメータ幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strParam)
 				Select Case stu仕上.byt下パラメータ
-					Case 1, 2, 3
+					Case gconパラメータ_Ra, gconパラメータ_Rz, gconパラメータ_Rzjis
 						sng下パラメータ幅 = sng下パラメータ幅 + stu仕上.sng文字サイズ * 0.25 '上下に0.25文字ずつあけておく
 				End Select
 			End If
@@ -363,7 +363,7 @@ Partial Module bas出力
 		frmDummy.Close()
 		' Unlike 仕上記号JIS01横幅, the all-around flag counts here, and it alone is enough to make the
 		' horizontal line appear.
-		If bln全周面同一 = False And stu仕上.byt筋目方向 = 0 And stu仕上.byt表記 = 0 And blnパラメータあり上 = False And blnパラメータあり下 = False Then
+		If bln全周面同一 = False And stu仕上.byt筋目方向 = gcon筋目方向_無し And stu仕上.byt表記 = gcon加工方法_無し And blnパラメータあり上 = False And blnパラメータあり下 = False Then
 			bln横線あり = False
 			sng最終出力幅 = sng縦線取付け位置 * 2
 		Else
@@ -549,7 +549,7 @@ Partial Module bas出力
 			'角度が-90deg < sng角度 < +90deg, 90deg < sng角度 < 270deg の場合
 			
 			'傾き取得(バックアップのため一応）
-			逆傾き = Math.Tan(3.141593 / 180 * sng角度)
+			逆傾き = Math.Tan(gconPi / 180 * sng角度)
 			
 			''傾き取得
 			傾き = -1 / 逆傾き
@@ -680,11 +680,11 @@ Partial Module bas出力
 		MSG送信(LthWnd, strOut)
 		
 		' Code 0 closes the triangle with a bar from x3 to x2; code 1 draws the circle instead.
-		If stu仕上.byt記号数 = 0 Then
+		If stu仕上.byt記号数 = gcon指示記号_除去有り Then
 			strOut = "_LINE" & vbCr
 			strOut = strOut & x3.ToString("0.####") & "," & y3.ToString("0.####") & vbCr
 			strOut = strOut & x2.ToString("0.####") & "," & y2.ToString("0.####") & vbCr & vbCr
-		ElseIf stu仕上.byt記号数 = 1 Then
+		ElseIf stu仕上.byt記号数 = gcon指示記号_除去無し Then
 			strOut = "_CIRCLE " & x27.ToString("0.####") & "," & y27.ToString("0.####") & vbCr
 			strOut = strOut & (x27 + sng円半径).ToString("0.####") & "," & y27.ToString("0.####") & vbCr
 		End If
@@ -753,15 +753,15 @@ Partial Module bas出力
 			strOut = strOut & "H" & vbCr
 			strOut = strOut & stu仕上.sng文字サイズ.ToString("0.####") & vbCr
 			strOut = strOut & x13.ToString("0.####") & "," & y13.ToString("0.####") & vbCr
-			If stu仕上.byt上パラメータ = 4 Then
+			If stu仕上.byt上パラメータ = gconパラメータ_記述 Then
 				strOut = strOut & stu仕上.str上記述 & vbCr & vbCr
 			Else
 				Select Case stu仕上.byt上パラメータ
-					Case 1
+					Case gconパラメータ_Ra
 						' \Q15; slants the symbol letters by 15 degrees and \Q0; sets the value
 						' back upright. Case Else also takes any code above 4.
 						strOut = strOut & "\Q15;" & "Ra" & "\Q0; "
-					Case 2
+					Case gconパラメータ_Rz
 						strOut = strOut & "\Q15;" & "Rz" & "\Q0; "
 					Case Else
 						strOut = strOut & "\Q15;" & "Rzjis" & "\Q0; "
@@ -781,13 +781,13 @@ Partial Module bas出力
 			strOut = strOut & "H" & vbCr
 			strOut = strOut & stu仕上.sng文字サイズ.ToString("0.####") & vbCr
 			strOut = strOut & x18.ToString("0.####") & "," & y18.ToString("0.####") & vbCr
-			If stu仕上.byt下パラメータ = 4 Then
+			If stu仕上.byt下パラメータ = gconパラメータ_記述 Then
 				strOut = strOut & stu仕上.str下記述 & vbCr & vbCr
 			Else
 				Select Case stu仕上.byt下パラメータ
-					Case 1
+					Case gconパラメータ_Ra
 						strOut = strOut & "\Q15;" & "Ra" & "\Q0; "
-					Case 2
+					Case gconパラメータ_Rz
 						strOut = strOut & "\Q15;" & "Rz" & "\Q0; "
 					Case Else
 						strOut = strOut & "\Q15;" & "Rzjis" & "\Q0; "
@@ -810,7 +810,7 @@ Partial Module bas出力
 		Dim 右幅2 As Single
 		Dim sng削り代幅 As Single
 		Dim sng加工方法幅 As Single
-		Dim sng筋目方向 As Single
+		Dim sng筋目方向幅 As Single
 		Dim 上パラメータ幅 As Single
 		Dim 下パラメータ幅 As Single
 		Dim 上下幅 As Single
@@ -819,7 +819,7 @@ Partial Module bas出力
 		
 		' The geometry is the same as in 仕上記号JIS01横幅. Here the upper and lower texts count only by
 		' being non-empty, regardless of the parameter codes.
-		sng縦線取付け位置 = stu仕上.sng記号サイズ / 3 / Math.Tan(30 / 180 * 3.141593)
+		sng縦線取付け位置 = stu仕上.sng記号サイズ / 3 / Math.Tan(30 / 180 * gconPi)
 		
 		frmDummy = New frmダミー
 		frmDummy.Show()
@@ -830,29 +830,29 @@ Partial Module bas出力
 			Else
 				strLabel = gstr仕上加工言葉出力(stu仕上.byt表記)
 			End If
-			sng加工方法幅 = 文字幅計算(5, stu仕上.sng文字サイズ, strLabel)
+			sng加工方法幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strLabel)
 		End If
 		If stu仕上.byt筋目方向 Then
 			Select Case stu仕上.byt筋目方向
-				Case 1
+				Case gcon筋目方向_平行
 					strLabel = "="
-				Case 2
+				Case gcon筋目方向_直角
 					strLabel = "⊥"
-				Case 3
+				Case gcon筋目方向_交差
 					strLabel = "X"
-				Case 4
+				Case gcon筋目方向_多方向
 					strLabel = "M"
-				Case 5
+				Case gcon筋目方向_同心円状
 					strLabel = "C"
 				' There is no P here; every lay code from 6 up prints R.
 				Case Else
 					strLabel = "R"
 			End Select
-			sng筋目方向 = 文字幅計算(5, stu仕上.sng文字サイズ, strLabel)
+			sng筋目方向幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strLabel)
 		End If
 		If stu仕上.bln削り代出力 Then
 			
-			sng削り代幅 = 文字幅計算(5, stu仕上.sng文字サイズ, stu仕上.sng粗さ)
+			sng削り代幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, stu仕上.sng粗さ)
 			右幅1 = sng縦線取付け位置 + sng削り代幅
 		Else
 			右幅1 = sng縦線取付け位置
@@ -861,18 +861,18 @@ Partial Module bas出力
 		If stu仕上.str上記述 = "" Then
 			上パラメータ幅 = 0
 		Else
-			上パラメータ幅 = 文字幅計算(5, stu仕上.sng文字サイズ, stu仕上.str上記述)
+			上パラメータ幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, stu仕上.str上記述)
 		End If
 		If stu仕上.str下記述 = "" Then
 			下パラメータ幅 = 0
 		Else
-			下パラメータ幅 = 文字幅計算(5, stu仕上.sng文字サイズ, stu仕上.str下記述)
+			下パラメータ幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, stu仕上.str下記述)
 		End If
 		frmDummy.Close()
-		If stu仕上.byt筋目方向 = 0 And stu仕上.byt表記 = 0 And stu仕上.str上記述 = "" And stu仕上.str下記述 = "" Then
+		If stu仕上.byt筋目方向 = gcon筋目方向_無し And stu仕上.byt表記 = gcon加工方法_無し And stu仕上.str上記述 = "" And stu仕上.str下記述 = "" Then
 			右幅2 = sng縦線取付け位置 * 2
 		Else
-			If stu仕上.byt表記 = 0 Then
+			If stu仕上.byt表記 = gcon加工方法_無し Then
 				右幅2 = sng縦線取付け位置 * 2 + stu仕上.sng文字サイズ
 			Else
 				右幅2 = sng縦線取付け位置 * 2 + sng加工方法幅
@@ -880,8 +880,8 @@ Partial Module bas出力
 			If stu仕上.str上記述 <> "" Or stu仕上.str下記述 <> "" Then
 				上下幅 = sng縦線取付け位置 * 2
 				If stu仕上.byt筋目方向 Then
-					If sng縦線取付け位置 + sng筋目方向 + stu仕上.sng文字オフセット > 上下幅 Then
-						上下幅 = sng縦線取付け位置 + sng筋目方向 + stu仕上.sng文字オフセット
+					If sng縦線取付け位置 + sng筋目方向幅 + stu仕上.sng文字オフセット > 上下幅 Then
+						上下幅 = sng縦線取付け位置 + sng筋目方向幅 + stu仕上.sng文字オフセット
 					End If
 				End If
 				上下パラメータ幅 = 0

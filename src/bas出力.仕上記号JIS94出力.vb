@@ -68,7 +68,7 @@ Dim sng削代全長 As Single
 Dim bln筋目記述有り As Boolean
 
 		'仕上記号の中心オフセット
-sngOffset = stu仕上.sng記号サイズ / 3 / Math.Tan(0.5235988333333333)
+sngOffset = stu仕上.sng記号サイズ / 3 / Math.Tan(30 * gconラジアンへ変換)
 '仮距離設定
 sngTestOffset = stu仕上.sng記号サイズ / 3
 
@@ -81,15 +81,15 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 		' Zero also falls to Case Else, but the width at 127 and the output at 478 both skip a
 		' zero direction, so no R appears.
 		Select Case stu仕上.byt筋目方向
-			Case 1
+			Case gcon筋目方向_平行
 				str筋目 = "="
-				Case 2
+				Case gcon筋目方向_直角
 				str筋目 = "⊥"
-				Case 3
+				Case gcon筋目方向_交差
 				str筋目 = "X"
-				Case 4
+				Case gcon筋目方向_多方向
 				str筋目 = "M"
-				Case 5
+				Case gcon筋目方向_同心円状
 				str筋目 = "C"
 				Case Else
 				str筋目 = "R"
@@ -117,34 +117,34 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 		' A nonzero byt上パラメータ means an upper value is drawn; 2 or more also measures a lower
 		' value.
 		If stu仕上.byt上パラメータ Then
-			sngUAsukeW = 文字幅計算(5, stu仕上.sng文字サイズ, str上値)
+			sngUAsukeW = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, str上値)
 		End If
 		If stu仕上.byt上パラメータ >= 2 Then
-			sngLAsukeW = 文字幅計算(5, stu仕上.sng文字サイズ, str下値)
+			sngLAsukeW = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, str下値)
 		End If
 
 		If stu仕上.byt表記 Then
-			sng表記W = 文字幅計算(5, stu仕上.sng文字サイズ, strMoji)
+			sng表記W = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, strMoji)
 		End If
 
 		If stu仕上.byt筋目方向 Then
-			sng筋目W = 文字幅計算(5, stu仕上.sng文字サイズ, str筋目)
+			sng筋目W = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, str筋目)
 		End If
 
 		If stu仕上.bln削り代出力 Then
-			sng削代W = 文字幅計算(5, stu仕上.sng文字サイズ, CStr(stu仕上.sng粗さ))
+			sng削代W = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, CStr(stu仕上.sng粗さ))
 		End If
 
 		If stu仕上.str上記述 = "" Then
 			sng上記述W = 0
 		Else
-			sng上記述W = 文字幅計算(5, stu仕上.sng文字サイズ, stu仕上.str上記述)
+			sng上記述W = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, stu仕上.str上記述)
 		End If
 
 		If stu仕上.str下記述 = "" Then
 			sng下記述W = 0
 		Else
-			sng下記述W = 文字幅計算(5, stu仕上.sng文字サイズ, stu仕上.str下記述)
+			sng下記述W = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, stu仕上.str下記述)
 		End If
 
 		frmD.Close()
@@ -168,7 +168,7 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 		End If
 
 		'矢印の全長を求める
-		If stu仕上.byt筋目方向 = 0 And stu仕上.byt表記 = 0 And stu仕上.str上記述 = "" And stu仕上.str下記述 = "" Then
+		If stu仕上.byt筋目方向 = gcon筋目方向_無し And stu仕上.byt表記 = gcon加工方法_無し And stu仕上.str上記述 = "" And stu仕上.str下記述 = "" Then
 			bln筋目記述有り = False
 			sng寸法部11 = sngOffset * 2 '裸表示の場合は記号中心から150度方向に2×オフセットの長さ
 			Else
@@ -260,7 +260,7 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 			sng上実文字基点ｘ = sng上記3ｘ
 				' When there is a lower value, the upper value moves one line (text size plus text
 				' offset) further from the symbol, and the lower value takes the first line.
-				If stu仕上.byt上パラメータ = 2 Then
+				If stu仕上.byt上パラメータ = gconRa表示_上下限値 Then
 					sng上実文字基点ｙ = sng文字基点ｙ + intHoko2 * (stu仕上.sng文字サイズ + stu仕上.sng文字オフセット)
 					Else
 					sng上実文字基点ｙ = sng文字基点ｙ
@@ -319,7 +319,7 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 				sng文字基点ｘ = sng上記3ｘ + intHoko1 * stu仕上.sng文字オフセット
 				sng文字基点ｙ = sng上記3ｙ
 				sng上実文字基点ｙ = sng上記3ｙ
-					If stu仕上.byt上パラメータ = 2 Then
+					If stu仕上.byt上パラメータ = gconRa表示_上下限値 Then
 						sng上実文字基点ｘ = sng文字基点ｘ + intHoko1 * (stu仕上.sng文字サイズ + stu仕上.sng文字オフセット)
 						Else
 						sng上実文字基点ｘ = sng文字基点ｘ
@@ -338,11 +338,11 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 				sng下記述文字基点ｘ = sng上記述文字基点ｘ - intHoko1 * (stu仕上.sng文字サイズ + stu仕上.sng文字オフセット)
 				sng下記述文字基点ｙ = sng上記述文字基点ｙ
 				Else
-				' 0.0174532944 is π/180, so the angle becomes radians. A length L along the symbol
+				' gconラジアンへ変換 is π/180, so the angle becomes radians. A length L along the symbol
 				' is split as dx = ±√(L²/(tan²θ+1)) = ±L·cosθ and dy = tanθ·dx; for θ = 30° and L
 				' = 2 that gives 1.732 and 1.0. The direction signs restore the quadrant that the
 				' square root drops.
-				sngTANθ = Math.Tan(0.017453294444444444 * sng角度)
+				sngTANθ = Math.Tan(gconラジアンへ変換 * sng角度)
 				' This is the slope of the perpendicular, used for offsets toward the top side of
 				' the symbol. The 0, ±90 and ±180 angles are handled above because tan or this
 				' reciprocal would be infinite there.
@@ -420,7 +420,7 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 
 				sng文字基点ｘ = sng上記3ｘ + sngDXj
 				sng文字基点ｙ = sng上記3ｙ + sngDYj
-					If stu仕上.byt上パラメータ = 2 Then
+					If stu仕上.byt上パラメータ = gconRa表示_上下限値 Then
 						sngDXj = intHoko2j * Math.Sqrt((stu仕上.sng文字サイズ + stu仕上.sng文字オフセット) ^ 2 / (sngTANｊθ ^ 2 + 1))
 						sngDYj = sngTANｊθ * sngDXj
 						sng上実文字基点ｘ = sng文字基点ｘ + sngDXj
@@ -480,16 +480,16 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 
 		' 0 joins the arm ends into a closed triangle. 1 draws a circle of radius size/3 centered
 		' size/1.5 above the vertex.
-		If stu仕上.byt記号数 = 0 Then
+		If stu仕上.byt記号数 = gcon指示記号_除去有り Then
 			strＭＳＧ = "_LINE" & vbCr & sng中心3ｘ.ToString("0.####") & "," & sng中心3ｙ.ToString("0.####") & vbCr & sng上記3ｘ.ToString("0.####") & "," & sng上記3ｙ.ToString("0.####") & vbCr & vbCr
 			Else
-			If stu仕上.byt記号数 = 1 Then
+			If stu仕上.byt記号数 = gcon指示記号_除去無し Then
 				strＭＳＧ = "_CIRCLE " & sng記号部13ｘ.ToString("0.####") & "," & sng記号部13ｙ.ToString("0.####") & vbCr & (sng記号部13ｘ + sngTestOffset).ToString("0.####") & "," & sng記号部13ｙ.ToString("0.####") & vbCr
 			End If
 		End If
-		If stu仕上.byt記号数 = 0 Or stu仕上.byt記号数 = 1 Then Call MSG送信(LthWnd, strＭＳＧ)
+		If stu仕上.byt記号数 = gcon指示記号_除去有り Or stu仕上.byt記号数 = gcon指示記号_除去無し Then Call MSG送信(LthWnd, strＭＳＧ)
 
-		If stu仕上.byt上パラメータ <> 0 Then
+		If stu仕上.byt上パラメータ <> gconRa表示_無し Then
 		'出力文字列生成
 		strＭＳＧ = "-MTEXT" & vbCr & sng上実文字基点ｘ.ToString("0.####") & "," & sng上実文字基点ｙ.ToString("0.####") & vbCr & "J" & vbCr & "BR" & vbCr & "R" & vbCr & sng角度.ToString("0.####") & vbCr & "H" & vbCr & stu仕上.sng文字サイズ.ToString("0.####") & vbCr & sng上実文字基点ｘ.ToString("0.####") & "," & sng上実文字基点ｙ.ToString("0.####") & vbCr & str上値 & vbCr & vbCr
 
@@ -497,7 +497,7 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 		Call MSG送信(LthWnd, strＭＳＧ)
 		End If
 
-		If stu仕上.byt上パラメータ = 2 Then
+		If stu仕上.byt上パラメータ = gconRa表示_上下限値 Then
 			'出力文字列生成
             strＭＳＧ = "-MTEXT" & vbCr & sng文字基点ｘ.ToString("0.####") & "," & sng文字基点ｙ.ToString("0.####") & vbCr & "J" & vbCr & "BR" & vbCr & "R" & vbCr & sng角度.ToString("0.####") & vbCr & "H" & vbCr & stu仕上.sng文字サイズ.ToString("0.####") & vbCr & sng文字基点ｘ.ToString("0.####") & "," & sng文字基点ｙ.ToString("0.####") & vbCr & str下値 & vbCr & vbCr
 
@@ -505,7 +505,7 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 			Call MSG送信(LthWnd, strＭＳＧ)
 		End If
 
-		If stu仕上.byt表記 <> 0 Then
+		If stu仕上.byt表記 <> gcon加工方法_無し Then
 			'出力文字列生成
 			strＭＳＧ = "-MTEXT" & vbCr & sng表記文字基点ｘ.ToString("0.####") & "," & sng表記文字基点ｙ.ToString("0.####") & vbCr & "J" & vbCr & "BL" & vbCr & "R" & vbCr & sng角度.ToString("0.####") & vbCr & "H" & vbCr & stu仕上.sng文字サイズ.ToString("0.####") & vbCr & sng表記文字基点ｘ.ToString("0.####") & "," & sng表記文字基点ｙ.ToString("0.####") & vbCr & strMoji & vbCr & vbCr
 
@@ -513,7 +513,7 @@ sngTestOffset = stu仕上.sng記号サイズ / 3
 			Call MSG送信(LthWnd, strＭＳＧ)
 		End If
 
-		If stu仕上.byt筋目方向 <> 0 Then
+		If stu仕上.byt筋目方向 <> gcon筋目方向_無し Then
 			'出力文字列生成
 			strＭＳＧ = "-MTEXT" & vbCr & sng筋目文字基点ｘ.ToString("0.####") & "," & sng筋目文字基点ｙ.ToString("0.####") & vbCr & "J" & vbCr & "BL" & vbCr & "R" & vbCr & sng角度.ToString("0.####") & vbCr & "H" & vbCr & stu仕上.sng文字サイズ.ToString("0.####") & vbCr & sng筋目文字基点ｘ.ToString("0.####") & "," & sng筋目文字基点ｙ.ToString("0.####") & vbCr & str筋目 & vbCr & vbCr
 
@@ -557,26 +557,26 @@ Dim frmD As frmダミー
 
 		' This is the full width of the old-style mark: 2·size·0.3333/tan30° times the mark count
 		' plus one. Size 3 with one mark gives about 6.928, split as 3.464 on each side.
-		sng仕様オフセット = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(0.5235988333333333) * 2 * (stu仕上.byt記号数 + 1)
+		sng仕様オフセット = stu仕上.sng記号サイズ * 0.3333 / Math.Tan(30 * gconラジアンへ変換) * 2 * (stu仕上.byt記号数 + 1)
 
 		sng左幅 = sng仕様オフセット * 0.5
 		sng右幅 = sng左幅 '初期設定
 
-		If stu仕上.byt表記 <> 0 Then
+		If stu仕上.byt表記 <> gcon仕上表記_無し Then
 			frmD = New frmダミー
 			frmD.Show()
 
 			Select Case stu仕上.byt表記
-				Case 1
+				Case gcon仕上表記_波線
 					str文字 = "～"
-				Case 3
+				Case gcon仕上表記_バフ
 					str文字 = "バフ"
-				Case 4
+				Case gcon仕上表記_S
 					str文字 = stu仕上.sng粗さ & "S"
 				Case Else
 					str文字 = "G"
 			End Select
-			sng文字幅 = 文字幅計算(5, stu仕上.sng文字サイズ, str文字)
+			sng文字幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, str文字)
 
 			' Centered text wider than the mark widens both sides equally.
 			If sng左幅 < sng文字幅 * 0.5 Then
@@ -589,7 +589,7 @@ Dim frmD As frmダミー
 			If stu仕上.byt表記 >= 5 Then
 				str文字 = stu仕上.sng粗さ & "S"
 
-				sng文字幅 = 文字幅計算(5, stu仕上.sng文字サイズ, str文字)
+				sng文字幅 = 文字幅計算(gconスタイル_仕上記号, stu仕上.sng文字サイズ, str文字)
 
 				sng右幅 = sng仕様オフセット * 0.5 + stu仕上.sng文字オフセット + sng文字幅
 			End If

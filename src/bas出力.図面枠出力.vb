@@ -12,7 +12,7 @@ Partial Module bas出力
         ' Fill opens and closes this connection itself.
         Dim 図枠接続 As New OleDb.OleDbConnection
 
-        Dim 図面枠移動オブジェクトアダプタ, 図面枠部品移動オブジェクトアダプタ As OleDb.OleDbDataAdapter
+        Dim adp図面枠, adp図面枠部品 As OleDb.OleDbDataAdapter
 
         Dim bln一本数量使用 As Boolean
         Dim bln二段作図者使用 As Boolean
@@ -143,7 +143,7 @@ Partial Module bas出力
         Dim sng部品枠下端 As Single
         Dim sng部品枠幅 As Single
 
-        Dim strDate修正 As String
+        Dim str日付書式 As String
         Dim str名称 As String
         Dim str区切り As String
 
@@ -170,9 +170,9 @@ Partial Module bas出力
 
         図枠接続.ConnectionString = gstr接続文字列
 
-        図面枠移動オブジェクトアダプタ = New OleDb.OleDbDataAdapter("SELECT * FROM TM_図面枠 WHERE 図形番号 = " & lng図形番号 & ";", 図枠接続)
+        adp図面枠 = New OleDb.OleDbDataAdapter("SELECT * FROM TM_図面枠 WHERE 図形番号 = " & lng図形番号 & ";", 図枠接続)
 
-        図面枠移動オブジェクトアダプタ.Fill(objデータセット, "TM_図面枠")
+        adp図面枠.Fill(objデータセット, "TM_図面枠")
 
         objDV.Table = objデータセット.Tables("TM_図面枠")
 
@@ -202,30 +202,30 @@ Partial Module bas出力
             ' The separator option works as follows: 0 gives ".", 1 gives "/", and anything else
             ' gives none.
             If gstuオプション.byt図面枠日付区切り = 0 Then
-                strDate修正 = "."
+                str日付書式 = "."
             ElseIf gstuオプション.byt図面枠日付区切り = 1 Then
-                strDate修正 = "/"
+                str日付書式 = "/"
             Else
-                strDate修正 = ""
+                str日付書式 = ""
             End If
 
             ' With fixed digits and "." the pattern is yyyy.MM.dd. Without fixed digits it is
             ' yyyy.M.d, so month and day lose their leading zeros.
             If gstuオプション.bln図面枠日付桁数固定 = True Then
-                strDate修正 = "yyyy" & strDate修正 & "MM" & strDate修正 & "dd"
+                str日付書式 = "yyyy" & str日付書式 & "MM" & str日付書式 & "dd"
             Else
-                strDate修正 = "yyyy" & strDate修正 & "M" & strDate修正 & "d"
+                str日付書式 = "yyyy" & str日付書式 & "M" & str日付書式 & "d"
             End If
 
             If IsDBNull(.Item("作成日付")) Then
                 str図面枠作成日付 = ""
             Else
-                str図面枠作成日付 = Format(.Item("作成日付"), strDate修正)
+                str図面枠作成日付 = Format(.Item("作成日付"), str日付書式)
             End If
             If IsDBNull(.Item("更新日付")) Then
                 str図面枠更新日付 = ""
             Else
-                str図面枠更新日付 = Format(.Item("更新日付"), strDate修正)
+                str図面枠更新日付 = Format(.Item("更新日付"), str日付書式)
             End If
 
             str図面枠検図者 = VB.IIf(IsDBNull(.Item("検図者")), "", .Item("検図者"))
@@ -487,7 +487,7 @@ Partial Module bas出力
         ' Text style 7 must be set before the first MTEXT. Widths below are measured with the same
         ' 7, so change both together. On failure the lines already drawn stay and the function
         ' returns False.
-        blnチェックフラグ1 = 文字スタイル設定(LthWnd, 7)
+        blnチェックフラグ1 = 文字スタイル設定(LthWnd, gconスタイル_図面枠)
 
         If blnチェックフラグ1 = False Then
             frmダミー画面.Close()
@@ -595,7 +595,7 @@ Partial Module bas出力
 
             sng許容幅 = sng名称枠横幅 - sng項目幅 - sng日付欄幅 - sng文字余白
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠品名)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠品名)
 
             ' A two-line product name that fits is staggered: the first line shifts left and the
             ' second right by 品名ずれ量, but never by more than half the spare width, so neither
@@ -611,7 +611,7 @@ Partial Module bas出力
             Else
                 Do Until sng文字幅 <= sng許容幅
                     sng文字高さ = sng文字高さ - 0.1
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠品名)
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠品名)
                 Loop
             End If
 
@@ -632,7 +632,7 @@ Partial Module bas出力
 
             sng許容幅 = sng名称枠横幅 - sng項目幅 - sng日付欄幅 - sng文字余白
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠品名)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠品名)
 
             If sng文字幅 <= sng許容幅 Then
                 If (sng許容幅 - sng文字幅) * 0.5 - sng品名ずれ量 < 0 Then
@@ -643,7 +643,7 @@ Partial Module bas出力
             Else
                 Do Until sng文字幅 <= sng許容幅
                     sng文字高さ = sng文字高さ - 0.1
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠品名)
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠品名)
                 Loop
             End If
 
@@ -662,13 +662,13 @@ Partial Module bas出力
             sng文字高さ = sng日付文字高さ
             sng許容幅 = sng日付欄幅 - 1
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠作成日付)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠作成日付)
 
             ' Dates are drawn with a 0.8 width factor (\W0.8), so the fit test scales the measured
             ' width by the same 0.8.
             Do Until sng文字幅 * 0.8F <= sng許容幅
                 sng文字高さ = sng文字高さ - 0.1
-                sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠作成日付)
+                sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠作成日付)
             Loop
 
             strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "\W" & (0.8F).ToString("0.####") & ";" & str図面枠作成日付 & vbCr & vbCr
@@ -686,11 +686,11 @@ Partial Module bas出力
             sng文字高さ = sng日付文字高さ
             sng許容幅 = sng日付欄幅 - 1
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠更新日付)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠更新日付)
 
             Do Until sng文字幅 * 0.8F <= sng許容幅
                 sng文字高さ = sng文字高さ - 0.1
-                sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠更新日付)
+                sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠更新日付)
             Loop
 
             strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "\W" & (0.8F).ToString("0.####") & ";" & str図面枠更新日付 & vbCr & vbCr
@@ -713,26 +713,26 @@ Partial Module bas出力
 
             If gstuオプション.bln検図者使用 = False Then
 
-                sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠検図者)
+                sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠検図者)
 
                 ' Shrinking starts only when the text is wider than 氏名幅 - 1, and it stops as soon
                 ' as the text fits 氏名幅 itself.
                 If sng文字幅 > sng許容幅 Then
                     Do Until sng文字幅 <= sng氏名幅
                         sng文字高さ = sng文字高さ - 0.1
-                        sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠検図者)
+                        sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠検図者)
                     Loop
                 End If
 
                 ' The second value keeps shrinking from the height the first one reached, so both
                 ' halves of the stack share one height.
                 If bln二段検図者使用 = True Then
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠検図者)
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠検図者)
 
                     If sng文字幅 > sng許容幅 Then
                         Do Until sng文字幅 <= sng氏名幅
                             sng文字高さ = sng文字高さ - 0.1
-                            sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠検図者)
+                            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠検図者)
                         Loop
                     End If
                 End If
@@ -766,12 +766,12 @@ Partial Module bas出力
 
                 sng文字幅率 = 0.8F
 
-                sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠検図者)
+                sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠検図者)
 
                 If sng文字幅 * sng文字幅率 > sng許容幅 Then
                     Do Until sng文字幅 * sng文字幅率 <= sng氏名幅
                         sng文字高さ = sng文字高さ - 0.1
-                        sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠検図者)
+                        sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠検図者)
                     Loop
                 End If
 
@@ -793,12 +793,12 @@ Partial Module bas出力
             sng許容幅 = sng氏名幅 - 1
             sng文字幅率 = 0.8F
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠検図者)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠検図者)
 
             If sng文字幅 * sng文字幅率 > sng許容幅 Then
                 Do Until sng文字幅 * sng文字幅率 <= sng氏名幅
                     sng文字高さ = sng文字高さ - 0.1
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠検図者)
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠検図者)
                 Loop
             End If
 
@@ -827,12 +827,12 @@ Partial Module bas出力
             sng許容幅 = sng氏名幅 - 1
             sng文字幅率 = 0.8F
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠作図者)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠作図者)
 
             If sng文字幅 * sng文字幅率 > sng許容幅 Then
                 Do Until sng文字幅 * sng文字幅率 <= sng氏名幅
                     sng文字高さ = sng文字高さ - 0.1
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠作図者)
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠作図者)
                 Loop
             End If
 
@@ -849,12 +849,12 @@ Partial Module bas出力
             sng許容幅 = sng氏名幅 - 1
             sng文字幅率 = 0.8F
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠作図者)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠作図者)
 
             If sng文字幅 * sng文字幅率 > sng許容幅 Then
                 Do Until sng文字幅 * sng文字幅率 <= sng氏名幅
                     sng文字高さ = sng文字高さ - 0.1
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠作図者)
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠作図者)
                 Loop
             End If
 
@@ -883,12 +883,12 @@ Partial Module bas出力
             sng許容幅 = sng氏名幅 - 1
             sng文字幅率 = 0.8F
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠設計者)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠設計者)
 
             If sng文字幅 * sng文字幅率 > sng許容幅 Then
                 Do Until sng文字幅 * sng文字幅率 <= sng氏名幅
                     sng文字高さ = sng文字高さ - 0.1
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠設計者)
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠設計者)
                 Loop
             End If
 
@@ -904,12 +904,12 @@ Partial Module bas出力
             sng許容幅 = sng氏名幅 - 1
             sng文字幅率 = 0.8F
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠設計者)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠設計者)
 
             If sng文字幅 * sng文字幅率 > sng許容幅 Then
                 Do Until sng文字幅 * sng文字幅率 <= sng氏名幅
                     sng文字高さ = sng文字高さ - 0.1
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠設計者)
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠設計者)
                 Loop
             End If
 
@@ -928,11 +928,11 @@ Partial Module bas出力
             sng文字高さ = sng図番文字高さ
             sng許容幅 = sng図番幅 - 1
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠図面番号)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠図面番号)
 
             Do Until sng文字幅 <= sng許容幅
                 sng文字高さ = sng文字高さ - 0.1
-                sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠図面番号)
+                sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠図面番号)
             Loop
 
             strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & str図面枠図面番号 & vbCr & vbCr
@@ -954,11 +954,11 @@ Partial Module bas出力
             sng文字高さ = sng社名文字高さ
             sng許容幅 = sng名称枠横幅 - sng文字余白
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠相手先)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠相手先)
 
             Do Until sng文字幅 <= sng許容幅
                 sng文字高さ = sng文字高さ - 0.1
-                sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠相手先)
+                sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠相手先)
             Loop
 
             strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & str図面枠相手先 & vbCr & vbCr
@@ -976,11 +976,11 @@ Partial Module bas出力
             sng文字高さ = sng社名文字高さ
             sng許容幅 = sng名称枠横幅 - sng文字余白
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠自社)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠自社)
 
             Do Until sng文字幅 <= sng許容幅
                 sng文字高さ = sng文字高さ - 0.1
-                sng文字幅 = 文字幅計算(7, sng文字高さ, str図面枠自社)
+                sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str図面枠自社)
             Loop
 
             strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & str図面枠自社 & vbCr & vbCr
@@ -997,11 +997,11 @@ Partial Module bas出力
             sng文字高さ = sng社名文字高さ
             sng許容幅 = sng名称枠横幅 - sng文字余白
 
-            sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠自社)
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠自社)
 
             Do Until sng文字幅 <= sng許容幅
                 sng文字高さ = sng文字高さ - 0.1
-                sng文字幅 = 文字幅計算(7, sng文字高さ, str二段図面枠自社)
+                sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str二段図面枠自社)
             Loop
 
             strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & str二段図面枠自社 & vbCr & vbCr
@@ -1023,9 +1023,9 @@ Partial Module bas出力
 
             '部品欄
 
-            図面枠部品移動オブジェクトアダプタ = New OleDb.OleDbDataAdapter("SELECT * FROM TM_図面枠部品 WHERE 図形番号 = " & lng図形番号 & ";", 図枠接続)
+            adp図面枠部品 = New OleDb.OleDbDataAdapter("SELECT * FROM TM_図面枠部品 WHERE 図形番号 = " & lng図形番号 & ";", 図枠接続)
 
-            図面枠部品移動オブジェクトアダプタ.Fill(objデータセット, "TM_図面枠部品")
+            adp図面枠部品.Fill(objデータセット, "TM_図面枠部品")
 
             objDV_部品.Table = objデータセット.Tables("TM_図面枠部品")
             ' Sorting by 番号 makes the rows and the column breaks follow the part numbers.
@@ -1224,11 +1224,11 @@ Partial Module bas出力
                         sng文字高さ = sng部品文字高さ
                         sng許容幅 = sng部品品名幅 - sng文字余白
 
-                        sng文字幅 = 文字幅計算(7, sng文字高さ, str品名)
+                        sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str品名)
 
                         Do Until sng文字幅 <= sng許容幅
                             sng文字高さ = sng文字高さ - 0.1
-                            sng文字幅 = 文字幅計算(7, sng文字高さ, str品名)
+                            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str品名)
                         Loop
 
                         strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & str品名 & vbCr & vbCr
@@ -1241,12 +1241,12 @@ Partial Module bas出力
 
                     ' Str adds a leading space to a non-negative number, so the fit is measured on
                     ' a string one character wider than the quantity actually drawn.
-                    sng文字幅 = 文字幅計算(7, sng文字高さ, Str(drv部品("数量")))
+                    sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, Str(drv部品("数量")))
                     sng許容幅 = sng項目幅 - sng文字余白
 
                     Do Until sng文字幅 <= sng許容幅
                         sng文字高さ = sng文字高さ - 0.1
-                        sng文字幅 = 文字幅計算(7, sng文字高さ, Str(drv部品("数量")))
+                        sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, Str(drv部品("数量")))
                     Loop
 
                     strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & drv部品("数量") & vbCr & vbCr
@@ -1260,11 +1260,11 @@ Partial Module bas出力
                         sng文字高さ = sng部品文字高さ
                         sng許容幅 = sng部品枠幅 - sng項目幅 * 2 - sng部品品名幅 - sng文字余白
 
-                        sng文字幅 = 文字幅計算(7, sng文字高さ, str備考)
+                        sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str備考)
 
                         Do Until sng文字幅 <= sng許容幅
                             sng文字高さ = sng文字高さ - 0.1
-                            sng文字幅 = 文字幅計算(7, sng文字高さ, str備考)
+                            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng文字高さ, str備考)
                         Loop
 
                         strコマンド = "-MTEXT" & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & "J" & vbCr & "MC" & vbCr & "H" & vbCr & sng文字高さ.ToString("0.####") & vbCr & sng文字X.ToString("0.####") & "," & sng文字Y.ToString("0.####") & vbCr & str備考 & vbCr & vbCr
@@ -1319,7 +1319,7 @@ Partial Module bas出力
         ' measured height plus 注記間隔. Otherwise the margin is taken back out: at scale 1 with no
         ' table, 1.5 + 3 - 1.5 puts the next note 3 above the block top.
         If bln部品使用 And bln部品向き And bln一本数量使用 Then
-            sng実文字高さ = 文字高さ計算(7, sng注記文字高さ, "下記数量はロール１本あたりの数量を示す")
+            sng実文字高さ = 文字高さ計算(gconスタイル_図面枠, sng注記文字高さ, "下記数量はロール１本あたりの数量を示す")
             sng行Y = sng行Y + sng実文字高さ + sng注記間隔
         Else
             sng行Y += sng注記間隔 - sng上部余白
@@ -1333,8 +1333,8 @@ Partial Module bas出力
             strコマンド = "-MTEXT" & vbCr & sng名称枠中央X.ToString("0.####") & "," & sng行Y.ToString("0.####") & vbCr & "J" & vbCr & "BC" & vbCr & "H" & vbCr & sng納入仕様図文字高さ.ToString("0.####") & vbCr & sng名称枠中央X.ToString("0.####") & "," & sng行Y.ToString("0.####") & vbCr & "納入仕様図" & vbCr & vbCr
             MSG送信(LthWnd, strコマンド)
 
-            sng文字幅 = 文字幅計算(7, sng納入仕様図文字高さ, "納入仕様図")
-            sng実文字高さ = 文字高さ計算(7, sng納入仕様図文字高さ, "納入仕様図")
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng納入仕様図文字高さ, "納入仕様図")
+            sng実文字高さ = 文字高さ計算(gconスタイル_図面枠, sng納入仕様図文字高さ, "納入仕様図")
 
             sng文字X1 = sng名称枠中央X - sng文字幅 * 0.5 - sng囲み余白
             sng文字Y1 = sng行Y - sng囲み余白
@@ -1379,8 +1379,8 @@ Partial Module bas出力
             strコマンド = "-MTEXT" & vbCr & sng名称枠中央X.ToString("0.####") & "," & sng行Y.ToString("0.####") & vbCr & "J" & vbCr & "BC" & vbCr & "H" & vbCr & sng製作数文字高さ.ToString("0.####") & vbCr & sng名称枠中央X.ToString("0.####") & "," & sng行Y.ToString("0.####") & vbCr & "製作数" & int製作数 & "本" & vbCr & vbCr
             MSG送信(LthWnd, strコマンド)
 
-            sng文字幅 = 文字幅計算(7, sng製作数文字高さ, "製作数" & int製作数 & "本")
-            sng実文字高さ = 文字高さ計算(7, sng製作数文字高さ, "製作数" & int製作数 & "本")
+            sng文字幅 = 文字幅計算(gconスタイル_図面枠, sng製作数文字高さ, "製作数" & int製作数 & "本")
+            sng実文字高さ = 文字高さ計算(gconスタイル_図面枠, sng製作数文字高さ, "製作数" & int製作数 & "本")
 
             sng文字X1 = sng名称枠中央X - sng文字幅 * 0.5
             sng文字X2 = sng名称枠中央X + sng文字幅 * 0.5
@@ -1456,7 +1456,7 @@ Partial Module bas出力
         ' complete but False is returned.
         frmダミー画面.Close()
 
-        blnチェックフラグ1 = 文字スタイル設定(LthWnd, 4)
+        blnチェックフラグ1 = 文字スタイル設定(LthWnd, gconスタイル_寸法)
 
         If blnチェックフラグ1 = False Then
             Exit Function

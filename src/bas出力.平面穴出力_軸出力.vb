@@ -250,7 +250,7 @@ Partial Module bas出力
 
     End Sub
 
-    Public Function 軸出力(ByVal LthWnd As Long, ByVal cur基準X As Single, ByVal cur基準Y As Single, _
+    Public Function 軸出力(ByVal LthWnd As Long, ByVal sng基準X As Single, ByVal sng基準Y As Single, _
                    ByVal lng図形番号 As Long, _
                    ByVal stu軸チェック As [bas共通変数].軸チェック用) As Boolean
 
@@ -261,7 +261,7 @@ Partial Module bas出力
         Dim dv As New DataView
         Dim dr As DataRowView
 
-        Dim lng作図種類 As Byte
+        Dim byt作図種類 As Byte
         Dim bln正面出力 As Boolean
         Dim bln側面出力 As Boolean
         Dim bln裏面出力 As Boolean
@@ -283,7 +283,7 @@ Partial Module bas出力
             Return False
         Else
             dr = dv.Item(0)
-            lng作図種類 = dr("作図種類")
+            byt作図種類 = dr("作図種類")
 
             '寸法出力
             If dr("寸法使用") = True Then
@@ -301,16 +301,16 @@ Partial Module bas出力
         End If
 
         '正面出力の有無
-        Select Case lng作図種類
-            Case 0, 3, 5, 6
+        Select Case byt作図種類
+            Case gcon作図種類_正面図, gcon作図種類_正面図と側面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
                 bln正面出力 = True
             Case Else
                 bln正面出力 = False
         End Select
 
         '側面出力の有無
-        Select Case lng作図種類
-            Case 1, 3, 4, 6
+        Select Case byt作図種類
+            Case gcon作図種類_側面図, gcon作図種類_正面図と側面図, gcon作図種類_側面図と裏面図, gcon作図種類_全図
                 bln側面出力 = True
             Case Else
                 bln側面出力 = False
@@ -318,8 +318,8 @@ Partial Module bas出力
 
 
         '裏面出力の有無
-        Select Case lng作図種類
-            Case 2, 4, 5, 6
+        Select Case byt作図種類
+            Case gcon作図種類_裏面図, gcon作図種類_側面図と裏面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
                 bln裏面出力 = True
             Case Else
                 bln裏面出力 = False
@@ -329,7 +329,7 @@ Skip:
 
         '正面出力
         If bln正面出力 = True Then
-            blnReturn = 軸出力_正面(LthWnd, cur基準X, cur基準Y, lng図形番号, stu軸チェック)
+            blnReturn = 軸出力_正面(LthWnd, sng基準X, sng基準Y, lng図形番号, stu軸チェック)
 
         End If
 
@@ -343,7 +343,7 @@ Skip:
 
         '側面出力
         If bln側面出力 = True Then
-            blnReturn = 軸出力_側面(LthWnd, cur基準X, cur基準Y, lng図形番号, stu軸チェック)
+            blnReturn = 軸出力_側面(LthWnd, sng基準X, sng基準Y, lng図形番号, stu軸チェック)
 
         End If
 
@@ -355,7 +355,7 @@ Skip:
 
         '裏面出力
         If bln裏面出力 = True Then
-            blnReturn = 軸出力_裏面(LthWnd, cur基準X, cur基準Y, lng図形番号, stu軸チェック)
+            blnReturn = 軸出力_裏面(LthWnd, sng基準X, sng基準Y, lng図形番号, stu軸チェック)
 
         End If
 

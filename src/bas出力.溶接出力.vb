@@ -25,7 +25,7 @@ Partial Module bas出力
         Dim sngPx3 As Single, sngPy3 As Single
         Dim sngPx4 As Single, sngPy4 As Single
         Dim sngPx As Single, sngPy As Single
-        Dim sngBlowing As Single
+        Dim sng倍率 As Single
 
 
         ' Each type first sets its points, then builds one command string and passes it to MSG送信.
@@ -233,10 +233,10 @@ Partial Module bas出力
 
             Case 3   '▼ 半形(底辺の無い3角形)
 
-                ' sngBlowing scales a shape laid out for sng半径 = 5. At 5 it is 1 and at 10 it is
+                ' sng倍率 scales a shape laid out for sng半径 = 5. At 5 it is 1 and at 10 it is
                 ' 2, so 7.777 becomes 15.554. Every offset in this type grows with it, including
-                ' the arc centre at 7·sngBlowing.
-                sngBlowing = sng半径 / 5!
+                ' the arc centre at 7·sng倍率.
+                sng倍率 = sng半径 / 5!
 
                 Select Case byt方向
 
@@ -251,13 +251,13 @@ Partial Module bas出力
                         ' base point. Both lie 3 from the arc centre (7, 0), at ±75°: 3·cos75° ≈
                         ' 0.777 and 3·sin75° ≈ 2.899. The lines P2–P3 and P4–P1 touch that circle
                         ' exactly there, so line and arc meet without a corner.
-                        sngPx3 = sng出力基準X + 7.777 * sngBlowing
-                        sngPy3 = sng出力基準Y - 2.899 * sngBlowing
+                        sngPx3 = sng出力基準X + 7.777 * sng倍率
+                        sngPy3 = sng出力基準Y - 2.899 * sng倍率
 
-                        sngPx4 = sng出力基準X + 7.777 * sngBlowing
-                        sngPy4 = sng出力基準Y + 2.899 * sngBlowing
+                        sngPx4 = sng出力基準X + 7.777 * sng倍率
+                        sngPy4 = sng出力基準Y + 2.899 * sng倍率
 
-                        sngPx = sng出力基準X + 7! * sngBlowing
+                        sngPx = sng出力基準X + 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 1
                         sngPx1 = sng出力基準X - sng半径
@@ -266,14 +266,14 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X + sng半径
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X + 2.899 * sngBlowing
-                        sngPy3 = sng出力基準Y + 7.777 * sngBlowing
+                        sngPx3 = sng出力基準X + 2.899 * sng倍率
+                        sngPy3 = sng出力基準Y + 7.777 * sng倍率
 
-                        sngPx4 = sng出力基準X - 2.899 * sngBlowing
-                        sngPy4 = sng出力基準Y + 7.777 * sngBlowing
+                        sngPx4 = sng出力基準X - 2.899 * sng倍率
+                        sngPy4 = sng出力基準Y + 7.777 * sng倍率
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y + 7! * sngBlowing
+                        sngPy = sng出力基準Y + 7! * sng倍率
                     Case 2
                         sngPx1 = sng出力基準X
                         sngPy1 = sng出力基準Y - sng半径
@@ -281,13 +281,13 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X
                         sngPy2 = sng出力基準Y + sng半径
 
-                        sngPx3 = sng出力基準X - 7.777 * sngBlowing
-                        sngPy3 = sng出力基準Y + 2.899 * sngBlowing
+                        sngPx3 = sng出力基準X - 7.777 * sng倍率
+                        sngPy3 = sng出力基準Y + 2.899 * sng倍率
 
-                        sngPx4 = sng出力基準X - 7.777 * sngBlowing
-                        sngPy4 = sng出力基準Y - 2.899 * sngBlowing
+                        sngPx4 = sng出力基準X - 7.777 * sng倍率
+                        sngPy4 = sng出力基準Y - 2.899 * sng倍率
 
-                        sngPx = sng出力基準X - 7! * sngBlowing
+                        sngPx = sng出力基準X - 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 3
                         sngPx1 = sng出力基準X + sng半径
@@ -296,14 +296,14 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X - sng半径
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X - 2.899 * sngBlowing
-                        sngPy3 = sng出力基準Y - 7.777 * sngBlowing
+                        sngPx3 = sng出力基準X - 2.899 * sng倍率
+                        sngPy3 = sng出力基準Y - 7.777 * sng倍率
 
-                        sngPx4 = sng出力基準X + 2.899 * sngBlowing
-                        sngPy4 = sng出力基準Y - 7.777 * sngBlowing
+                        sngPx4 = sng出力基準X + 2.899 * sng倍率
+                        sngPy4 = sng出力基準Y - 7.777 * sng倍率
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y - 7! * sngBlowing
+                        sngPy = sng出力基準Y - 7! * sng倍率
                 End Select
 
                 If gbln2007以降 Then
@@ -340,7 +340,7 @@ Partial Module bas出力
             ' returns from P3 to P4.
             Case 4   '▼▼ 全形
 
-                sngBlowing = sng半径 / 5!
+                sng倍率 = sng半径 / 5!
                 ' The eight directions pair up by axis. Directions 0 and 1 put the arc centre on
                 ' +X, 2 and 3 on +Y, 4 and 5 on −X, and 6 and 7 on −Y. The two directions of a
                 ' pair are the mirror halves on either side of that axis, and each is the previous
@@ -354,17 +354,17 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X
                         sngPy2 = sng出力基準Y
 
-                        ' The far point lies 2·sng半径 = 10·sngBlowing out on the axis, which is
-                        ' 3·sngBlowing past the arc centre at 7. It is therefore on the arc's
+                        ' The far point lies 2·sng半径 = 10·sng倍率 out on the axis, which is
+                        ' 3·sng倍率 past the arc centre at 7. It is therefore on the arc's
                         ' circle, and the arc can start there. With sng半径 = 5, P3 is (10, 0) and
                         ' the centre is (7, 0).
                         sngPx3 = sng出力基準X + sng半径 * 2!
                         sngPy3 = sng出力基準Y
 
-                        sngPx4 = sng出力基準X + 7.777 * sngBlowing
-                        sngPy4 = sng出力基準Y + 2.899 * sngBlowing
+                        sngPx4 = sng出力基準X + 7.777 * sng倍率
+                        sngPy4 = sng出力基準Y + 2.899 * sng倍率
 
-                        sngPx = sng出力基準X + 7! * sngBlowing
+                        sngPx = sng出力基準X + 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 1
                         sngPx1 = sng出力基準X
@@ -373,13 +373,13 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X
                         sngPy2 = sng出力基準Y - sng半径
 
-                        sngPx3 = sng出力基準X + 7.777 * sngBlowing
-                        sngPy3 = sng出力基準Y - 2.899 * sngBlowing
+                        sngPx3 = sng出力基準X + 7.777 * sng倍率
+                        sngPy3 = sng出力基準Y - 2.899 * sng倍率
 
                         sngPx4 = sng出力基準X + sng半径 * 2!
                         sngPy4 = sng出力基準Y
 
-                        sngPx = sng出力基準X + 7! * sngBlowing
+                        sngPx = sng出力基準X + 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 2
                         sngPx1 = sng出力基準X
@@ -388,14 +388,14 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X + sng半径
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X + 2.899 * sngBlowing
-                        sngPy3 = sng出力基準Y + 7.777 * sngBlowing
+                        sngPx3 = sng出力基準X + 2.899 * sng倍率
+                        sngPy3 = sng出力基準Y + 7.777 * sng倍率
 
                         sngPx4 = sng出力基準X
                         sngPy4 = sng出力基準Y + sng半径 * 2!
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y + 7! * sngBlowing
+                        sngPy = sng出力基準Y + 7! * sng倍率
                     Case 3
                         sngPx1 = sng出力基準X - sng半径
                         sngPy1 = sng出力基準Y
@@ -406,11 +406,11 @@ Partial Module bas出力
                         sngPx3 = sng出力基準X
                         sngPy3 = sng出力基準Y + sng半径 * 2!
 
-                        sngPx4 = sng出力基準X - 2.899 * sngBlowing
-                        sngPy4 = sng出力基準Y + 7.777 * sngBlowing
+                        sngPx4 = sng出力基準X - 2.899 * sng倍率
+                        sngPy4 = sng出力基準Y + 7.777 * sng倍率
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y + 7! * sngBlowing
+                        sngPy = sng出力基準Y + 7! * sng倍率
                     Case 4
                         sngPx1 = sng出力基準X
                         sngPy1 = sng出力基準Y
@@ -418,13 +418,13 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X
                         sngPy2 = sng出力基準Y + sng半径
 
-                        sngPx3 = sng出力基準X - 7.777 * sngBlowing
-                        sngPy3 = sng出力基準Y + 2.899 * sngBlowing
+                        sngPx3 = sng出力基準X - 7.777 * sng倍率
+                        sngPy3 = sng出力基準Y + 2.899 * sng倍率
 
                         sngPx4 = sng出力基準X - sng半径 * 2!
                         sngPy4 = sng出力基準Y
 
-                        sngPx = sng出力基準X - 7! * sngBlowing
+                        sngPx = sng出力基準X - 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 5
                         sngPx1 = sng出力基準X
@@ -436,10 +436,10 @@ Partial Module bas出力
                         sngPx3 = sng出力基準X - sng半径 * 2!
                         sngPy3 = sng出力基準Y
 
-                        sngPx4 = sng出力基準X - 7.777 * sngBlowing
-                        sngPy4 = sng出力基準Y - 2.899 * sngBlowing
+                        sngPx4 = sng出力基準X - 7.777 * sng倍率
+                        sngPy4 = sng出力基準Y - 2.899 * sng倍率
 
-                        sngPx = sng出力基準X - 7! * sngBlowing
+                        sngPx = sng出力基準X - 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 6
                         sngPx1 = sng出力基準X + sng半径
@@ -451,11 +451,11 @@ Partial Module bas出力
                         sngPx3 = sng出力基準X
                         sngPy3 = sng出力基準Y - sng半径 * 2!
 
-                        sngPx4 = sng出力基準X + 2.899 * sngBlowing
-                        sngPy4 = sng出力基準Y - 7.777 * sngBlowing
+                        sngPx4 = sng出力基準X + 2.899 * sng倍率
+                        sngPy4 = sng出力基準Y - 7.777 * sng倍率
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y - 7! * sngBlowing
+                        sngPy = sng出力基準Y - 7! * sng倍率
                     Case 7
                         sngPx1 = sng出力基準X
                         sngPy1 = sng出力基準Y
@@ -463,14 +463,14 @@ Partial Module bas出力
                         sngPx2 = sng出力基準X - sng半径
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X - 2.899 * sngBlowing
-                        sngPy3 = sng出力基準Y - 7.777 * sngBlowing
+                        sngPx3 = sng出力基準X - 2.899 * sng倍率
+                        sngPy3 = sng出力基準Y - 7.777 * sng倍率
 
                         sngPx4 = sng出力基準X
                         sngPy4 = sng出力基準Y - sng半径 * 2!
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y - 7! * sngBlowing
+                        sngPy = sng出力基準Y - 7! * sng倍率
 
                 End Select
 
@@ -502,74 +502,74 @@ Partial Module bas出力
 
             Case 5   '▼▼▼ 半丸(底辺の無い3角形)
 
-                sngBlowing = sng半径 / 5!
+                sng倍率 = sng半径 / 5!
 
                 Select Case byt方向
 
                     Case 0
                         sngPx1 = sng出力基準X
-                        sngPy1 = sng出力基準Y + 7.505 * sngBlowing
+                        sngPy1 = sng出力基準Y + 7.505 * sng倍率
 
                         sngPx2 = sng出力基準X
-                        sngPy2 = sng出力基準Y - 7.505 * sngBlowing
+                        sngPy2 = sng出力基準Y - 7.505 * sng倍率
 
                         ' This is the type 3 construction at 60°. P3 and P4 sit 3 from the arc
                         ' centre (7, 0), since 8.5 − 7 = 1.5 = 3·cos60° and 2.598 ≈ 3·sin60°. P1
-                        ' and P2 lie 7.505·sngBlowing out, about 1.5 times sng半径, and the lines
+                        ' and P2 lie 7.505·sng倍率 out, about 1.5 times sng半径, and the lines
                         ' from them touch the circle at P3 and P4.
-                        sngPx3 = sng出力基準X + 8.5 * sngBlowing
-                        sngPy3 = sng出力基準Y - 2.598 * sngBlowing
+                        sngPx3 = sng出力基準X + 8.5 * sng倍率
+                        sngPy3 = sng出力基準Y - 2.598 * sng倍率
 
-                        sngPx4 = sng出力基準X + 8.5 * sngBlowing
-                        sngPy4 = sng出力基準Y + 2.598 * sngBlowing
+                        sngPx4 = sng出力基準X + 8.5 * sng倍率
+                        sngPy4 = sng出力基準Y + 2.598 * sng倍率
 
-                        sngPx = sng出力基準X + 7! * sngBlowing
+                        sngPx = sng出力基準X + 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 1
-                        sngPx1 = sng出力基準X - 7.505 * sngBlowing
+                        sngPx1 = sng出力基準X - 7.505 * sng倍率
                         sngPy1 = sng出力基準Y
 
-                        sngPx2 = sng出力基準X + 7.505 * sngBlowing
+                        sngPx2 = sng出力基準X + 7.505 * sng倍率
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X + 2.598 * sngBlowing
-                        sngPy3 = sng出力基準Y + 8.5 * sngBlowing
+                        sngPx3 = sng出力基準X + 2.598 * sng倍率
+                        sngPy3 = sng出力基準Y + 8.5 * sng倍率
 
-                        sngPx4 = sng出力基準X - 2.598 * sngBlowing
-                        sngPy4 = sng出力基準Y + 8.5 * sngBlowing
+                        sngPx4 = sng出力基準X - 2.598 * sng倍率
+                        sngPy4 = sng出力基準Y + 8.5 * sng倍率
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y + 7! * sngBlowing
+                        sngPy = sng出力基準Y + 7! * sng倍率
                     Case 2
                         sngPx1 = sng出力基準X
-                        sngPy1 = sng出力基準Y - 7.505 * sngBlowing
+                        sngPy1 = sng出力基準Y - 7.505 * sng倍率
 
                         sngPx2 = sng出力基準X
-                        sngPy2 = sng出力基準Y + 7.505 * sngBlowing
+                        sngPy2 = sng出力基準Y + 7.505 * sng倍率
 
-                        sngPx3 = sng出力基準X - 8.5 * sngBlowing
-                        sngPy3 = sng出力基準Y + 2.598 * sngBlowing
+                        sngPx3 = sng出力基準X - 8.5 * sng倍率
+                        sngPy3 = sng出力基準Y + 2.598 * sng倍率
 
-                        sngPx4 = sng出力基準X - 8.5 * sngBlowing
-                        sngPy4 = sng出力基準Y - 2.598 * sngBlowing
+                        sngPx4 = sng出力基準X - 8.5 * sng倍率
+                        sngPy4 = sng出力基準Y - 2.598 * sng倍率
 
-                        sngPx = sng出力基準X - 7! * sngBlowing
+                        sngPx = sng出力基準X - 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 3
-                        sngPx1 = sng出力基準X + 7.505 * sngBlowing
+                        sngPx1 = sng出力基準X + 7.505 * sng倍率
                         sngPy1 = sng出力基準Y
 
-                        sngPx2 = sng出力基準X - 7.505 * sngBlowing
+                        sngPx2 = sng出力基準X - 7.505 * sng倍率
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X - 2.598 * sngBlowing
-                        sngPy3 = sng出力基準Y - 8.5 * sngBlowing
+                        sngPx3 = sng出力基準X - 2.598 * sng倍率
+                        sngPy3 = sng出力基準Y - 8.5 * sng倍率
 
-                        sngPx4 = sng出力基準X + 2.598 * sngBlowing
-                        sngPy4 = sng出力基準Y - 8.5 * sngBlowing
+                        sngPx4 = sng出力基準X + 2.598 * sng倍率
+                        sngPy4 = sng出力基準Y - 8.5 * sng倍率
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y - 7! * sngBlowing
+                        sngPy = sng出力基準Y - 7! * sng倍率
                 End Select
 
                 If gbln2007以降 Then
@@ -599,17 +599,17 @@ Partial Module bas出力
                 End If
 
             ' This is half of the type 5 outline, built like type 4. The far point at 2·sng半径 lies
-            ' 3·sngBlowing past the arc centre, so it is on the circle. P1 stays at
-            ' 7.505·sngBlowing as in type 5.
+            ' 3·sng倍率 past the arc centre, so it is on the circle. P1 stays at
+            ' 7.505·sng倍率 as in type 5.
             Case 6   '▼▼▼▼ 半丸(底辺の無い3角形)
 
-                sngBlowing = sng半径 / 5!
+                sng倍率 = sng半径 / 5!
 
                 ' The directions pair up by axis the same way as in type 4.
                 Select Case byt方向
                     Case 0
                         sngPx1 = sng出力基準X
-                        sngPy1 = sng出力基準Y + 7.505 * sngBlowing
+                        sngPy1 = sng出力基準Y + 7.505 * sng倍率
 
                         sngPx2 = sng出力基準X
                         sngPy2 = sng出力基準Y
@@ -617,43 +617,43 @@ Partial Module bas出力
                         sngPx3 = sng出力基準X + sng半径 * 2!
                         sngPy3 = sng出力基準Y
 
-                        sngPx4 = sng出力基準X + 8.5 * sngBlowing
-                        sngPy4 = sng出力基準Y + 2.598 * sngBlowing
+                        sngPx4 = sng出力基準X + 8.5 * sng倍率
+                        sngPy4 = sng出力基準Y + 2.598 * sng倍率
 
-                        sngPx = sng出力基準X + 7! * sngBlowing
+                        sngPx = sng出力基準X + 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 1
                         sngPx1 = sng出力基準X
                         sngPy1 = sng出力基準Y
 
                         sngPx2 = sng出力基準X
-                        sngPy2 = sng出力基準Y - 7.505 * sngBlowing
+                        sngPy2 = sng出力基準Y - 7.505 * sng倍率
 
-                        sngPx3 = sng出力基準X + 8.5 * sngBlowing
-                        sngPy3 = sng出力基準Y - 2.598 * sngBlowing
+                        sngPx3 = sng出力基準X + 8.5 * sng倍率
+                        sngPy3 = sng出力基準Y - 2.598 * sng倍率
 
                         sngPx4 = sng出力基準X + sng半径 * 2!
                         sngPy4 = sng出力基準Y
 
-                        sngPx = sng出力基準X + 7! * sngBlowing
+                        sngPx = sng出力基準X + 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 2
                         sngPx1 = sng出力基準X
                         sngPy1 = sng出力基準Y
 
-                        sngPx2 = sng出力基準X + 7.505 * sngBlowing
+                        sngPx2 = sng出力基準X + 7.505 * sng倍率
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X + 2.598 * sngBlowing
-                        sngPy3 = sng出力基準Y + 8.5 * sngBlowing
+                        sngPx3 = sng出力基準X + 2.598 * sng倍率
+                        sngPy3 = sng出力基準Y + 8.5 * sng倍率
 
                         sngPx4 = sng出力基準X
                         sngPy4 = sng出力基準Y + sng半径 * 2!
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y + 7! * sngBlowing
+                        sngPy = sng出力基準Y + 7! * sng倍率
                     Case 3
-                        sngPx1 = sng出力基準X - 7.505 * sngBlowing
+                        sngPx1 = sng出力基準X - 7.505 * sng倍率
                         sngPy1 = sng出力基準Y
 
                         sngPx2 = sng出力基準X
@@ -662,29 +662,29 @@ Partial Module bas出力
                         sngPx3 = sng出力基準X
                         sngPy3 = sng出力基準Y + sng半径 * 2!
 
-                        sngPx4 = sng出力基準X - 2.598 * sngBlowing
-                        sngPy4 = sng出力基準Y + 8.5 * sngBlowing
+                        sngPx4 = sng出力基準X - 2.598 * sng倍率
+                        sngPy4 = sng出力基準Y + 8.5 * sng倍率
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y + 7! * sngBlowing
+                        sngPy = sng出力基準Y + 7! * sng倍率
                     Case 4
                         sngPx1 = sng出力基準X
                         sngPy1 = sng出力基準Y
 
                         sngPx2 = sng出力基準X
-                        sngPy2 = sng出力基準Y + 7.505 * sngBlowing
+                        sngPy2 = sng出力基準Y + 7.505 * sng倍率
 
-                        sngPx3 = sng出力基準X - 8.5 * sngBlowing
-                        sngPy3 = sng出力基準Y + 2.598 * sngBlowing
+                        sngPx3 = sng出力基準X - 8.5 * sng倍率
+                        sngPy3 = sng出力基準Y + 2.598 * sng倍率
 
                         sngPx4 = sng出力基準X - sng半径 * 2!
                         sngPy4 = sng出力基準Y
 
-                        sngPx = sng出力基準X - 7! * sngBlowing
+                        sngPx = sng出力基準X - 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 5
                         sngPx1 = sng出力基準X
-                        sngPy1 = sng出力基準Y - 7.505 * sngBlowing
+                        sngPy1 = sng出力基準Y - 7.505 * sng倍率
 
                         sngPx2 = sng出力基準X
                         sngPy2 = sng出力基準Y
@@ -692,13 +692,13 @@ Partial Module bas出力
                         sngPx3 = sng出力基準X - sng半径 * 2!
                         sngPy3 = sng出力基準Y
 
-                        sngPx4 = sng出力基準X - 8.5 * sngBlowing
-                        sngPy4 = sng出力基準Y - 2.598 * sngBlowing
+                        sngPx4 = sng出力基準X - 8.5 * sng倍率
+                        sngPy4 = sng出力基準Y - 2.598 * sng倍率
 
-                        sngPx = sng出力基準X - 7! * sngBlowing
+                        sngPx = sng出力基準X - 7! * sng倍率
                         sngPy = sng出力基準Y
                     Case 6
-                        sngPx1 = sng出力基準X + 7.505 * sngBlowing
+                        sngPx1 = sng出力基準X + 7.505 * sng倍率
                         sngPy1 = sng出力基準Y
 
                         sngPx2 = sng出力基準X
@@ -707,26 +707,26 @@ Partial Module bas出力
                         sngPx3 = sng出力基準X
                         sngPy3 = sng出力基準Y - sng半径 * 2!
 
-                        sngPx4 = sng出力基準X + 2.598 * sngBlowing
-                        sngPy4 = sng出力基準Y - 8.5 * sngBlowing
+                        sngPx4 = sng出力基準X + 2.598 * sng倍率
+                        sngPy4 = sng出力基準Y - 8.5 * sng倍率
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y - 7! * sngBlowing
+                        sngPy = sng出力基準Y - 7! * sng倍率
                     Case 7
                         sngPx1 = sng出力基準X
                         sngPy1 = sng出力基準Y
 
-                        sngPx2 = sng出力基準X - 7.505 * sngBlowing
+                        sngPx2 = sng出力基準X - 7.505 * sng倍率
                         sngPy2 = sng出力基準Y
 
-                        sngPx3 = sng出力基準X - 2.598 * sngBlowing
-                        sngPy3 = sng出力基準Y - 8.5 * sngBlowing
+                        sngPx3 = sng出力基準X - 2.598 * sng倍率
+                        sngPy3 = sng出力基準Y - 8.5 * sng倍率
 
                         sngPx4 = sng出力基準X
                         sngPy4 = sng出力基準Y - sng半径 * 2!
 
                         sngPx = sng出力基準X
-                        sngPy = sng出力基準Y - 7! * sngBlowing
+                        sngPy = sng出力基準Y - 7! * sng倍率
                 End Select
 
                 If gbln2007以降 Then

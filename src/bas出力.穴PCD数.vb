@@ -13,14 +13,14 @@ Partial Module bas出力
     '      lng図形番号 - 使用図形番号
     '      bln向き - 使用向き
     '      bln下限径制限 - 使用下限径制限有無
-    '      cur下限径 - 使用下限径
+    '      sng下限径 - 使用下限径
     '備考：
     '履歴：05/12/01
     Private Function 穴PCD数(ByVal strテーブル名 As String, _
                        ByVal lng図形番号 As Long, _
                        ByVal bln向き As Boolean, _
                        ByVal bln下限径制限 As Boolean, _
-                       ByVal cur下限径 As Single) As Byte
+                       ByVal sng下限径 As Single) As Byte
 
 
         Dim da As OleDbDataAdapter
@@ -36,7 +36,7 @@ Partial Module bas出力
         '下限径制限が指定のとき
         If bln下限径制限 = True Then
             ' Strictly greater, so a circle whose PCD equals the minimum diameter is not counted.
-            strSQL = strSQL & " AND PCD > " & cur下限径
+            strSQL = strSQL & " AND PCD > " & sng下限径
         End If
         strSQL = strSQL & ";"
 

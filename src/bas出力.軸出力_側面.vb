@@ -335,7 +335,7 @@ Partial Module bas出力
             ' because 基準線使用 was cleared above.
             sng始点X = sng開始基準X - int向き * sng余分長さ
             sng終点X = sng開始基準X + int向き * (stu軸チェック.sng全長 + sng余分長さ)
-            基準線出力(LthWnd, 0, sng始点X, sng基準中心Y, sng終点X, sng基準中心Y, 0, 0)
+            基準線出力(LthWnd, gcon基準線_直線, sng始点X, sng基準中心Y, sng終点X, sng基準中心Y, 0, 0)
         End If
         '軸径テーブル接続
         If Not bln軸の向き Then
@@ -637,9 +637,9 @@ Partial Module bas出力
         uf前軸径.sng先端側径 = 0
         uf前軸径.sng根元側径 = 0
         uf前軸径.sng長さ = 0
-        uf前軸径.byt先端角処理 = 0
+        uf前軸径.byt先端角処理 = gcon角処理_無し
         uf前軸径.sng先端角の大きさ = 0
-        uf前軸径.byt根元角処理 = 0
+        uf前軸径.byt根元角処理 = gcon角処理_無し
         uf前軸径.sng根元角の大きさ = 0
         uf前軸径.byt先端円弧向き = 0
         uf前軸径.sng先端外相対X = 0
@@ -692,9 +692,9 @@ Partial Module bas出力
             uf次軸径.sng先端側径 = 0
             uf次軸径.sng根元側径 = 0
             uf次軸径.sng長さ = 0
-            uf次軸径.byt先端角処理 = 0
+            uf次軸径.byt先端角処理 = gcon角処理_無し
             uf次軸径.sng先端角の大きさ = 0
-            uf次軸径.byt根元角処理 = 0
+            uf次軸径.byt根元角処理 = gcon角処理_無し
             uf次軸径.sng根元角の大きさ = 0
             uf次軸径.byt先端円弧向き = 0
             uf次軸径.sng先端外相対X = 0
@@ -834,9 +834,9 @@ Partial Module bas出力
                 ' Same diameter on both sides with a chamfer: the boundary line stops at the
                 ' chamfer point rather than the full radius. It moves to the chamfer's X when one
                 ' side's chamfer is drawn as a line.
-                If uf軸径.sng先端側径 = uf前軸径.sng根元側径 And (uf軸径.byt先端角処理 <> 0 Or uf前軸径.byt根元角処理 <> 0) Then
-                    If uf軸径.byt先端角処理 = 2 Or uf前軸径.byt根元角処理 = 2 Then
-                        If uf軸径.byt先端角処理 = 2 Then
+                If uf軸径.sng先端側径 = uf前軸径.sng根元側径 And (uf軸径.byt先端角処理 <> gcon角処理_無し Or uf前軸径.byt根元角処理 <> gcon角処理_無し) Then
+                    If uf軸径.byt先端角処理 = gcon角処理_R面 Or uf前軸径.byt根元角処理 = gcon角処理_R面 Then
+                        If uf軸径.byt先端角処理 = gcon角処理_R面 Then
                             sng縦線上Y = sng先端側上辺Y + uf軸径.sng先端縦線相対Y
                             sng縦線下Y = sng先端側下辺Y - uf軸径.sng先端縦線相対Y
                         Else
@@ -879,7 +879,7 @@ Partial Module bas出力
                 ' drawn with a type 1 or 3 chamfer. For a diameter step it is drawn only when the
                 ' chamfer is at least 角処理縦線閾値, so with a threshold of 1 a 0.5 chamfer gets no
                 ' line.
-                If uf軸径.sng先端側径 = uf前軸径.sng根元側径 And (uf軸径.byt先端角処理 = 1 Or uf軸径.byt先端角処理 = 3 Or uf前軸径.byt根元角処理 = 1 Or uf前軸径.byt根元角処理 = 3) Or uf軸径.sng先端側径 <> uf前軸径.sng根元側径 And (uf軸径.byt先端角処理 = 1 Or uf軸径.byt先端角処理 = 3) And uf軸径.sng先端角の大きさ >= gstuオプション.sng角処理縦線閾値 Then
+                If uf軸径.sng先端側径 = uf前軸径.sng根元側径 And (uf軸径.byt先端角処理 = gcon角処理_C面 Or uf軸径.byt先端角処理 = gcon角処理_逆R面 Or uf前軸径.byt根元角処理 = gcon角処理_C面 Or uf前軸径.byt根元角処理 = gcon角処理_逆R面) Or uf軸径.sng先端側径 <> uf前軸径.sng根元側径 And (uf軸径.byt先端角処理 = gcon角処理_C面 Or uf軸径.byt先端角処理 = gcon角処理_逆R面) And uf軸径.sng先端角の大きさ >= gstuオプション.sng角処理縦線閾値 Then
                     If uf軸径.byt先端角処理 > 0 Then
                         sng縦線上Y = sng先端側上辺Y + uf軸径.sng先端内相対Y
                         sng縦線下Y = sng先端側下辺Y - uf軸径.sng先端内相対Y
@@ -915,14 +915,14 @@ Partial Module bas出力
                 sng角終下Y = sng先端側下辺Y - uf軸径.sng先端内相対Y
                 ' Type 1 is drawn as a line, and types 2 and 3 as arcs about the 中心相対 point.
                 Select Case uf軸径.byt先端角処理
-                    Case 1
+                    Case gcon角処理_C面
                         str出力データ = strLINE & sng角始X.ToString("0.####") & "," & sng角始上Y.ToString("0.####") & vbCr & _
                             sng角終X.ToString("0.####") & "," & sng角終上Y.ToString("0.####") & vbCr & vbCr
                         MSG送信(LthWnd, str出力データ)
                         str出力データ = strLINE & sng角始X.ToString("0.####") & "," & sng角始下Y.ToString("0.####") & vbCr & _
                             sng角終X.ToString("0.####") & "," & sng角終下Y.ToString("0.####") & vbCr & vbCr
                         MSG送信(LthWnd, str出力データ)
-                    Case 2, 3
+                    Case gcon角処理_R面, gcon角処理_逆R面
                         sng円弧中心X = sng始点X + int向き * uf軸径.sng先端中心相対X
                         sng円弧中心上Y = sng先端側上辺Y + uf軸径.sng先端中心相対Y
                         sng円弧中心下Y = sng先端側下辺Y - uf軸径.sng先端中心相対Y
@@ -973,14 +973,14 @@ Partial Module bas出力
                 sng角終上Y = sng根元側上辺Y + uf軸径.sng根元外相対Y
                 sng角終下Y = sng根元側下辺Y - uf軸径.sng根元外相対Y
                 Select Case uf軸径.byt根元角処理
-                    Case 1
+                    Case gcon角処理_C面
                         str出力データ = strLINE & sng角始X.ToString("0.####") & "," & sng角始上Y.ToString("0.####") & vbCr & _
                             sng角終X.ToString("0.####") & "," & sng角終上Y.ToString("0.####") & vbCr & vbCr
                         MSG送信(LthWnd, str出力データ)
                         str出力データ = strLINE & sng角始X.ToString("0.####") & "," & sng角始下Y.ToString("0.####") & vbCr & _
                             sng角終X.ToString("0.####") & "," & sng角終下Y.ToString("0.####") & vbCr & vbCr
                         MSG送信(LthWnd, str出力データ)
-                    Case 2, 3
+                    Case gcon角処理_R面, gcon角処理_逆R面
                         sng円弧中心X = sng終点X + int向き * uf軸径.sng根元中心相対X
                         sng円弧中心上Y = sng根元側上辺Y + uf軸径.sng根元中心相対Y
                         sng円弧中心下Y = sng根元側下辺Y - uf軸径.sng根元中心相対Y
@@ -1017,7 +1017,7 @@ Partial Module bas出力
                 End Select
                 ' The root-side vertical line is drawn only into a different next diameter. An
                 ' equal one is handled at the next step's boundary.
-                If uf軸径.sng根元側径 <> uf次軸径.sng先端側径 And (uf軸径.byt根元角処理 = 1 Or uf軸径.byt根元角処理 = 3) And uf軸径.sng根元角の大きさ >= gstuオプション.sng角処理縦線閾値 Then
+                If uf軸径.sng根元側径 <> uf次軸径.sng先端側径 And (uf軸径.byt根元角処理 = gcon角処理_C面 Or uf軸径.byt根元角処理 = gcon角処理_逆R面) And uf軸径.sng根元角の大きさ >= gstuオプション.sng角処理縦線閾値 Then
                     sng縦線上Y = sng根元側上辺Y + uf軸径.sng根元内相対Y
                     sng縦線下Y = sng根元側下辺Y - uf軸径.sng根元内相対Y
                     sng座標X1 = sng終点X + int向き * uf軸径.sng根元内相対X
@@ -1100,9 +1100,9 @@ Partial Module bas出力
                 uf次軸径.sng先端側径 = 0
                 uf次軸径.sng根元側径 = 0
                 uf次軸径.sng長さ = 0
-                uf次軸径.byt先端角処理 = 0
+                uf次軸径.byt先端角処理 = gcon角処理_無し
                 uf次軸径.sng先端角の大きさ = 0
-                uf次軸径.byt根元角処理 = 0
+                uf次軸径.byt根元角処理 = gcon角処理_無し
                 uf次軸径.sng根元角の大きさ = 0
                 uf次軸径.byt先端円弧向き = 0
                 uf次軸径.sng先端外相対X = 0
@@ -1596,7 +1596,7 @@ Partial Module bas出力
             uf基準線(uf穴.int番号).bln向き = uf穴.bln向き
             uf基準線(uf穴.int番号).sng開始X = sng始点X
             ' Type 7 stores a PCD of 0.
-            If uf穴.byt種類 = 7 Then
+            If uf穴.byt種類 = gcon穴_センター穴 Then
                 uf基準線(uf穴.int番号).sngPCD = 0
             Else
                 uf基準線(uf穴.int番号).sngPCD = uf穴.sngPCD
@@ -1610,7 +1610,7 @@ Partial Module bas出力
                     sng始点X = sng始点X + int向き * sng先端穴長さ
                 End If
                 Select Case uf穴.byt種類
-                    Case 1, 3, 4, 5, 6
+                    Case gcon穴_貫通ネジ穴, gcon穴_貫通穴, gcon穴_沈め穴, gcon穴_皿ビス沈め穴, gcon穴_テーパプラグ
                         ' Length for types 1 and 3 to 6 extends over following steps while their
                         ' tip radius still reaches half the PCD, stopping at the first narrower
                         ' one. Passing the last step into a wider bore shortens it by the bore
@@ -1631,7 +1631,7 @@ Partial Module bas出力
                 End If
                 int逆向き = -1 * int向き
                 Select Case uf穴.byt種類
-                    Case 1, 3, 4, 5, 6
+                    Case gcon穴_貫通ネジ穴, gcon穴_貫通穴, gcon穴_沈め穴, gcon穴_皿ビス沈め穴, gcon穴_テーパプラグ
                         ' Same walk toward the tip, using root radii. Passing step 1 into a wider
                         ' tip hole shortens it by the tip hole length.
                         Do While lng軸径 >= 0
@@ -1710,11 +1710,11 @@ Partial Module bas出力
                     sng終点X = uf比較基準線.sng開始X + int逆向き * (uf比較基準線.sng距離 + sng余分長さ)
                     If Not uf比較基準線.bln上出力済み Then
                         sng座標Y1 = sng基準Y + uf比較基準線.sngPCD * 0.5
-                        ネジ線出力(LthWnd, uf比較基準線.sng開始X, sng座標Y1, sng始点X, 0, sng終点X, 0, False, bln短縮表示, sng短縮幅, stu軸チェック.sng短縮線幅, sng中央位置X, 1)
+                        ネジ線出力(LthWnd, uf比較基準線.sng開始X, sng座標Y1, sng始点X, 0, sng終点X, 0, False, bln短縮表示, sng短縮幅, stu軸チェック.sng短縮線幅, sng中央位置X, gcon線種類_基準線)
                     End If
                     If Not uf比較基準線.bln下出力済み Then
                         sng座標Y1 = sng基準Y - uf比較基準線.sngPCD * 0.5
-                        ネジ線出力(LthWnd, uf比較基準線.sng開始X, sng座標Y1, sng始点X, 0, sng終点X, 0, False, bln短縮表示, sng短縮幅, stu軸チェック.sng短縮線幅, sng中央位置X, 1)
+                        ネジ線出力(LthWnd, uf比較基準線.sng開始X, sng座標Y1, sng始点X, 0, sng終点X, 0, False, bln短縮表示, sng短縮幅, stu軸チェック.sng短縮線幅, sng中央位置X, gcon線種類_基準線)
                     End If
                 End If
             Next

@@ -52,7 +52,7 @@ Module bas計算
         End If
         ' Only type 3 widens the range to the full size of the arc: upward when bln逆R面上向き is set,
         ' downward otherwise. The flag is not read for types 1 and 2.
-        If byt角処理 = 3 Then
+        If byt角処理 = gcon角処理_逆R面 Then
             If bln逆R面上向き Then
                 If sng最大Y < sng角処理の大きさ Then
                     sng最大Y = sng角処理の大きさ
@@ -78,12 +78,12 @@ Module bas計算
 
         sng現在Y = sng最大Y
         Select Case byt角処理
-            Case 1
+            Case gcon角処理_C面
                 'C面
                 Do Until sng現在Y <= sng最小Y
                     ' Each pass covers the slice from 現在Y up to 現在Y + 0.00001. Example: a range
                     ' from -0.002 to 0 gives 200 slices.
-                    sng現在Y = sng現在Y - 0.00001
+                    sng現在Y = sng現在Y - gcon計算分割量
                     ' Stops before a slice that would start below 最小Y. A remainder smaller than
                     ' one step is dropped, not clamped.
                     If sng現在Y < sng最小Y Then
@@ -135,7 +135,7 @@ Module bas計算
                     ' annulus swept by a strip dy tall and width wide. Example: R 0.05, y -0.001
                     ' and width 0.001 give (0.04901² - 0.049²) × π × 0.001 ≈ 3.08e-9 times the
                     ' density.
-                    dbl重量 = Math.Abs((sng基準径 + sng現在Y + 0.00001) ^ 2 - (sng基準径 + sng現在Y) ^ 2) * 3.141593 * sng比重 * sng幅
+                    dbl重量 = Math.Abs((sng基準径 + sng現在Y + gcon計算分割量) ^ 2 - (sng基準径 + sng現在Y) ^ 2) * gconPi * sng比重 * sng幅
                     dbl重量合計 += dbl重量
                     ' Inertia and torque use the lower radius R + y of each slice, not its middle.
                     dbl慣性合計 += (sng基準径 + sng現在Y) ^ 2 * dbl重量
@@ -144,7 +144,7 @@ Module bas計算
             ' int向き picks the half of the circle the fillet lies on. It is +1 when the arc centre
             ' and the inner edge lean the same way, and -1 otherwise. With an inner point on Y =
             ' 0, 内傾き stays 0, so this gives -1 and X = 中心X - √(r² - (Y - 中心Y)²).
-            Case 2
+            Case gcon角処理_R面
                 'R面
                 If sng中心相対Y > 0 And dbl内傾き > 0 Or sng中心相対Y < 0 And dbl内傾き < 0 Then
                     int向き = 1
@@ -152,7 +152,7 @@ Module bas計算
                     int向き = -1
                 End If
                 Do Until sng現在Y <= sng最小Y
-                    sng現在Y = sng現在Y - 0.00001
+                    sng現在Y = sng現在Y - gcon計算分割量
                     If sng現在Y < sng最小Y Then
                         Exit Do
                     End If
@@ -197,15 +197,15 @@ Module bas計算
                         sng外X = Math.Sqrt(sng角処理の大きさ ^ 2 - (sng現在Y - sng中心相対Y) ^ 2)
                         sng幅 -= sng外X * 2
                     End If
-                    dbl重量 = Math.Abs((sng基準径 + sng現在Y + 0.00001) ^ 2 - (sng基準径 + sng現在Y) ^ 2) * 3.141593 * sng比重 * sng幅
+                    dbl重量 = Math.Abs((sng基準径 + sng現在Y + gcon計算分割量) ^ 2 - (sng基準径 + sng現在Y) ^ 2) * gconPi * sng比重 * sng幅
                     dbl重量合計 += dbl重量
                     dbl慣性合計 += (sng基準径 + sng現在Y) ^ 2 * dbl重量
                     dblトルク合計 += (sng基準径 + sng現在Y) * dbl重量
                 Loop
-            Case 3
+            Case gcon角処理_逆R面
                 '逆R面
                 Do Until sng現在Y <= sng最小Y
-                    sng現在Y = sng現在Y - 0.00001
+                    sng現在Y = sng現在Y - gcon計算分割量
                     If sng現在Y < sng最小Y Then
                         Exit Do
                     End If
@@ -247,7 +247,7 @@ Module bas計算
                         End If
                     End If
                     sng幅 = Math.Abs(sng内X - sng外X)
-                    dbl重量 = Math.Abs((sng基準径 + sng現在Y + 0.00001) ^ 2 - (sng基準径 + sng現在Y) ^ 2) * 3.141593 * sng比重 * sng幅
+                    dbl重量 = Math.Abs((sng基準径 + sng現在Y + gcon計算分割量) ^ 2 - (sng基準径 + sng現在Y) ^ 2) * gconPi * sng比重 * sng幅
                     dbl重量合計 += dbl重量
                     dbl慣性合計 += (sng基準径 + sng現在Y) ^ 2 * dbl重量
                     dblトルク合計 += (sng基準径 + sng現在Y) * dbl重量
@@ -507,12 +507,12 @@ Module bas計算
             ' they are switched off before anything reads them.
             rstTM_ロール_Tablebln左開先使用 = False
             rstTM_ロール_Tablebln右開先使用 = False
-            rstTM_ロール_Tablebyt左開先奥角処理 = 0
-            rstTM_ロール_Tablebyt右開先奥角処理 = 0
-            rstTM_ロール_Tablebyt中央左角処理 = 0
-            rstTM_ロール_Tablebyt中央右角処理 = 0
-            rstTM_ロール_Tablebyt左内角処理 = 0
-            rstTM_ロール_Tablebyt右内角処理 = 0
+            rstTM_ロール_Tablebyt左開先奥角処理 = gcon角処理_無し
+            rstTM_ロール_Tablebyt右開先奥角処理 = gcon角処理_無し
+            rstTM_ロール_Tablebyt中央左角処理 = gcon角処理_無し
+            rstTM_ロール_Tablebyt中央右角処理 = gcon角処理_無し
+            rstTM_ロール_Tablebyt左内角処理 = gcon角処理_無し
+            rstTM_ロール_Tablebyt右内角処理 = gcon角処理_無し
             rstTM_ロール_Tablelng左フランジ番号 = 0
             rstTM_ロール_Tablelng右フランジ番号 = 0
         End If
@@ -520,73 +520,73 @@ Module bas計算
         ' A corner is processed only when both its type and its size are nonzero. Each pair is
         ' forced to zero together so that the > 0 tests below can check the type alone.
         If rstTM_ロール_Tableint左開先奥角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt左開先奥角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt左開先奥角処理 = 0 Then
+            rstTM_ロール_Tablebyt左開先奥角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt左開先奥角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint左開先奥角の大きさ = 0
         End If
         If rstTM_ロール_Tableint左二段目開先手前角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt左二段目開先手前角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt左二段目開先手前角処理 = 0 Then
+            rstTM_ロール_Tablebyt左二段目開先手前角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt左二段目開先手前角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint左二段目開先手前角の大きさ = 0
         End If
         If rstTM_ロール_Tableint左二段目開先奥角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt左二段目開先奥角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt左二段目開先奥角処理 = 0 Then
+            rstTM_ロール_Tablebyt左二段目開先奥角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt左二段目開先奥角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint左二段目開先奥角の大きさ = 0
         End If
         If rstTM_ロール_Tableint中央左角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt中央左角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt中央左角処理 = 0 Then
+            rstTM_ロール_Tablebyt中央左角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt中央左角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint中央左角の大きさ = 0
         End If
         If rstTM_ロール_Tableint右開先奥角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt右開先奥角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt右開先奥角処理 = 0 Then
+            rstTM_ロール_Tablebyt右開先奥角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt右開先奥角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint右開先奥角の大きさ = 0
         End If
         If rstTM_ロール_Tableint右二段目開先手前角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt右二段目開先手前角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt右二段目開先手前角処理 = 0 Then
+            rstTM_ロール_Tablebyt右二段目開先手前角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt右二段目開先手前角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint右二段目開先手前角の大きさ = 0
         End If
         If rstTM_ロール_Tableint右二段目開先奥角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt右二段目開先奥角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt右二段目開先奥角処理 = 0 Then
+            rstTM_ロール_Tablebyt右二段目開先奥角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt右二段目開先奥角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint右二段目開先奥角の大きさ = 0
         End If
         If rstTM_ロール_Tableint中央右角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt中央右角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt中央右角処理 = 0 Then
+            rstTM_ロール_Tablebyt中央右角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt中央右角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint中央右角の大きさ = 0
         End If
         If rstTM_ロール_Tableint左外角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt左外角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt左外角処理 = 0 Then
+            rstTM_ロール_Tablebyt左外角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt左外角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint左外角の大きさ = 0
         End If
         If rstTM_ロール_Tableint左内角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt左内角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt左内角処理 = 0 Then
+            rstTM_ロール_Tablebyt左内角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt左内角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint左内角の大きさ = 0
         End If
         If rstTM_ロール_Tableint右外角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt右外角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt右外角処理 = 0 Then
+            rstTM_ロール_Tablebyt右外角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt右外角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint右外角の大きさ = 0
         End If
         If rstTM_ロール_Tableint右内角の大きさ = 0 Then
-            rstTM_ロール_Tablebyt右内角処理 = 0
-        ElseIf rstTM_ロール_Tablebyt右内角処理 = 0 Then
+            rstTM_ロール_Tablebyt右内角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebyt右内角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableint右内角の大きさ = 0
         End If
         If rstTM_ロール_Tableintゴム巻左角の大きさ = 0 Then
-            rstTM_ロール_Tablebytゴム巻左角処理 = 0
-        ElseIf rstTM_ロール_Tablebytゴム巻左角処理 = 0 Then
+            rstTM_ロール_Tablebytゴム巻左角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebytゴム巻左角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableintゴム巻左角の大きさ = 0
         End If
         If rstTM_ロール_Tableintゴム巻右角の大きさ = 0 Then
-            rstTM_ロール_Tablebytゴム巻右角処理 = 0
-        ElseIf rstTM_ロール_Tablebytゴム巻右角処理 = 0 Then
+            rstTM_ロール_Tablebytゴム巻右角処理 = gcon角処理_無し
+        ElseIf rstTM_ロール_Tablebytゴム巻右角処理 = gcon角処理_無し Then
             rstTM_ロール_Tableintゴム巻右角の大きさ = 0
         End If
 
@@ -805,7 +805,7 @@ Module bas計算
             ' This module integrates shells throughout. The solid between two diameters is cut
             ' into rings 0.00001 thick in radius, and each ring is weighted at its mid radius. The
             ' step is reset before every loop because the clamp below shrinks it on the last ring.
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_ロール_Tableint左開先径
             Do Until sng現在径 <= rstTM_ロール_Tableint内径
                 sng次径 = sng現在径 - sng何分の一 * 2
@@ -814,20 +814,20 @@ Module bas計算
                     ' radial width that is left. Example: 現在径 0.050004 and 内径 0.05 give 次径
                     ' 0.049984. Then 何分の一 = 0.00001 - 0.000008 = 0.000002, which is (0.050004 -
                     ' 0.05) / 2.
-                    sng何分の一 = 0.00001 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
                     sng次径 = rstTM_ロール_Tableint内径
                 End If
                 ' Mid radius of the ring between 現在径 and 次径. It is the lever arm for inertia (r² ×
                 ' weight) and for torque (r × weight). Example: 現在径 0.1 with a step of 0.00001
                 ' gives 0.049995.
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                ' Ring weight = π (R² - r²) × density × length, with 3.141593 used for π.
-                dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint左開先長さ
+                ' Ring weight = π (R² - r²) × density × length, with gconPi used for π.
+                dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint左開先長さ
                 一時保管_慣性モーメント += sng厚さ ^ 2 * dblロール段差重量
                 一時保管_トルク += sng厚さ * dblロール段差重量
                 sng現在径 = sng次径
             Loop
-            一時保管_重量 = ((rstTM_ロール_Tableint左開先径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint左開先長さ
+            一時保管_重量 = ((rstTM_ロール_Tableint左開先径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint左開先長さ
             ' The cut weight uses the closed form for the whole annulus; only inertia and torque
             ' come from the ring loop. It is subtracted because the groove is hollow inside the
             ' full body that is added further down.
@@ -840,23 +840,23 @@ Module bas計算
                 一時保管_重量 = 0
                 一時保管_慣性モーメント = 0
                 一時保管_トルク = 0
-                sng何分の一 = 0.00001F
+                sng何分の一 = gcon計算分割量
                 ' The second groove is also taken from its own diameter all the way down to 内径,
                 ' over its own length.
                 sng現在径 = rstTM_ロール_Tableint左二段目開先径
                 Do Until sng現在径 <= rstTM_ロール_Tableint内径
                     sng次径 = sng現在径 - sng何分の一 * 2
                     If sng次径 < rstTM_ロール_Tableint内径 Then
-                        sng何分の一 = 0.00001 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
+                        sng何分の一 = gcon計算分割量 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
                         sng次径 = rstTM_ロール_Tableint内径
                     End If
                     sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                    dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint左二段目開先長さ
+                    dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint左二段目開先長さ
                     一時保管_慣性モーメント += sng厚さ ^ 2 * dblロール段差重量
                     一時保管_トルク += sng厚さ * dblロール段差重量
                     sng現在径 = sng次径
                 Loop
-                一時保管_重量 = ((rstTM_ロール_Tableint左二段目開先径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint左二段目開先長さ
+                一時保管_重量 = ((rstTM_ロール_Tableint左二段目開先径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint左二段目開先長さ
                 dblロール重量 -= 一時保管_重量
                 dblロール慣性モーメント -= 一時保管_慣性モーメント
                 dblロールトルク -= 一時保管_トルク
@@ -870,21 +870,21 @@ Module bas計算
             一時保管_重量 = 0
             一時保管_慣性モーメント = 0
             一時保管_トルク = 0
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_ロール_Tableint右開先径
             Do Until sng現在径 <= rstTM_ロール_Tableint内径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < rstTM_ロール_Tableint内径 Then
-                    sng何分の一 = 0.00001 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
                     sng次径 = rstTM_ロール_Tableint内径
                 End If
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint右開先長さ
+                dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint右開先長さ
                 一時保管_慣性モーメント += sng厚さ ^ 2 * dblロール段差重量
                 一時保管_トルク += sng厚さ * dblロール段差重量
                 sng現在径 = sng次径
             Loop
-            一時保管_重量 = ((rstTM_ロール_Tableint右開先径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint右開先長さ
+            一時保管_重量 = ((rstTM_ロール_Tableint右開先径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint右開先長さ
             dblロール重量 -= 一時保管_重量
             dblロール慣性モーメント -= 一時保管_慣性モーメント
             dblロールトルク -= 一時保管_トルク
@@ -894,21 +894,21 @@ Module bas計算
                 一時保管_重量 = 0
                 一時保管_慣性モーメント = 0
                 一時保管_トルク = 0
-                sng何分の一 = 0.00001F
+                sng何分の一 = gcon計算分割量
                 sng現在径 = rstTM_ロール_Tableint右二段目開先径
                 Do Until sng現在径 <= rstTM_ロール_Tableint内径
                     sng次径 = sng現在径 - sng何分の一 * 2
                     If sng次径 < rstTM_ロール_Tableint内径 Then
-                        sng何分の一 = 0.00001 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
+                        sng何分の一 = gcon計算分割量 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
                         sng次径 = rstTM_ロール_Tableint内径
                     End If
                     sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                    dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint右二段目開先長さ
+                    dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint右二段目開先長さ
                     一時保管_慣性モーメント += sng厚さ ^ 2 * dblロール段差重量
                     一時保管_トルク += sng厚さ * dblロール段差重量
                     sng現在径 = sng次径
                 Loop
-                一時保管_重量 = ((rstTM_ロール_Tableint右二段目開先径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint右二段目開先長さ
+                一時保管_重量 = ((rstTM_ロール_Tableint右二段目開先径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint右二段目開先長さ
                 dblロール重量 -= 一時保管_重量
                 dblロール慣性モーメント -= 一時保管_慣性モーメント
                 dblロールトルク -= 一時保管_トルク
@@ -924,23 +924,23 @@ Module bas計算
             ' down to the axis.
             rstTM_ロール_Tableint内径 = 0
         End If
-        sng何分の一 = 0.00001F
+        sng何分の一 = gcon計算分割量
         sng現在径 = rstTM_ロール_Tableint外径
         ' With 外径 0.1 and 内径 0 this loop runs 5,000 times (radius 0.05 / 0.00001). The step
         ' therefore sets both the accuracy and the run time of every integration here.
         Do Until sng現在径 <= rstTM_ロール_Tableint内径
             sng次径 = sng現在径 - sng何分の一 * 2
             If sng次径 < rstTM_ロール_Tableint内径 Then
-                sng何分の一 = 0.00001 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
+                sng何分の一 = gcon計算分割量 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
                 sng次径 = rstTM_ロール_Tableint内径
             End If
             sng厚さ = (sng現在径 - sng何分の一) * 0.5
-            dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint長さ
+            dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint長さ
             dblロール慣性モーメント += sng厚さ ^ 2 * dblロール段差重量
             dblロールトルク += sng厚さ * dblロール段差重量
             sng現在径 = sng次径
         Loop
-        dblロール重量 += ((rstTM_ロール_Tableint外径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint長さ
+        dblロール重量 += ((rstTM_ロール_Tableint外径 * 0.5) ^ 2 - (rstTM_ロール_Tableint内径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * rstTM_ロール_Tableint長さ
 
         '//-------------------------------------------------------------------------------//
         'ゴム巻部分の計算
@@ -956,42 +956,42 @@ Module bas計算
             End If
             ' Rubber type 2 sits on an under-wrap, so the rubber runs from 巻径 down to 下巻径. Any
             ' other nonzero type sits directly on 外径.
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_ロール_Tableint巻径
             Do Until sng現在径 <= sng基準径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < sng基準径 Then
-                    sng何分の一 = 0.00001 - (sng基準径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (sng基準径 - sng次径) * 0.5
                     sng次径 = sng基準径
                 End If
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableintゴム比重 * rstTM_ロール_Tableint巻長さ
+                dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableintゴム比重 * rstTM_ロール_Tableint巻長さ
                 dblゴム慣性モーメント += sng厚さ ^ 2 * dblロール段差重量
                 dblゴムトルク += sng厚さ * dblロール段差重量
                 sng現在径 = sng次径
             Loop
             ' Closed-form rubber weight; the loop above gave only inertia and torque.
-            dblロールゴム重量 += ((rstTM_ロール_Tableint巻径 * 0.5) ^ 2 - (sng基準径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableintゴム比重 * rstTM_ロール_Tableint巻長さ
+            dblロールゴム重量 += ((rstTM_ロール_Tableint巻径 * 0.5) ^ 2 - (sng基準径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableintゴム比重 * rstTM_ロール_Tableint巻長さ
 
             '下巻部分の計算
             If rstTM_ロール_Tablebytゴム巻 = 2 Then
                 ' The under-wrap runs from 下巻径 down to 外径. It uses its own density but the rubber
                 ' length 巻長さ, and it counts as rubber.
-                sng何分の一 = 0.00001F
+                sng何分の一 = gcon計算分割量
                 sng現在径 = rstTM_ロール_Tableint下巻径
                 Do Until sng現在径 <= rstTM_ロール_Tableint外径
                     sng次径 = sng現在径 - sng何分の一 * 2
                     If sng次径 < rstTM_ロール_Tableint外径 Then
-                        sng何分の一 = 0.00001 - (rstTM_ロール_Tableint外径 - sng次径) * 0.5
+                        sng何分の一 = gcon計算分割量 - (rstTM_ロール_Tableint外径 - sng次径) * 0.5
                         sng次径 = rstTM_ロール_Tableint外径
                     End If
                     sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                    dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableintゴム下巻比重 * rstTM_ロール_Tableint巻長さ
+                    dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableintゴム下巻比重 * rstTM_ロール_Tableint巻長さ
                     dblゴム慣性モーメント += sng厚さ ^ 2 * dblロール段差重量
                     dblゴムトルク += sng厚さ * dblロール段差重量
                     sng現在径 = sng次径
                 Loop
-                dblロールゴム重量 += ((rstTM_ロール_Tableint下巻径 * 0.5) ^ 2 - (rstTM_ロール_Tableint外径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableintゴム下巻比重 * rstTM_ロール_Tableint巻長さ
+                dblロールゴム重量 += ((rstTM_ロール_Tableint下巻径 * 0.5) ^ 2 - (rstTM_ロール_Tableint外径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableintゴム下巻比重 * rstTM_ロール_Tableint巻長さ
             End If
         End If
 
@@ -1009,7 +1009,7 @@ Module bas計算
         If rstTM_ロール_Tablebyt左外角処理 > 0 Then
             ' Outer corners use inner point (s, 0) and outer point (0, -s), with arc centre (s,
             ' -s) for R. The base radius is 外径 / 2 and the cut is removed.
-            If rstTM_ロール_Tablebyt左外角処理 = 2 Then
+            If rstTM_ロール_Tablebyt左外角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_ロール_Tableint左外角の大きさ
                 sng円弧中心相対Y = -rstTM_ロール_Tableint左外角の大きさ
             Else
@@ -1023,7 +1023,7 @@ Module bas計算
         End If
         '右外角
         If rstTM_ロール_Tablebyt右外角処理 > 0 Then
-            If rstTM_ロール_Tablebyt右外角処理 = 2 Then
+            If rstTM_ロール_Tablebyt右外角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_ロール_Tableint右外角の大きさ
                 sng円弧中心相対Y = -rstTM_ロール_Tableint右外角の大きさ
             Else
@@ -1040,7 +1040,7 @@ Module bas計算
             ' Rubber corners use 巻径 / 2 as the base and the rubber density. They come off the
             ' rubber totals, which keeps gdblゴム重量 in line with them.
             If rstTM_ロール_Tablebytゴム巻左角処理 > 0 Then
-                If rstTM_ロール_Tablebytゴム巻左角処理 = 2 Then
+                If rstTM_ロール_Tablebytゴム巻左角処理 = gcon角処理_R面 Then
                     sng円弧中心相対X = rstTM_ロール_Tableintゴム巻左角の大きさ
                     sng円弧中心相対Y = -rstTM_ロール_Tableintゴム巻左角の大きさ
                 Else
@@ -1053,7 +1053,7 @@ Module bas計算
                 dblゴムトルク -= 一時保管_トルク
             End If
             If rstTM_ロール_Tablebytゴム巻右角処理 > 0 Then
-                If rstTM_ロール_Tablebytゴム巻右角処理 = 2 Then
+                If rstTM_ロール_Tablebytゴム巻右角処理 = gcon角処理_R面 Then
                     sng円弧中心相対X = rstTM_ロール_Tableintゴム巻右角の大きさ
                     sng円弧中心相対Y = -rstTM_ロール_Tableintゴム巻右角の大きさ
                 Else
@@ -1072,7 +1072,7 @@ Module bas計算
             If rstTM_ロール_Tablebyt左内角処理 > 0 Then
                 ' Inner corners mirror the outer ones upward: outer point (0, +s), centre (s, s)
                 ' for R, and the upward flag set.
-                If rstTM_ロール_Tablebyt左内角処理 = 2 Then
+                If rstTM_ロール_Tablebyt左内角処理 = gcon角処理_R面 Then
                     sng円弧中心相対X = rstTM_ロール_Tableint左内角の大きさ
                     sng円弧中心相対Y = rstTM_ロール_Tableint左内角の大きさ
                 Else
@@ -1092,7 +1092,7 @@ Module bas計算
             End If
             '右内角
             If rstTM_ロール_Tablebyt右内角処理 > 0 Then
-                If rstTM_ロール_Tablebyt右内角処理 = 2 Then
+                If rstTM_ロール_Tablebyt右内角処理 = gcon角処理_R面 Then
                     sng円弧中心相対X = rstTM_ロール_Tableint右内角の大きさ
                     sng円弧中心相対Y = rstTM_ロール_Tableint右内角の大きさ
                 Else
@@ -1112,7 +1112,7 @@ Module bas計算
             '左開先の角
             If rstTM_ロール_Tablebln左開先使用 = True Then
                 If rstTM_ロール_Tablebyt左開先奥角処理 > 0 Then
-                    If rstTM_ロール_Tablebyt左開先奥角処理 = 2 Then
+                    If rstTM_ロール_Tablebyt左開先奥角処理 = gcon角処理_R面 Then
                         sng円弧中心相対X = -rstTM_ロール_Tableint左開先奥角の大きさ
                         ' The arc centre goes below or above the corner depending on which groove
                         ' diameter is larger. The add or subtract choice below uses the same test.
@@ -1141,7 +1141,7 @@ Module bas計算
                 End If
                 If rstTM_ロール_Tablebln左二段目開先使用 = True Then
                     If rstTM_ロール_Tablebyt左二段目開先手前角処理 > 0 Then
-                        If rstTM_ロール_Tablebyt左二段目開先手前角処理 = 2 Then
+                        If rstTM_ロール_Tablebyt左二段目開先手前角処理 = gcon角処理_R面 Then
                             sng円弧中心相対X = rstTM_ロール_Tableint左二段目開先手前角の大きさ
                             If rstTM_ロール_Tableint左開先径 > rstTM_ロール_Tableint左二段目開先径 Then
                                 sng円弧中心相対Y = rstTM_ロール_Tableint左二段目開先手前角の大きさ
@@ -1165,7 +1165,7 @@ Module bas計算
                         End If
                     End If
                     If rstTM_ロール_Tablebyt左二段目開先奥角処理 > 0 Then
-                        If rstTM_ロール_Tablebyt左二段目開先奥角処理 = 2 Then
+                        If rstTM_ロール_Tablebyt左二段目開先奥角処理 = gcon角処理_R面 Then
                             sng円弧中心相対X = -rstTM_ロール_Tableint左二段目開先奥角の大きさ
                             sng円弧中心相対Y = -rstTM_ロール_Tableint左二段目開先奥角の大きさ
                         Else
@@ -1180,7 +1180,7 @@ Module bas計算
                 End If
                 ' Centre corners are based on 内径 / 2 and are removed.
                 If rstTM_ロール_Tablebyt中央左角処理 > 0 Then
-                    If rstTM_ロール_Tablebyt中央左角処理 = 2 Then
+                    If rstTM_ロール_Tablebyt中央左角処理 = gcon角処理_R面 Then
                         sng円弧中心相対X = rstTM_ロール_Tableint中央左角の大きさ
                         sng円弧中心相対Y = rstTM_ロール_Tableint中央左角の大きさ
                     Else
@@ -1196,7 +1196,7 @@ Module bas計算
             '右開先の角
             If rstTM_ロール_Tablebln右開先使用 = True Then
                 If rstTM_ロール_Tablebyt右開先奥角処理 > 0 Then
-                    If rstTM_ロール_Tablebyt右開先奥角処理 = 2 Then
+                    If rstTM_ロール_Tablebyt右開先奥角処理 = gcon角処理_R面 Then
                         ' Right-side corners mirror the left ones in X: every relative X changes
                         ' sign and Y stays.
                         sng円弧中心相対X = rstTM_ロール_Tableint右開先奥角の大きさ
@@ -1223,7 +1223,7 @@ Module bas計算
                 End If
                 If rstTM_ロール_Tablebln右二段目開先使用 = True Then
                     If rstTM_ロール_Tablebyt右二段目開先手前角処理 > 0 Then
-                        If rstTM_ロール_Tablebyt右二段目開先手前角処理 = 2 Then
+                        If rstTM_ロール_Tablebyt右二段目開先手前角処理 = gcon角処理_R面 Then
                             sng円弧中心相対X = -rstTM_ロール_Tableint右二段目開先手前角の大きさ
                             If rstTM_ロール_Tableint右開先径 > rstTM_ロール_Tableint右二段目開先径 Then
                                 sng円弧中心相対Y = rstTM_ロール_Tableint右二段目開先手前角の大きさ
@@ -1247,7 +1247,7 @@ Module bas計算
                         End If
                     End If
                     If rstTM_ロール_Tablebyt右二段目開先奥角処理 > 0 Then
-                        If rstTM_ロール_Tablebyt右二段目開先奥角処理 = 2 Then
+                        If rstTM_ロール_Tablebyt右二段目開先奥角処理 = gcon角処理_R面 Then
                             sng円弧中心相対X = rstTM_ロール_Tableint右二段目開先奥角の大きさ
                             sng円弧中心相対Y = -rstTM_ロール_Tableint右二段目開先奥角の大きさ
                         Else
@@ -1261,7 +1261,7 @@ Module bas計算
                     End If
                 End If
                 If rstTM_ロール_Tablebyt中央右角処理 > 0 Then
-                    If rstTM_ロール_Tablebyt中央右角処理 = 2 Then
+                    If rstTM_ロール_Tablebyt中央右角処理 = gcon角処理_R面 Then
                         sng円弧中心相対X = -rstTM_ロール_Tableint中央右角の大きさ
                         sng円弧中心相対Y = rstTM_ロール_Tableint中央右角の大きさ
                     Else
@@ -1288,13 +1288,13 @@ Module bas計算
             ' 基準位置 0 to 3 select the bore or one of the groove diameters. A value of 4, or any
             ' other value, selects the right second groove.
             Select Case dvwロールスナップ(CInt(intループ))("基準位置")
-                Case 0
+                Case gconスナップパイプ_内径
                     sngスナップ基準径 = sngスナップ元内径
-                Case 1
+                Case gconスナップパイプ_左開先
                     sngスナップ基準径 = rstTM_ロール_Tableint左開先径
-                Case 2
+                Case gconスナップパイプ_左二段目
                     sngスナップ基準径 = rstTM_ロール_Tableint左二段目開先径
-                Case 3
+                Case gconスナップパイプ_右開先
                     sngスナップ基準径 = rstTM_ロール_Tableint右開先径
                 Case Else
                     sngスナップ基準径 = rstTM_ロール_Tableint右二段目開先径
@@ -1306,22 +1306,22 @@ Module bas計算
             ' From here on 内径 holds the current snap's reference diameter, not the bore, so
             ' nothing after this loop can read it as the bore.
             rstTM_ロール_Tableint内径 = sngスナップ基準径
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             Do Until sng現在径 <= rstTM_ロール_Tableint内径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < rstTM_ロール_Tableint内径 Then
-                    sng何分の一 = 0.00001 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (rstTM_ロール_Tableint内径 - sng次径) * 0.5
                     sng次径 = rstTM_ロール_Tableint内径
                 End If
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * sngスナップ長さ
+                dblロール段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * sngスナップ長さ
                 dblロール慣性モーメント -= sng厚さ ^ 2 * dblロール段差重量
                 dblロールトルク -= sng厚さ * dblロール段差重量
                 sng現在径 = sng次径
             Loop
             ' Closed-form weight of the ring from the snap diameter down to its reference
             ' diameter, over the snap length.
-            dblロール重量 -= ((sngスナップ径 * 0.5) ^ 2 - (sngスナップ基準径 * 0.5) ^ 2) * 3.141593 * rstTM_ロール_Tableint比重 * sngスナップ長さ
+            dblロール重量 -= ((sngスナップ径 * 0.5) ^ 2 - (sngスナップ基準径 * 0.5) ^ 2) * gconPi * rstTM_ロール_Tableint比重 * sngスナップ長さ
         Next
 
         '結果設定
@@ -1610,10 +1610,10 @@ Module bas計算
 
         ' Only a zero size clears the type here. A nonzero size with type 0 is skipped by the > 0
         ' tests anyway.
-        If rstTM_軸_Tableint先端穴先角の大きさ = 0 Then rstTM_軸_Tablebyt先端穴先角処理 = 0
-        If rstTM_軸_Tableint先端穴奥角の大きさ = 0 Then rstTM_軸_Tablebyt先端穴奥角処理 = 0
-        If rstTM_軸_Tableint中繰り先角の大きさ = 0 Then rstTM_軸_Tablebyt中繰り先角処理 = 0
-        If rstTM_軸_Tableint中繰り奥角の大きさ = 0 Then rstTM_軸_Tablebyt中繰り奥角処理 = 0
+        If rstTM_軸_Tableint先端穴先角の大きさ = 0 Then rstTM_軸_Tablebyt先端穴先角処理 = gcon角処理_無し
+        If rstTM_軸_Tableint先端穴奥角の大きさ = 0 Then rstTM_軸_Tablebyt先端穴奥角処理 = gcon角処理_無し
+        If rstTM_軸_Tableint中繰り先角の大きさ = 0 Then rstTM_軸_Tablebyt中繰り先角処理 = gcon角処理_無し
+        If rstTM_軸_Tableint中繰り奥角の大きさ = 0 Then rstTM_軸_Tablebyt中繰り奥角処理 = gcon角処理_無し
 
         '軸の向きから軸径テーブルを選択し使用
         If rstTM_軸_Tablebyt軸の向き = False Then
@@ -1643,9 +1643,9 @@ Module bas計算
         追加軸_先.sng先端側径 = 0
         追加軸_先.sng根元側径 = 0
         追加軸_先.sng長さ = 0
-        追加軸_先.byt先端角処理 = 0
+        追加軸_先.byt先端角処理 = gcon角処理_無し
         追加軸_先.sng先端角の大きさ = 0
-        追加軸_先.byt根元角処理 = 0
+        追加軸_先.byt根元角処理 = gcon角処理_無し
         追加軸_先.sng根元角の大きさ = 0
         追加軸_先.sng先端外相対X = 0
         追加軸_先.sng先端外相対Y = 0
@@ -1696,9 +1696,9 @@ Module bas計算
             追加軸_後.sng先端側径 = 0
             追加軸_後.sng根元側径 = 0
             追加軸_後.sng長さ = 0
-            追加軸_後.byt先端角処理 = 0
+            追加軸_後.byt先端角処理 = gcon角処理_無し
             追加軸_後.sng先端角の大きさ = 0
-            追加軸_後.byt根元角処理 = 0
+            追加軸_後.byt根元角処理 = gcon角処理_無し
             追加軸_後.sng根元角の大きさ = 0
             追加軸_後.sng先端外相対X = 0
             追加軸_後.sng先端外相対Y = 0
@@ -1768,14 +1768,14 @@ Module bas計算
 
                 'テーパー部分の計算
                 sng基準径 = sng現在径
-                sng何分の一 = 0.00001F
+                sng何分の一 = gcon計算分割量
                 ' Radial drop per unit length. Example: diameters 0.04 and 0.03 over a length of
                 ' 0.05 give (0.04 - 0.03) × 0.5 / 0.05 = 0.1.
                 sngテーパー = (sng現在径 - sng内側径) * 0.5 / 追加軸.sng長さ
                 Do Until sng現在径 <= sng内側径
                     sng次径 = sng現在径 - sng何分の一 * 2
                     If sng次径 < sng内側径 Then
-                        sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                        sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                         sng次径 = sng内側径
                     End If
                     sng厚さ = (sng現在径 - sng何分の一) * 0.5
@@ -1783,7 +1783,7 @@ Module bas計算
                     ' end. Example: with taper 0.1 and large radius 0.02, a ring at 0.0175 is
                     ' 0.025 long.
                     sng長さ = (sng基準径 * 0.5 - sng厚さ) / sngテーパー
-                    dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_軸_Tableint比重 * sng長さ
+                    dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_軸_Tableint比重 * sng長さ
                     ' Taper weight is summed ring by ring because every ring has its own length.
                     dbl軸重量 += dbl段差重量
                     dbl軸慣性モーメント += sng厚さ ^ 2 * dbl段差重量
@@ -1793,23 +1793,23 @@ Module bas計算
             End If
 
             '円筒部分の計算
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = sng最小径
             sng内側径 = 0
             Do Until sng現在径 <= sng内側径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < sng内側径 Then
-                    sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                     sng次径 = sng内側径
                 End If
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_軸_Tableint比重 * 追加軸.sng長さ
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_軸_Tableint比重 * 追加軸.sng長さ
                 dbl軸慣性モーメント += sng厚さ ^ 2 * dbl段差重量
                 dbl軸トルク += sng厚さ * dbl段差重量
                 sng現在径 = sng次径
             Loop
             ' Cylinder weight in closed form; the taper part was added ring by ring above.
-            dbl軸重量 += (sng最小径 * 0.5) ^ 2 * 3.141593 * rstTM_軸_Tableint比重 * 追加軸.sng長さ
+            dbl軸重量 += (sng最小径 * 0.5) ^ 2 * gconPi * rstTM_軸_Tableint比重 * 追加軸.sng長さ
 
             '先端角の計算
             If 追加軸.byt先端角処理 > 0 Then
@@ -1964,9 +1964,9 @@ Module bas計算
                 追加軸_後.sng先端側径 = 0
                 追加軸_後.sng根元側径 = 0
                 追加軸_後.sng長さ = 0
-                追加軸_後.byt先端角処理 = 0
+                追加軸_後.byt先端角処理 = gcon角処理_無し
                 追加軸_後.sng先端角の大きさ = 0
-                追加軸_後.byt根元角処理 = 0
+                追加軸_後.byt根元角処理 = gcon角処理_無し
                 追加軸_後.sng根元角の大きさ = 0
                 追加軸_後.sng先端外相対X = 0
                 追加軸_後.sng先端外相対Y = 0
@@ -2023,22 +2023,22 @@ Module bas計算
         If rstTM_軸_Tablebln先端穴使用 = True Then
             ' The tip hole is a solid cylinder from its diameter to the axis, removed over its
             ' possibly shortened length.
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_軸_Tableint先端穴径
             sng内側径 = 0
             Do Until sng現在径 <= sng内側径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < sng内側径 Then
-                    sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                     sng次径 = sng内側径
                 End If
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_軸_Tableint比重 * rstTM_軸_Tableint先端穴長さ
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_軸_Tableint比重 * rstTM_軸_Tableint先端穴長さ
                 dbl軸慣性モーメント -= sng厚さ ^ 2 * dbl段差重量
                 dbl軸トルク -= sng厚さ * dbl段差重量
                 sng現在径 = sng次径
             Loop
-            dbl軸重量 -= (rstTM_軸_Tableint先端穴径 * 0.5) ^ 2 * 3.141593 * rstTM_軸_Tableint比重 * rstTM_軸_Tableint先端穴長さ
+            dbl軸重量 -= (rstTM_軸_Tableint先端穴径 * 0.5) ^ 2 * gconPi * rstTM_軸_Tableint比重 * rstTM_軸_Tableint先端穴長さ
             ' The mouth corner of the hole is upward and removed. Only type 2 reads the arc
             ' centre, so passing (s, s) for a chamfer changes nothing.
             If rstTM_軸_Tablebyt先端穴先角処理 > 0 Then
@@ -2073,22 +2073,22 @@ Module bas計算
         '中繰りの計算
         '//-------------------------------------------------------------------------------//
         If rstTM_軸_Tablebln中繰り使用 = True Then
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_軸_Tableint中繰り径
             sng内側径 = 0
             Do Until sng現在径 <= sng内側径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < sng内側径 Then
-                    sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                     sng次径 = sng内側径
                 End If
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_軸_Tableint比重 * rstTM_軸_Tableint中繰り長さ
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_軸_Tableint比重 * rstTM_軸_Tableint中繰り長さ
                 dbl軸慣性モーメント -= sng厚さ ^ 2 * dbl段差重量
                 dbl軸トルク -= sng厚さ * dbl段差重量
                 sng現在径 = sng次径
             Loop
-            dbl軸重量 -= (rstTM_軸_Tableint中繰り径 * 0.5) ^ 2 * 3.141593 * rstTM_軸_Tableint比重 * rstTM_軸_Tableint中繰り長さ
+            dbl軸重量 -= (rstTM_軸_Tableint中繰り径 * 0.5) ^ 2 * gconPi * rstTM_軸_Tableint比重 * rstTM_軸_Tableint中繰り長さ
             If rstTM_軸_Tablebyt中繰り先角処理 > 0 Then
                 角処理計算(rstTM_軸_Tablebyt中繰り先角処理, rstTM_軸_Tableint中繰り先角の大きさ, rstTM_軸_Tableint中繰り径 * 0.5, True, rstTM_軸_Tableint中繰り先角の大きさ, 0, 0, rstTM_軸_Tableint中繰り先角の大きさ, rstTM_軸_Tableint中繰り先角の大きさ, rstTM_軸_Tableint中繰り先角の大きさ, rstTM_軸_Tableint比重, dbl段差重量, dbl一時慣性モーメント, dbl一時トルク)
                 dbl軸重量 -= dbl段差重量
@@ -2121,38 +2121,38 @@ Module bas計算
                 ' below only runs down to 先径.
                 If blnシャフト軸 = True Then
                     '貫通している部分
-                    sng何分の一 = 0.00001F
+                    sng何分の一 = gcon計算分割量
                     sng現在径 = sngドリル先径
                     Do Until sng現在径 <= sng内側径
                         sng次径 = sng現在径 - sng何分の一 * 2
                         If sng次径 < sng内側径 Then
-                            sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                            sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                             sng次径 = sng内側径
                         End If
                         sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                        dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_軸_Tableint比重 * rstTM_軸_Tableintドリル深さ
+                        dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_軸_Tableint比重 * rstTM_軸_Tableintドリル深さ
                         dbl軸慣性モーメント -= sng厚さ ^ 2 * dbl段差重量
                         dbl軸トルク -= sng厚さ * dbl段差重量
                         sng現在径 = sng次径
                     Loop
-                    dbl軸重量 -= (sngドリル先径 * 0.5) ^ 2 * 3.141593 * rstTM_軸_Tableint比重 * rstTM_軸_Tableintドリル深さ
+                    dbl軸重量 -= (sngドリル先径 * 0.5) ^ 2 * gconPi * rstTM_軸_Tableint比重 * rstTM_軸_Tableintドリル深さ
                     sng内側径 = sngドリル先径
                 End If
                 '円錐部分
                 sng現在径 = sngドリル径
-                sng何分の一 = 0.00001F
+                sng何分の一 = gcon計算分割量
                 ' Cone slope from the drill diameter to its end diameter over the drill depth.
                 ' Ring lengths follow the same rule as the taper sections.
                 sngテーパー = (sng現在径 - sng内側径) * 0.5 / rstTM_軸_Tableintドリル深さ
                 Do Until sng現在径 <= sng内側径
                     sng次径 = sng現在径 - sng何分の一 * 2
                     If sng次径 < sng内側径 Then
-                        sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                        sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                         sng次径 = sng内側径
                     End If
                     sng厚さ = (sng現在径 - sng何分の一) * 0.5
                     sng長さ = (sngドリル径 * 0.5 - sng厚さ) / sngテーパー
-                    dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_軸_Tableint比重 * sng長さ
+                    dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_軸_Tableint比重 * sng長さ
                     dbl軸重量 -= dbl段差重量
                     dbl軸慣性モーメント -= sng厚さ ^ 2 * dbl段差重量
                     dbl軸トルク -= sng厚さ * dbl段差重量
@@ -2214,11 +2214,11 @@ Module bas計算
                     End If
                     ' Slices stop at the key bottom, 基準径 - 2 × depth.
                     sng内側径 = sng基準径 - sngキー深さ * 2
-                    sng何分の一 = 0.00001F
+                    sng何分の一 = gcon計算分割量
                     Do Until sng現在径 <= sng内側径
                         sng次径 = sng現在径 - sng何分の一 * 2
                         If sng次径 < sng内側径 Then
-                            sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                            sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                             sng次径 = sng内側径
                         End If
                         sng厚さ = (sng現在径 - sng何分の一) * 0.5
@@ -2313,11 +2313,11 @@ Module bas計算
                             sngテーパー = (dr軸径テーブル軸(CInt(intループ2))("根元側径") - dr軸径テーブル軸(CInt(intループ2))("先端側径")) / dr軸径テーブル軸(CInt(intループ2))("長さ")
                         End If
                         sng内側径 = sng基準径 - sngナットキー深さ * 2
-                        sng何分の一 = 0.00001F
+                        sng何分の一 = gcon計算分割量
                         Do Until sng現在径 <= sng内側径
                             sng次径 = sng現在径 - sng何分の一 * 2
                             If sng次径 < sng内側径 Then
-                                sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                                sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                                 sng次径 = sng内側径
                             End If
                             sng厚さ = (sng現在径 - sng何分の一) * 0.5
@@ -2378,15 +2378,15 @@ Module bas計算
             ' torque; the weight is taken in closed form after it.
             sng現在径 = dr軸径テーブル軸(CInt(intループ2))("先端側径") * 2 * 0.001
             sng内側径 = sngDカット底幅
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             Do Until sng現在径 <= sng内側径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < sng内側径 Then
-                    sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                     sng次径 = sng内側径
                 End If
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                dbl円周 = sng現在径 * 3.141593
+                dbl円周 = sng現在径 * gconPi
                 dbl高さ = Math.Sqrt(Math.Abs((sng現在径 * 0.5) ^ 2 - (sngDカット底幅 * 0.5) ^ 2))
                 dbl角度 = bas共通処理.角度算出(dbl高さ, sngDカット底幅 * 0.5, 0, 0) * 2
                 ' 6.283186 is 2 × 3.141593, so the circumference is scaled by the fraction dbl角度
@@ -2399,7 +2399,7 @@ Module bas計算
             Loop
             ' 先端側径 is stored as a radius, so × 0.001 gives the radius directly. The area is the
             ' sector fraction of the circle minus the triangle 高さ × 底幅 / 2, then doubled.
-            dbl断面積 = (dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) ^ 2 * 3.141593
+            dbl断面積 = (dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) ^ 2 * gconPi
             dbl高さ = Math.Sqrt(Math.Abs((dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) ^ 2 - (sngDカット底幅 * 0.5) ^ 2))
             dbl角度 = bas共通処理.角度算出(dbl高さ, sngDカット底幅 * 0.5, 0, 0) * 2
             dbl断面積 *= dbl角度 / 6.283186
@@ -2428,20 +2428,20 @@ Module bas計算
             sngスナップ長さ = sngスナップ長さ * 0.001
             sng現在径 = dr軸径テーブル軸(CInt(intループ2))("先端側径") * 2 * 0.001
             sng内側径 = sngスナップ径
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             Do Until sng現在径 <= sng内側径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < sng内側径 Then
-                    sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                     sng次径 = sng内側径
                 End If
                 sng厚さ = (sng現在径 - sng何分の一) * 0.5
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_軸_Tableint比重 * sngスナップ長さ
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_軸_Tableint比重 * sngスナップ長さ
                 dbl軸慣性モーメント -= sng厚さ ^ 2 * dbl段差重量
                 dbl軸トルク -= sng厚さ * dbl段差重量
                 sng現在径 = sng次径
             Loop
-            dbl軸重量 = dbl軸重量 - ((dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) ^ 2 - (sngスナップ径 * 0.5) ^ 2) * 3.141593 * rstTM_軸_Tableint比重 * sngスナップ長さ
+            dbl軸重量 = dbl軸重量 - ((dr軸径テーブル軸(CInt(intループ2))("先端側径") * 0.001) ^ 2 - (sngスナップ径 * 0.5) ^ 2) * gconPi * rstTM_軸_Tableint比重 * sngスナップ長さ
         Next
 
         ' The outputs are replaced, not added to.
@@ -2611,27 +2611,27 @@ Module bas計算
 
         '無効な角処理を外す
         If rstTM_フランジ_Tableint左外角の大きさ = 0 Then
-            rstTM_フランジ_Tablebyt左外角処理 = 0
+            rstTM_フランジ_Tablebyt左外角処理 = gcon角処理_無し
         End If
         ' Collar corners are dropped when no collar is used, whatever their size.
         If rstTM_フランジ_Tableint鍔右外角の大きさ = 0 Or Not rstTM_フランジ_Tablebln鍔使用 Then
-            rstTM_フランジ_Tablebyt鍔右外角処理 = 0
+            rstTM_フランジ_Tablebyt鍔右外角処理 = gcon角処理_無し
         End If
         If rstTM_フランジ_Tableint鍔右内角の大きさ = 0 Or Not rstTM_フランジ_Tablebln鍔使用 Then
-            rstTM_フランジ_Tablebyt鍔右内角処理 = 0
+            rstTM_フランジ_Tablebyt鍔右内角処理 = gcon角処理_無し
         End If
         If rstTM_フランジ_Tableint右外角の大きさ = 0 Then
-            rstTM_フランジ_Tablebyt右外角処理 = 0
+            rstTM_フランジ_Tablebyt右外角処理 = gcon角処理_無し
         End If
         If rstTM_フランジ_Tableint左内角の大きさ = 0 Then
-            rstTM_フランジ_Tablebyt左内角処理 = 0
+            rstTM_フランジ_Tablebyt左内角処理 = gcon角処理_無し
         End If
         If rstTM_フランジ_Tableint右内角の大きさ = 0 Then
-            rstTM_フランジ_Tablebyt右内角処理 = 0
+            rstTM_フランジ_Tablebyt右内角処理 = gcon角処理_無し
         End If
         ' The left inner corner needs a bore to sit on.
         If rstTM_フランジ_Tableint内径 = 0 Then
-            rstTM_フランジ_Tablebyt左内角処理 = 0
+            rstTM_フランジ_Tablebyt左内角処理 = gcon角処理_無し
         End If
         ' 奥内径 is the diameter the slanted counterbore runs to. It is the second-stage diameter
         ' when both a counterbore and a second stage are used, otherwise 内径.
@@ -2640,32 +2640,32 @@ Module bas計算
             ' A counterbore with diameter 0 keeps its flag, but its loop below then removes
             ' nothing. The slant and the right inner corner are switched off.
             If rstTM_フランジ_Tableint中繰り径 = 0 Then
-                rstTM_フランジ_Tablebyt右内角処理 = 0
+                rstTM_フランジ_Tablebyt右内角処理 = gcon角処理_無し
                 rstTM_フランジ_Tablebln前段から斜め = False
             ElseIf rstTM_フランジ_Tablebln二段内径使用 Then
                 sng奥内径 = rstTM_フランジ_Tableint二段目内径
             End If
         ElseIf rstTM_フランジ_Tablebln二段内径使用 Then
             If rstTM_フランジ_Tableint二段目内径 = 0 Then
-                rstTM_フランジ_Tablebyt右内角処理 = 0
+                rstTM_フランジ_Tablebyt右内角処理 = gcon角処理_無し
             End If
         ElseIf rstTM_フランジ_Tableint内径 = 0 Then
-            rstTM_フランジ_Tablebyt右内角処理 = 0
+            rstTM_フランジ_Tablebyt右内角処理 = gcon角処理_無し
         End If
         ' The counterbore's bottom corner exists only with a counterbore and no slant.
         If rstTM_フランジ_Tableint中繰り奥角の大きさ = 0 Or Not rstTM_フランジ_Tablebln中繰り使用 Or rstTM_フランジ_Tablebln前段から斜め Then
-            rstTM_フランジ_Tablebyt中繰り奥角処理 = 0
+            rstTM_フランジ_Tablebyt中繰り奥角処理 = gcon角処理_無し
         End If
         ' Reads as "size 0, or neither a counterbore nor a second stage", because And binds
         ' tighter than Or.
         If rstTM_フランジ_Tableint一段目奥角の大きさ = 0 Or Not rstTM_フランジ_Tablebln中繰り使用 And Not rstTM_フランジ_Tablebln二段内径使用 Then
-            rstTM_フランジ_Tablebyt一段目奥角処理 = 0
+            rstTM_フランジ_Tablebyt一段目奥角処理 = gcon角処理_無し
         End If
         If rstTM_フランジ_Tableint二段目左角の大きさ = 0 Or Not rstTM_フランジ_Tablebln二段内径使用 Or rstTM_フランジ_Tableint二段目内径 = 0 Then
-            rstTM_フランジ_Tablebyt二段目左角処理 = 0
+            rstTM_フランジ_Tablebyt二段目左角処理 = gcon角処理_無し
         End If
         If rstTM_フランジ_Tableint二段目右角の大きさ = 0 Or Not rstTM_フランジ_Tablebln中繰り使用 Or Not rstTM_フランジ_Tablebln二段内径使用 Or rstTM_フランジ_Tableint二段目内径 = 0 Then
-            rstTM_フランジ_Tablebyt二段目右角処理 = 0
+            rstTM_フランジ_Tablebyt二段目右角処理 = gcon角処理_無し
         End If
 
         '角処理の向き
@@ -2708,99 +2708,99 @@ Module bas計算
 
         '鍔部分の計算
         If rstTM_フランジ_Tablebln鍔使用 Then
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_フランジ_Tableint鍔径
             Do Until sng現在径 <= 0
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < 0 Then
-                    sng何分の一 = 0.00001 - sng次径 * 0.5
+                    sng何分の一 = gcon計算分割量 - sng次径 * 0.5
                     sng次径 = 0
                 End If
                 sng作業値 = (sng現在径 - sng何分の一) * 0.5
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_フランジ_Tableint比重 * rstTM_フランジ_Tableint鍔長さ
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_フランジ_Tableint比重 * rstTM_フランジ_Tableint鍔長さ
                 dbl慣性合計 += sng作業値 ^ 2 * dbl段差重量
                 dblトルク合計 += sng作業値 * dbl段差重量
                 sng現在径 = sng次径
             Loop
-            dbl重量合計 += (rstTM_フランジ_Tableint鍔径 * 0.5) ^ 2 * 3.141593 * rstTM_フランジ_Tableint比重 * rstTM_フランジ_Tableint鍔長さ
+            dbl重量合計 += (rstTM_フランジ_Tableint鍔径 * 0.5) ^ 2 * gconPi * rstTM_フランジ_Tableint比重 * rstTM_フランジ_Tableint鍔長さ
             sng長さ = rstTM_フランジ_Tableint全長 - rstTM_フランジ_Tableint鍔長さ
         End If
 
         '外径部分の計算
-        sng何分の一 = 0.00001F
+        sng何分の一 = gcon計算分割量
         ' Solid to the axis. The bore, second stage and counterbore are taken out afterwards.
         sng現在径 = rstTM_フランジ_Tableint外径
         Do Until sng現在径 <= 0
             sng次径 = sng現在径 - sng何分の一 * 2
             If sng次径 < 0 Then
-                sng何分の一 = 0.00001 - sng次径 * 0.5
+                sng何分の一 = gcon計算分割量 - sng次径 * 0.5
                 sng次径 = 0
             End If
             sng作業値 = (sng現在径 - sng何分の一) * 0.5
-            dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_フランジ_Tableint比重 * sng長さ
+            dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_フランジ_Tableint比重 * sng長さ
             dbl慣性合計 += sng作業値 ^ 2 * dbl段差重量
             dblトルク合計 += sng作業値 * dbl段差重量
             sng現在径 = sng次径
         Loop
-        dbl重量合計 += (rstTM_フランジ_Tableint外径 * 0.5) ^ 2 * 3.141593 * rstTM_フランジ_Tableint比重 * sng長さ
+        dbl重量合計 += (rstTM_フランジ_Tableint外径 * 0.5) ^ 2 * gconPi * rstTM_フランジ_Tableint比重 * sng長さ
 
         '内径部分を差し引く
         If rstTM_フランジ_Tableint内径 > 0 Then
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_フランジ_Tableint内径
             Do Until sng現在径 <= 0
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < 0 Then
-                    sng何分の一 = 0.00001 - sng次径 * 0.5
+                    sng何分の一 = gcon計算分割量 - sng次径 * 0.5
                     sng次径 = 0
                 End If
                 sng作業値 = (sng現在径 - sng何分の一) * 0.5
                 ' The bore is removed only over stuフランジチェック.sng開先幅, scaled by 0.001 here, not over
                 ' 全長.
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_フランジ_Tableint比重 * (stuフランジチェック.sng開先幅 * 0.001)
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_フランジ_Tableint比重 * (stuフランジチェック.sng開先幅 * 0.001)
                 dbl慣性合計 -= sng作業値 ^ 2 * dbl段差重量
                 dblトルク合計 -= sng作業値 * dbl段差重量
                 sng現在径 = sng次径
             Loop
-            dbl重量合計 -= (rstTM_フランジ_Tableint内径 * 0.5) ^ 2 * 3.141593 * rstTM_フランジ_Tableint比重 * (stuフランジチェック.sng開先幅 * 0.001)
+            dbl重量合計 -= (rstTM_フランジ_Tableint内径 * 0.5) ^ 2 * gconPi * rstTM_フランジ_Tableint比重 * (stuフランジチェック.sng開先幅 * 0.001)
         End If
 
         '二段目内径部分を差し引く
         If rstTM_フランジ_Tablebln二段内径使用 Then
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_フランジ_Tableint二段目内径
             Do Until sng現在径 <= 0
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < 0 Then
-                    sng何分の一 = 0.00001 - sng次径 * 0.5
+                    sng何分の一 = gcon計算分割量 - sng次径 * 0.5
                     sng次径 = 0
                 End If
                 sng作業値 = (sng現在径 - sng何分の一) * 0.5
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_フランジ_Tableint比重 * (stuフランジチェック.sng2段目幅 * 0.001)
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_フランジ_Tableint比重 * (stuフランジチェック.sng2段目幅 * 0.001)
                 dbl慣性合計 -= sng作業値 ^ 2 * dbl段差重量
                 dblトルク合計 -= sng作業値 * dbl段差重量
                 sng現在径 = sng次径
             Loop
-            dbl重量合計 -= (rstTM_フランジ_Tableint二段目内径 * 0.5) ^ 2 * 3.141593 * rstTM_フランジ_Tableint比重 * (stuフランジチェック.sng2段目幅 * 0.001)
+            dbl重量合計 -= (rstTM_フランジ_Tableint二段目内径 * 0.5) ^ 2 * gconPi * rstTM_フランジ_Tableint比重 * (stuフランジチェック.sng2段目幅 * 0.001)
         End If
 
         '中繰り部分を差し引く
         If rstTM_フランジ_Tablebln中繰り使用 Then
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             sng現在径 = rstTM_フランジ_Tableint中繰り径
             Do Until sng現在径 <= 0
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < 0 Then
-                    sng何分の一 = 0.00001 - sng次径 * 0.5
+                    sng何分の一 = gcon計算分割量 - sng次径 * 0.5
                     sng次径 = 0
                 End If
                 sng作業値 = (sng現在径 - sng何分の一) * 0.5
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_フランジ_Tableint比重 * rstTM_フランジ_Tableint中繰り長さ
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_フランジ_Tableint比重 * rstTM_フランジ_Tableint中繰り長さ
                 dbl慣性合計 -= sng作業値 ^ 2 * dbl段差重量
                 dblトルク合計 -= sng作業値 * dbl段差重量
                 sng現在径 = sng次径
             Loop
-            dbl重量合計 -= (rstTM_フランジ_Tableint中繰り径 * 0.5) ^ 2 * 3.141593 * rstTM_フランジ_Tableint比重 * rstTM_フランジ_Tableint中繰り長さ
+            dbl重量合計 -= (rstTM_フランジ_Tableint中繰り径 * 0.5) ^ 2 * gconPi * rstTM_フランジ_Tableint比重 * rstTM_フランジ_Tableint中繰り長さ
 
             '前段から斜めの場合のテーパー部分
             If rstTM_フランジ_Tablebln前段から斜め Then
@@ -2818,12 +2818,12 @@ Module bas計算
                 End If
                 sng現在径 = sng大径
                 sng内側径 = sng小径
-                sng何分の一 = 0.00001F
+                sng何分の一 = gcon計算分割量
                 sngテーパー = (sng現在径 - sng内側径) * 0.5 / rstTM_フランジ_Tableint中繰り長さ
                 Do Until sng現在径 <= sng内側径
                     sng次径 = sng現在径 - sng何分の一 * 2
                     If sng次径 < sng内側径 Then
-                        sng何分の一 = 0.00001 - (sng内側径 - sng次径) * 0.5
+                        sng何分の一 = gcon計算分割量 - (sng内側径 - sng次径) * 0.5
                         sng次径 = sng内側径
                     End If
                     sng作業値 = (sng現在径 - sng何分の一) * 0.5
@@ -2834,7 +2834,7 @@ Module bas計算
                     If blnテーパー方向 Then
                         sng長さ = rstTM_フランジ_Tableint中繰り長さ - sng長さ
                     End If
-                    dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_フランジ_Tableint比重 * sng長さ
+                    dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_フランジ_Tableint比重 * sng長さ
                     If blnテーパー方向 Then
                         dbl重量合計 += dbl段差重量
                         dbl慣性合計 += sng作業値 ^ 2 * dbl段差重量
@@ -2863,7 +2863,7 @@ Module bas計算
         If rstTM_フランジ_Tablebyt左外角処理 > 0 Then
             ' The left outer corner is based on the largest diameter from the check data, scaled
             ' by 0.001, not on 外径.
-            If rstTM_フランジ_Tablebyt左外角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt左外角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint左外角の大きさ
                 sng円弧中心相対Y = -rstTM_フランジ_Tableint左外角の大きさ
             Else
@@ -2877,7 +2877,7 @@ Module bas計算
         End If
         '右外角
         If rstTM_フランジ_Tablebyt右外角処理 > 0 Then
-            If rstTM_フランジ_Tablebyt右外角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt右外角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint右外角の大きさ
                 sng円弧中心相対Y = -rstTM_フランジ_Tableint右外角の大きさ
             Else
@@ -2891,7 +2891,7 @@ Module bas計算
         End If
         '左内角
         If rstTM_フランジ_Tablebyt左内角処理 > 0 And rstTM_フランジ_Tableint内径 > 0 Then
-            If rstTM_フランジ_Tablebyt左内角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt左内角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint左内角の大きさ
                 sng円弧中心相対Y = rstTM_フランジ_Tableint左内角の大きさ
             Else
@@ -2910,7 +2910,7 @@ Module bas計算
             sng内相対Y = 0
             sng外相対X = 0
             sng外相対Y = rstTM_フランジ_Tableint右内角の大きさ
-            If rstTM_フランジ_Tablebyt右内角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt右内角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint右内角の大きさ
                 sng円弧中心相対Y = rstTM_フランジ_Tableint右内角の大きさ
             Else
@@ -2964,7 +2964,7 @@ Module bas計算
             Else
                 sng外相対Y = -rstTM_フランジ_Tableint一段目奥角の大きさ
             End If
-            If rstTM_フランジ_Tablebyt一段目奥角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt一段目奥角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint一段目奥角の大きさ
                 If bln一段目奥角上向き Then
                     sng円弧中心相対Y = rstTM_フランジ_Tableint一段目奥角の大きさ
@@ -3007,7 +3007,7 @@ Module bas計算
             Else
                 sng作業値 = -rstTM_フランジ_Tableint二段目左角の大きさ
             End If
-            If rstTM_フランジ_Tablebyt二段目左角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt二段目左角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint二段目左角の大きさ
                 If bln二段目左角上向き Then
                     sng円弧中心相対Y = rstTM_フランジ_Tableint二段目左角の大きさ
@@ -3041,7 +3041,7 @@ Module bas計算
             Else
                 sng外相対Y = -rstTM_フランジ_Tableint二段目右角の大きさ
             End If
-            If rstTM_フランジ_Tablebyt二段目右角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt二段目右角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint二段目右角の大きさ
                 If bln二段目右角上向き Then
                     sng円弧中心相対Y = rstTM_フランジ_Tableint二段目右角の大きさ
@@ -3084,7 +3084,7 @@ Module bas計算
             Else
                 sng作業値 = -rstTM_フランジ_Tableint中繰り奥角の大きさ
             End If
-            If rstTM_フランジ_Tablebyt中繰り奥角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt中繰り奥角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint中繰り奥角の大きさ
                 If bln中繰り奥角上向き Then
                     sng円弧中心相対Y = rstTM_フランジ_Tableint中繰り奥角の大きさ
@@ -3108,7 +3108,7 @@ Module bas計算
         End If
         '鍔右外角
         If rstTM_フランジ_Tablebyt鍔右外角処理 > 0 Then
-            If rstTM_フランジ_Tablebyt鍔右外角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt鍔右外角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint鍔右外角の大きさ
                 sng円弧中心相対Y = -rstTM_フランジ_Tableint鍔右外角の大きさ
             Else
@@ -3122,7 +3122,7 @@ Module bas計算
         End If
         '鍔右内角
         If rstTM_フランジ_Tablebyt鍔右内角処理 > 0 Then
-            If rstTM_フランジ_Tablebyt鍔右内角処理 = 2 Then
+            If rstTM_フランジ_Tablebyt鍔右内角処理 = gcon角処理_R面 Then
                 sng円弧中心相対X = rstTM_フランジ_Tableint鍔右内角の大きさ
                 sng円弧中心相対Y = rstTM_フランジ_Tableint鍔右内角の大きさ
             Else
@@ -3146,9 +3146,9 @@ Module bas計算
         For intループ = 0 To dvwフランジスナップ.Count - 1
             ' 基準位置 0 selects the bore, 1 the second stage, and any other value the counterbore.
             Select Case dvwフランジスナップ(CInt(intループ))("基準位置")
-                Case 0
+                Case gconスナップフランジ_1段目
                     sngスナップ基準径 = sngスナップ元内径
-                Case 1
+                Case gconスナップフランジ_2段目
                     sngスナップ基準径 = rstTM_フランジ_Tableint二段目内径
                 Case Else
                     sngスナップ基準径 = rstTM_フランジ_Tableint中繰り径
@@ -3160,20 +3160,20 @@ Module bas計算
             ' 内径 is overwritten with each snap's reference diameter. Nothing after this loop reads
             ' it.
             rstTM_フランジ_Tableint内径 = sngスナップ基準径
-            sng何分の一 = 0.00001F
+            sng何分の一 = gcon計算分割量
             Do Until sng現在径 <= rstTM_フランジ_Tableint内径
                 sng次径 = sng現在径 - sng何分の一 * 2
                 If sng次径 < rstTM_フランジ_Tableint内径 Then
-                    sng何分の一 = 0.00001 - (rstTM_フランジ_Tableint内径 - sng次径) * 0.5
+                    sng何分の一 = gcon計算分割量 - (rstTM_フランジ_Tableint内径 - sng次径) * 0.5
                     sng次径 = rstTM_フランジ_Tableint内径
                 End If
                 sng作業値 = (sng現在径 - sng何分の一) * 0.5
-                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * 3.141593 * rstTM_フランジ_Tableint比重 * sngスナップ長さ
+                dbl段差重量 = ((sng現在径 * 0.5) ^ 2 - (sng次径 * 0.5) ^ 2) * gconPi * rstTM_フランジ_Tableint比重 * sngスナップ長さ
                 dbl慣性合計 -= sng作業値 ^ 2 * dbl段差重量
                 dblトルク合計 -= sng作業値 * dbl段差重量
                 sng現在径 = sng次径
             Loop
-            dbl重量合計 -= ((sngスナップ径 * 0.5) ^ 2 - (sngスナップ基準径 * 0.5) ^ 2) * 3.141593 * rstTM_フランジ_Tableint比重 * sngスナップ長さ
+            dbl重量合計 -= ((sngスナップ径 * 0.5) ^ 2 - (sngスナップ基準径 * 0.5) ^ 2) * gconPi * rstTM_フランジ_Tableint比重 * sngスナップ長さ
         Next
 
         ' The outputs are replaced, not added to.

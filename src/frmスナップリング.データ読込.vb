@@ -351,9 +351,9 @@ Partial Public Class frmスナップリング
                         ' The limit equals 99.9999 as held in a Single, so typing 99.9999 itself
                         ' passes unchanged. The range is -99.9999 to 99.9999. For example, 150
                         ' becomes 99.9999 and -0.5 is kept.
-                        If CDbl(ctlTextBox.Text) > 99.9999008178711 Then
+                        If CDbl(ctlTextBox.Text) > gcon単精度_2桁4桁_上限 Then
                             sng数値 = 99.9999
-                        ElseIf CDbl(ctlTextBox.Text) < -99.9999008178711 Then
+                        ElseIf CDbl(ctlTextBox.Text) < gcon単精度_負数2桁4桁_下限 Then
                             sng数値 = -99.9999
                         Else
                             sng数値 = CSng(ctlTextBox.Text)
@@ -388,7 +388,7 @@ Partial Public Class frmスナップリング
                     If IsNumeric(ctlTextBox.Text) Then
                         ' The range is 0 to 9999.999, with the upper bound compared against
                         ' 9999.999 as a Single. Negative input becomes 0.
-                        If CDbl(ctlTextBox.Text) > 9999.99902343750 Then
+                        If CDbl(ctlTextBox.Text) > gcon単精度_4桁_上限 Then
                             sng数値 = 9999.999
                         ElseIf CDbl(ctlTextBox.Text) < 0 Then
                             sng数値 = 0

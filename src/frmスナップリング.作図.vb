@@ -34,7 +34,7 @@ Partial Public Class frmスナップリング
         Dim sng寸法位置_横寸法 As Single, sng寸法位置_縦寸法 As Single
         Dim sng寸法始点_横寸法 As Single, sng寸法始点_縦寸法 As Single, sng寸法終点_横寸法 As Single, sng寸法終点_縦寸法 As Single
         Dim sng寸法左端 As Single, sng寸法右端 As Single
-        Dim lngCAD先端 As Long
+        Dim lngCAD As Long
         Dim bln戻り As Boolean
         Dim i As Integer
         Dim sng上寸法始_上 As Single, sng上寸法始_下 As Single
@@ -139,15 +139,15 @@ Partial Public Class frmスナップリング
 
         ' A zero handle means no CAD target, so nothing is sent. The layer check above can also
         ' stop the output before any command.
-        lngCAD先端 = 命令準備()
-        If lngCAD先端 = 0 Then Exit Sub
+        lngCAD = 命令準備()
+        If lngCAD = 0 Then Exit Sub
 
         '図形線レイヤー作成
         If gstuオプション.bln図形線レイヤー使用 Then
             strコマンド = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
-            MSG送信(lngCAD先端, strコマンド)
+            MSG送信(lngCAD, strコマンド)
             strコマンド = "CELTSCALE" & vbCr & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
-            MSG送信(lngCAD先端, strコマンド)
+            MSG送信(lngCAD, strコマンド)
         End If
 
         ' Places the groove at msng距離 from gsng基準点1X, to the left when output is outward and to
@@ -210,28 +210,28 @@ Partial Public Class frmスナップリング
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 sng寸法開始縦 = gsng基準点1Y - sng溝底径長
 
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 sng寸法開始縦 = gsng基準点1Y + sngスナップ径上
 
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 sng寸法開始縦 = gsng基準点1Y - sngスナップ径上
 
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 sng上寸法始_上 = gsng基準点1Y + sng溝底径長
                 sng上寸法始_下 = gsng基準点1Y + sngスナップ径上
@@ -241,13 +241,13 @@ Partial Public Class frmスナップリング
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & (gsng基準点1Y + sng溝底径長).ToString("0.####") & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng上寸法始_下.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
 
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng上寸法始_上.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng上寸法始_下.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 sng上寸法始_上 = gsng基準点1Y - sng溝底径長
                 sng上寸法始_下 = gsng基準点1Y - sngスナップ径上
@@ -255,13 +255,13 @@ Partial Public Class frmスナップリング
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng上寸法始_上.ToString("0.####") & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng上寸法始_下.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
 
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng上寸法始_上.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng上寸法始_下.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
             Case Else
                 sng寸法開始縦 = gsng基準点1Y + sng溝底径長
@@ -269,14 +269,14 @@ Partial Public Class frmスナップリング
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 sng寸法開始縦 = gsng基準点1Y - sng溝底径長
 
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng寸法開始縦.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 ' The vertical groove edges reach the groove bottom radius for the hole C type and
                 ' the base radius for all other types.
@@ -293,30 +293,30 @@ Partial Public Class frmスナップリング
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng始_上.ToString("0.####") & vbCr & _
                     sng寸法始点_横寸法.ToString("0.####") & "," & sng終_下.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 strコマンド = "_LINE" & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng始_上.ToString("0.####") & vbCr & _
                     sng寸法位置_横寸法.ToString("0.####") & "," & sng終_下.ToString("0.####") & vbCr & vbCr
-                MSG送信(lngCAD先端, strコマンド)
+                MSG送信(lngCAD, strコマンド)
 
                 ' The groove lines are already drawn; this only adds dimensions.
                 If chk寸法使用.Checked Then
                     If gstuオプション.bln寸法線レイヤー使用 Then
                         strコマンド = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr
-                        MSG送信(lngCAD先端, strコマンド)
+                        MSG送信(lngCAD, strコマンド)
                         strコマンド = "CELTSCALE" & vbCr & gstuオプション.sng寸法線線種尺度.ToString("0.####") & vbCr
-                        MSG送信(lngCAD先端, strコマンド)
+                        MSG送信(lngCAD, strコマンド)
                     End If
 
                     ' Any False return below ends the output here, with the dimension layer still
                     ' current.
                     gstu現在スタイルデータ.bln出力済み = False
-                    bln戻り = 文字スタイル設定(lngCAD先端, 4)
+                    bln戻り = 文字スタイル設定(lngCAD, gconスタイル_寸法)
                     If bln戻り = False Then Exit Sub
-                    bln戻り = 設定出力_寸法(lngCAD先端, stu一括適用寸法, 0)
+                    bln戻り = 設定出力_寸法(lngCAD, stu一括適用寸法, 設定出力寸法_寸法)
                     If bln戻り = False Then Exit Sub
-                    bln戻り = 設定出力_寸法サブ(lngCAD先端)
+                    bln戻り = 設定出力_寸法サブ(lngCAD)
                     If bln戻り = False Then Exit Sub
 
                     '溝底径
@@ -336,7 +336,7 @@ Partial Public Class frmスナップリング
                     ' it as prefix and suffix. Each DIMPOST must precede the DIMLINEAR it applies
                     ' to.
                     strコマンド = "_DIMPOST" & vbCr & str寸法前 & "<>" & str寸法後 & vbCr
-                    MSG送信(lngCAD先端, strコマンド)
+                    MSG送信(lngCAD, strコマンド)
 
                     Select Case cbo寸法方向.SelectedIndex
                         Case 1, 2
@@ -366,7 +366,7 @@ Partial Public Class frmスナップリング
                         sng寸法開始横.ToString("0.####") & "," & sng寸法始点_縦寸法.ToString("0.####") & vbCr & _
                         sng寸法開始横.ToString("0.####") & "," & sng寸法終点_縦寸法.ToString("0.####") & vbCr & "V" & vbCr & _
                         sng寸法寸法位置.ToString("0.####") & "," & sng寸法始点_縦寸法.ToString("0.####") & vbCr
-                    MSG送信(lngCAD先端, strコマンド)
+                    MSG送信(lngCAD, strコマンド)
 
                     '溝幅
                     stu寸法公差.str前文字 = ""
@@ -379,7 +379,7 @@ Partial Public Class frmスナップリング
                     stu寸法公差.sng置き換え = 0
                     Call 寸法出力作成(stu寸法公差, stu一括適用寸法.sng文字サイズ尺度, str寸法前, str寸法中, str寸法後)
                     strコマンド = "_DIMPOST" & vbCr & str寸法前 & "<>" & str寸法後 & vbCr
-                    MSG送信(lngCAD先端, strコマンド)
+                    MSG送信(lngCAD, strコマンド)
 
                     ' The groove edges are rebuilt as left and right with the same rule as above,
                     ' so the dimension order can be chosen independently of the drawn line order.
@@ -433,7 +433,7 @@ Partial Public Class frmスナップリング
                         sng寸法寸法位置.ToString("0.####") & "," & sng寸法開始_縦寸法.ToString("0.####") & vbCr & _
                         sng寸法終点_横寸法.ToString("0.####") & "," & sng寸法開始_縦寸法.ToString("0.####") & vbCr & "H" & vbCr & _
                         sng寸法寸法位置.ToString("0.####") & "," & sng寸法位置_縦寸法.ToString("0.####") & vbCr
-                    MSG送信(lngCAD先端, strコマンド)
+                    MSG送信(lngCAD, strコマンド)
 
                     '基準点からの距離
                     If msng距離 > 0 Then
@@ -447,7 +447,7 @@ Partial Public Class frmスナップリング
                         stu寸法公差.sng置き換え = 0
                         Call 寸法出力作成(stu寸法公差, stu一括適用寸法.sng文字サイズ尺度, str寸法前, str寸法中, str寸法後)
                         strコマンド = "_DIMPOST" & vbCr & str寸法前 & "<>" & str寸法後 & vbCr
-                        MSG送信(lngCAD先端, strコマンド)
+                        MSG送信(lngCAD, strコマンド)
 
                         If rdo出力方向_1.Checked = True Then    '外へ
                             sng寸法右端 = gsng基準点1X
@@ -483,15 +483,15 @@ Partial Public Class frmスナップリング
                             sng寸法寸法位置.ToString("0.####") & "," & sng寸法開始_縦寸法.ToString("0.####") & vbCr & _
                             sng寸法終点_横寸法.ToString("0.####") & "," & sng寸法開始_縦寸法.ToString("0.####") & vbCr & "H" & vbCr & _
                             sng寸法寸法位置.ToString("0.####") & "," & sng寸法位置_縦寸法.ToString("0.####") & vbCr
-                        MSG送信(lngCAD先端, strコマンド)
+                        MSG送信(lngCAD, strコマンド)
                     End If
 
                     '図形線レイヤーに戻す
                     If gstuオプション.bln図形線レイヤー使用 Then
                         strコマンド = "-LAYER" & vbCr & "S" & vbCr & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
-                        MSG送信(lngCAD先端, strコマンド)
+                        MSG送信(lngCAD, strコマンド)
                         strコマンド = "CELTSCALE" & vbCr & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
-                        MSG送信(lngCAD先端, strコマンド)
+                        MSG送信(lngCAD, strコマンド)
                     End If
                 End If
         End Select

@@ -128,29 +128,27 @@ Public Class frmナット下ネジ
     End Sub
     Private Sub 状態変更()
 
-        Const blnFalse = False
-        Const blnTrue = True
         Dim bln As Boolean
 
-        bln = IIf(chk寸法使用.Checked, blnTrue, blnFalse)
+        bln = IIf(chk寸法使用.Checked, True, False)
         lbl寸法開始縦余分.Enabled = bln
         txt寸法開始縦余分.Enabled = bln
         ' Individual dimension and leader settings can be edited only with 指定無し (index 0), because
         ' a bulk set replaces them when drawing.
-        bln = IIf(chk寸法使用.Checked And cbo一括寸法.SelectedIndex = 0, blnTrue, blnFalse)
+        bln = IIf(chk寸法使用.Checked And cbo一括寸法.SelectedIndex = 0, True, False)
         btn寸法.Enabled = bln
 
 
-        bln = IIf(chk引出線使用.Checked = True, blnTrue, blnFalse)
+        bln = IIf(chk引出線使用.Checked = True, True, False)
         lbl引出線縦余分.Enabled = bln
         txt引出線縦余分.Enabled = bln
         lbl引出線横余分.Enabled = bln
         txt引出線横余分.Enabled = bln
 
-        bln = IIf(chk引出線使用.Checked And cbo一括寸法.SelectedIndex = 0, blnTrue, blnFalse)
+        bln = IIf(chk引出線使用.Checked And cbo一括寸法.SelectedIndex = 0, True, False)
         btn引出線.Enabled = bln
 
-        bln = IIf(chkワッシャ下キー使用.Checked, blnTrue, blnFalse)
+        bln = IIf(chkワッシャ下キー使用.Checked, True, False)
         lblキー深さ.Enabled = bln
         txtキー深さ.Enabled = bln
         lblキー幅.Enabled = bln
@@ -161,7 +159,7 @@ Public Class frmナット下ネジ
 
         ' Extension length needs both the groove and the extension enabled, matching the checks in
         ' btn作図.
-        bln = IIf(chkワッシャ下キー使用.Checked And chkキー延長.Checked, blnTrue, blnFalse)
+        bln = IIf(chkワッシャ下キー使用.Checked And chkキー延長.Checked, True, False)
         lbl延長長さ.Enabled = bln
         txt延長長さ.Enabled = bln
     End Sub
@@ -252,7 +250,7 @@ Public Class frmナット下ネジ
 
     Private Sub データ読込(ByVal bln初期化 As Boolean)
 
-        Dim findex As Long
+        Dim lng作図番号 As Long
         Dim ds As New DataSet()
         Dim da As New OleDb.OleDbDataAdapter()
         Dim dv As New DataView
@@ -263,11 +261,11 @@ Public Class frmナット下ネジ
             ' Row 作図番号 0 holds the values that 初期化 restores, and row 1 holds the working values.
             ' This form only reads row 0 and never writes it.
             If bln初期化 Then
-                findex = 0
+                lng作図番号 = 0
             Else
-                findex = 1
+                lng作図番号 = 1
             End If
-            da = New OleDb.OleDbDataAdapter("SELECT * FROM TM_ナット下ネジ WHERE 作図番号 = " & findex, Connection)
+            da = New OleDb.OleDbDataAdapter("SELECT * FROM TM_ナット下ネジ WHERE 作図番号 = " & lng作図番号, Connection)
             Call da.Fill(ds, "TM_ナット下ネジ")
 
             dv.Table = ds.Tables("TM_ナット下ネジ")
@@ -829,9 +827,9 @@ Public Class frmナット下ネジ
         Dim ret As Boolean
         Dim strCmd As String
         Dim intDir As Integer
-        Dim lngNo As Long
-        Dim sng寸法 As 寸法
-        Dim sng引出線 As 寸法
+        Dim lngCAD As Long
+        Dim stu寸法 As 寸法
+        Dim stu引出線 As 寸法
         Dim sngCX As Single
         Dim sngR1 As Single
         Dim sngRe As Single
@@ -847,30 +845,30 @@ Public Class frmナット下ネジ
         Dim sngPW As Single
         Dim sngTW As Single
 
-        Dim ol3 As frmダミー
+        Dim frmダミー画面 As frmダミー
 
         'データ確定
         Call データ書込()
         Call 基準点書込()
 
         '寸法設定適用
-        sng寸法 = mstu寸法
-        sng引出線 = mstu引出線
+        stu寸法 = mstu寸法
+        stu引出線 = mstu引出線
         ' A bulk set overrides the saved dimension and leader settings for this drawing only;
         ' mstu寸法 and mstu引出線 stay unchanged. Index minus 1 skips 指定無し.
         If cbo一括寸法.SelectedIndex > 0 Then
-            sng寸法.sng文字サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_文字サイズ
-            sng寸法.sng文字サイズ尺度 = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_文字サイズ尺度
-            sng寸法.sng文字オフセット = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_文字オフセット
-            sng寸法.byt矢印種類 = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).byt寸法_矢印種類
-            sng寸法.sng寸法線延長長さ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_寸法線延長長さ
-            sng寸法.sng矢印サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_矢印サイズ
-            sng寸法.sng起点オフセット = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_起点オフセット
-            sng寸法.sng延長線長さ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_延長線長さ
-            sng引出線.sng文字サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_文字サイズ
-            sng引出線.sng文字オフセット = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_文字オフセット
-            sng引出線.byt矢印種類 = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).byt引出線_矢印種類
-            sng引出線.sng矢印サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_矢印サイズ
+            stu寸法.sng文字サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_文字サイズ
+            stu寸法.sng文字サイズ尺度 = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_文字サイズ尺度
+            stu寸法.sng文字オフセット = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_文字オフセット
+            stu寸法.byt矢印種類 = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).byt寸法_矢印種類
+            stu寸法.sng寸法線延長長さ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_寸法線延長長さ
+            stu寸法.sng矢印サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_矢印サイズ
+            stu寸法.sng起点オフセット = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_起点オフセット
+            stu寸法.sng延長線長さ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_延長線長さ
+            stu引出線.sng文字サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_文字サイズ
+            stu引出線.sng文字オフセット = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_文字オフセット
+            stu引出線.byt矢印種類 = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).byt引出線_矢印種類
+            stu引出線.sng矢印サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng引出線_矢印サイズ
         End If
 
         'パラメータチェック
@@ -942,16 +940,16 @@ Public Class frmナット下ネジ
         End If
 
         ' Zero means there is nothing to send commands to, so nothing is drawn.
-        lngNo = 命令準備()
-        If lngNo = 0 Then Exit Sub
+        lngCAD = 命令準備()
+        If lngCAD = 0 Then Exit Sub
 
         If gstuオプション.bln図形線レイヤー使用 Then
             strCmd = "-LAYER" & vbCr & "S" & vbCr _
                     & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
             strCmd = "CELTSCALE" & vbCr _
                     & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
         End If
 
         ' The extra carriage return ends the LINE prompt. Coordinates are sent as X,Y text with up
@@ -961,26 +959,26 @@ Public Class frmナット下ネジ
                 & (gsng基準点1Y + sngRe).ToString("0.####") & vbCr _
                 & sngM1.ToString("0.####") & "," _
                 & (gsng基準点1Y + sngRe).ToString("0.####") & vbCr & vbCr
-        Call MSG送信(lngNo, strCmd)
+        Call MSG送信(lngCAD, strCmd)
         strCmd = "_LINE" & vbCr _
                 & gsng基準点1X.ToString("0.####") & "," _
                 & (gsng基準点1Y - sngRe).ToString("0.####") & vbCr _
                 & sngM1.ToString("0.####") & "," _
                 & (gsng基準点1Y - sngRe).ToString("0.####") & vbCr & vbCr
-        Call MSG送信(lngNo, strCmd)
+        Call MSG送信(lngCAD, strCmd)
 
         strCmd = "_LINE" & vbCr _
                 & sngM1.ToString("0.####") & "," _
                 & (gsng基準点1Y + sngRe).ToString("0.####") & vbCr _
                 & sngM11.ToString("0.####") & "," _
                 & (gsng基準点1Y + sngR1).ToString("0.####") & vbCr & vbCr
-        Call MSG送信(lngNo, strCmd)
+        Call MSG送信(lngCAD, strCmd)
         strCmd = "_LINE" & vbCr _
                 & sngM1.ToString("0.####") & "," _
                 & (gsng基準点1Y - sngRe).ToString("0.####") & vbCr _
                 & sngM11.ToString("0.####") & "," _
                 & (gsng基準点1Y - sngR1).ToString("0.####") & vbCr & vbCr
-        Call MSG送信(lngNo, strCmd)
+        Call MSG送信(lngCAD, strCmd)
 
         ' With a groove, the thread end line stops at the groove edges and leaves the groove width
         ' open.
@@ -990,26 +988,26 @@ Public Class frmナット下ネジ
                     & (gsng基準点1Y + sngRe).ToString("0.####") & vbCr _
                     & sngM1.ToString("0.####") & "," _
                     & (gsng基準点1Y + sngE1).ToString("0.####") & vbCr & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
             strCmd = "_LINE" & vbCr _
                     & sngM1.ToString("0.####") & "," _
                     & (gsng基準点1Y - sngRe).ToString("0.####") & vbCr _
                     & sngM1.ToString("0.####") & "," _
                     & (gsng基準点1Y - sngE1).ToString("0.####") & vbCr & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
 
             strCmd = "_LINE" & vbCr _
                     & sngM12.ToString("0.####") & "," _
                     & (gsng基準点1Y + sngE1).ToString("0.####") & vbCr _
                     & sngN1.ToString("0.####") & "," _
                     & (gsng基準点1Y + sngE1).ToString("0.####") & vbCr & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
             strCmd = "_LINE" & vbCr _
                     & sngM12.ToString("0.####") & "," _
                     & (gsng基準点1Y - sngE1).ToString("0.####") & vbCr _
                     & sngN1.ToString("0.####") & "," _
                     & (gsng基準点1Y - sngE1).ToString("0.####") & vbCr & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
 
             ' A three-point ARC takes a start point, a point on the curve and an end point. Start
             ' and end swap with the direction so the bulge always points away from the datum.
@@ -1021,7 +1019,7 @@ Public Class frmナット下ネジ
                         & gsng基準点1Y.ToString("0.####") & vbCr _
                         & sngN1.ToString("0.####") & "," _
                         & (gsng基準点1Y + sngE1).ToString("0.####") & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
 
             Else
                 strCmd = "_ARC" & vbCr _
@@ -1031,7 +1029,7 @@ Public Class frmナット下ネジ
                         & gsng基準点1Y.ToString("0.####") & vbCr _
                         & sngN1.ToString("0.####") & "," _
                         & (gsng基準点1Y - sngE1).ToString("0.####") & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
             End If
 
             ' The extension arc bulges the other way, beyond sngM12 and away from the thread.
@@ -1044,7 +1042,7 @@ Public Class frmナット下ネジ
                             & gsng基準点1Y.ToString("0.####") & vbCr _
                             & sngM12.ToString("0.####") & "," _
                             & (gsng基準点1Y - sngE1).ToString("0.####") & vbCr
-                    Call MSG送信(lngNo, strCmd)
+                    Call MSG送信(lngCAD, strCmd)
                 Else
                     strCmd = "_ARC" & vbCr _
                             & sngM12.ToString("0.####") & "," _
@@ -1053,7 +1051,7 @@ Public Class frmナット下ネジ
                             & gsng基準点1Y.ToString("0.####") & vbCr _
                             & sngM12.ToString("0.####") & "," _
                             & (gsng基準点1Y + sngE1).ToString("0.####") & vbCr
-                    Call MSG送信(lngNo, strCmd)
+                    Call MSG送信(lngCAD, strCmd)
                 End If
             End If
 
@@ -1063,7 +1061,7 @@ Public Class frmナット下ネジ
                     & (gsng基準点1Y + sngRe).ToString("0.####") & vbCr _
                     & sngM1.ToString("0.####") & "," _
                     & (gsng基準点1Y - sngRe).ToString("0.####") & vbCr & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
         End If
 
         '''寸法
@@ -1072,22 +1070,22 @@ Public Class frmナット下ネジ
             If gstuオプション.bln寸法線レイヤー使用 Then
                 strCmd = "-LAYER" & vbCr & "S" & vbCr _
                         & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
                 strCmd = "CELTSCALE" & vbCr _
                         & gstuオプション.sng寸法線線種尺度.ToString("0.####") & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
             End If
             gstu現在スタイルデータ.bln出力済み = False
-            ret = 文字スタイル設定(lngNo, 4)
+            ret = 文字スタイル設定(lngCAD, gconスタイル_寸法)
             If ret = False Then Exit Sub
-            ret = 設定出力_寸法サブ(lngNo)
+            ret = 設定出力_寸法サブ(lngCAD)
             If ret = False Then Exit Sub
-            ret = 設定出力_寸法(lngNo, sng寸法, 0)
+            ret = 設定出力_寸法(lngCAD, stu寸法, 設定出力寸法_寸法)
             If ret = False Then Exit Sub
 
             '寸法
             strCmd = "_DIMPOST" & vbCr & "<>" & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
 
             '軸径
             strCmd = "_DIMLINEAR" & vbCr _
@@ -1098,16 +1096,16 @@ Public Class frmナット下ネジ
                     & "H" & vbCr _
                     & sngM1.ToString("0.####") & "," _
                     & (gsng基準点1Y + sngR1 + msng寸法開始縦余分).ToString("0.####") & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
             ' Switches back to the figure layer so later commands do not land on the dimension
             ' layer.
             If gstuオプション.bln図形線レイヤー使用 Then
                 strCmd = "-LAYER" & vbCr _
                         & "S" & vbCr & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
                 strCmd = "CELTSCALE" & vbCr _
                         & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
             End If
         End If
 
@@ -1116,26 +1114,26 @@ Public Class frmナット下ネジ
             If gstuオプション.bln寸法線レイヤー使用 Then
                 strCmd = "-LAYER" & vbCr & "S" & vbCr _
                         & gstuオプション.str寸法線レイヤー名 & vbCr & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
                 strCmd = "CELTSCALE" & vbCr _
                         & gstuオプション.sng寸法線線種尺度.ToString("0.####") & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
             End If
-            ret = 文字スタイル設定(lngNo, 2)
+            ret = 文字スタイル設定(lngCAD, gconスタイル_引出線)
             If ret = False Then Exit Sub
-            ret = 設定出力_寸法(lngNo, sng引出線, 1)
+            ret = 設定出力_寸法(lngCAD, stu引出線, 設定出力寸法_引出線)
             If ret = False Then Exit Sub
 
             If chkワッシャ下キー使用.Checked Then
-                ol3 = New frmダミー()
-                ol3.Show()
+                frmダミー画面 = New frmダミー()
+                frmダミー画面.Show()
                 ' Pads the groove text with spaces until its width reaches the width of 菊座溝,
                 ' measuring each step with the same number of underscores. Nothing is padded when
                 ' the size text is already wider. The last pad becomes \~, the MTEXT non-breaking
-                ' space, so the padding is kept. ol3 stays open only while the widths are
+                ' space, so the padding is kept. frmダミー画面 stays open only while the widths are
                 ' measured.
-                sngTW = 文字幅計算(2, sng引出線.sng文字サイズ, msngキー幅 & "×" & msngキー深さ)
-                sngPW = 文字幅計算(2, sng引出線.sng文字サイズ, "菊座溝")
+                sngTW = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, msngキー幅 & "×" & msngキー深さ)
+                sngPW = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, "菊座溝")
                 str_ = ""
                 If sngPW > sngTW Then
                     Dim i As String = "0"
@@ -1143,11 +1141,11 @@ Public Class frmナット下ネジ
                     Do While sngTW + CDbl(i) < sngPW
                         txt = str_ + "_"
                         str_ = str_ + " "
-                        i = 文字幅計算(2, sng引出線.sng文字サイズ, txt)
+                        i = 文字幅計算(gconスタイル_引出線, stu引出線.sng文字サイズ, txt)
                     Loop
                     str_ = str_.Substring(0, str_.Length - 1) + "\~"
                 End If
-                ol3.Close()
+                frmダミー画面.Close()
 
                 ' The groove leader starts on the groove edge below the axis and bends down to
                 ' CY2.
@@ -1156,28 +1154,28 @@ Public Class frmナット下ネジ
                         & (gsng基準点1Y - sngE1).ToString("0.####") & vbCr _
                         & (sngCX + intDir * msng引出線横余分).ToString("0.####") & "," _
                         & sngCY2.ToString("0.####") & vbCr & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
                 strCmd = msngキー幅.ToString("0.####") & "×" & msngキー深さ.ToString("0.####") & str_ & vbCr & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
 
                 ' 菊座溝 goes below the leader end by the text offset. strCmd briefly holds the MTEXT
                 ' justification, TL on the right and TR on the left, so the text grows away from
                 ' the part.
-                sngCY2 = sngCY2 - sng引出線.sng文字オフセット
+                sngCY2 = sngCY2 - stu引出線.sng文字オフセット
                 If rdo出力方向_2.Checked Then
                     strCmd = "TL"
-                    sngPW = sngCX + intDir * msng引出線横余分 + sng引出線.sng文字オフセット
+                    sngPW = sngCX + intDir * msng引出線横余分 + stu引出線.sng文字オフセット
                 Else
                     strCmd = "TR"
-                    sngPW = sngCX + intDir * msng引出線横余分 - sng引出線.sng文字オフセット
+                    sngPW = sngCX + intDir * msng引出線横余分 - stu引出線.sng文字オフセット
                 End If
 
                 strCmd = "-MTEXT" & vbCr & sngPW.ToString("0.####") & "," & sngCY2.ToString("0.####") & vbCr _
                         & "J" & vbCr & strCmd & vbCr _
-                        & "H" & vbCr & sng引出線.sng文字サイズ.ToString("0.####") & vbCr _
+                        & "H" & vbCr & stu引出線.sng文字サイズ.ToString("0.####") & vbCr _
                         & sngPW.ToString("0.####") & "," & sngCY2.ToString("0.####") & vbCr _
                         & "菊座溝" & vbCr & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
             End If
 
             ' The thread leader bends above the part to CY and writes M diameter × P pitch, for
@@ -1188,15 +1186,15 @@ Public Class frmナット下ネジ
                     & (sngCX + intDir * msng引出線横余分).ToString("0.####") & "," _
                     & sngCY.ToString("0.####") & vbCr & vbCr _
                     & "M" & msng基準径.ToString("0.####") & "×P" & msngピッチ.ToString("0.####") & vbCr & vbCr
-            Call MSG送信(lngNo, strCmd)
+            Call MSG送信(lngCAD, strCmd)
 
             If gstuオプション.bln図形線レイヤー使用 Then
                 strCmd = "-LAYER" & vbCr _
                         & "S" & vbCr & gstuオプション.str図形線レイヤー名 & vbCr & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
                 strCmd = "CELTSCALE" & vbCr _
                         & gstuオプション.sng図形線線種尺度.ToString("0.####") & vbCr
-                Call MSG送信(lngNo, strCmd)
+                Call MSG送信(lngCAD, strCmd)
             End If
         End If
 

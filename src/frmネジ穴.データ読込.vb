@@ -173,9 +173,9 @@ Partial Public Class frmネジ穴
             drv.Item("基準サイズ_テーパ") = cbo基準サイズ_テーパ.SelectedIndex
             drv.Item("形状") = cbo形状.SelectedIndex
             Select Case cbo形状.SelectedIndex
-                Case 4
+                Case gconセンター穴型_B
                     drv.Item("基準サイズ_センター") = cbo基準サイズ_センターB.SelectedIndex
-                Case 5
+                Case gconセンター穴型_C
                     drv.Item("基準サイズ_センター") = cbo基準サイズ_センターC.SelectedIndex
                 Case Else
                     drv.Item("基準サイズ_センター") = cbo基準サイズ_センターA.SelectedIndex

@@ -563,7 +563,7 @@ Partial Public Class frmフランジ
     Private Sub btn作図_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn作図.Click
         Dim blnRet As Boolean
         Dim Chk As フランジチェック用
-        Dim CADFCIScratch As Long
+        Dim lngCAD As Long
         Chk = New フランジチェック用
 
         ' Disabled for the whole check and output. Every exit path below restores the cursor and
@@ -601,13 +601,7 @@ Partial Public Class frmフランジ
         ' The layer check runs only when the option is on. A failed check stops before anything is
         ' sent to CAD.
         If gstuオプション.blnレイヤーチェック = True Then
-            Dim Red1 As Boolean = True
-            Dim Red2 As Boolean = True
-            Dim Red3 As Boolean = False
-            Dim Red4 As Boolean = False
-            Dim Red5 As Boolean = True
-
-            blnRet = レイヤーチェック(Red1, Red2, Red3, Red4, Red5)
+            blnRet = レイヤーチェック(True, True, False, False, True)
 
             If blnRet = False Then
                 If gblnキャンセル = False Then
@@ -620,9 +614,9 @@ Partial Public Class frmフランジ
         End If
 
         '画面描画停止
-        CADFCIScratch = 命令準備()
+        lngCAD = 命令準備()
         ' A return of 0 from 命令準備 is treated as failure, and nothing is output.
-        If CADFCIScratch = 0 Or gblnキャンセル = True Then
+        If lngCAD = 0 Or gblnキャンセル = True Then
             If gblnキャンセル = False Then
                 frmSakuzu.Close()
             End If
@@ -635,7 +629,7 @@ Partial Public Class frmフランジ
         gstu現在スタイルデータ.bln出力済み = False
 
         '出力
-        blnRet = フランジ出力(CADFCIScratch, gsng基準点1X, gsng基準点1Y, gstu選択データ.lng図形番号, Chk)
+        blnRet = フランジ出力(lngCAD, gsng基準点1X, gsng基準点1Y, gstu選択データ.lng図形番号, Chk)
 
         ' Unlike the navigation buttons, drawing leaves this form open. It is re-enabled whatever
         ' フランジ出力 returned.

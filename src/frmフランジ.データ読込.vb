@@ -281,31 +281,31 @@ Partial Public Class frmフランジ
             ' start out equal. "0.####" keeps at most four decimals and drops trailing zeros, so
             ' 12.5 gives "12.5", 3 gives "3" and 0.123456 gives "0.1235". The decimal separator
             ' follows the current culture.
-            txt図間距離.Text = CStr(msng図間距離.ToString("0.####"))
+            txt図間距離.Text = msng図間距離.ToString("0.####")
             chk鍔使用.Checked = CBool(DR.Item("鍔使用"))
-            txt鍔径.Text = CStr(msng鍔径.ToString("0.####"))
-            txt鍔長さ.Text = CStr(msng鍔長さ.ToString("0.####"))
-            txt外径.Text = CStr(msng外径.ToString("0.####"))
-            txt内径.Text = CStr(msng内径.ToString("0.####"))
-            txt全長.Text = CStr(msng全長.ToString("0.####"))
+            txt鍔径.Text = msng鍔径.ToString("0.####")
+            txt鍔長さ.Text = msng鍔長さ.ToString("0.####")
+            txt外径.Text = msng外径.ToString("0.####")
+            txt内径.Text = msng内径.ToString("0.####")
+            txt全長.Text = msng全長.ToString("0.####")
             chk2段内径使用.Checked = CBool(DR.Item("二段内径使用"))
-            txt2段目内径.Text = CStr(msng2段目内径.ToString("0.####"))
-            txt1段目長さ.Text = CStr(msng1段目長さ.ToString("0.####"))
+            txt2段目内径.Text = msng2段目内径.ToString("0.####")
+            txt1段目長さ.Text = msng1段目長さ.ToString("0.####")
             chk中繰り使用.Checked = CBool(DR.Item("中繰り使用"))
-            txt中繰り径.Text = CStr(msng中繰り径.ToString("0.####"))
-            txt中繰り長さ.Text = CStr(msng中繰り長さ.ToString("0.####"))
+            txt中繰り径.Text = msng中繰り径.ToString("0.####")
+            txt中繰り長さ.Text = msng中繰り長さ.ToString("0.####")
             chk前段から斜め.Checked = CBool(DR.Item("前段から斜め"))
             chk基準線使用.Checked = CBool(DR.Item("基準線使用"))
-            txt余分長さ.Text = CStr(msng余分長さ.ToString("0.####"))
+            txt余分長さ.Text = msng余分長さ.ToString("0.####")
             chk寸法使用.Checked = CBool(DR.Item("寸法使用"))
-            txt寸法開始縦余分.Text = CStr(msng寸法開始縦余分.ToString("0.####"))
-            txt寸法開始横余分.Text = CStr(msng寸法開始横余分.ToString("0.####"))
-            txt寸法間余分.Text = CStr(msng寸法間余分.ToString("0.####"))
+            txt寸法開始縦余分.Text = msng寸法開始縦余分.ToString("0.####")
+            txt寸法開始横余分.Text = msng寸法開始横余分.ToString("0.####")
+            txt寸法間余分.Text = msng寸法間余分.ToString("0.####")
             ' 一括寸法 and 材質番号 are stored directly as combo indexes. Reordering the combo items
             ' changes what the stored numbers select.
             cbo一括寸法.SelectedIndex = CInt(DR.Item("一括寸法"))
             cbo材質.SelectedIndex = CInt(DR.Item("材質番号"))
-            txt比重.Text = CStr(msng比重.ToString("0.####"))
+            txt比重.Text = msng比重.ToString("0.####")
             'テーブル表示用データ
 
             '寸法

@@ -374,11 +374,11 @@ Partial Public Class frmロール寸法
         ' form, and every other value, including 0, opens frm仕上記号JIS01ミニ. Whichever opens, the
         ' result is read from gstu仕上渡し afterwards.
         Select Case gstuオプション.byt図面内仕上記号
-            Case 2 '７０年度式
+            Case gcon図面内仕上記号_JIS70 '７０年度式
                 Dim frm As New frm仕上記号JIS70ミニ
                 frm.ShowDialog()
                 frm.Dispose()
-            Case 1 '９４年式
+            Case gcon図面内仕上記号_JIS94 '９４年式
                 Dim frm As New frm仕上記号JIS94ミニ
                 frm.ShowDialog()
                 frm.Dispose()

@@ -50,7 +50,7 @@ Public Class frmロール角処理
     Private Sub 状態変更()
         Dim blnEnabled As Boolean
         'ゴム巻左角
-        If cboゴム巻左角処理.Enabled And cboゴム巻左角処理.SelectedIndex <> 0 Then
+        If cboゴム巻左角処理.Enabled And cboゴム巻左角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -58,7 +58,7 @@ Public Class frmロール角処理
         lblゴム巻左角の大きさ.Enabled = blnEnabled
         txtゴム巻左角の大きさ.Enabled = blnEnabled
         '左外角
-        If cbo左外角処理.Enabled And cbo左外角処理.SelectedIndex <> 0 Then
+        If cbo左外角処理.Enabled And cbo左外角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -66,7 +66,7 @@ Public Class frmロール角処理
         lbl左外角の大きさ.Enabled = blnEnabled
         txt左外角の大きさ.Enabled = blnEnabled
         '左内角
-        If cbo左内角処理.Enabled And cbo左内角処理.SelectedIndex <> 0 Then
+        If cbo左内角処理.Enabled And cbo左内角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -74,7 +74,7 @@ Public Class frmロール角処理
         lbl左内角の大きさ.Enabled = blnEnabled
         txt左内角の大きさ.Enabled = blnEnabled
         '左開先奥角
-        If cbo左開先奥角処理.Enabled And cbo左開先奥角処理.SelectedIndex <> 0 Then
+        If cbo左開先奥角処理.Enabled And cbo左開先奥角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -82,7 +82,7 @@ Public Class frmロール角処理
         lbl左開先奥角の大きさ.Enabled = blnEnabled
         txt左開先奥角の大きさ.Enabled = blnEnabled
         '左二段目開先手前角
-        If cbo左二段目開先手前角処理.Enabled And cbo左二段目開先手前角処理.SelectedIndex <> 0 Then
+        If cbo左二段目開先手前角処理.Enabled And cbo左二段目開先手前角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -90,7 +90,7 @@ Public Class frmロール角処理
         lbl左二段目開先手前角の大きさ.Enabled = blnEnabled
         txt左二段目開先手前角の大きさ.Enabled = blnEnabled
         '左二段目開先奥角
-        If cbo左二段目開先奥角処理.Enabled And cbo左二段目開先奥角処理.SelectedIndex <> 0 Then
+        If cbo左二段目開先奥角処理.Enabled And cbo左二段目開先奥角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -98,7 +98,7 @@ Public Class frmロール角処理
         lbl左二段目開先奥角の大きさ.Enabled = blnEnabled
         txt左二段目開先奥角の大きさ.Enabled = blnEnabled
         '中央左角
-        If cbo中央左角処理.Enabled And cbo中央左角処理.SelectedIndex <> 0 Then
+        If cbo中央左角処理.Enabled And cbo中央左角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -106,7 +106,7 @@ Public Class frmロール角処理
         lbl中央左角の大きさ.Enabled = blnEnabled
         txt中央左角の大きさ.Enabled = blnEnabled
         'ゴム巻右角
-        If cboゴム巻右角処理.Enabled And cboゴム巻右角処理.SelectedIndex <> 0 Then
+        If cboゴム巻右角処理.Enabled And cboゴム巻右角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -114,7 +114,7 @@ Public Class frmロール角処理
         lblゴム巻右角の大きさ.Enabled = blnEnabled
         txtゴム巻右角の大きさ.Enabled = blnEnabled
         '右外角
-        If cbo右外角処理.Enabled And cbo右外角処理.SelectedIndex <> 0 Then
+        If cbo右外角処理.Enabled And cbo右外角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -122,7 +122,7 @@ Public Class frmロール角処理
         lbl右外角の大きさ.Enabled = blnEnabled
         txt右外角の大きさ.Enabled = blnEnabled
         '右内角
-        If cbo右内角処理.Enabled And cbo右内角処理.SelectedIndex <> 0 Then
+        If cbo右内角処理.Enabled And cbo右内角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -130,7 +130,7 @@ Public Class frmロール角処理
         lbl右内角の大きさ.Enabled = blnEnabled
         txt右内角の大きさ.Enabled = blnEnabled
         '右開先奥角
-        If cbo右開先奥角処理.Enabled And cbo右開先奥角処理.SelectedIndex <> 0 Then
+        If cbo右開先奥角処理.Enabled And cbo右開先奥角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -138,7 +138,7 @@ Public Class frmロール角処理
         lbl右開先奥角の大きさ.Enabled = blnEnabled
         txt右開先奥角の大きさ.Enabled = blnEnabled
         '右二段目開先手前角
-        If cbo右二段目開先手前角処理.Enabled And cbo右二段目開先手前角処理.SelectedIndex <> 0 Then
+        If cbo右二段目開先手前角処理.Enabled And cbo右二段目開先手前角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -146,7 +146,7 @@ Public Class frmロール角処理
         lbl右二段目開先手前角の大きさ.Enabled = blnEnabled
         txt右二段目開先手前角の大きさ.Enabled = blnEnabled
         '右二段目開先奥角
-        If cbo右二段目開先奥角処理.Enabled And cbo右二段目開先奥角処理.SelectedIndex <> 0 Then
+        If cbo右二段目開先奥角処理.Enabled And cbo右二段目開先奥角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False
@@ -154,7 +154,7 @@ Public Class frmロール角処理
         lbl右二段目開先奥角の大きさ.Enabled = blnEnabled
         txt右二段目開先奥角の大きさ.Enabled = blnEnabled
         '中央右角
-        If cbo中央右角処理.Enabled And cbo中央右角処理.SelectedIndex <> 0 Then
+        If cbo中央右角処理.Enabled And cbo中央右角処理.SelectedIndex <> gcon角処理_無し Then
             blnEnabled = True
         Else
             blnEnabled = False

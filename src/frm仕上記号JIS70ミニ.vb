@@ -41,12 +41,12 @@ Public Class frm仕上記号JIS70ミニ
         cbo表記.Enabled = bln使用可否                           '表記コンボボックス
 
         ' With "～" the mark count is disabled and the preview draws no marks.
-        bln使用可否 = chk使用.Checked And cbo表記.SelectedIndex <> 1        '記載無し"～"の時、記号数を無効とし、数値なしとする為に
+        bln使用可否 = chk使用.Checked And cbo表記.SelectedIndex <> gcon仕上表記_波線        '記載無し"～"の時、記号数を無効とし、数値なしとする為に
         lbl記号数.Enabled = bln使用可否                         '記号数ラベル
         cbo記号数.Enabled = bln使用可否                         '記号数コンボボックス
 
         ' Roughness only applies to "S" (4) and "GとS" (5).
-        bln使用可否 = chk使用.Checked And (cbo表記.SelectedIndex = 4 Or cbo表記.SelectedIndex = 5)   '記載:SとGとSの時
+        bln使用可否 = chk使用.Checked And (cbo表記.SelectedIndex = gcon仕上表記_S Or cbo表記.SelectedIndex = gcon仕上表記_GとS)   '記載:SとGとSの時
         lbl粗さ.Enabled = bln使用可否                           '粗さラベル
         txt粗さ.Enabled = bln使用可否                           '粗さテキスト
 
@@ -128,7 +128,7 @@ Public Class frm仕上記号JIS70ミニ
         cbo記号数.SelectedIndex = gstu仕上渡し.byt記号数
         ' Any value above 5 is shown as "GとS".
         If gstu仕上渡し.byt表記 > 5 Then                        '表記:どちらともの時
-            cbo表記.SelectedIndex = 5
+            cbo表記.SelectedIndex = gcon仕上表記_GとS
         Else
             cbo表記.SelectedIndex = gstu仕上渡し.byt表記
         End If
@@ -426,7 +426,7 @@ Public Class frm仕上記号JIS70ミニ
         Dim sng中心線 As Single = 140
         ' Half-width of one mark, chosen so each side slopes at 30 degrees: 10 / tan(30°) ≈ 17.32.
         ' Each mark is 30 high (y 170 to 140), so it spans about 34.64 across.
-        Dim sng線幅 As Single = 10 / Tan(30 / 180 * 3.141593)          '線の幅
+        Dim sng線幅 As Single = 10 / Tan(30 / 180 * gconPi)          '線の幅
         Dim sng左 As Single
         Dim sng上 As Single
         Dim sng下 As Single
@@ -444,7 +444,7 @@ Public Class frm仕上記号JIS70ミニ
 
         '記号
         With cbo表記
-            If .SelectedIndex <> 1 Then                     '表記:記載無し"～"以外
+            If .SelectedIndex <> gcon仕上表記_波線 Then                     '表記:記載無し"～"以外
                 ' Marks start at 200 - n*w and step by 2w, so the right edge of the last mark is
                 ' always at 200 + (n-1)*w. With n = 1 the apex is at about 182.68 and the mark
                 ' spans about 165.36 to 200.
@@ -459,13 +459,13 @@ Public Class frm仕上記号JIS70ミニ
                 Next byt番号
             End If
 
-            If .SelectedIndex <> 0 Then                     '表記:記載無し以外
+            If .SelectedIndex <> gcon仕上表記_無し Then                     '表記:記載無し以外
                 Select Case .SelectedIndex                  '記号の設定
-                    Case 1                                  '表記：記載無し"～"
+                    Case gcon仕上表記_波線                                  '表記：記載無し"～"
                         str表記 = "～"
-                    Case 2, 5                               '表記:G又はGとS
+                    Case gcon仕上表記_G, gcon仕上表記_GとS                               '表記:G又はGとS
                         str表記 = "G"
-                    Case 3                                  '表記：バフ
+                    Case gcon仕上表記_バフ                                  '表記：バフ
                         str表記 = "バフ"
                     ' Index 0 is excluded above and 5 falls under Case 2, so only "S" (4) reaches
                     ' here. "GとS" draws "G" here and "0.1S" below.
@@ -475,7 +475,7 @@ Public Class frm仕上記号JIS70ミニ
 
                 szf = g.MeasureString(str表記, fnt)         '表記記号の大きさ
 
-                If .SelectedIndex = 1 Then                  '表記:記載無し"～"
+                If .SelectedIndex = gcon仕上表記_波線 Then                  '表記:記載無し"～"
                     ' For "～" the text bottom ends near the apex line, at 163 + 8 = 171. For the
                     ' others it ends at 140 - 7 + 8 = 141, just above the marks' top line.
                     sng上 = 163 - szf.Height
@@ -490,7 +490,7 @@ Public Class frm仕上記号JIS70ミニ
             End If
 
             '第２表記記号
-            If .SelectedIndex = 5 Then
+            If .SelectedIndex = gcon仕上表記_GとS Then
                 str表記 = "0.1S"
                 szf = g.MeasureString(str表記, fnt)
 

@@ -110,17 +110,17 @@ Public Class frm仕上記号JIS94
         Dim DS As New DataSet
         Dim DV As New DataView()
         Dim myRow As DataRowView
-        Dim intPart As Long
+        Dim lng作図番号 As Long
 #Region "データ取得"
         mblnイベント停止 = True
         Try
             If bln初期化 Then
-                intPart = 0
+                lng作図番号 = 0
             Else
-                intPart = 1
+                lng作図番号 = 1
             End If
             adapter = New OleDb.OleDbDataAdapter( _
-                "SELECT * FROM TM_仕上記号JIS94 WHERE 作図番号 = " & CStr(intPart), _
+                "SELECT * FROM TM_仕上記号JIS94 WHERE 作図番号 = " & CStr(lng作図番号), _
                 Connection)
             adapter.Fill(DS, "TM_仕上記号JIS94")
             'データビューテーブルに与えて、選択された結果で埋める
@@ -167,7 +167,7 @@ Public Class frm仕上記号JIS94
                 txt追加表記2.Text = IIf(IsDBNull(.Item("追加表記2")), "", .Item("追加表記2"))
                 txt角度.Text = msng角度.ToString("0.####")
                 ' 旧入力 is not saved and always reopens as "使用しない".
-                cbo旧入力.SelectedIndex = 0
+                cbo旧入力.SelectedIndex = gcon仕上旧入力_使用しない
                 ' This is reached only after every field loaded, so events stay suppressed if
                 ' loading fails.
                 mblnイベント停止 = False
@@ -501,31 +501,31 @@ Public Class frm仕上記号JIS94
     Handles cbo使用点数.SelectedIndexChanged, rdo二点指定方法_1.CheckedChanged, rdo二点指定方法_2.CheckedChanged, cbo旧入力.SelectedIndexChanged, cbo指示記号.SelectedIndexChanged, cbo基準点1.SelectedIndexChanged, chk削り代出力.CheckedChanged, cboRa表示.SelectedIndexChanged, cbo一括寸法.SelectedIndexChanged
         If mblnイベント停止 = False Then
             If sender Is cbo旧入力 Then
-                If cbo旧入力.SelectedIndex <> 0 Then
+                If cbo旧入力.SelectedIndex <> gcon仕上旧入力_使用しない Then
                     ' Events are suppressed while this preset rewrites other controls, so their
                     ' own changes do not re-enter 変更.
                     mblnイベント停止 = True
                     chk削り代出力.Checked = False
-                    cbo筋目方向.SelectedIndex = 0
-                    cbo加工方法.SelectedIndex = 0
-                    If cbo旧入力.SelectedIndex = 7 Then  '～
-                        cbo指示記号.SelectedIndex = 1
-                        cboRa表示.SelectedIndex = 0
+                    cbo筋目方向.SelectedIndex = gcon筋目方向_無し
+                    cbo加工方法.SelectedIndex = gcon加工方法_無し
+                    If cbo旧入力.SelectedIndex = gcon仕上旧入力_除去無し Then  '～
+                        cbo指示記号.SelectedIndex = gcon指示記号_除去無し
+                        cboRa表示.SelectedIndex = gconRa表示_無し
                     Else
-                        cbo指示記号.SelectedIndex = 0
-                        cboRa表示.SelectedIndex = 1
+                        cbo指示記号.SelectedIndex = gcon指示記号_除去有り
+                        cboRa表示.SelectedIndex = gconRa表示_上限値
                         Select Case cbo旧入力.SelectedIndex
-                            Case 1
+                            Case gcon仕上旧入力_三角1
                                 msng上限値 = 25
-                            Case 2
+                            Case gcon仕上旧入力_三角1半
                                 msng上限値 = 12.5
-                            Case 3
+                            Case gcon仕上旧入力_三角2
                                 msng上限値 = 6.3
-                            Case 4
+                            Case gcon仕上旧入力_三角2半
                                 msng上限値 = 3.2
-                            Case 5
+                            Case gcon仕上旧入力_三角3
                                 msng上限値 = 1.6
-                            Case 6
+                            Case gcon仕上旧入力_三角4
                                 msng上限値 = 0.2
                         End Select
                         ' This sets the text directly without the "0.####" format. msng上限値 already
@@ -605,14 +605,14 @@ Public Class frm仕上記号JIS94
             btn基準点1.Left = mcon基準位置X - btn基準点1.Width - 92
         End If
 
-        If cboRa表示.SelectedIndex <> 0 Then
+        If cboRa表示.SelectedIndex <> gconRa表示_無し Then
             bln = True
         Else
             bln = False
         End If
         lbl上限値.Enabled = bln
         txt上限値.Enabled = bln
-        If cboRa表示.SelectedIndex = 2 Then
+        If cboRa表示.SelectedIndex = gconRa表示_上下限値 Then
             bln = True
         Else
             bln = False
@@ -656,15 +656,15 @@ Public Class frm仕上記号JIS94
         Dim LeftX As Single, LeftY As Single, LeftPartX As Single
         Dim RightX As Single, UpRightX As Single, RightPartX As Single
         Dim UpCenterY As Single, UpCenterPartY As Single, UpLeftX As Single
-        Dim DownPartX As Single
+        Dim DownPartY As Single
         Dim sngRaPartX As Single, sngRaPartY As Single, sngRaLeftX As Single
         Dim Ra記号位置Y As Single, sng筋目PartY As Single, sng削り代PartY As Single
         Dim sng対称移動 As Single
         Dim Font As System.Drawing.Font
 #Region "変数設定他"
-        ' 0.5235988 rad is 30 degrees, so this is 10 / tan 30° ≈ 17.32. That gives LeftX ≈ 212.68,
+        ' The angle is 30 degrees, so this is 10 / tan 30° ≈ 17.32. That gives LeftX ≈ 212.68,
         ' RightX ≈ 247.32, UpRightX ≈ 264.64 and UpCenterY = 238.
-        UpCenterPartY = 10 / Math.Tan(0.5235988333333333)
+        UpCenterPartY = 10 / Math.Tan(30 * gconラジアンへ変換)
         LeftY = 268
         LeftX = mcon基準位置X - UpCenterPartY
         RightX = mcon基準位置X + UpCenterPartY
@@ -691,9 +691,9 @@ Public Class frm仕上記号JIS94
             .DrawLine(w_p, Ra記号位置Y, mcon基準位置Y, sng筋目PartY, mcon基準位置Y)
 
             Select Case cbo指示記号.SelectedIndex
-                Case 0
+                Case gcon指示記号_除去有り
                     .DrawLine(w_p, LeftX, LeftY, RightX, LeftY)
-                Case 1
+                Case gcon指示記号_除去無し
                     ' A 20-pixel circle starting at x = 230 - 10 = 220 is centred under the tip,
                     ' between the arms.
                     .DrawArc(w_p, sng対称移動, LeftY, sng削り代PartY, sng削り代PartY, 0.0!, 360.0!)
@@ -705,10 +705,10 @@ Public Class frm仕上記号JIS94
             ' The preview prints fixed sample text, not the values entered in the form.
             .DrawString("G", Font, w_br, RightPartX, UpCenterPartY)
             LeftPartX = LeftX - 6
-            DownPartX = LeftY - 58
+            DownPartY = LeftY - 58
 
             UpCenterPartY = LeftY - 32
-            .DrawString("1.6", Font, w_br, LeftPartX, DownPartX)
+            .DrawString("1.6", Font, w_br, LeftPartX, DownPartY)
             .DrawString("0.2", Font, w_br, LeftPartX, UpCenterPartY)
             LeftPartX = LeftX - 45
             Ra記号位置Y = 266
@@ -827,7 +827,7 @@ Public Class frm仕上記号JIS94
         Dim sng基準位置Y As Single
         Dim byt基準点位置 As Byte
         Dim sng角度 As Single
-        Dim lng処理番号 As Long
+        Dim lngCAD As Long
         Dim bln文字スタイル As Boolean
         Dim w_仕上渡し As 仕上渡し
 
@@ -876,9 +876,9 @@ Public Class frm仕上記号JIS94
             End If
         End If
 
-        lng処理番号 = 命令準備()
+        lngCAD = 命令準備()
         ' 0 means the command could not be prepared, and nothing is drawn.
-        If lng処理番号 = 0 Then    '6/13追加
+        If lngCAD = 0 Then
             Exit Sub
         End If
         With w_仕上渡し
@@ -907,11 +907,11 @@ Public Class frm仕上記号JIS94
             .bln記号で出力 = chk記号で出力.Checked
         End With
         gstu現在スタイルデータ.bln出力済み = False
-        bln文字スタイル = 文字スタイル設定(lng処理番号, 5)
+        bln文字スタイル = 文字スタイル設定(lngCAD, gconスタイル_仕上記号)
         If bln文字スタイル = False Then
-            Exit Sub    '-２パラメータ不正 7/12
+            Exit Sub    '-２パラメータ不正
         End If
-        仕上記号JIS94出力(lng処理番号, sng基準位置X, sng基準位置Y, byt基準点位置, w_仕上渡し, sng角度)
+        仕上記号JIS94出力(lngCAD, sng基準位置X, sng基準位置Y, byt基準点位置, w_仕上渡し, sng角度)
     End Sub
 #End Region
 #Region "btn基準点_Clickイベント"

@@ -60,7 +60,7 @@ Public Class frm付属スナップ溝入力
 
         ' Tolerance index 0 (none) disables both values. Index 1 (one) enables only the upper
         ' value. Index 2 (upper and lower) enables both.
-        If cbo公差.SelectedIndex <> 0 Then
+        If cbo公差.SelectedIndex <> gcon上下公差_無し Then
             blne上数値 = True
         Else
             blne上数値 = False
@@ -68,7 +68,7 @@ Public Class frm付属スナップ溝入力
         lbl上数値.Enabled = blne上数値
         txt上数値.Enabled = blne上数値
 
-        If cbo公差.SelectedIndex = 2 Then
+        If cbo公差.SelectedIndex = gcon上下公差_上下 Then
             blne下数値 = True
         Else
             blne下数値 = False

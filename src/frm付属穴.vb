@@ -65,10 +65,10 @@ Public Class frm付属穴
         lbl図形名_h.Text = gstu選択データ.str図形名
 
         Select Case gstu選択データ.byt図形種類
-            Case 1
+            Case gcon図形_軸
                 mstrテーブル名 = "TM_軸穴"
                 lblタイトル.Text = "軸穴"
-            Case 2
+            Case gcon図形_フランジ
                 mstrテーブル名 = "TM_フランジ穴"
                 lblタイトル.Text = "フランジ穴"
             Case Else
@@ -385,10 +385,10 @@ Public Class frm付属穴
             frm入力.Show()
         Else
             Select Case gstu選択データ.byt図形種類
-                Case 1
+                Case gcon図形_軸
                     Dim frm軸 As New frm軸
                     frm軸.Show()
-                Case 2
+                Case gcon図形_フランジ
                     Dim frmフランジ As New frmフランジ
                     frmフランジ.Show()
                 Case Else

@@ -353,9 +353,9 @@ Public Class frm変換出力
             If rdo記録形式_1.Checked Then
                 ' The filter is the opposite of the output format: DXF output lists .DWG input
                 ' files and DWG output lists .DXF input files.
-                .Filter = "ﾃﾞｰﾀﾌｧｲﾙ(*.DWG)|*.DWG" & "|全てのﾌｧｲﾙ(*.*)|*.*"
+                .Filter = gstrFileFilterDWG
             Else
-                .Filter = "ﾃﾞｰﾀﾌｧｲﾙ(*.DXF)|*.DXF" & "|全てのﾌｧｲﾙ(*.*)|*.*"
+                .Filter = gstrFileFilterDXF
             End If
             .Multiselect = True
         End With
@@ -509,10 +509,10 @@ Public Class frm変換出力
         Dim strオプション As String
 
         If rdo記録形式_1.Checked Then
-            strテンポラリー = Application.StartupPath & "\CADTMP.DXF"
+            strテンポラリー = Application.StartupPath & "\" & gconCADDXFTMPファイル
             strオプション = "DXF"
         Else
-            strテンポラリー = Application.StartupPath & "\CADTMP.DWG"
+            strテンポラリー = Application.StartupPath & "\" & gconCADTMPファイル
             strオプション = "DWG"
         End If
 
@@ -526,7 +526,7 @@ Public Class frm変換出力
         strコマンド = "_FILEDIA" & vbCr & "0" & vbCr
         MSG送信(lngCAD, strコマンド)
 
-        blnOK = 指定待ち(5, strコマンド, blnフラグ)
+        blnOK = 指定待ち(gcon指定待ち_確認_コマンド, strコマンド, blnフラグ)
         If blnOK = False Then
             ' blnフラグ tells the two failures apart: True means CAD answered but the variable could
             ' not be read, and False means no running AutoCAD was reached.
@@ -566,7 +566,7 @@ Public Class frm変換出力
         ' Chr(27) is Escape, sent to end the pending command.
         MSG送信(lngCAD, Chr(27))
 
-        blnOK = 指定待ち(5, strコマンド, blnフラグ)
+        blnOK = 指定待ち(gcon指定待ち_確認_コマンド, strコマンド, blnフラグ)
         If blnOK = False Then
             If blnフラグ = True Then
                 If rdo記録形式_1.Checked Then

@@ -23,28 +23,28 @@ Public Class frm新規図形選択
             Dim Cnt1 As Integer
             '図面種別の特定
             If sender Is btn軸 Then                 '軸
-                bytNo = 1
+                bytNo = gcon図形_軸
                 strTable = "TM_軸"
                 strTable1 = "軸"
             ElseIf sender Is btnフランジ Then       'フランジ
-                bytNo = 2
+                bytNo = gcon図形_フランジ
                 strTable = "TM_フランジ"
                 strTable1 = "フランジ"
             ElseIf sender Is btnロール Then         'ロール
-                bytNo = 3
+                bytNo = gcon図形_ロール
                 strTable = "TM_ロール"
                 strTable1 = "ロール"
             ElseIf sender Is btn注記 Then           '注記
-                bytNo = 4
+                bytNo = gcon図形_注記
                 strTable = "TM_注記"
                 strTable1 = "注記"
             ElseIf sender Is btn精度表 Then         '精度表
-                bytNo = 5
+                bytNo = gcon図形_精度表
                 strTable = "TM_精度表"
                 strTable1 = "精度表"
             Else
                 '図面枠
-                bytNo = 6
+                bytNo = gcon図形_図面枠
                 strTable = "TM_図面枠"
                 strTable1 = "図面枠"
             End If

@@ -231,7 +231,7 @@ Partial Public Class frm流水路
             End If
         End If
 
-        sng円周 = msng底径 * 3.141593
+        sng円周 = msng底径 * gconPi
         ' Each group takes circumference / 組数 of the unrolled height, split into three equal
         ' pitches of one wall plus one channel. Example: 底径 100, 組数 2, 横壁厚さ 5 gives 314.1593 / 2 /
         ' 3 - 5 = 47.36.
@@ -248,7 +248,7 @@ Partial Public Class frm流水路
 
         ' Recomputed at ヤキバメ径. This value is the one used for all drawing and dimensions that
         ' follow.
-        sng円周 = msngヤキバメ径 * 3.141593
+        sng円周 = msngヤキバメ径 * gconPi
         '-一円の組分の隙間
         sng水路幅 = sng円周 / mbyt組数 / 3 - msng横壁厚さ
 
@@ -288,7 +288,7 @@ Partial Public Class frm流水路
         frm文字幅.Show()
         ' Only the left title is measured. The right title has the same number of characters, so
         ' this width serves both underlines. The dummy form is open only for the measurement.
-        sng文字幅 = 文字幅計算(1, msng文字サイズ, "内筒左端面位置断面図")
+        sng文字幅 = 文字幅計算(gconスタイル_文字, msng文字サイズ, "内筒左端面位置断面図")
         frm文字幅.Close()
 
         If gstuオプション.blnレイヤーチェック = True Then
@@ -531,8 +531,8 @@ Partial Public Class frm流水路
                 If bln短縮表示 And sng終X < sng短縮右X Then
                     sng終X = sng短縮右X
                 End If
-                基準線出力(lngAcCmd, 0, sng終X, sng線Y, sng始X + sng穴半径 + msng余分長さ, sng線Y, 0, 0)
-                基準線出力(lngAcCmd, 0, sng始X, sng線Y + sng穴半径 + msng余分長さ, sng始X, sng線Y - sng穴半径 - msng余分長さ, 0, 0)
+                基準線出力(lngAcCmd, gcon基準線_直線, sng終X, sng線Y, sng始X + sng穴半径 + msng余分長さ, sng線Y, 0, 0)
+                基準線出力(lngAcCmd, gcon基準線_直線, sng始X, sng線Y + sng穴半径 + msng余分長さ, sng始X, sng線Y - sng穴半径 - msng余分長さ, 0, 0)
             End If
 
             '-左側の穴
@@ -546,8 +546,8 @@ Partial Public Class frm流水路
                 If bln短縮表示 And sng終X > sng短縮左X Then
                     sng終X = sng短縮左X
                 End If
-                基準線出力(lngAcCmd, 0, sng終X, sng線Y, sng始X - sng穴半径 - msng余分長さ, sng線Y, 0, 0)
-                基準線出力(lngAcCmd, 0, sng始X, sng線Y + sng穴半径 + msng余分長さ, sng始X, sng線Y - sng穴半径 - msng余分長さ, 0, 0)
+                基準線出力(lngAcCmd, gcon基準線_直線, sng終X, sng線Y, sng始X - sng穴半径 - msng余分長さ, sng線Y, 0, 0)
+                基準線出力(lngAcCmd, gcon基準線_直線, sng始X, sng線Y + sng穴半径 + msng余分長さ, sng始X, sng線Y - sng穴半径 - msng余分長さ, 0, 0)
 
                 '-断面図の穴の基準線
                 Select Case sng左穴角度
@@ -556,22 +556,22 @@ Partial Public Class frm流水路
                     Case 0, 90, 180, 270
                     Case Else
                         ' The radial line runs from 余分長さ outside 底径 to 余分長さ inside 内径.
-                        ' 0.017453294444444444 is 3.141593 / 180, which converts degrees to
+                        ' gconラジアンへ変換 is gconPi / 180, which converts degrees to
                         ' radians with the same pi used for the circumference.
-                        dbl外X = Math.Cos(sng左穴角度 * 0.017453294444444444) * (sng底径半径 + msng余分長さ)
-                        dbl外Y = Math.Sin(sng左穴角度 * 0.017453294444444444) * (sng底径半径 + msng余分長さ)
-                        dbl内X = Math.Cos(sng左穴角度 * 0.017453294444444444) * (sng内径半径 - msng余分長さ)
-                        dbl内Y = Math.Sin(sng左穴角度 * 0.017453294444444444) * (sng内径半径 - msng余分長さ)
-                        基準線出力(lngAcCmd, 0, sng左断面中心X + dbl外X, gsng基準点1Y + dbl外Y, sng左断面中心X + dbl内X, gsng基準点1Y + dbl内Y, 0, 0)
+                        dbl外X = Math.Cos(sng左穴角度 * gconラジアンへ変換) * (sng底径半径 + msng余分長さ)
+                        dbl外Y = Math.Sin(sng左穴角度 * gconラジアンへ変換) * (sng底径半径 + msng余分長さ)
+                        dbl内X = Math.Cos(sng左穴角度 * gconラジアンへ変換) * (sng内径半径 - msng余分長さ)
+                        dbl内Y = Math.Sin(sng左穴角度 * gconラジアンへ変換) * (sng内径半径 - msng余分長さ)
+                        基準線出力(lngAcCmd, gcon基準線_直線, sng左断面中心X + dbl外X, gsng基準点1Y + dbl外Y, sng左断面中心X + dbl内X, gsng基準点1Y + dbl内Y, 0, 0)
                 End Select
                 Select Case sng右穴角度
                     Case 0, 90, 180, 270
                     Case Else
-                        dbl外X = Math.Cos(sng右穴角度 * 0.017453294444444444) * (sng底径半径 + msng余分長さ)
-                        dbl外Y = Math.Sin(sng右穴角度 * 0.017453294444444444) * (sng底径半径 + msng余分長さ)
-                        dbl内X = Math.Cos(sng右穴角度 * 0.017453294444444444) * (sng内径半径 - msng余分長さ)
-                        dbl内Y = Math.Sin(sng右穴角度 * 0.017453294444444444) * (sng内径半径 - msng余分長さ)
-                        基準線出力(lngAcCmd, 0, sng右断面中心X + dbl外X, gsng基準点1Y + dbl外Y, sng右断面中心X + dbl内X, gsng基準点1Y + dbl内Y, 0, 0)
+                        dbl外X = Math.Cos(sng右穴角度 * gconラジアンへ変換) * (sng底径半径 + msng余分長さ)
+                        dbl外Y = Math.Sin(sng右穴角度 * gconラジアンへ変換) * (sng底径半径 + msng余分長さ)
+                        dbl内X = Math.Cos(sng右穴角度 * gconラジアンへ変換) * (sng内径半径 - msng余分長さ)
+                        dbl内Y = Math.Sin(sng右穴角度 * gconラジアンへ変換) * (sng内径半径 - msng余分長さ)
+                        基準線出力(lngAcCmd, gcon基準線_直線, sng右断面中心X + dbl外X, gsng基準点1Y + dbl外Y, sng右断面中心X + dbl内X, gsng基準点1Y + dbl内Y, 0, 0)
                 End Select
             End If
 
@@ -819,7 +819,7 @@ Partial Public Class frm流水路
 
         ' From here a failed style or dimension setting ends the method. Nothing already sent is
         ' taken back, so the figure stays without titles or dimensions.
-        bln成功 = 文字スタイル設定(lngAcCmd, 1)
+        bln成功 = 文字スタイル設定(lngAcCmd, gconスタイル_文字)
         If bln成功 = False Then
             Exit Sub
         End If
@@ -847,10 +847,10 @@ Partial Public Class frm流水路
         End If
 
         If bln基準線使用 = True Then
-            基準線出力(lngAcCmd, 0, sng左断面中心X - sng外径半径 - msng余分長さ, gsng基準点1Y, sng左断面中心X + sng外径半径 + msng余分長さ, gsng基準点1Y, 0, 0)
-            基準線出力(lngAcCmd, 0, sng左断面中心X, gsng基準点1Y + sng外径半径 + msng余分長さ, sng左断面中心X, gsng基準点1Y - sng外径半径 - msng余分長さ, 0, 0)
-            基準線出力(lngAcCmd, 0, sng右断面中心X - sng外径半径 - msng余分長さ, gsng基準点1Y, sng右断面中心X + sng外径半径 + msng余分長さ, gsng基準点1Y, 0, 0)
-            基準線出力(lngAcCmd, 0, sng右断面中心X, gsng基準点1Y + sng外径半径 + msng余分長さ, sng右断面中心X, gsng基準点1Y - sng外径半径 - msng余分長さ, 0, 0)
+            基準線出力(lngAcCmd, gcon基準線_直線, sng左断面中心X - sng外径半径 - msng余分長さ, gsng基準点1Y, sng左断面中心X + sng外径半径 + msng余分長さ, gsng基準点1Y, 0, 0)
+            基準線出力(lngAcCmd, gcon基準線_直線, sng左断面中心X, gsng基準点1Y + sng外径半径 + msng余分長さ, sng左断面中心X, gsng基準点1Y - sng外径半径 - msng余分長さ, 0, 0)
+            基準線出力(lngAcCmd, gcon基準線_直線, sng右断面中心X - sng外径半径 - msng余分長さ, gsng基準点1Y, sng右断面中心X + sng外径半径 + msng余分長さ, gsng基準点1Y, 0, 0)
+            基準線出力(lngAcCmd, gcon基準線_直線, sng右断面中心X, gsng基準点1Y + sng外径半径 + msng余分長さ, sng右断面中心X, gsng基準点1Y - sng外径半径 - msng余分長さ, 0, 0)
         End If
 
         If bln寸法使用 = True Then
@@ -864,12 +864,12 @@ Partial Public Class frm流水路
                 MSG送信(lngAcCmd, str基準点)
             End If
 
-            bln成功 = 文字スタイル設定(lngAcCmd, 4)
+            bln成功 = 文字スタイル設定(lngAcCmd, gconスタイル_寸法)
             If bln成功 = False Then
                 Exit Sub
             End If
             '寸法線とばし幅を設定する
-            bln成功 = 設定出力_寸法(lngAcCmd, stu寸法, 0)
+            bln成功 = 設定出力_寸法(lngAcCmd, stu寸法, 設定出力寸法_寸法)
 
             If bln成功 = False Then
                 Exit Sub
@@ -969,25 +969,25 @@ Partial Public Class frm流水路
             & "V" & vbCr & (sng側面左端X - msng寸法開始横余分).ToString("0.####") & "," & (sng組下端Y + sng水路幅).ToString("0.####") & vbCr
             MSG送信(lngAcCmd, str基準点)
 
-            bln成功 = 文字スタイル設定(lngAcCmd, 2)
+            bln成功 = 文字スタイル設定(lngAcCmd, gconスタイル_引出線)
             If bln成功 = False Then
                 Exit Sub
             End If
             '穴明け指示線とばし幅を設定する
-            bln成功 = 設定出力_寸法(lngAcCmd, stu引出線, 1)
+            bln成功 = 設定出力_寸法(lngAcCmd, stu引出線, 設定出力寸法_引出線)
             If bln成功 = False Then
                 Exit Sub
             End If
 
             sng始X = sng側面右端X - msng穴位置幅
             sng線Y = sng上端Y - msng横壁厚さ - sng水路幅 * 0.5
-            ' 0.5235988333 is 3.141593 / 6, so the leader leaves the right hole at 30 degrees. The
+            ' 30 * gconラジアンへ変換 is 30 degrees in radians, so the leader leaves the right hole at 30 degrees. The
             ' left hole uses seven times that (210 degrees). Each leader starts on the hole edge
             ' and ends 穴位置幅 + 寸法開始横余分 from the hole center.
-            dbl外X = Math.Cos(0.5235988333333333) * sng穴半径
-            dbl外Y = Math.Sin(0.5235988333333333) * sng穴半径
-            dbl内X = Math.Cos(0.5235988333333333) * (msng穴位置幅 + msng寸法開始横余分)
-            dbl内Y = Math.Sin(0.5235988333333333) * (msng穴位置幅 + msng寸法開始横余分)
+            dbl外X = Math.Cos(30 * gconラジアンへ変換) * sng穴半径
+            dbl外Y = Math.Sin(30 * gconラジアンへ変換) * sng穴半径
+            dbl内X = Math.Cos(30 * gconラジアンへ変換) * (msng穴位置幅 + msng寸法開始横余分)
+            dbl内Y = Math.Sin(30 * gconラジアンへ変換) * (msng穴位置幅 + msng寸法開始横余分)
             '-指示線
             str基準点 = "_LEADER" & vbCr & (sng始X + dbl外X).ToString("0.####") & "," & (sng線Y + dbl外Y).ToString("0.####") & vbCr _
             & (sng始X + dbl内X).ToString("0.####") & "," & (sng線Y + dbl内Y).ToString("0.####") & vbCr & vbCr
@@ -999,10 +999,10 @@ Partial Public Class frm流水路
 
             sng始X = sng側面左端X + msng穴位置幅
             sng線Y = sng上端Y - sng円周 / mbyt組数 + sng水路幅 * 0.5
-            dbl外X = Math.Cos(3.665191833333333) * sng穴半径
-            dbl外Y = Math.Sin(3.665191833333333) * sng穴半径
-            dbl内X = Math.Cos(3.665191833333333) * (msng穴位置幅 + msng寸法開始横余分)
-            dbl内Y = Math.Sin(3.665191833333333) * (msng穴位置幅 + msng寸法開始横余分)
+            dbl外X = Math.Cos(210 * gconラジアンへ変換) * sng穴半径
+            dbl外Y = Math.Sin(210 * gconラジアンへ変換) * sng穴半径
+            dbl内X = Math.Cos(210 * gconラジアンへ変換) * (msng穴位置幅 + msng寸法開始横余分)
+            dbl内Y = Math.Sin(210 * gconラジアンへ変換) * (msng穴位置幅 + msng寸法開始横余分)
             '-指示線
             str基準点 = "_LEADER" & vbCr & (sng始X + dbl外X).ToString("0.####") & "," & (sng線Y + dbl外Y).ToString("0.####") & vbCr _
             & (sng始X + dbl内X).ToString("0.####") & "," & (sng線Y + dbl内Y).ToString("0.####") & vbCr & vbCr

@@ -431,7 +431,7 @@ Public Class frm溶接
         Dim sng座標Y As Single
         Dim sng座標幅 As Single
         Dim sng開始角度 As Single
-        Dim byteZahyo As Byte
+        Dim byt方向 As Byte
         Dim myGraphics As Graphics = Me.CreateGraphics()
         Dim myPen As New Pen(Color.Black, 1)
         Dim GraphicsPath As New System.Drawing.Drawing2D.GraphicsPath
@@ -686,7 +686,7 @@ Public Class frm溶接
                         ' The start angle takes its value, 90, from mcon基準位置Y, so moving the
                         ' reference point's Y would also turn this arc; the other cases use
                         ' literal angles.
-                        sng開始角度 = CSng(mcon基準位置Y)
+                        sng開始角度 = mcon基準位置Y
                         sng座標X複数(0) = mcon基準位置X
                         sng座標Y複数(0) = 150
                         sng座標X複数(1) = mcon基準位置X
@@ -979,24 +979,24 @@ Public Class frm溶接
         ' change both together.
         Select Case cbo図形種類.SelectedIndex
             Case 0, 1, 2, 3, 5, 7, 8
-                byteZahyo = CByte(cbo方向.SelectedIndex)
+                byt方向 = CByte(cbo方向.SelectedIndex)
             Case Else
                 '深い溶接1/4、半菱形
                 Select Case cbo方向2.SelectedIndex
                     Case 0, 2 '右(上),上(右)
-                        byteZahyo = 0
+                        byt方向 = 0
                     Case 1, 6 '右(下),下(左)
-                        byteZahyo = 3
+                        byt方向 = 3
                     Case 3, 4 '上(左),左(上)
-                        byteZahyo = 1
+                        byt方向 = 1
                     Case Else '左(下),下(右)
-                        byteZahyo = 2
+                        byt方向 = 2
                 End Select
         End Select
         ' The leader end chosen here must match the button position set in 状態変更. Each leader runs
         ' from 7 px off the reference point diagonally to the nearest corner of btn基準点1. For
         ' example, case 0 ends at (290,115), the button's top-right corner.
-        Select Case byteZahyo
+        Select Case byt方向
             Case 0 '右下基準点
                 sng座標X複数(0) = 323
                 sng座標Y複数(0) = 97
@@ -1049,22 +1049,22 @@ Public Class frm溶接
     Private Sub btn作図_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn作図.Click
         'データの出力
 
-        Dim lng参照先ID As Long
+        Dim lngCAD As Long
 
         データ書込()
         基準点書込()
-        lng参照先ID = 命令準備()
-        If lng参照先ID = 0 Then
+        lngCAD = 命令準備()
+        If lngCAD = 0 Then
             Exit Sub
         End If
         ' The direction passed follows the same rule as the stored 方向 column: a cbo方向2 index 0–7
         ' for kinds 4 and 6, otherwise a cbo方向 index 0–3.
         If cbo図形種類.SelectedIndex = 4 Or cbo図形種類.SelectedIndex = 6 Then
             '深い地回りではない場合
-            溶接出力(lng参照先ID, gsng基準点1X, gsng基準点1Y, CByte(cbo図形種類.SelectedIndex), CByte(cbo方向2.SelectedIndex), CSng(msngサイズ))
+            溶接出力(lngCAD, gsng基準点1X, gsng基準点1Y, CByte(cbo図形種類.SelectedIndex), CByte(cbo方向2.SelectedIndex), msngサイズ)
         Else
             '深い地回りの場合
-            溶接出力(lng参照先ID, gsng基準点1X, gsng基準点1Y, CByte(cbo図形種類.SelectedIndex), CByte(cbo方向.SelectedIndex), CSng(msngサイズ))
+            溶接出力(lngCAD, gsng基準点1X, gsng基準点1Y, CByte(cbo図形種類.SelectedIndex), CByte(cbo方向.SelectedIndex), msngサイズ)
         End If
     End Sub
 
@@ -1076,7 +1076,7 @@ Public Class frm溶接
         Me.Enabled = False
         byte基準点番号 = 1
 
-        基準点指定(CType(Me, System.Windows.Forms.Form), byte基準点番号)
+        基準点指定(Me, byte基準点番号)
 
         Me.Enabled = True
     End Sub

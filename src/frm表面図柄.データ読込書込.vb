@@ -313,7 +313,7 @@ Partial Public Class frm表面図柄
                     End If
                     テキスト.Text = msng角度.ToString("0.####")
                     'リード算出
-                    msngリード = (2 * 3.141593 * (msng径 * 0.5)) / Tan(msng角度 * (3.141593 / 180))
+                    msngリード = (2 * gconPi * (msng径 * 0.5)) / Tan(msng角度 * (gconPi / 180))
                     txtリード.Text = msngリード.ToString("0.####")
 
                 ' Range -90 to 90.
@@ -440,14 +440,14 @@ Partial Public Class frm表面図柄
                         Case "txt径"
                             msng径 = sngValue
                             ' This is the circumference π·径. For example, 径 20 gives 62.83186.
-                            dblリード = (2 * 3.141593 * (msng径 * 0.5))
+                            dblリード = (2 * gconPi * (msng径 * 0.5))
                             ' With ネジ傾き_1 the lead is kept and the angle is derived from it.
                             ' Otherwise the angle is kept and the lead is recalculated.
                             If rdoネジ傾き_1.Checked Then
                                 msng角度 = 度数算出(dblリード, msngリード, 0, 0)
                                 txt角度.Text = msng角度.ToString("0.####")
                             Else
-                                msngリード = dblリード / Tan(msng角度 * (3.141593 / 180))
+                                msngリード = dblリード / Tan(msng角度 * (gconPi / 180))
                                 txtリード.Text = msngリード.ToString("0.####")
                             End If
                             円弧半径計算()
@@ -455,7 +455,7 @@ Partial Public Class frm表面図柄
                         ' The result of 度数算出 is not clamped to the 0.001 to 89.999 range.
                         Case "txtリード"
                             msngリード = sngValue
-                            dblリード = (2 * 3.141593 * (msng径 * 0.5))
+                            dblリード = (2 * gconPi * (msng径 * 0.5))
                             msng角度 = 度数算出(dblリード, msngリード, 0, 0)
                             txt角度.Text = msng角度.ToString("0.####")
                         Case Else

@@ -6,10 +6,10 @@ Partial Public Class frm表面図柄
         Try
             Dim dbl下弧Y, dbl上弧Y, dbl半弦 As Double
             Dim byt下弧種別, byt上弧種別, byt底角, byt形状, byt開先角 As Byte
-            Dim mstr送信 As String
+            Dim str送信 As String
             Dim dbl上端Y, dbl下端Y, dbl余弦成分, dbl正弦成分, dbl交点X, dbl交点Y, dbl比率, dbl楕円中心Y, dbl半径, dbl右端X, dbl中央X, dbl基準Y, dbl法線傾き, dbl法線切片, dbl左端X, dbl切片, dbl距離, dbl穴X, dbl角度, dbl偏位X, dbl偏位Y, dbl解X, dbl解Y, dbl穴半径, dbl傾き, dbl差分, dbl係数A, dbl係数B, dbl係数C, dbl開始X As Double
-            Dim mint, mint2, mint符号1, mint符号2 As Integer
-            Dim ml As Long
+            Dim int列, int条, int符号1, int符号2 As Integer
+            Dim lngCAD As Long
 
             ' With nothing selected, SelectedIndex is -1, which does not fit in Byte. The
             ' conversion throws, and the Catch ends the program.
@@ -30,9 +30,9 @@ Partial Public Class frm表面図柄
             dbl上端Y = dbl基準Y + dbl半径
             dbl下端Y = dbl基準Y - dbl半径
             'CAD準備
-            ml = 命令準備()
+            lngCAD = 命令準備()
             ' A zero result from 命令準備 stops here, before the progress form is shown.
-            If ml = 0 Then Exit Sub
+            If lngCAD = 0 Then Exit Sub
             ' The flag is cleared before the progress form appears, so a cancel from an earlier
             ' run cannot stop this one.
             gblnキャンセル = False
@@ -43,17 +43,17 @@ Partial Public Class frm表面図柄
                 ' Coordinates are rounded to four decimals using the current culture, and a comma
                 ' separates X from Y, so the culture's decimal mark must be a period. The final
                 ' vbCr ends the LINE command.
-                mstr送信 = "_LINE" & vbCr & dbl左端X.ToString("0.####") & "," & dbl上端Y.ToString("0.####") & vbCr & dbl左端X.ToString("0.####") & "," & dbl下端Y.ToString("0.####") & vbCr & vbCr
-                MSG送信(ml, mstr送信)
-                mstr送信 = "_LINE" & vbCr & dbl右端X.ToString("0.####") & "," & dbl上端Y.ToString("0.####") & vbCr & dbl右端X.ToString("0.####") & "," & dbl下端Y.ToString("0.####") & vbCr & vbCr
-                MSG送信(ml, mstr送信)
+                str送信 = "_LINE" & vbCr & dbl左端X.ToString("0.####") & "," & dbl上端Y.ToString("0.####") & vbCr & dbl左端X.ToString("0.####") & "," & dbl下端Y.ToString("0.####") & vbCr & vbCr
+                MSG送信(lngCAD, str送信)
+                str送信 = "_LINE" & vbCr & dbl右端X.ToString("0.####") & "," & dbl上端Y.ToString("0.####") & vbCr & dbl右端X.ToString("0.####") & "," & dbl下端Y.ToString("0.####") & vbCr & vbCr
+                MSG送信(lngCAD, str送信)
                 If chk基準線使用.Checked = True Then
-                    基準線出力(ml, 0, (dbl左端X - msng余分長さ), gsng基準点1Y, (dbl右端X + msng余分長さ), gsng基準点1Y, 0, 0)
+                    基準線出力(lngCAD, gcon基準線_直線, (dbl左端X - msng余分長さ), gsng基準点1Y, (dbl右端X + msng余分長さ), gsng基準点1Y, 0, 0)
                 End If
-                mstr送信 = "_LINE" & vbCr & dbl左端X.ToString("0.####") & "," & dbl上端Y.ToString("0.####") & vbCr & dbl右端X.ToString("0.####") & "," & dbl上端Y.ToString("0.####") & vbCr & vbCr
-                MSG送信(ml, mstr送信)
-                mstr送信 = "_LINE" & vbCr & dbl左端X.ToString("0.####") & "," & dbl下端Y.ToString("0.####") & vbCr & dbl右端X.ToString("0.####") & "," & dbl下端Y.ToString("0.####") & vbCr & vbCr
-                MSG送信(ml, mstr送信)
+                str送信 = "_LINE" & vbCr & dbl左端X.ToString("0.####") & "," & dbl上端Y.ToString("0.####") & vbCr & dbl右端X.ToString("0.####") & "," & dbl上端Y.ToString("0.####") & vbCr & vbCr
+                MSG送信(lngCAD, str送信)
+                str送信 = "_LINE" & vbCr & dbl左端X.ToString("0.####") & "," & dbl下端Y.ToString("0.####") & vbCr & dbl右端X.ToString("0.####") & "," & dbl下端Y.ToString("0.####") & vbCr & vbCr
+                MSG送信(lngCAD, str送信)
             End If
             '穴描画
             dbl穴半径 = msng中心半径 * 0.5
@@ -65,18 +65,18 @@ Partial Public Class frm表面図柄
                 ' start of 50 and holes at 50, 70 and 90.
                 dbl開始X = dbl右端X - msng開始距離 - (msrt列数 - 1) * msngピッチ
             End If
-            For mint = 1 To msrt列数
-                dbl穴X = dbl開始X + (mint - 1) * msngピッチ
-                For mint2 = 1 To msrt条数
-                    dbl角度 = msng開始角度 + (mint2 - 1) * 360.0 / msrt条数
+            For int列 = 1 To msrt列数
+                dbl穴X = dbl開始X + (int列 - 1) * msngピッチ
+                For int条 = 1 To msrt条数
+                    dbl角度 = msng開始角度 + (int条 - 1) * 360.0 / msrt条数
                     ' The angle is wrapped only once, so msng開始角度 must lie in [-360, 360).
                     ' Example: 4 rows starting at 45 give 45, 135, 225 and 315.
                     If dbl角度 >= 360 Then dbl角度 = dbl角度 - 360 Else If dbl角度 < 0 Then dbl角度 = dbl角度 + 360
                     ' These are exact comparisons. Angle 0 faces the viewer and draws a full
                     ' circle of hole radius. Angle 180 lies on the hidden back and draws nothing.
                     If dbl角度 = 0 Then
-                        mstr送信 = "_CIRCLE " & dbl穴X.ToString("0.####") & "," & dbl基準Y.ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl基準Y.ToString("0.####") & vbCr
-                        MSG送信(ml, mstr送信)
+                        str送信 = "_CIRCLE " & dbl穴X.ToString("0.####") & "," & dbl基準Y.ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl基準Y.ToString("0.####") & vbCr
+                        MSG送信(lngCAD, str送信)
                         GoTo NEXTLOOP
                     ElseIf dbl角度 = 180 Then
                         GoTo NEXTLOOP
@@ -98,38 +98,38 @@ Partial Public Class frm表面図柄
                             dbl下弧Y = dbl基準Y - dbl偏位Y
                         End If
                     Else
-                        dbl余弦成分 = dbl半径 * Math.Cos(dbl角度 * 0.017453294444444444)
-                        dbl正弦成分 = dbl半径 * Math.Sin(dbl角度 * 0.017453294444444444)
+                        dbl余弦成分 = dbl半径 * Math.Cos(dbl角度 * gconラジアンへ変換)
+                        dbl正弦成分 = dbl半径 * Math.Sin(dbl角度 * gconラジアンへ変換)
                         dbl楕円中心Y = dbl基準Y + dbl正弦成分
                         ' dbl傾き divides by the cosine and dbl法線傾き by the tangent, so angles 0, 90,
                         ' 180 and 270 must keep their own branches ahead of this.
                         dbl傾き = dbl正弦成分 / dbl余弦成分
                         dbl法線傾き = -1 / dbl傾き
                         If (dbl角度 > 0 And dbl角度 < 90) Or (dbl角度 > 270 And dbl角度 < 360) Then
-                            mint符号1 = 1
+                            int符号1 = 1
                         Else
-                            mint符号1 = -1
+                            int符号1 = -1
                         End If
                         If dbl角度 > 0 And dbl角度 < 180 Then
-                            mint符号2 = 1
+                            int符号2 = 1
                         Else
-                            mint符号2 = -1
+                            int符号2 = -1
                         End If
                         ' This steps one hole radius along the tangent at the hole center (slope
                         ' dbl法線傾き). The line parallel to the radius through that point meets the
-                        ' circle at one edge of the hole. The second pass below flips mint符号2 to
+                        ' circle at one edge of the hole. The second pass below flips int符号2 to
                         ' reach the opposite edge.
-                        dbl偏位X = mint符号2 * Math.Sqrt(Math.Abs((dbl穴半径 ^ 2) / (dbl法線傾き ^ 2 + 1)))
+                        dbl偏位X = int符号2 * Math.Sqrt(Math.Abs((dbl穴半径 ^ 2) / (dbl法線傾き ^ 2 + 1)))
                         dbl偏位Y = dbl法線傾き * dbl偏位X
                         dbl切片 = dbl偏位Y - dbl傾き * dbl偏位X
                         dbl係数A = 1 + dbl傾き ^ 2
                         dbl係数B = 2 * dbl傾き * dbl切片
                         dbl係数C = dbl切片 ^ 2 - dbl半径 ^ 2
                         ' This intersects the line y = dbl傾き·x + dbl切片 with the section circle x²
-                        ' + y² = R². A, B and C are the coefficients of the quadratic, and mint符号1
+                        ' + y² = R². A, B and C are the coefficients of the quadratic, and int符号1
                         ' picks the root on the hole's side. Abs keeps the root real when the line
                         ' misses the circle.
-                        dbl解X = (-dbl係数B + mint符号1 * Math.Sqrt(Math.Abs((dbl係数B ^ 2) - (4 * dbl係数A * dbl係数C)))) / (2 * dbl係数A)
+                        dbl解X = (-dbl係数B + int符号1 * Math.Sqrt(Math.Abs((dbl係数B ^ 2) - (4 * dbl係数A * dbl係数C)))) / (2 * dbl係数A)
                         dbl解Y = dbl傾き * dbl解X + dbl切片
                         If dbl角度 > 0 And dbl角度 < 90 Then
                             byt上弧種別 = 1
@@ -166,17 +166,17 @@ Partial Public Class frm表面図柄
                             End If
                         End If
                         If dbl角度 > 0 And dbl角度 < 180 Then
-                            mint符号2 = -1
+                            int符号2 = -1
                         Else
-                            mint符号2 = 1
+                            int符号2 = 1
                         End If
-                        dbl偏位X = mint符号2 * Math.Sqrt(Math.Abs((dbl穴半径 ^ 2) / (dbl法線傾き ^ 2 + 1)))
+                        dbl偏位X = int符号2 * Math.Sqrt(Math.Abs((dbl穴半径 ^ 2) / (dbl法線傾き ^ 2 + 1)))
                         dbl偏位Y = dbl法線傾き * dbl偏位X
                         dbl切片 = dbl偏位Y - dbl傾き * dbl偏位X
                         dbl係数A = 1 + dbl傾き ^ 2
                         dbl係数B = 2 * dbl傾き * dbl切片
                         dbl係数C = dbl切片 ^ 2 - dbl半径 ^ 2
-                        dbl解X = (-dbl係数B + mint符号1 * Math.Sqrt(Math.Abs((dbl係数B ^ 2) - (4 * dbl係数A * dbl係数C)))) / (2 * dbl係数A)
+                        dbl解X = (-dbl係数B + int符号1 * Math.Sqrt(Math.Abs((dbl係数B ^ 2) - (4 * dbl係数A * dbl係数C)))) / (2 * dbl係数A)
                         dbl解Y = dbl傾き * dbl解X + dbl切片
                         If dbl角度 > 0 And dbl角度 < 90 Then
                             If dbl解X >= 0 Then
@@ -216,36 +216,36 @@ Partial Public Class frm表面図柄
                         ' then start and end points. The lower arc uses +r as its first axis end
                         ' and the upper arc uses −r; keep each paired with its own start and end
                         ' order.
-                        mstr送信 = "_ELLIPSE" & vbCr & "A" & vbCr & "C" & vbCr & dbl穴X.ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & dbl穴X.ToString("0.####") & "," & dbl下弧Y.ToString("0.####") & vbCr
+                        str送信 = "_ELLIPSE" & vbCr & "A" & vbCr & "C" & vbCr & dbl穴X.ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & dbl穴X.ToString("0.####") & "," & dbl下弧Y.ToString("0.####") & vbCr
                         Select Case byt下弧種別
                             Case 1
-                                mstr送信 = mstr送信 & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr
+                                str送信 = str送信 & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr
                             Case 2
-                                mstr送信 = mstr送信 & (dbl穴X + dbl半弦).ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr & (dbl穴X - dbl半弦).ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr
+                                str送信 = str送信 & (dbl穴X + dbl半弦).ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr & (dbl穴X - dbl半弦).ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr
                             Case 3
-                                mstr送信 = mstr送信 & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X + dbl半弦).ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr
+                                str送信 = str送信 & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X + dbl半弦).ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr
                                 ' Type 3 is drawn as two arcs, one from each axis end to the
                                 ' silhouette point at ±dbl半弦. The first is sent here, and the
                                 ' second, built on the next line, is sent by the call after End
                                 ' Select.
-                                MSG送信(ml, mstr送信)
-                                mstr送信 = "_ELLIPSE" & vbCr & "A" & vbCr & "C" & vbCr & dbl穴X.ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & dbl穴X.ToString("0.####") & "," & dbl下弧Y.ToString("0.####") & vbCr & (dbl穴X - dbl半弦).ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr
+                                MSG送信(lngCAD, str送信)
+                                str送信 = "_ELLIPSE" & vbCr & "A" & vbCr & "C" & vbCr & dbl穴X.ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & dbl穴X.ToString("0.####") & "," & dbl下弧Y.ToString("0.####") & vbCr & (dbl穴X - dbl半弦).ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr
                         End Select
-                        MSG送信(ml, mstr送信)
+                        MSG送信(lngCAD, str送信)
                     End If
                     If byt上弧種別 <> 0 Then
-                        mstr送信 = "_ELLIPSE" & vbCr & "A" & vbCr & "C" & vbCr & dbl穴X.ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & dbl穴X.ToString("0.####") & "," & dbl上弧Y.ToString("0.####") & vbCr
+                        str送信 = "_ELLIPSE" & vbCr & "A" & vbCr & "C" & vbCr & dbl穴X.ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & dbl穴X.ToString("0.####") & "," & dbl上弧Y.ToString("0.####") & vbCr
                         Select Case byt上弧種別
                             Case 1
-                                mstr送信 = mstr送信 & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr
+                                str送信 = str送信 & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr
                             Case 2
-                                mstr送信 = mstr送信 & (dbl穴X - dbl半弦).ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr & (dbl穴X + dbl半弦).ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr
+                                str送信 = str送信 & (dbl穴X - dbl半弦).ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr & (dbl穴X + dbl半弦).ToString("0.####") & "," & (dbl基準Y + dbl半径).ToString("0.####") & vbCr
                             Case 3
-                                mstr送信 = mstr送信 & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X - dbl半弦).ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr
-                                MSG送信(ml, mstr送信)
-                                mstr送信 = "_ELLIPSE" & vbCr & "A" & vbCr & "C" & vbCr & dbl穴X.ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & dbl穴X.ToString("0.####") & "," & dbl上弧Y.ToString("0.####") & vbCr & (dbl穴X + dbl半弦).ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr
+                                str送信 = str送信 & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X - dbl半弦).ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr
+                                MSG送信(lngCAD, str送信)
+                                str送信 = "_ELLIPSE" & vbCr & "A" & vbCr & "C" & vbCr & dbl穴X.ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & (dbl穴X - dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr & dbl穴X.ToString("0.####") & "," & dbl上弧Y.ToString("0.####") & vbCr & (dbl穴X + dbl半弦).ToString("0.####") & "," & (dbl基準Y - dbl半径).ToString("0.####") & vbCr & (dbl穴X + dbl穴半径).ToString("0.####") & "," & dbl楕円中心Y.ToString("0.####") & vbCr
                         End Select
-                        MSG送信(ml, mstr送信)
+                        MSG送信(lngCAD, str送信)
                     End If
 NEXTLOOP:
                     ' This lets the progress form handle its cancel button. It is checked after
@@ -259,7 +259,7 @@ NEXTLOOP:
                 Next
                 ' This is a vertical reference line through each column's hole center, reaching
                 ' msng余分長さ beyond the cylinder on both sides.
-                If chk基準線使用.Checked = True Then 基準線出力(ml, 0, dbl穴X, dbl基準Y + msng径 * 0.5 + msng余分長さ, dbl穴X, dbl基準Y - msng径 * 0.5 - msng余分長さ, 0, 0)
+                If chk基準線使用.Checked = True Then 基準線出力(lngCAD, gcon基準線_直線, dbl穴X, dbl基準Y + msng径 * 0.5 + msng余分長さ, dbl穴X, dbl基準Y - msng径 * 0.5 - msng余分長さ, 0, 0)
                 System.Windows.Forms.Application.DoEvents()
             Next
             If chk基準線使用.Checked = True Then
@@ -273,14 +273,14 @@ NEXTLOOP:
                     dbl開始X = dbl右端X - msng開始距離 - (msrt列数 - 1) * msngピッチ - dbl穴半径 - msng余分長さ
                 End If
 
-                For mint2 = 1 To msrt条数
-                    dbl角度 = msng開始角度 + (mint2 - 1) * 360.0 / msrt条数
+                For int条 = 1 To msrt条数
+                    dbl角度 = msng開始角度 + (int条 - 1) * 360.0 / msrt条数
                     If dbl角度 >= 360 Then dbl角度 = dbl角度 - 360 Else If dbl角度 < 0 Then dbl角度 = dbl角度 + 360
                     ' Row lines are drawn only for angles strictly inside the front half and off
                     ' the axes; 0, 90 and 270 get none here.
                     If (dbl角度 > 0 And dbl角度 < 90) Or (dbl角度 > 270 And dbl角度 < 360) Then
-                        dbl楕円中心Y = dbl基準Y + dbl半径 * Math.Sin(dbl角度 * 0.017453294444444444)
-                        基準線出力(ml, 0, dbl開始X, dbl楕円中心Y, dbl穴X, dbl楕円中心Y, 0, 0)
+                        dbl楕円中心Y = dbl基準Y + dbl半径 * Math.Sin(dbl角度 * gconラジアンへ変換)
+                        基準線出力(lngCAD, gcon基準線_直線, dbl開始X, dbl楕円中心Y, dbl穴X, dbl楕円中心Y, 0, 0)
                     End If
                 Next
             End If

@@ -14,7 +14,7 @@ Public Class frm起動処理
 
         ' GetProcessesByName always includes this process, so an upper bound above 0 means another
         ' copy with the same process name is already running.
-        If UBound(System.Diagnostics.Process.GetProcessesByName(CStr(System.Diagnostics.Process.GetCurrentProcess.ProcessName))) > 0 Then
+        If UBound(System.Diagnostics.Process.GetProcessesByName(System.Diagnostics.Process.GetCurrentProcess.ProcessName)) > 0 Then
             Result = MsgBox("多重起動はできません", MsgBoxStyle.Information, "クララ")
             End
         End If
@@ -177,7 +177,7 @@ Public Class frm起動処理
         Dim i As Byte
         ' Clears the eight run flags, indexes 0 to 7.
         For i = 0 To 7
-            gstuオプション.bln実行済み(CInt(i)) = False
+            gstuオプション.bln実行済み(i) = False
         Next i
         gstu現在スタイルデータ.bln出力済み = False
         Me.Cursor = Cursors.WaitCursor

@@ -601,10 +601,10 @@ Public Class frm面指定矢印
             stu寸法.sng矢印サイズ = gstu一括寸法(cbo一括寸法.SelectedIndex - 1).sng寸法_矢印サイズ
         End If
 
-        blnResult = 文字スタイル設定(lngCAD, 4)
+        blnResult = 文字スタイル設定(lngCAD, gconスタイル_寸法)
         If blnResult = False Then Exit Sub
 
-        blnResult = 設定出力_寸法(lngCAD, stu寸法, 3)
+        blnResult = 設定出力_寸法(lngCAD, stu寸法, 設定出力寸法_面指定)
         If blnResult = False Then Exit Sub
 
 

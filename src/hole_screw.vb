@@ -37,7 +37,7 @@ Partial Public Class frmネジ穴
         Dim s下上Y, s下下Y, s下X1, s下X2, s下縦線X, s下補助X1, s下補助X2 As Single
         Dim s始X, s始Y, s終X, s終Y, s始Y2, s終Y2 As Single
 
-        Dim ss作図数 As Boolean
+        Dim bln複数作図 As Boolean
 
         s1X = 236
         s1Y = 296
@@ -86,12 +86,12 @@ Partial Public Class frmネジ穴
         p補助.DashPattern = New Single() {10, 4}
         p仮.DashPattern = New Single() {4, 4}
 
-        ' ss作図数 is False for figure type 7 or a single drawing. It decides which reference-point
+        ' bln複数作図 is False for figure type 7 or a single drawing. It decides which reference-point
         ' leader below is black and which is gray, and whether the lower section is grayed.
         If cbo図形種類.SelectedIndex = 7 Or rdo作図数_1.Checked = True Then
-            ss作図数 = False
+            bln複数作図 = False
         Else
-            ss作図数 = True
+            bln複数作図 = True
         End If
 
 
@@ -354,7 +354,7 @@ Partial Public Class frmネジ穴
 
 
         '基準点
-        If ss作図数 = False Then
+        If bln複数作図 = False Then
             ' The two leaders always take opposite colors. The one for the active reference point
             ' is black.
             p描画.Color = Color.Black
@@ -369,7 +369,7 @@ Partial Public Class frmネジ穴
         s終Y = 259
         mGr.DrawLine(p描画, s始X, s始Y, s終X, s終Y)
 
-        If ss作図数 = False Then
+        If bln複数作図 = False Then
             p描画.Color = Color.Gray
         Else
             p描画.Color = Color.Black
@@ -384,7 +384,7 @@ Partial Public Class frmネジ穴
 
         ' The third leader is drawn only for orientation 1, the non-grayed state and the second
         ' point-count entry.
-        If rdo作図向き_1.Checked And Not ss作図数 And cbo使用点数.SelectedIndex = 1 Then
+        If rdo作図向き_1.Checked And Not bln複数作図 And cbo使用点数.SelectedIndex = 1 Then
             p描画.Color = Color.Black
             ' This leader starts at the button's top-left corner.
             s始X = btn基準点2.Left
@@ -412,7 +412,7 @@ Partial Public Class frmネジ穴
 
         ' When grayed, the auxiliary pen turns gray too. Otherwise it keeps its red color for the
         ' lower guide lines.
-        If ss作図数 = False Then
+        If bln複数作図 = False Then
             p描画.Color = Color.Gray
             p補助.Color = Color.Gray
         Else

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Partial Module bas出力
-	Public Function フランジ出力(ByVal LthWnd As Long, ByVal cur基準X As Single, ByVal cur基準Y As Single, ByVal lng図形番号 As Long, ByVal stuフランジチェック As フランジチェック用) As Boolean
+	Public Function フランジ出力(ByVal LthWnd As Long, ByVal sng基準X As Single, ByVal sng基準Y As Single, ByVal lng図形番号 As Long, ByVal stuフランジチェック As フランジチェック用) As Boolean
 
         Dim adoDataAdapter As System.Data.OleDb.OleDbDataAdapter
 
@@ -46,7 +46,7 @@ Partial Module bas出力
             ' Drawing type picks the views: 0 front, 1 side, 2 back, 3 front and side, 4 side and
             ' back, 5 front and back, 6 all three.
             Select Case byt作図種類
-                Case 0, 3, 5, 6
+                Case gcon作図種類_正面図, gcon作図種類_正面図と側面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
                     '正面を書く必要がある
                     bln正面チェック = True
                 Case Else
@@ -54,14 +54,14 @@ Partial Module bas出力
             End Select
 
             Select Case byt作図種類
-                Case 1, 3, 4, 6
+                Case gcon作図種類_側面図, gcon作図種類_正面図と側面図, gcon作図種類_側面図と裏面図, gcon作図種類_全図
                     bln側面チェック = True
                 Case Else
                     bln側面チェック = False
             End Select
 
             Select Case byt作図種類
-                Case 2, 4, 5, 6
+                Case gcon作図種類_裏面図, gcon作図種類_側面図と裏面図, gcon作図種類_正面図と裏面図, gcon作図種類_全図
                     bln裏面チェック = True
                 Case Else
                     bln裏面チェック = False
@@ -70,7 +70,7 @@ Partial Module bas出力
 
 
         If bln正面チェック Then
-            bln戻り値 = フランジ出力_正面(LthWnd, cur基準X, cur基準Y, lng図形番号, stuフランジチェック)
+            bln戻り値 = フランジ出力_正面(LthWnd, sng基準X, sng基準Y, lng図形番号, stuフランジチェック)
             If Not bln戻り値 Then Return False
         End If
         If GetInputState() Then System.Windows.Forms.Application.DoEvents()
@@ -80,14 +80,14 @@ Partial Module bas出力
 
 
         If bln側面チェック Then
-            bln戻り値 = フランジ出力_側面(LthWnd, cur基準X, cur基準Y, lng図形番号, stuフランジチェック)
+            bln戻り値 = フランジ出力_側面(LthWnd, sng基準X, sng基準Y, lng図形番号, stuフランジチェック)
             If Not bln戻り値 Then Return False
         End If
         If GetInputState() Then System.Windows.Forms.Application.DoEvents()
         If gblnキャンセル Then Exit Function
 
         If bln裏面チェック Then
-            bln戻り値 = フランジ出力_裏面(LthWnd, cur基準X, cur基準Y, lng図形番号, stuフランジチェック)
+            bln戻り値 = フランジ出力_裏面(LthWnd, sng基準X, sng基準Y, lng図形番号, stuフランジチェック)
             If Not bln戻り値 Then Return False
         End If
 
