@@ -320,7 +320,7 @@ Public Class frmハッチング
         End If
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt尺度.Enter, txt角度.Enter
+    Private Sub テキスト_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt尺度.Enter, txt角度.Enter
         'テキストエンター時
 
         With CType(sender, TextBox)

@@ -145,7 +145,7 @@ Public Class frmハッチング設定
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt角度.Enter _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt角度.Enter _
         , txt尺度.Enter, txt下巻角度.Enter, txt下巻尺度.Enter
         Dim txt As TextBox
 

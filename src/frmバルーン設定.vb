@@ -101,7 +101,7 @@ Public Class frmバルーン設定
             e.Handled = True
         End If
     End Sub
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt矢印サイズ.Enter, txtバルーン半径.Enter, txt文字サイズ.Enter
+    Private Sub テキスト_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt矢印サイズ.Enter, txtバルーン半径.Enter, txt文字サイズ.Enter
         '　フォーカス取得時に内容を選択する
         Dim ctlText As TextBox
 

@@ -59,7 +59,7 @@ Partial Public Class frmフランジ
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles txt図間距離.Enter, txt比重.Enter, txt鍔径.Enter, txt鍔長さ.Enter, txt外径.Enter, txt内径.Enter, txt中繰り径.Enter, txt中繰り長さ.Enter, txt余分長さ.Enter, txt寸法開始縦余分.Enter, txt寸法開始横余分.Enter, txt寸法間余分.Enter, txt全長.Enter, txt2段目内径.Enter, txt1段目長さ.Enter
         Dim objText As TextBox
         objText = CType(sender, TextBox)

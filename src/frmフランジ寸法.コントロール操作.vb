@@ -42,7 +42,7 @@ Partial Public Class frmフランジ寸法
         End Select
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
       Handles txt仕上_内径.Enter, txt仕上_外径.Enter, txt寸法_鍔径.Enter, txt寸法_全長.Enter, _
       txt寸法_内径.Enter, txt寸法_外径.Enter, txt寸法_二段目内径.Enter, txt寸法_一段目長さ.Enter, _
       txt寸法_ハメ込み長さ.Enter, txt寸法_鍔長さ.Enter, txt寸法_中繰り長さ.Enter, txt寸法_中繰り径.Enter, _

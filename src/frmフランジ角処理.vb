@@ -347,7 +347,7 @@ Public Class frmフランジ角処理
         End Select
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt左外角の大きさ.Enter, txt右外角の大きさ.Enter, txt左内角の大きさ.Enter, txt右内角の大きさ.Enter, txt2段目左角の大きさ.Enter, txt2段目右角の大きさ.Enter, txt中繰り奥角の大きさ.Enter, txt1段目奥角の大きさ.Enter, txt鍔右外角の大きさ.Enter, txt鍔右内角の大きさ.Enter
+    Private Sub テキスト_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt左外角の大きさ.Enter, txt右外角の大きさ.Enter, txt左内角の大きさ.Enter, txt右内角の大きさ.Enter, txt2段目左角の大きさ.Enter, txt2段目右角の大きさ.Enter, txt中繰り奥角の大きさ.Enter, txt1段目奥角の大きさ.Enter, txt鍔右外角の大きさ.Enter, txt鍔右内角の大きさ.Enter
         ' Selects all when the box is entered. A mouse click then resets the selection, which is
         ' why the MouseDown handler selects again.
         With CType(sender, TextBox)

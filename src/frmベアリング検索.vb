@@ -320,7 +320,7 @@ Public Class frmベアリング検索
         End Select
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt外径.Enter, txt内径.Enter, txt幅.Enter
+    Private Sub テキスト_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt外径.Enter, txt内径.Enter, txt幅.Enter
         'FileName = Kurara frmベアリング検索.vb"
 
         Dim txtWork As TextBox

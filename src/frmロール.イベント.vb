@@ -105,7 +105,7 @@ Partial Public Class frmロール
     '  引数：None
     ' 戻値：None
     '===============================================================
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
                 Handles _
                 txt右開先長さ.Enter, _
                 txt右開先径.Enter, _

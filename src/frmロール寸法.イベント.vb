@@ -31,7 +31,7 @@ Partial Public Class frmロール寸法
         End Select
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
       txt仕上_右開先径.Enter, txt仕上_左開先径.Enter, txt仕上_ゴム巻径.Enter, txt寸法_右開先長さ.Enter, _
       txt寸法_右開先径.Enter, txt寸法_左開先長さ.Enter, txt寸法_左開先径.Enter, txt寸法_ゴム巻長さ.Enter, _
       txt仕上_内径.Enter, txt仕上_外径.Enter, txt寸法_ゴム巻径.Enter, txt寸法_長さ.Enter, _

@@ -176,7 +176,7 @@ Public Class frmロール計算
                 e.Handled = True
         End Select
     End Sub
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
 txt比重.Enter, txtゴム下巻比重.Enter, txtゴム比重.Enter
 
         Dim Control As TextBox = CType(sender, TextBox)

@@ -357,7 +357,7 @@ Public Class frm一括寸法入力
     '   機  能  テキストコントロールに設定されたEnter(Got Focus)時の処理を行う
     '   備  考  
     '============================================================================================================
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
                                     Handles txt寸法_起点オフセット.Enter, txt寸法_文字サイズ尺度.Enter, _
                                                 txt寸法_文字サイズ.Enter, txt寸法_延長線長さ.Enter, txt寸法_寸法線延長長さ.Enter, _
                                                 txt寸法_文字オフセット.Enter, txt寸法_矢印サイズ.Enter, txt引出線_文字サイズ尺度.Enter, _

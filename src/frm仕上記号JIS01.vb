@@ -449,7 +449,7 @@ Public Class frm仕上記号JIS01
     '   返り値    : なし
     '   機能説明  : 各コントロールにフォーカスが移ったときにTextの内容を全選択
     '   備考      : すべてのテキスト
-    Private Sub txt完成数_Enter( _
+    Private Sub テキスト_Enter( _
     ByVal sender As Object, _
     ByVal e As System.EventArgs) _
     Handles _

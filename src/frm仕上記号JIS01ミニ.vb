@@ -267,7 +267,7 @@ Public Class frm仕上記号JIS01ミニ
     ' *******************************
     '   入力テキストを選択して入力しやすいようにする
     ' *******************************
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles txt削り代.Enter, txt下数値.Enter, txt上記述.Enter, _
     txt下記述.Enter, txt上数値.Enter
 

@@ -214,7 +214,7 @@ Public Class frm仕上記号JIS70ミニ
     '                 : その後にSelectAllの命令を発行する
     ' **********************************************************************************
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt粗さ.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt粗さ.Enter
         Dim txt As System.Windows.Forms.TextBox = sender
 
         txt.SelectAll()

@@ -264,7 +264,7 @@ Public Class frm仕上記号JIS94
     End Sub
 #End Region
 #Region "完成数_Enterイベント"
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles txt下限値.Enter, txt記号サイズ.Enter, txt削り代.Enter, txt追加表記1.Enter, txt追加表記2.Enter, txt角度.Enter, txt文字オフセット.Enter, txt文字サイズ.Enter, txt上限値.Enter
         Dim w_Text As TextBox = CType(sender, TextBox)
 #Region "中身全選択"

@@ -239,7 +239,7 @@ Public Class frm仕上記号JIS94ミニ
     '------------------------------------------------------------------------------------------
     '       戻動作：なし
     '==========================================================================================
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles txt上限値.Enter, txt下限値.Enter, txt削り代.Enter, txt追加表記2.Enter, txt追加表記1.Enter
         Dim txtTemp As TextBox = sender
         txtTemp.SelectAll()

@@ -88,7 +88,7 @@ Public Class frm仕上記号設定
                 e.Handled = True
         End Select
     End Sub
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
                 Handles txt文字サイズ.Enter, txt文字オフセット.Enter, txt記号サイズ.Enter
 
         Dim obj As TextBox = CType(sender, TextBox)

@@ -534,7 +534,7 @@ Public Class frm付属スナップ溝入力
 #End Region
 
 #Region "テキストボックス処理"
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt上数値.Enter, txt距離.Enter, txt下数値.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt上数値.Enter, txt距離.Enter, txt下数値.Enter
         Dim txtControl As TextBox = DirectCast(sender, TextBox)
         txtControl.SelectAll()
     End Sub

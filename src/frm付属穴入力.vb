@@ -783,7 +783,7 @@ Public Class frm付属穴入力
             e.Handled = True
         End If
     End Sub
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPCD.Enter, txt穴数.Enter, txt開始角度.Enter, txt数値1.Enter, txt数値2.Enter, txt数値3.Enter, txt数値4.Enter
+    Private Sub テキスト_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPCD.Enter, txt穴数.Enter, txt開始角度.Enter, txt数値1.Enter, txt数値2.Enter, txt数値3.Enter, txt数値4.Enter
         Dim edtThis As TextBox
         edtThis = sender
         edtThis.SelectAll()

@@ -579,7 +579,7 @@ Public Class frm全体オプション
     '   Returns   :
     '   Comments  : Enter時テキスト全選択
     '-------------------------------------------------------------------------------
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles txt図形線レイヤー名.Enter, _
                 txt基準線レイヤー名.Enter, _
                 txt短縮線レイヤー名.Enter, _

@@ -128,7 +128,7 @@ Public Class frm垂線
         End If
         e.Handled = True
     End Sub
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt垂線距離.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt垂線距離.Enter
         Dim TXT As TextBox
         TXT = sender
         TXT.SelectAll()

@@ -402,7 +402,7 @@ Public Class frm寸法ミニ
     End Sub
 
     '寸法完成数_Enterイベント
-    Private Sub txt完成数_Enter(ByVal sender As System.Object, _
+    Private Sub テキスト_Enter(ByVal sender As System.Object, _
      ByVal e As System.EventArgs) Handles txt中文字.Enter, _
      txt上数値.Enter, txt下数値.Enter
         Dim txt As TextBox

@@ -161,7 +161,7 @@ Public Class frm寸法設定
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles txt起点オフセット.Enter, txt文字オフセット.Enter, txt延長線長さ.Enter, _
             txt文字サイズ.Enter, txt寸法線延長長さ.Enter, txt矢印サイズ.Enter, txt文字サイズ尺度.Enter
 

@@ -393,7 +393,7 @@ Public Class frm引出線
         End If
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt文字サイズ.Enter, _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt文字サイズ.Enter, _
                                                                                                      txt上下文字サイズ尺度.Enter, _
                                                                                                      txt文字オフセット.Enter, _
                                                                                                      txt矢印サイズ.Enter, _

@@ -171,7 +171,7 @@ Public Class frm引出線設定
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt文字サイズ.Enter, txt文字サイズ尺度.Enter, txt文字オフセット.Enter, txt矢印サイズ.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt文字サイズ.Enter, txt文字サイズ尺度.Enter, txt文字オフセット.Enter, txt矢印サイズ.Enter
 
         Dim txtTextBox As System.Windows.Forms.TextBox
 

@@ -133,7 +133,7 @@ Partial Public Class frm注記
         End If
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt芯金.Enter, txt隅部.Enter, txt角部.Enter, txtたわみ量.Enter, txt中央部たわみ量.Enter, txt文字サイズ.Enter, txt文字オフセット.Enter, txt縮尺.Enter, txtゴム.Enter, txt総重量.Enter, txt慣性モーメント.Enter, txt内筒ヤング率.Enter, txtパイプヤング率.Enter, txt荷重.Enter, txt荷重幅.Enter, txt図間距離.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt芯金.Enter, txt隅部.Enter, txt角部.Enter, txtたわみ量.Enter, txt中央部たわみ量.Enter, txt文字サイズ.Enter, txt文字オフセット.Enter, txt縮尺.Enter, txtゴム.Enter, txt総重量.Enter, txt慣性モーメント.Enter, txt内筒ヤング率.Enter, txtパイプヤング率.Enter, txt荷重.Enter, txt荷重幅.Enter, txt図間距離.Enter
         Dim txt As System.Windows.Forms.TextBox = sender
         txt.SelectAll()
     End Sub

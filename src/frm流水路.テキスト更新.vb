@@ -78,7 +78,7 @@ Partial Public Class frm流水路
     ''' <summary>
     ''' Selects the whole value when a field is entered from the keyboard, so typing replaces it.
     ''' </summary>
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt余分長さ.Enter, txt組数.Enter, txt穴位置幅.Enter, txt内径.Enter, txtヤキバメ径.Enter, txt縦壁厚さ.Enter, txt底径.Enter, txt外径.Enter, txt長さ.Enter, txt開き幅.Enter, txt寸法間余分.Enter, txt穴径.Enter, txt横壁厚さ.Enter, txt短縮長さ.Enter, txt寸法開始横余分.Enter, txt寸法開始縦余分.Enter, txt文字サイズ.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt余分長さ.Enter, txt組数.Enter, txt穴位置幅.Enter, txt内径.Enter, txtヤキバメ径.Enter, txt縦壁厚さ.Enter, txt底径.Enter, txt外径.Enter, txt長さ.Enter, txt開き幅.Enter, txt寸法間余分.Enter, txt穴径.Enter, txt横壁厚さ.Enter, txt短縮長さ.Enter, txt寸法開始横余分.Enter, txt寸法開始縦余分.Enter, txt文字サイズ.Enter
         Dim mobjObject As TextBox
 
         'オブジェクト

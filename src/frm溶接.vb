@@ -322,7 +322,7 @@ Public Class frm溶接
         End Select
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtサイズ.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtサイズ.Enter
         Dim txtTemp As System.Windows.Forms.TextBox
         txtTemp = CType(sender, System.Windows.Forms.TextBox)
         txtTemp.SelectAll()

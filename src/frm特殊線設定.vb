@@ -134,7 +134,7 @@ Public Class frm特殊線設定
         End Select
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
                 txt短縮線_幅.Enter, _
                 txt短縮線_余分長さ.Enter, _
                 txt断面曲線_幅.Enter, _

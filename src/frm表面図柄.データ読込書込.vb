@@ -211,7 +211,7 @@ Partial Public Class frm表面図柄
 
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles txt余分長さ.Enter, txt長さ.Enter, txt径.Enter, txtリード.Enter, txtピッチ.Enter, txt角度.Enter, txt中心半径.Enter, txt列数.Enter, txt条数.Enter, txt開始角度.Enter, txt開始距離.Enter, txt開先角の大きさ.Enter, txt深さ.Enter, txt開先幅.Enter, txt底幅.Enter, txt底角の大きさ.Enter
 
         Dim テキスト As TextBox

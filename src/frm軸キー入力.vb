@@ -183,7 +183,7 @@ Public Class frm軸キー入力
         End If
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt長さ.Enter, txt幅.Enter, txt深さ.Enter, txt距離.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt長さ.Enter, txt幅.Enter, txt深さ.Enter, txt距離.Enter
         Dim txt As TextBox
         txt = CType(sender, TextBox)
         txt.SelectAll()

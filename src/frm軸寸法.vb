@@ -498,7 +498,7 @@ Public Class frm軸寸法
     End Sub
 
     '補 助 2）入力項目にフォーカスが入った時の補助関数
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles txt寸法_先端穴径.Enter, _
         txt寸法_先端穴長さ.Enter, _
         txt寸法_中繰り径.Enter, _

@@ -137,7 +137,7 @@ Public Class frm面取り寸法設定
     '-------------------------------------------------------------------------------
     '   テキスト全選択
     '-------------------------------------------------------------------------------
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt文字サイズ.Enter, _
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt文字サイズ.Enter, _
     txt文字オフセット.Enter, txt矢印サイズ.Enter
 
         With CType(sender, TextBox)

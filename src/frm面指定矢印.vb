@@ -265,7 +265,7 @@ Public Class frm面指定矢印
         End If
     End Sub
 
-    Private Sub txt完成数_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt矢印長さ.Enter, txt矢印サイズ.Enter, txt上文字.Enter, txt文字サイズ.Enter, txt下文字.Enter, txt上距離.Enter, txt下距離.Enter
+    Private Sub テキスト_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt矢印長さ.Enter, txt矢印サイズ.Enter, txt上文字.Enter, txt文字サイズ.Enter, txt下文字.Enter, txt上距離.Enter, txt下距離.Enter
         Dim txt As TextBox = CType(sender, TextBox)
 
         txt.SelectAll()
