@@ -207,7 +207,6 @@ Module basWinAPI
             ' Error trapping stays on for the rest of the function, so a failed declare call does
             ' not throw.
             On Error Resume Next
-            gstrOSVer.dwOSVersionInfoSize = System.Runtime.InteropServices.Marshal.SizeOf(gstrOSVer)
             lngStatus = GetVersionExA(gstrOSVer)
             ' A zero return means the query failed. In that case the platform is reported as
             ' VER_PLATFORM_WIN32_WINDOWS.

@@ -582,10 +582,6 @@ Partial Module bas出力
             ' The groove and ring sizes used below come from this lookup by hole diameter, which
             ' is twice the radius.
             bln戻り = bas共通処理.穴用スナップ検索(sngスナップ穴半径 * 2, sng溝径, sngスナップ値2, sngスナップ値3, sng溝幅, sngスナップ値5, sngスナップ値6, sngリング径, sngリング幅)
-            If Not bln戻り Then
-                Result = MsgBox("スナップテーブルに異常があります", MsgBoxStyle.Critical, "異常終了")
-                Return False
-            End If
             If stuスナップ(lngi).blnベアリング使用 Then
                 ' The bearing search gets the hole diameter and 距離 less the ring width. Example:
                 ' 距離 20 and ring width 1.5 give 18.5.

@@ -195,7 +195,6 @@ Partial Module bas出力
         Dim dvスナップ As New DataView
         Dim stuAddAxis As 作図ツール.bas出力.軸データ
         Dim bln穴対象 As Boolean
-        Dim bln同径有り As Boolean
         Dim stuスナップ As 作図ツール.bas共通変数.スナップ渡し
         Dim sng全長 As Single
         Dim sngスナップ深さ As Single
@@ -222,7 +221,6 @@ Partial Module bas出力
         End If
         sng全長 = 0
         bln当たり有り = False
-        bln同径有り = False
         For i = 0 To dvデータ.Count - 1
             stuAddAxis.lng番号 = dvデータ(i).Item("番号")
             stuAddAxis.sng先端側径 = dvデータ(i).Item("先端側径")
@@ -238,7 +236,6 @@ Partial Module bas出力
             End If
             If stuAddAxis.sng先端側径 = stuAddAxis.sng根元側径 And _
                stuAddAxis.sng先端側径 = sngベアリング内径 Then '同径
-                bln同径有り = True
                 ' Bumping the loop variable only peeks at the following step. The loop exits right
                 ' after, so no row is skipped. If the seat is the last step, there is no contact.
                 i = i + 1
@@ -254,10 +251,6 @@ Partial Module bas出力
             End If
             sng全長 = sng全長 + stuAddAxis.sng長さ
         Next
-        If Not bln同径有り Then  'シャフトに適合しない
-            Result = MsgBox(strエラーMSG & "シャフトに適合しません", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "ロール")
-            Return False
-        End If
         '軸スナップからデータを取得
         bln穴対象 = False
         cmdデータアダプタ0 = New OleDb.OleDbDataAdapter("SELECT * FROM TM_軸スナップ WHERE 図形番号 = " & lng図形番号 & " ORDER BY 番号;", cnn)

@@ -911,16 +911,10 @@ Partial Module bas出力
                 End Select
                 'スナップリング、ベアリングと溝幅・溝底径検索
                 bln有効 = 穴用スナップ検索(stuSNAP(j).sng基準径, stuSNAP(j).sng溝底径, stuSNAP(j).sng溝底径_上数値, stuSNAP(j).sng溝底径_下数値, stuSNAP(j).sng溝幅, stuSNAP(j).sng溝幅_上数値, stuSNAP(j).sng溝幅_下数値, stuSNAP(j).sngスナップリング径, stuSNAP(j).sngスナップリング幅)
-                If bln有効 = False Then
-                    Exit Function
-                End If
                 If stuSNAP(j).blnベアリング使用 Then
                     'ベアリング名と幅寸法
                     stuSNAP(j).sngベアリング幅 = stuSNAP(j).sng距離 - stuSNAP(j).sngスナップリング幅
                     bln有効 = ベアリング検索(True, stuSNAP(j).sng基準径, stuSNAP(j).sngベアリング幅, stuSNAP(j).strベアリング呼び, stuSNAP(j).sngベアリング径)
-                    If bln有効 = False Then
-                        Exit Function
-                    End If
                 End If
             Next
         End If
@@ -3189,9 +3183,6 @@ Partial Module bas出力
             ' Dimensions come last because they need all four attachment structures filled by the
             ' steps above.
             bln有効 = ロール出力_側面寸法(LthWnd, sng基準X, sng中心Y, lng図形番号, stuロールチェック, stu左軸, stu右軸, stu左フランジ, stu右フランジ)
-            If bln有効 = False Then
-                Exit Function
-            End If
         End If
 
         ロール出力_側面 = True

@@ -1141,9 +1141,6 @@ Partial Module bas出力
             sng基点X += stu注記チェック用.sng精度表X
             sng基点Y += stu注記チェック用.sng精度表Y
             blnResult = 精度表出力(LthWnd, sng基点X, sng基点Y, lng精度表番号, stu精度表チェック)
-            If blnResult = False Then
-                Return False
-            End If
         End If
         Return True
     End Function

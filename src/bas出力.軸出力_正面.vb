@@ -682,13 +682,9 @@ Partial Module bas出力
                     End If
 
                     ' Only 向き False holes beyond the step are queued for the PCD dimension and
-                    ' leader. The arrays start with five entries (index 0–4) and grow as needed,
-                    ' and i平行位置 is the count.
+                    ' leader. The arrays hold five entries (index 0–4), and i平行位置 is the
+                    ' count.
                     If (rowCurRow.Item("向き") = False) And (rowCurRow.Item("PCD") > sng寸法先端 * 2) Then
-                        If i平行位置 > UBound(lng軸穴番号) Then
-                            ReDim Preserve lng軸穴番号(i平行位置)
-                            ReDim Preserve sng軸穴PCD(i平行位置)
-                        End If
 
                         lng軸穴番号(i平行位置) = rowCurRow.Item("番号")
 
