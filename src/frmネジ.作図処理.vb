@@ -777,6 +777,10 @@ Partial Public Class frmネジ
                     Else
                         sngPointY = gsng基準点1Y
                     End If
+                    If bln各寸法別記入 Then
+                        ' As in the horizontal case, base point 1 marks the washer face farther from the head.
+                        sngPointY = sngPointY - lngLeftRight2 * sngSpringwasherLength
+                    End If
                     sngPointX = gsng基準点1X
                     Select Case cbo図形種類.SelectedIndex
                         Case 0, 1, 2
@@ -964,6 +968,15 @@ Partial Public Class frmネジ
                         sngPointY = gsng基準点1Y
                         DblX = gsng基準点1X - DblDist
                         DblY = gsng基準点1Y - DblDist2
+                    End If
+                    If bln各寸法別記入 Then
+                        ' As in the horizontal case, base point 1 marks the washer face farther from the head.
+                        DblDist = lngLeftRight * System.Math.Sqrt(sngSpringwasherLength ^ 2 / (dblAngleT ^ 2 + 1))
+                        DblDist2 = dblAngleT * DblDist
+                        sngPointX = sngPointX - DblDist
+                        sngPointY = sngPointY - DblDist2
+                        DblX = DblX - DblDist
+                        DblY = DblY - DblDist2
                     End If
                     Select Case cbo図形種類.SelectedIndex
                         Case 0, 1, 2

@@ -273,6 +273,23 @@ Public Class PartsTests
         Click(f.btn作図)
         Assert.That(ログ(), Does.Contain("|_LINE|5.5,39.8|12.5,39.8||_LINE|5.5,20.2|12.5,20.2||"))
         Assert.That(ログ(), Does.EndWith("|_LINE|2.5,30|30.5,30||"))
+
+        ' With a spring washer (2.5 thick) base point 1 is the washer face farther from the head
+        ' in every orientation: horizontal, the head's face at X 12.5 − 2.5; vertical (point 2
+        ' straight below) at Y 30 + 2.5; slanted along (0.8, −0.6) at 2.5 back, (10.5, 31.5).
+        f.chkスプリングワッシャ.Checked = True
+        File.WriteAllText(LogFile, "")
+        Click(f.btn作図)
+        Assert.That(ログ(), Does.StartWith("_LINE|3,39.8|10,39.8||"))
+        f.cbo使用点数.SelectedIndex = 1
+        Environment.SetEnvironmentVariable("CADSTUB_POINT", "12.5,30;12.5,0")
+        File.WriteAllText(LogFile, "")
+        Click(f.btn基準点1_1) : Click(f.btn基準点2) : Click(f.btn作図)
+        Assert.That(ログ(), Does.Contain("|_LINE|22.3,39.5|22.3,32.5||"))
+        Environment.SetEnvironmentVariable("CADSTUB_POINT", "12.5,30;16.5,27")
+        File.WriteAllText(LogFile, "")
+        Click(f.btn基準点1_1) : Click(f.btn基準点2) : Click(f.btn作図)
+        Assert.That(ログ(), Does.Contain("|_LINE|10.78,43.54|16.38,39.34||"))
         f = 再び(Of frmネジ)(f, "btnネジ")
         Assert.That(f.cbo図形種類.SelectedIndex & " " & f.cbo基準サイズ_六角.Text & " " & f.txt余分長さ.Text & " " & f.txt山無し長さ.Text, [Is].EqualTo("1 M10 3 10"))
         Click(f.btn初期化)
