@@ -125,167 +125,167 @@ Module bas更新処理
 
                 'フィールドの存在確認をしてからフィールドを追加
                 If bln_寸法 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "寸法_文字サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [寸法_文字サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "寸法_文字オフセット") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [寸法_文字オフセット] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "寸法_矢印種類") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [寸法_矢印種類] BYTE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "寸法_矢印サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [寸法_矢印サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "寸法_寸法線延長長さ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [寸法_寸法線延長長さ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "寸法_起点オフセット") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [寸法_起点オフセット] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "寸法_延長線長さ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [寸法_延長線長さ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_文字 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "寸法_文字サイズ尺度") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [寸法_文字サイズ尺度] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_引出 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "引出線_文字サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [引出線_文字サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "引出線_文字オフセット") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [引出線_文字オフセット] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "引出線_矢印種類") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [引出線_矢印種類] BYTE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "引出線_矢印サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [引出線_矢印サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_引寸 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "引出線_文字サイズ尺度") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [引出線_文字サイズ尺度] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_面取 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "面取り寸法_文字サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [面取り寸法_文字サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "面取り寸法_文字オフセット") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [面取り寸法_文字オフセット] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "面取り寸法_矢印種類") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [面取り寸法_矢印種類] BYTE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "面取り寸法_矢印サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [面取り寸法_矢印サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_仕上 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "仕上_文字サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [仕上_文字サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "仕上_文字オフセット") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [仕上_文字オフセット] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "仕上_記号サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [仕上_記号サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_短縮線 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "短縮線_幅") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [短縮線_幅] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "短縮線_余分長さ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [短縮線_余分長さ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_軸外径 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "ドリル先端") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [ドリル先端] BIT;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "ドリル深さ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [ドリル深さ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_文斜め = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "前段から斜め") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [前段から斜め] BIT;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_断面曲 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "バルーン_バルーン形状") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [バルーン_バルーン形状] BYTE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "バルーン_文字サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [バルーン_文字サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "バルーン_バルーン半径") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [バルーン_バルーン半径] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "バルーン_矢印種類") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [バルーン_矢印種類] BYTE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "バルーン_矢印サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [バルーン_矢印サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "ハッチング_パターン") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [ハッチング_パターン] BYTE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "ハッチング_角度") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [ハッチング_角度] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "ハッチング_尺度") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [ハッチング_尺度] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "断面曲線_幅") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [断面曲線_幅] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "断面曲線_余分長さ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [断面曲線_余分長さ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If
                 End If
                 If bln_流水路 = True Then
-                    If フィールド存在確認(sz_Table, "") = False Then
+                    If フィールド存在確認(sz_Table, "文字サイズ") = False Then
                         Cm = New OleDb.OleDbCommand("ALTER TABLE " & sz_Table & " ADD COLUMN [文字サイズ] SINGLE;", Cn)
                         Cm.ExecuteNonQuery()
                     End If

@@ -552,7 +552,7 @@ Partial Module bas更新処理
                     Case Else
                         str = "TM_ロール"
                 End Select
-                If フィールド存在確認(str, "") = False Then
+                If フィールド存在確認(str, "一括寸法") = False Then
                     cm = New System.Data.OleDb.OleDbCommand("ALTER TABLE " & str & " ADD COLUMN [一括寸法] BYTE;", cn)
                     cm.ExecuteNonQuery()
                 End If
@@ -610,7 +610,7 @@ Partial Module bas更新処理
                     Case Else
                         str = "TM_角処理"
                 End Select
-                If フィールド存在確認(str, "") = False Then
+                If フィールド存在確認(str, "一括寸法") = False Then
                     cm = New System.Data.OleDb.OleDbCommand("ALTER TABLE " & str & " ADD COLUMN [一括寸法] BYTE;", cn)
                     cm.ExecuteNonQuery()
                 End If

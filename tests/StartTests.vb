@@ -69,6 +69,16 @@ Public Class StartTests
         Execute("UPDATE TM_バージョン SET リビジョン = 1")
         Start()
         Assert.That(Query("SELECT group_concat(図形番号 || ':' || ゴム巻) FROM (SELECT * FROM TM_ロール ORDER BY 図形番号)"), [Is].EqualTo("0:0,1:1"))
+
+        ' A 1.3.0 file whose added columns are there already (a second run) is upgraded, not refused;
+        ' its TM_ロール keeps the notation columns of that time, which the 1.5.2 step reads.
+        Fresh()
+        For Each c In {"外径_表記", "ゴム巻径_表記", "内径_表記", "左開先径_表記", "右開先径_表記"}
+            Execute("ALTER TABLE TM_ロール ADD COLUMN " & c & " BYTE")
+        Next
+        Execute("UPDATE TM_バージョン SET マイナー = 3, リビジョン = 0")
+        Assert.That(Child(), Does.Contain("MENU").And.Not.Contain("異常"))
+        Assert.That(CInt(Query("SELECT マイナー * 100 + リビジョン FROM TM_バージョン")), [Is].EqualTo(703))
     End Sub
 End Class
 
