@@ -161,7 +161,7 @@ Partial Module bas読込処理
         '-------------------------------------------------------------------------------
         '変数宣言
         Dim da As OleDbDataAdapter
-        Dim byt1 As Byte
+        Dim byt1 As Integer
         Dim cn As New OleDbConnection
         Dim ds As New DataSet
         Dim dv As New DataView

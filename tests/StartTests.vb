@@ -15,6 +15,11 @@ Public Class StartTests
         Assert.That(menu, [Is].Not.Null)
         Assert.That(menu.Visible, [Is].True)
         Assert.That(menu.btn終了.Visible And menu.btnネジ穴.Visible And menu.btnバージョン.Visible, [Is].True)
+
+        ' With no materials in TS_材質 the start still reaches the menu.
+        Fresh()
+        Execute("DELETE FROM TS_材質")
+        Assert.That(Child(), Does.Contain("MENU").And.Not.Contain("材質テーブルに異常があります"))
     End Sub
 
     <Test>
