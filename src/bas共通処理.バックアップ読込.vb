@@ -76,9 +76,7 @@ Partial Module bas共通処理
             Exit Sub
         End If
 
-        ' The current file is deleted before the copy. If the copy then fails, no data file is
-        ' left at the startup path.
-        My.Computer.FileSystem.DeleteFile(strクラリスデータパス)
+        ' The copy overwrites the current file. If the copy fails, the current file stays.
         My.Computer.FileSystem.CopyFile(strパス名, strクラリスデータパス, True)
 
         データベース更新()
