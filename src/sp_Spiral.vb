@@ -2341,7 +2341,7 @@ Public Class frmスパイラルフィン
                                     sng点X = (sng内筒半径 - dbl切片2) / (dbl傾き - dblタンジェント)
                                     sng点Y = dblタンジェント * sng点X + sng内筒半径
                                     dbl距離 = bas共通処理.距離計算(sng点Y, sng点X, sng交点Y, sng交点X)
-                                    dbl高さ = sng外径半径 - Math.Abs(sng交点Y)
+                                    dbl高さ = sng内筒半径 - Math.Abs(sng交点Y)
                                     dbl割合 = dbl高さ / dbl距離
                                     sng楕円Y = sng中心Y + sng穴sin - sng穴半径 * dbl割合
                                     sng円弧幅 = Math.Sqrt(Math.Abs(Math.Pow(sng穴半径, 2) - Math.Pow(sng穴半径 - dbl距離, 2)))
