@@ -1647,7 +1647,7 @@ Public Class frmスパイラルフィン
                             sng終点X = sng前下右X + sng丸棒半径
                         Else
                             sngテンポラリーY = sng中心Y + int向き * sng内筒半径 - sng前下右Y
-                            sng終点X = sng前下右X - Math.Sqrt(Math.Abs(Math.Pow(sng丸棒半径, 2) - Math.Pow(sngテンポラリーY, 2)))
+                            sng終点X = sng前下右X + Math.Sqrt(Math.Abs(Math.Pow(sng丸棒半径, 2) - Math.Pow(sngテンポラリーY, 2)))
                         End If
 
                         str = "_LINE" & Chr(13) & sng始点X.ToString("0.####") & "," & sng始点Y.ToString("0.####") & Chr(13) & _
