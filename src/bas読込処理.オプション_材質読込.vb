@@ -290,7 +290,7 @@ Partial Module bas読込処理
         gstr矢印出力(13) = "_BOXFILLED"
         gstr矢印出力(14) = "_ARCHTICK"
         gstr矢印出力(15) = "_OBLIQUE"
-        gstr矢印出力(16) = "ANSI31"
+        gstr矢印出力(16) = "_DATUMFILLED"
         gstr矢印出力(17) = "_DATUMBLANK"
         gstr矢印出力(18) = "_INTEGRAL"
         gstr矢印出力(19) = "_NONE"

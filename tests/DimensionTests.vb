@@ -65,9 +65,12 @@ Public Class DimensionTests
         Put(f.txt下数値, "-0.01")
         f.cbo前文字.Text = "φ"
         Put(f.txt文字サイズ, "3.5")
+        f.cbo矢印種類.SelectedIndex = 16
         Click(f.btn基準点1) : Click(f.btn基準点2) : Click(f.btn基準点3)
         Click(f.btn作図)
         Assert.That(Messages, [Is].Empty)
+        ' 塗り潰しデータム is the CAD's filled datum triangle, the pair of 空白データム's _DATUMBLANK.
+        Assert.That(Lines(), Does.Contain("|_DIMBLK|_DATUMFILLED|").And.Not.Contain("ANSI31"))
         Assert.That(Lines(), Does.Contain("|_DIMTXT|3.5|").And.Contain("|_DIMPOST|φ<>\H0.8x;\S+0.02^-0.01;\H1.25x;|_DIMLINEAR|100,100|130,100|H|T||115,120|"))
         Assert.That(Reopen(Of frm寸法)().txt上数値.Text, [Is].EqualTo("0.02"))
         ' A hole's P8 by the standard: no Δ (that is for IT7 and finer), -0.022 and -0.055 at 30.
