@@ -2325,8 +2325,8 @@ Public Class frmスパイラルフィン
                                 Else
                                     byt左楕円 = 3
                                     dbl切片2 = sng交点Y - dbl傾き * sng交点X
-                                    sng点X = (-sng内筒半径 - dbl切片2) / (dbl傾き - dblタンジェント)
-                                    sng点Y = dblタンジェント * sng点X - sng内筒半径
+                                    sng点X = (sng内筒半径 - dbl切片2) / (dbl傾き - dblタンジェント)
+                                    sng点Y = dblタンジェント * sng点X + sng内筒半径
                                     dbl距離 = sng穴半径 - bas共通処理.距離計算(sng点Y, sng点X, sng交点Y, sng交点X)
                                     dbl高さ = sng内筒半径 - Math.Abs(sng穴sin)
                                     dbl割合 = dbl高さ / dbl距離
@@ -2338,8 +2338,8 @@ Public Class frmスパイラルフィン
                                     byt左楕円 = 2
                                     sng左楕円Y = sng中心Y + sng交点Y
                                     dbl切片2 = sng交点Y - dbl傾き * sng交点X
-                                    sng点X = (sng内筒半径 - dbl切片2) / (dbl傾き - dblタンジェント)
-                                    sng点Y = dblタンジェント * sng点X + sng内筒半径
+                                    sng点X = (-sng内筒半径 - dbl切片2) / (dbl傾き - dblタンジェント)
+                                    sng点Y = dblタンジェント * sng点X - sng内筒半径
                                     dbl距離 = bas共通処理.距離計算(sng点Y, sng点X, sng交点Y, sng交点X)
                                     dbl高さ = sng内筒半径 - Math.Abs(sng交点Y)
                                     dbl割合 = dbl高さ / dbl距離

@@ -387,14 +387,16 @@ Public Class DimensionTests
         Assert.That(Lines(), Does.Contain("|_LINE|134.8057,130|141.1719,70||").And.Contain("|_LINE|154.8057,130|161.1719,70||"))
         ' Holes of 5 at 85° and 265°, 10 in from the left end. The one at 265° reaches past the lower bore line, so its
         ' arc ends there, 110 ± √(2.5² − (20·cos 265°)²) = 110 ± 1.7921, from where its edge meets the bore, 100 +
-        ' 20·sin(265° + asin(2.5/20)) = 80.0145; its centre lies between the bore line (80) and the hole's (80.0761).
+        ' 20·sin(265° + asin(2.5/20)) = 80.0145; its centre, 80.0283, and the 85° hole's far arc end, 120.0331, mirror
+        ' about the axis what the holes at 95° and −85° give (119.9717, 79.967).
         File.WriteAllText(LogFile, "")
         f.chk左穴使用.Checked = True
         Put(f.txt左穴位置幅, "10") : Put(f.txt穴径, "5") : Put(f.txt穴開始角度, "85") : Put(f.txt穴条数, "2")
         Click(f.btn作図)
         Dim hole = Text.RegularExpressions.Regex.Match(Lines(), "\|_ELLIPSE\|A\|C\|110,([\d.]+)\|112\.5,\1\|110,80\.0145\|111\.7921,80\|108\.2079,80\|")
         Assert.That(hole.Success, [Is].True, Lines())
-        Assert.That(CDbl(hole.Groups(1).Value), [Is].InRange(80.0, 80.0761))
+        Assert.That(CDbl(hole.Groups(1).Value), [Is].EqualTo(80.0283))
+        Assert.That(Lines(), Does.Contain("|_ELLIPSE|A|C|110,119.9239|112.5,119.9239|110,120.0331|112.5,119.9239|111.7921,120|"))
 
         File.WriteAllText(LogFile, "")
         f.rdoフィン種別_1.Checked = True
