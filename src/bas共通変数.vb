@@ -772,9 +772,9 @@ Module bas共通変数
         Dim sng側面基準までの幅 As Single
         Dim sng裏面基準までの幅 As Single
         ''' <summary>
-        ''' 6 elements, 0 to 5, one per hole 番号 1 to 5 (slot 0 stays unused). Everything below marked VBFixedArray(30) has 31 elements.
+        ''' 11 elements, 0 to 10, one per hole 番号 1 to 10 (slot 0 stays unused). Everything below marked VBFixedArray(30) has 31 elements.
         ''' </summary>
-        <VBFixedArray(5)> Dim byt穴寸法出力() As Byte
+        <VBFixedArray(10)> Dim byt穴寸法出力() As Byte
         Dim lng軸径数 As Long
         Dim bln左軸 As Boolean
         Dim blnハメ使用 As Boolean
@@ -922,7 +922,7 @@ Module bas共通変数
             strエラー付加 = ""
             ' ReDim without Preserve reallocates each array, which zeroes every tip-side and
             ' root-side entry as well.
-            ReDim byt穴寸法出力(5)
+            ReDim byt穴寸法出力(10)
             ReDim sng横断半径(30)
             ReDim bln径寸法無し(30)
             ReDim bln幅寸法無し(30)

@@ -27,9 +27,9 @@ Partial Module bas出力
         Dim stu角処理 As 角処理用
         Dim stu角処理結果 As 角処理結果
         Dim stuTM_フランジスナップ(4) As bas共通変数.スナップ渡し
-        Dim stuTM_フランジ穴(4) As bas共通変数.ネジ穴出力
-        Dim lng穴番号(4) As Long
-        Dim sng穴PCD(4) As Single
+        Dim stuTM_フランジ穴(9) As bas共通変数.ネジ穴出力
+        Dim lng穴番号(9) As Long
+        Dim sng穴PCD(9) As Single
         Dim bln象限使用(4) As Boolean
         Dim frmダミー1 As frmダミー
         Dim lngl As Long
@@ -1561,7 +1561,7 @@ Partial Module bas出力
 
         dataView2.Table = adoDataSet1.Tables("TM_フランジ穴")
 
-        ' The hole array holds five entries (indices 0 to 4).
+        ' The hole array holds ten entries (indices 0 to 9).
         bytb穴 = dataView2.Count
 
         For lngl = 0 To (dataView2.Count - 1)
@@ -1805,7 +1805,7 @@ Partial Module bas出力
                 If (bytb穴 > 0) Then
                     bytb穴PCD数 = 0
                     ' Holes are gathered in ascending PCD order, as set by the ORDER BY. lng穴番号
-                    ' and sng穴PCD each hold five entries.
+                    ' and sng穴PCD each hold ten entries.
                     For bytb = 0 To bytb穴 - 1
                         If stuTM_フランジ穴(bytb).bln向き Then
                             lng穴番号(bytb穴PCD数) = stuTM_フランジ穴(bytb).int番号

@@ -137,7 +137,7 @@ Partial Module bas出力
         Dim stu中繰り右 As 角処理結果
         Dim stu角処理用 As 角処理用
         Dim stuスナップ(4) As bas共通変数.スナップ渡し
-        Dim stu基準線(4) As 穴基準線
+        Dim stu基準線(9) As 穴基準線
         Dim stuネジ穴基準線 As 穴基準線
         Dim stu穴 As bas共通変数.ネジ穴出力
 
@@ -163,7 +163,7 @@ Partial Module bas出力
 
         ' Slots start as already drawn on both sides, so a slot with no hole row never produces a
         ' reference line.
-        For byti = 0 To 4
+        For byti = 0 To 9
             stu基準線(byti).bln向き = True
             stu基準線(byti).sngPCD = 0
             stu基準線(byti).sng開始X = 0

@@ -23,11 +23,11 @@ Partial Module bas出力
 		Dim strタグ As String
 		Dim lng回数 As Long
 
-		' These arrays hold indices 0 to 4, so at most five hole rows per figure fit. 穴数出力
+		' These arrays hold indices 0 to 9, so at most ten hole rows per figure fit. 穴数出力
 		' uses only indices 1 to 4, one per leader quadrant.
-		Dim stu穴出力(4) As ネジ穴出力
-		Dim rowNO(4) As Long
-		Dim sng穴径(4) As Single
+		Dim stu穴出力(9) As ネジ穴出力
+		Dim rowNO(9) As Long
+		Dim sng穴径(9) As Single
 		Dim 穴数出力(4) As Boolean
 
 		Dim sng円周点Y As Single

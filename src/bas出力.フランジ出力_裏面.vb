@@ -96,14 +96,14 @@ Partial Module bas出力
         Dim sng余白幅 As Single
         Dim stu穴 As bas共通変数.ネジ穴出力()
 
-        ' sngPCD_処理, arrPCD_処理 and stu穴 each have indexes 0 to 4, one per hole row.
+        ' sngPCD_処理, arrPCD_処理 and stu穴 each have indexes 0 to 9, one per hole row.
         Dim sngPCD_処理() As Single
-        ReDim sngPCD_処理(4)
+        ReDim sngPCD_処理(9)
 
         Dim arrPCD_処理 As Long()
-        ReDim arrPCD_処理(4)
+        ReDim arrPCD_処理(9)
 
-        stu穴 = New bas共通変数.ネジ穴出力(4) {}
+        stu穴 = New bas共通変数.ネジ穴出力(9) {}
 
         Dim blnPCD As Boolean
 

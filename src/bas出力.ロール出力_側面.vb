@@ -181,7 +181,7 @@ Partial Module bas出力
         Dim stu左フランジ As フランジチェック用
         Dim stu左軸 As 軸チェック用
         '穴位置調整用
-        Dim ha(5) As 穴基準線
+        Dim ha(10) As 穴基準線
         Dim stu基準穴 As 穴基準線
         Dim fl穴 As DataView = New DataView
         Dim fl As DataView = New DataView
@@ -191,7 +191,7 @@ Partial Module bas出力
 
         ' Every hole slot starts as already drawn on both sides. Slots that no hole row fills
         ' therefore produce no baseline in the pass near the end.
-        For bytLoop = 0 To 5
+        For bytLoop = 0 To 10
             ha(bytLoop).bln向き = True
             ha(bytLoop).sngPCD = 0
             ha(bytLoop).sng開始X = 0

@@ -57,7 +57,7 @@ Partial Module bas出力
         Dim bln左パイプ As Boolean, bln左外 As Boolean, bln左内 As Boolean
         Dim bln右パイプ As Boolean, bln右外 As Boolean, bln右内 As Boolean
 
-        Dim stru軸用(4) As ネジ穴出力
+        Dim stru軸用(9) As ネジ穴出力
         Dim sng軸範囲外径 As Single
         Dim sng軸範囲内径 As Single
         Dim sng軸範囲内最大径 As Single
@@ -81,11 +81,11 @@ Partial Module bas出力
         Dim sng寸法文字高さ As Single, sngバルーン直径 As Single
         Dim sngハッチ内径 As Single
 
-        ' Five slots, matching stru軸用(4). bytネジカウント indexes stru軸用, so at most five hole rows fit
-        ' per figure. blnPCD uses indexes 1 to 4 as quadrants, and index 0 is not read.
+        ' Ten slots in lngネジ穴番号 and sngPCD, matching stru軸用(9). bytネジカウント indexes stru軸用, so at
+        ' most ten hole rows fit per figure. blnPCD uses indexes 1 to 4 as quadrants, and index 0 is not read.
         blnPCD = New Boolean(4) {}
-        lngネジ穴番号 = New Long(4) {}
-        sngPCD = New Single(4) {}
+        lngネジ穴番号 = New Long(9) {}
+        sngPCD = New Single(9) {}
 
         strレイヤー入力 = "_LINE" & vbCr
 
@@ -899,7 +899,7 @@ Partial Module bas出力
                         End If
                     End If
 
-                    ' Only 向き False holes get a PCD dimension and a leader; at most five are
+                    ' Only 向き False holes get a PCD dimension and a leader; at most ten are
                     ' collected.
                     If stru軸用(bytk).bln向き = False Then
                         lngネジ穴番号(bytバルーンカウント) = stru軸用(bytk).int番号

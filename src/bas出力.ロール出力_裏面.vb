@@ -168,12 +168,12 @@ Partial Module bas出力
         '--------------------
         '変数の初期化
         '--------------------
-        ReDim stuネジ穴(4)
-        ' The hole arrays have five slots, indexes 0 to 4. The fill loop writes one slot per
-        ' TM_ロール穴 row, so a figure can have at most five hole rows. bln象限表示済み is used only at
+        ReDim stuネジ穴(9)
+        ' The hole arrays have ten slots, indexes 0 to 9. The fill loop writes one slot per
+        ' TM_ロール穴 row, so a figure can have at most ten hole rows. bln象限表示済み is used only at
         ' indexes 1 to 4.
-        ReDim lng軸図形番号(4)
-        ReDim sng軸径(4)
+        ReDim lng軸図形番号(9)
+        ReDim sng軸径(9)
         ReDim bln象限表示済み(4)
 
         strBAK = "_LINE" & Chr(13)

@@ -41,11 +41,11 @@ Partial Module bas出力
         Dim stu準備_軸一 As 軸データ
         Dim stu追加軸(30) As 追加軸データ
         Dim stuスナップ(4) As bas共通変数.スナップ渡し
-        Dim struUD(4) As bas共通変数.ネジ穴出力
+        Dim struUD(9) As bas共通変数.ネジ穴出力
 
-        Dim byt穴寸法出力(5) As Byte    '0=非表示 1=正面側 2=側面 3=裏面側
-        Dim lng穴PCD番号(4) As Long
-        Dim sng穴PCD(4) As Single
+        Dim byt穴寸法出力(10) As Byte    '0=非表示 1=正面側 2=側面 3=裏面側
+        Dim lng穴PCD番号(9) As Long
+        Dim sng穴PCD(9) As Single
         Dim bln象限使用(4) As Boolean
 
         Dim sng横断半径(30) As Single
@@ -281,7 +281,7 @@ Partial Module bas出力
         byt付属数1 = bas共通処理.軸付属カウント("TM_軸穴", lng図形番号)
         byt付属数2 = bas共通処理.軸付属カウント("TM_軸穴", lng図形番号)
 
-        For i = 0 To 5
+        For i = 0 To 10
             byt穴寸法出力(i) = 0
         Next
 
@@ -3555,7 +3555,7 @@ Partial Module bas出力
         stu軸チェック.bln下スナップ寸法有り = bln下スナップ寸法有り
         stu軸チェック.bln下スナップ距離公差寸法 = bln下スナップ距離公差寸法
 
-        For i = 0 To 5
+        For i = 0 To 10
             stu軸チェック.byt穴寸法出力(i) = byt穴寸法出力(i)
         Next
 

@@ -113,11 +113,11 @@ Partial Module bas出力
         Dim uf前軸径 As 追加軸データ
         Dim uf次軸径 As 追加軸データ
         Dim uf軸径 As 追加軸データ
-        ' One slot per hole 番号, 1 to 5 (slot 0 stays unused).
-        Dim uf基準線(5) As 穴基準線
+        ' One slot per hole 番号, 1 to 10 (slot 0 stays unused).
+        Dim uf基準線(10) As 穴基準線
         Dim uf比較基準線 As 穴基準線
         '軸側面の作図
-        For bytLOOP = 0 To 5
+        For bytLOOP = 0 To 10
             uf基準線(bytLOOP).bln向き = True
             uf基準線(bytLOOP).sngPCD = 0
             uf基準線(bytLOOP).sng開始X = 0
@@ -1592,7 +1592,7 @@ Partial Module bas出力
                 sng始点X = sng始点X - sng短縮幅
             End If
             ' Stored before 向き is flipped for right-hand shafts. The slot index is the hole 番号, so
-            ' it must be 0 to 5.
+            ' it must be 0 to 10.
             uf基準線(uf穴.int番号).bln向き = uf穴.bln向き
             uf基準線(uf穴.int番号).sng開始X = sng始点X
             ' Type 7 stores a PCD of 0.

@@ -76,7 +76,7 @@ Partial Module bas出力
 		Dim int待ち As Integer
 
 		Dim lngカウント As Long
-		Dim lng穴番号(4) As Long
+		Dim lng穴番号(9) As Long
 		Dim lngフランジ径位置 As Long
 		Dim lng中繰り長さ寸法用最先端径位置 As Long
 		Dim lng先端穴長さ寸法用最根元径位置 As Long
@@ -85,7 +85,7 @@ Partial Module bas出力
 		Dim lngRow As Long
 		Dim lng軸径のカウント As Long
 
-		Dim sngPCD(4) As Single
+		Dim sngPCD(9) As Single
 		Dim sngシャフト逆端面 As Single
 		Dim sngスナップ縦 As Single
 		Dim sngスナップ厚さ As Single
@@ -183,7 +183,7 @@ Partial Module bas出力
 		Dim sng引出線折点位置 As Single
 
 		Dim stuスナップ寸法 As 寸法公差
-		Dim stu軸穴(4) As ネジ穴出力
+		Dim stu軸穴(9) As ネジ穴出力
 		Dim stu中繰り径 As 仕上渡し
 		Dim stu中繰り径寸法用 As 寸法公差
 		Dim stu中繰り長さ寸法用 As 寸法公差

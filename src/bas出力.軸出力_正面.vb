@@ -47,8 +47,8 @@ Partial Module bas出力
 
         Dim strCAD送信() As String                      'CAD送信データ生成用バッファ
 
-        Dim lng軸穴番号(4) As Long                       '出力した軸穴の番号
-        Dim sng軸穴PCD(4) As Single                      '出力した軸穴のPCD
+        Dim lng軸穴番号(9) As Long                       '出力した軸穴の番号
+        Dim sng軸穴PCD(9) As Single                      '出力した軸穴のPCD
         Dim i平行位置 As Byte                            '出力した軸穴の個数
 
         Dim sng先端径 As Single                         '該当範囲先端側径
@@ -682,7 +682,7 @@ Partial Module bas出力
                     End If
 
                     ' Only 向き False holes beyond the step are queued for the PCD dimension and
-                    ' leader. The arrays hold five entries (index 0–4), and i平行位置 is the
+                    ' leader. The arrays hold ten entries (index 0–9), and i平行位置 is the
                     ' count.
                     If (rowCurRow.Item("向き") = False) And (rowCurRow.Item("PCD") > sng寸法先端 * 2) Then
 

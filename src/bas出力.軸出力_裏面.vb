@@ -53,8 +53,8 @@ Partial Module bas出力
 
         dv軸穴 = New DataView
 
-        ReDim lng軸穴径番号(4)
-        ReDim sng寸法基準Y(4)
+        ReDim lng軸穴径番号(9)
+        ReDim sng寸法基準Y(9)
         ReDim fg完成(4)
 
         strライン = "_LINE" & vbCr
@@ -506,7 +506,7 @@ Partial Module bas出力
                              sng中心X, sng中心Y + R1.Item("PCD") * 0.5, 0.0#, 0.0#)
                     sng出力済PCD = R1.Item("PCD")
                 End If
-                ' lng軸穴径番号 and sng寸法基準Y have indexes 0 to 4, so at most five records can qualify
+                ' lng軸穴径番号 and sng寸法基準Y have indexes 0 to 9, so at most ten records can qualify
                 ' for a PCD dimension.
                 If R1.Item("向き") = True And R1.Item("PCD") > sng最大半径 * 2 Then
                     lng軸穴径番号(byt寸法数) = R1.Item("番号")

@@ -146,6 +146,22 @@ Public Class FigureTests
         Assert.That(log, Does.Contain("_DIMLINEAR\n361.24,25\n361.24,175\nV".Replace("\n", vbLf)))
         ' 裏面: collar, body and bore.
         Assert.That(log, Does.Contain("_CIRCLE\n517.24,100\n517.24,150".Replace("\n", vbLf)))
+        ' Six holes, made with the list's コピー, PCD 51 to 56: the front view dimensions the sixth too.
+        Fresh()
+        f = フランジ()
+        Click(f.btn穴入力)
+        Click(Opened(Of frm付属穴)().btn新規)
+        Click(Opened(Of frm付属穴入力)().btn戻る)
+        For n = 2 To 6
+            Click(Opened(Of frm付属穴)().btnコピー)
+        Next
+        Click(Opened(Of frm付属穴)().btn戻る)
+        Execute("UPDATE TM_フランジ穴 SET PCD = 50 + 番号")
+        f = Opened(Of frmフランジ)()
+        Click(f.btn基準点1)
+        f.cbo作図種類.SelectedIndex = 0
+        Click(f.btn作図)
+        Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_DIMLINEAR\n192.05,72\n192.05,128\nV\n379.05,100\n".Replace("\n", vbLf)))
     End Sub
 
     <Test>
@@ -299,6 +315,27 @@ Public Class FigureTests
         Fresh()
         log = 付属(Of frm付属穴, frm付属穴入力)(Function(f) f.btn穴入力, Sub(h) h.cbo種類.SelectedIndex = 7)
         Assert.That(log, Does.Contain("_LINE\n249.5594,100.25\n250.0152,100.25\n".Replace("\n", vbLf)))
+        ' Six holes facing the root (向き True) on the φ30 segment, made with the list's コピー, PCD 21 to 26:
+        ' the back view dimensions every PCD, the sixth hole's too.
+        Fresh()
+        Dim g = 軸()
+        Click(g.btn穴入力)
+        Click(Opened(Of frm付属穴)().btn新規)
+        Dim k = Opened(Of frm付属穴入力)()
+        k.cbo軸径番号.SelectedIndex = 1
+        k.rdo向き_1.Checked = True
+        Click(k.btn戻る)
+        For n = 2 To 6
+            Click(Opened(Of frm付属穴)().btnコピー)
+        Next
+        Click(Opened(Of frm付属穴)().btn戻る)
+        Execute("UPDATE TM_軸穴 SET PCD = 20 + 番号")
+        g = Opened(Of frm軸)()
+        g.chk寸法使用.Checked = True
+        Click(g.btn基準点1)
+        g.cbo作図種類.SelectedIndex = 2
+        Click(g.btn作図)
+        Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_DIMLINEAR\n177.05,87\n177.05,113\nV\n304.05,100\n".Replace("\n", vbLf)))
     End Sub
 
     <Test>
