@@ -76,7 +76,7 @@ Partial Module bas出力
 		Dim int待ち As Integer
 
 		Dim lngカウント As Long
-		Dim lng穴番号(9) As Long
+		Dim lng穴番号(10) As Long
 		Dim lngフランジ径位置 As Long
 		Dim lng中繰り長さ寸法用最先端径位置 As Long
 		Dim lng先端穴長さ寸法用最根元径位置 As Long
@@ -85,7 +85,7 @@ Partial Module bas出力
 		Dim lngRow As Long
 		Dim lng軸径のカウント As Long
 
-		Dim sngPCD(9) As Single
+		Dim sngPCD(10) As Single
 		Dim sngシャフト逆端面 As Single
 		Dim sngスナップ縦 As Single
 		Dim sngスナップ厚さ As Single
@@ -3162,12 +3162,12 @@ Partial Module bas出力
 				byt検索 = 0
 				Do While byt検索 < bytカウント - 1
 					If sngPCD(byt検索) > sngPCD(byt検索 + 1) Then
-						lng穴番号(4) = lng穴番号(byt検索)
-						sngPCD(4) = sngPCD(byt検索)
+						lng穴番号(10) = lng穴番号(byt検索)
+						sngPCD(10) = sngPCD(byt検索)
 						lng穴番号(byt検索) = lng穴番号(byt検索 + 1)
 						sngPCD(byt検索) = sngPCD(byt検索 + 1)
-						lng穴番号(byt検索 + 1) = lng穴番号(4)
-						sngPCD(byt検索 + 1) = sngPCD(4)
+						lng穴番号(byt検索 + 1) = lng穴番号(10)
+						sngPCD(byt検索 + 1) = sngPCD(10)
 					End If
 					byt検索 = byt検索 + 1
 				Loop
@@ -3486,12 +3486,12 @@ Partial Module bas出力
 				byt検索 = 0
 				Do While byt検索 < bytカウント - 1
 					If sngPCD(byt検索) > sngPCD(byt検索 + 1) Then
-						lng穴番号(4) = lng穴番号(byt検索)
-						sngPCD(4) = sngPCD(byt検索)
+						lng穴番号(10) = lng穴番号(byt検索)
+						sngPCD(10) = sngPCD(byt検索)
 						lng穴番号(byt検索) = lng穴番号(byt検索 + 1)
 						sngPCD(byt検索) = sngPCD(byt検索 + 1)
-						lng穴番号(byt検索 + 1) = lng穴番号(4)
-						sngPCD(byt検索 + 1) = sngPCD(4)
+						lng穴番号(byt検索 + 1) = lng穴番号(10)
+						sngPCD(byt検索 + 1) = sngPCD(10)
 					End If
 					byt検索 = byt検索 + 1
 				Loop
