@@ -2195,7 +2195,7 @@ Partial Module bas出力
         For i = 0 To dvw穴.Count - 1
             If Not dvw穴(i)("向き") And Not bln正面図 And dvw穴(i)("種類") <> 7 And dvw穴(i)("PCD") > 0 And dvw穴(i)("PCD") <> sng前PCD Then
                 sng外位置 = sng外位置 - int向き * sng引出線位置 * 0.5
-                str送信文字列 = "_DIMLINEAR" & vbCr & sng左X.ToString("0.####") & "," & (sng基準Y - dvw穴(i)("PCD") * 0.5).ToString("0.####") & vbCr & sng左X.ToString("0.####") & "," & (sng基準Y + dvw穴(i)("PCD") * 0.5).ToString("0.####") & vbCr & "V" & vbCr & sng外位置.ToString("0.####") & "," & sng基準Y.ToString("0.####") & vbCr
+                str送信文字列 = "_DIMLINEAR" & vbCr & sng左X.ToString("0.####") & "," & CSng(sng基準Y - dvw穴(i)("PCD") * 0.5).ToString("0.####") & vbCr & sng左X.ToString("0.####") & "," & CSng(sng基準Y + dvw穴(i)("PCD") * 0.5).ToString("0.####") & vbCr & "V" & vbCr & sng外位置.ToString("0.####") & "," & sng基準Y.ToString("0.####") & vbCr
                 MSG送信(LthWnd, str送信文字列)
                 sng外位置 = sng外位置 - int向き * (sng引出線位置 * 0.5 + sng寸法間余分)
                 sng前PCD = dvw穴(i)("PCD")
@@ -2205,7 +2205,7 @@ Partial Module bas出力
         For i = 0 To dvw穴.Count - 1
             If dvw穴(i)("向き") And Not bln裏面図 And Not bln付属 And dvw穴(i)("種類") <> 7 And dvw穴(i)("PCD") > 0 And dvw穴(i)("PCD") <> sng前PCD Then
                 sng内位置 = sng内位置 + int向き * sng引出線位置 * 0.5
-                str送信文字列 = "_DIMLINEAR" & vbCr & sng右X.ToString("0.####") & "," & (sng基準Y - dvw穴(i)("PCD") * 0.5).ToString("0.####") & vbCr & sng右X.ToString("0.####") & "," & (sng基準Y + dvw穴(i)("PCD") * 0.5).ToString("0.####") & vbCr & "V" & vbCr & sng内位置.ToString("0.####") & "," & sng基準Y.ToString("0.####") & vbCr
+                str送信文字列 = "_DIMLINEAR" & vbCr & sng右X.ToString("0.####") & "," & CSng(sng基準Y - dvw穴(i)("PCD") * 0.5).ToString("0.####") & vbCr & sng右X.ToString("0.####") & "," & CSng(sng基準Y + dvw穴(i)("PCD") * 0.5).ToString("0.####") & vbCr & "V" & vbCr & sng内位置.ToString("0.####") & "," & sng基準Y.ToString("0.####") & vbCr
                 MSG送信(LthWnd, str送信文字列)
                 sng内位置 = sng内位置 + int向き * (sng引出線位置 * 0.5 + sng寸法間余分)
                 sng前PCD = dvw穴(i)("PCD")
