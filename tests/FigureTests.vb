@@ -162,6 +162,18 @@ Public Class FigureTests
         f.cbo作図種類.SelectedIndex = 0
         Click(f.btn作図)
         Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_DIMLINEAR\n192.05,72\n192.05,128\nV\n379.05,100\n".Replace("\n", vbLf)))
+        ' The side view alone dimensions the PCD 50 of the hole facing the front.
+        Fresh()
+        f = フランジ()
+        Click(f.btn穴入力)
+        Click(Opened(Of frm付属穴)().btn新規)
+        Click(Opened(Of frm付属穴入力)().btn戻る)
+        Click(Opened(Of frm付属穴)().btn戻る)
+        f = Opened(Of frmフランジ)()
+        Click(f.btn基準点1)
+        f.cbo作図種類.SelectedIndex = 1
+        Click(f.btn作図)
+        Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_DIMLINEAR\n163.05,75\n163.05,125\nV\n105.55,100\n".Replace("\n", vbLf)))
     End Sub
 
     <Test>
@@ -336,6 +348,25 @@ Public Class FigureTests
         g.cbo作図種類.SelectedIndex = 2
         Click(g.btn作図)
         Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_DIMLINEAR\n177.05,87\n177.05,113\nV\n304.05,100\n".Replace("\n", vbLf)))
+        ' Five holes facing the tip (向き False) on the φ30 segment, PCD 27 down to 23: the side view alone sorts
+        ' them by PCD and dimensions every one, the fifth hole's 23 too.
+        Fresh()
+        g = 軸()
+        Click(g.btn穴入力)
+        Click(Opened(Of frm付属穴)().btn新規)
+        Opened(Of frm付属穴入力)().cbo軸径番号.SelectedIndex = 1
+        Click(Opened(Of frm付属穴入力)().btn戻る)
+        For n = 2 To 5
+            Click(Opened(Of frm付属穴)().btnコピー)
+        Next
+        Click(Opened(Of frm付属穴)().btn戻る)
+        Execute("UPDATE TM_軸穴 SET PCD = 28 - 番号")
+        g = Opened(Of frm軸)()
+        g.chk寸法使用.Checked = True
+        Click(g.btn基準点1)
+        g.cbo作図種類.SelectedIndex = 1
+        Click(g.btn作図)
+        Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_DIMLINEAR\n172,88.5\n172,111.5\nV\n157,100\n".Replace("\n", vbLf)))
     End Sub
 
     <Test>
