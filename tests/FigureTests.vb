@@ -327,46 +327,33 @@ Public Class FigureTests
         Fresh()
         log = 付属(Of frm付属穴, frm付属穴入力)(Function(f) f.btn穴入力, Sub(h) h.cbo種類.SelectedIndex = 7)
         Assert.That(log, Does.Contain("_LINE\n249.5594,100.25\n250.0152,100.25\n".Replace("\n", vbLf)))
-        ' Six holes facing the root (向き True) on the φ30 segment, made with the list's コピー, PCD 21 to 26:
-        ' the back view dimensions every PCD, the sixth hole's too.
-        Fresh()
-        Dim g = 軸()
-        Click(g.btn穴入力)
-        Click(Opened(Of frm付属穴)().btn新規)
-        Dim k = Opened(Of frm付属穴入力)()
-        k.cbo軸径番号.SelectedIndex = 1
-        k.rdo向き_1.Checked = True
-        Click(k.btn戻る)
-        For n = 2 To 6
-            Click(Opened(Of frm付属穴)().btnコピー)
-        Next
-        Click(Opened(Of frm付属穴)().btn戻る)
-        Execute("UPDATE TM_軸穴 SET PCD = 20 + 番号")
-        g = Opened(Of frm軸)()
-        g.chk寸法使用.Checked = True
-        Click(g.btn基準点1)
-        g.cbo作図種類.SelectedIndex = 2
-        Click(g.btn作図)
-        Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_DIMLINEAR\n177.05,87\n177.05,113\nV\n304.05,100\n".Replace("\n", vbLf)))
-        ' Five holes facing the tip (向き False) on the φ30 segment, PCD 27 down to 23: the side view alone sorts
-        ' them by PCD and dimensions every one, the fifth hole's 23 too.
-        Fresh()
-        g = 軸()
-        Click(g.btn穴入力)
-        Click(Opened(Of frm付属穴)().btn新規)
-        Opened(Of frm付属穴入力)().cbo軸径番号.SelectedIndex = 1
-        Click(Opened(Of frm付属穴入力)().btn戻る)
-        For n = 2 To 5
-            Click(Opened(Of frm付属穴)().btnコピー)
-        Next
-        Click(Opened(Of frm付属穴)().btn戻る)
-        Execute("UPDATE TM_軸穴 SET PCD = 28 - 番号")
-        g = Opened(Of frm軸)()
-        g.chk寸法使用.Checked = True
-        Click(g.btn基準点1)
-        g.cbo作図種類.SelectedIndex = 1
-        Click(g.btn作図)
-        Assert.That(CadLog().Replace(vbCrLf, vbLf), Does.Contain("_DIMLINEAR\n172,88.5\n172,111.5\nV\n157,100\n".Replace("\n", vbLf)))
+        ' Holes on the φ30 segment made with the list's 新規 and コピー, their PCDs set after, drawn in one view with dimensions.
+        Dim 穴を並べて描く = Function(count As Integer, 根元向き As Boolean, pcd As String, view As Integer)
+                              Fresh()
+                              Dim g = 軸()
+                              Click(g.btn穴入力)
+                              Click(Opened(Of frm付属穴)().btn新規)
+                              Dim k = Opened(Of frm付属穴入力)()
+                              k.cbo軸径番号.SelectedIndex = 1
+                              k.rdo向き_1.Checked = 根元向き
+                              Click(k.btn戻る)
+                              For n = 2 To count
+                                  Click(Opened(Of frm付属穴)().btnコピー)
+                              Next
+                              Click(Opened(Of frm付属穴)().btn戻る)
+                              Execute("UPDATE TM_軸穴 SET PCD = " & pcd)
+                              g = Opened(Of frm軸)()
+                              g.chk寸法使用.Checked = True
+                              Click(g.btn基準点1)
+                              g.cbo作図種類.SelectedIndex = view
+                              Click(g.btn作図)
+                              Return CadLog().Replace(vbCrLf, vbLf)
+                          End Function
+        ' Six holes facing the root (向き True), PCD 21 to 26: the back view dimensions every PCD, the sixth hole's too.
+        Assert.That(穴を並べて描く(6, True, "20 + 番号", 2), Does.Contain("_DIMLINEAR\n177.05,87\n177.05,113\nV\n304.05,100\n".Replace("\n", vbLf)))
+        ' Five holes facing the tip (向き False), PCD 27 down to 23: the side view alone sorts them by PCD and
+        ' dimensions every one, the fifth hole's 23 too.
+        Assert.That(穴を並べて描く(5, False, "28 - 番号", 1), Does.Contain("_DIMLINEAR\n172,88.5\n172,111.5\nV\n157,100\n".Replace("\n", vbLf)))
     End Sub
 
     <Test>
